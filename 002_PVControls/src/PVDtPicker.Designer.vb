@@ -1,0 +1,27 @@
+Partial Class PVDtPicker
+    Inherits System.Windows.Forms.DateTimePicker
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.CustomFormat = "yyyy-MM-dd"
+        Me.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Value = New Date(2005, 8, 20, 13, 8, 2, 78)
+
+    End Sub
+
+End Class

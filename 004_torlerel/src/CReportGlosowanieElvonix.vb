@@ -1,0 +1,12 @@
+''' <summary>
+''' GlosowanieElvonix report. The optional vote goes to the base as given, or Nothing when it is
+''' omitted.
+''' </summary>
+Public NotInheritable Class CReportGlosowanieElvonix
+  Inherits CBaseReportGlosowanie
+
+  Public Sub New(ByVal lObjGlosowanie As CGlosowanie, ByVal lObjFiltr As CFiltrGlosowania, ByVal lObjPrintGlosowania As CPrintGlosowania, Optional ByVal lObjGlos As CGlos = Nothing)
+    MyBase.New("GlosowanieElvonix", lObjFiltr, lObjGlosowanie, lObjPrintGlosowania, lObjGlos)
+  End Sub
+
+End Class

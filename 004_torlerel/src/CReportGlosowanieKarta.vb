@@ -1,0 +1,11 @@
+''' <summary>
+''' Voting card report. The optional vote goes to the base as given, or Nothing when it is omitted.
+''' </summary>
+Public NotInheritable Class CReportGlosowanieKarta
+  Inherits CBaseReportGlosowanie
+
+  Public Sub New(ByVal lObjGlosowanie As CGlosowanie, ByVal lObjFiltr As CFiltrGlosowania, ByVal lObjPrintGlosowania As CPrintGlosowania, Optional ByVal lObjGlos As CGlos = Nothing)
+    MyBase.New("GlosowanieKarta", lObjFiltr, lObjGlosowanie, lObjPrintGlosowania, lObjGlos)
+  End Sub
+
+End Class

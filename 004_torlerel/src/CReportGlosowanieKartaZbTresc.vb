@@ -1,0 +1,12 @@
+''' <summary>
+''' Summary card with the resolution text. The optional vote goes to the base as given, or Nothing
+''' when it is omitted.
+''' </summary>
+Public NotInheritable Class CReportGlosowanieKartaZbTresc
+  Inherits CBaseReportGlosowanie
+
+  Public Sub New(ByVal lObjGlosowanie As CGlosowanie, ByVal lObjFiltr As CFiltrGlosowania, ByVal lObjPrintGlosowania As CPrintGlosowania, Optional ByVal lObjGlos As CGlos = Nothing)
+    MyBase.New("GlosowanieKartaZbTresc", lObjFiltr, lObjGlosowanie, lObjPrintGlosowania, lObjGlos)
+  End Sub
+
+End Class

@@ -1,0 +1,55 @@
+Imports CrystalDecisions.ReportSource
+
+<System.Drawing.ToolboxBitmap(GetType(CrystalDecisions.Shared.ExportOptions), "report.bmp")> _
+Public Class CachedSaldaKontPozaSpr
+    Inherits System.ComponentModel.Component
+    Implements CrystalDecisions.ReportSource.ICachedReport
+    ''' <summary>
+    ''' Builds a new report on each call and passes on this component's Site.
+    ''' </summary>
+    Public Overridable Function CreateReport() As CrystalDecisions.CrystalReports.Engine.ReportDocument Implements ICachedReport.CreateReport
+        Dim _report As SaldaKontPozaSpr = New SaldaKontPozaSpr()
+        _report.Site = Me.Site
+        Return _report
+    End Function
+
+    ''' <summary>
+    ''' Always True; values assigned to it are discarded.
+    ''' </summary>
+    Public Overridable Property IsCacheable() As Boolean Implements ICachedReport.IsCacheable
+        Get
+            Return True
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Always False, so the report keeps its own database logon info. Assignments are ignored.
+    ''' </summary>
+    Public Overridable Property ShareDBLogonInfo() As Boolean Implements ICachedReport.ShareDBLogonInfo
+        Get
+            Return False
+        End Get
+        Set(ByVal Value As Boolean)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Fixed at the library default timeout; the setter does nothing.
+    ''' </summary>
+    Public Overridable Property CacheTimeOut() As TimeSpan Implements ICachedReport.CacheTimeOut
+        Get
+#Disable Warning BC42108
+            Return CrystalDecisions.ReportSource.CachedReportConstants.DEFAULT_TIMEOUT
+#Enable Warning BC42108
+        End Get
+        Set(ByVal Value As TimeSpan)
+        End Set
+    End Property
+
+    Public Overridable Function GetCustomizedCacheKey(ByVal request As CrystalDecisions.Shared.RequestContext) As String Implements ICachedReport.GetCustomizedCacheKey
+        Dim key As String = Nothing
+        Return key
+    End Function
+End Class

@@ -1,0 +1,7 @@
+Partial Public Class DSDokRozlSkl
+    Partial Public Class tbWskazaniaMiernikowDataTable
+    End Class
+
+    Partial Public Class tbPozycjeDataTable
+    End Class
+End Class

@@ -1,0 +1,499 @@
+Partial Public Class DocumentDataSet2
+    Inherits Global.System.Data.DataSet
+    
+    Partial Public Class tbRozliczeniaPozycjeDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NrDokumentuCzynszowegoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNrDokumentuCzynszowego
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NrDokumentuRozliczeniaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNrDokumentuRozliczenia
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdSkladnikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdSkladnika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaSkladnikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwaSkladnika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaJmColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwaJm
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IloscColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIlosc
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property CenaNettoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnCenaNetto
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WrBruttoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWrBrutto
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WrZaliczkiBruttoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWrZaliczkiBrutto
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IloscRoznicColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIloscRoznic
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WrRoznicBruttoColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWrRoznicBrutto
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WrWynikColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWrWynik
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Default ReadOnly Property Item(ByVal index As Integer) As tbRozliczeniaPozycjeRow
+            Get
+                Return CType(Me.Rows(index),tbRozliczeniaPozycjeRow)
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddtbRozliczeniaPozycjeRow(ByVal row As tbRozliczeniaPozycjeRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddtbRozliczeniaPozycjeRow(ByVal IdDokumentuCzynszowego As Integer, ByVal IdDokumentuRozliczenia As Integer, ByVal NrDokumentuCzynszowego As String, ByVal NrDokumentuRozliczenia As String, ByVal IdSkladnika As Integer, ByVal NazwaSkladnika As String, ByVal NazwaJm As String, ByVal Ilosc As Decimal, ByVal CenaNetto As Decimal, ByVal WrBrutto As Decimal, ByVal WrZaliczkiBrutto As Decimal, ByVal IloscRoznic As Decimal, ByVal WrRoznicBrutto As Decimal, ByVal WrWynik As Decimal) As tbRozliczeniaPozycjeRow
+            Dim rowtbRozliczeniaPozycjeRow As tbRozliczeniaPozycjeRow = CType(Me.NewRow,tbRozliczeniaPozycjeRow)
+            Dim columnValuesArray() As Object = New Object() {IdDokumentuCzynszowego, IdDokumentuRozliczenia, NrDokumentuCzynszowego, NrDokumentuRozliczenia, IdSkladnika, NazwaSkladnika, NazwaJm, Ilosc, CenaNetto, WrBrutto, WrZaliczkiBrutto, IloscRoznic, WrRoznicBrutto, WrWynik}
+            rowtbRozliczeniaPozycjeRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowtbRozliczeniaPozycjeRow)
+            Return rowtbRozliczeniaPozycjeRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As tbRozliczeniaPozycjeDataTable = CType(MyBase.Clone,tbRozliczeniaPozycjeDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New tbRozliczeniaPozycjeDataTable
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnIdDokumentuCzynszowego = MyBase.Columns("IdDokumentuCzynszowego")
+            Me.columnIdDokumentuRozliczenia = MyBase.Columns("IdDokumentuRozliczenia")
+            Me.columnNrDokumentuCzynszowego = MyBase.Columns("NrDokumentuCzynszowego")
+            Me.columnNrDokumentuRozliczenia = MyBase.Columns("NrDokumentuRozliczenia")
+            Me.columnIdSkladnika = MyBase.Columns("IdSkladnika")
+            Me.columnNazwaSkladnika = MyBase.Columns("NazwaSkladnika")
+            Me.columnNazwaJm = MyBase.Columns("NazwaJm")
+            Me.columnIlosc = MyBase.Columns("Ilosc")
+            Me.columnCenaNetto = MyBase.Columns("CenaNetto")
+            Me.columnWrBrutto = MyBase.Columns("WrBrutto")
+            Me.columnWrZaliczkiBrutto = MyBase.Columns("WrZaliczkiBrutto")
+            Me.columnIloscRoznic = MyBase.Columns("IloscRoznic")
+            Me.columnWrRoznicBrutto = MyBase.Columns("WrRoznicBrutto")
+            Me.columnWrWynik = MyBase.Columns("WrWynik")
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnIdDokumentuCzynszowego = New Global.System.Data.DataColumn("IdDokumentuCzynszowego", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdDokumentuCzynszowego)
+            Me.columnIdDokumentuRozliczenia = New Global.System.Data.DataColumn("IdDokumentuRozliczenia", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdDokumentuRozliczenia)
+            Me.columnNrDokumentuCzynszowego = New Global.System.Data.DataColumn("NrDokumentuCzynszowego", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNrDokumentuCzynszowego)
+            Me.columnNrDokumentuRozliczenia = New Global.System.Data.DataColumn("NrDokumentuRozliczenia", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNrDokumentuRozliczenia)
+            Me.columnIdSkladnika = New Global.System.Data.DataColumn("IdSkladnika", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdSkladnika)
+            Me.columnNazwaSkladnika = New Global.System.Data.DataColumn("NazwaSkladnika", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaSkladnika)
+            Me.columnNazwaJm = New Global.System.Data.DataColumn("NazwaJm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaJm)
+            Me.columnIlosc = New Global.System.Data.DataColumn("Ilosc", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIlosc)
+            Me.columnCenaNetto = New Global.System.Data.DataColumn("CenaNetto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCenaNetto)
+            Me.columnWrBrutto = New Global.System.Data.DataColumn("WrBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrBrutto)
+            Me.columnWrZaliczkiBrutto = New Global.System.Data.DataColumn("WrZaliczkiBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrZaliczkiBrutto)
+            Me.columnIloscRoznic = New Global.System.Data.DataColumn("IloscRoznic", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIloscRoznic)
+            Me.columnWrRoznicBrutto = New Global.System.Data.DataColumn("WrRoznicBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrRoznicBrutto)
+            Me.columnWrWynik = New Global.System.Data.DataColumn("WrWynik", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrWynik)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewtbRozliczeniaPozycjeRow() As tbRozliczeniaPozycjeRow
+            Return CType(Me.NewRow,tbRozliczeniaPozycjeRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New tbRozliczeniaPozycjeRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(tbRozliczeniaPozycjeRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            If (Not (Me.tbRozliczeniaPozycjeRowChangedEvent) Is Nothing) Then
+                RaiseEvent tbRozliczeniaPozycjeRowChanged(Me, New tbRozliczeniaPozycjeRowChangeEvent(CType(e.Row,tbRozliczeniaPozycjeRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            If (Not (Me.tbRozliczeniaPozycjeRowChangingEvent) Is Nothing) Then
+                RaiseEvent tbRozliczeniaPozycjeRowChanging(Me, New tbRozliczeniaPozycjeRowChangeEvent(CType(e.Row,tbRozliczeniaPozycjeRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            If (Not (Me.tbRozliczeniaPozycjeRowDeletedEvent) Is Nothing) Then
+                RaiseEvent tbRozliczeniaPozycjeRowDeleted(Me, New tbRozliczeniaPozycjeRowChangeEvent(CType(e.Row,tbRozliczeniaPozycjeRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            If (Not (Me.tbRozliczeniaPozycjeRowDeletingEvent) Is Nothing) Then
+                RaiseEvent tbRozliczeniaPozycjeRowDeleting(Me, New tbRozliczeniaPozycjeRowChangeEvent(CType(e.Row,tbRozliczeniaPozycjeRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub RemovetbRozliczeniaPozycjeRow(ByVal row As tbRozliczeniaPozycjeRow)
+            Me.Rows.Remove(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence
+            Dim ds As DocumentDataSet2 = New DocumentDataSet2
+            Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any1.Namespace = "http://www.w3.org/2001/XMLSchema"
+            any1.MinOccurs = New Decimal(0)
+            any1.MaxOccurs = Decimal.MaxValue
+            any1.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any1)
+            Dim any2 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any2.Namespace = "urn:schemas-microsoft-com:xml-diffgram-v1"
+            any2.MinOccurs = New Decimal(1)
+            any2.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any2)
+            Dim attribute1 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute1.Name = "namespace"
+            attribute1.FixedValue = ds.Namespace
+            type.Attributes.Add(attribute1)
+            Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute2.Name = "tableTypeName"
+            attribute2.FixedValue = "tbRozliczeniaPozycjeDataTable"
+            type.Attributes.Add(attribute2)
+            type.Particle = sequence
+            Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+            If xs.Contains(dsSchema.TargetNamespace) Then
+                Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Try 
+                    Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                    dsSchema.Write(s1)
+                    Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                    Do While schemas.MoveNext
+                        schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                        s2.SetLength(0)
+                        schema.Write(s2)
+                        If (s1.Length = s2.Length) Then
+                            s1.Position = 0
+                            s2.Position = 0
+                            
+                            Do While ((s1.Position <> s1.Length)  _
+                                        AndAlso (s1.ReadByte = s2.ReadByte))
+                                
+                                
+                            Loop
+                            If (s1.Position = s1.Length) Then
+                                Return type
+                            End If
+                        End If
+                        
+                    Loop
+                Finally
+                    If (Not (s1) Is Nothing) Then
+                        s1.Close
+                    End If
+                    If (Not (s2) Is Nothing) Then
+                        s2.Close
+                    End If
+                End Try
+            End If
+            xs.Add(dsSchema)
+            Return type
+        End Function
+    End Class
+    
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    <Global.System.Serializable(),  _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+     Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")>  _
+    Partial Public Class tbRachunkiBankoweDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+        
+        Private columnIdDokumentu As Global.System.Data.DataColumn
+        
+        Private columnNazwaBanku As Global.System.Data.DataColumn
+        
+        Private columnNrRachunku As Global.System.Data.DataColumn
+        
+        Private columnNazwa As Global.System.Data.DataColumn
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub New()
+            MyBase.New
+            Me.TableName = "tbRachunkiBankowe"
+            Me.BeginInit
+            Me.InitClass
+            Me.EndInit
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdDokumentuColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdDokumentu
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaBankuColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwaBanku
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NrRachunkuColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNrRachunku
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwa
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Default ReadOnly Property Item(ByVal index As Integer) As tbRachunkiBankoweRow
+            Get
+                Return CType(Me.Rows(index),tbRachunkiBankoweRow)
+            End Get
+        End Property
+        
+        Public Event tbRachunkiBankoweRowChanging As tbRachunkiBankoweRowChangeEventHandler
+        
+        Public Event tbRachunkiBankoweRowChanged As tbRachunkiBankoweRowChangeEventHandler
+        
+        Public Event tbRachunkiBankoweRowDeleting As tbRachunkiBankoweRowChangeEventHandler
+        
+        Public Event tbRachunkiBankoweRowDeleted As tbRachunkiBankoweRowChangeEventHandler
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddtbRachunkiBankoweRow(ByVal row As tbRachunkiBankoweRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddtbRachunkiBankoweRow(ByVal IdDokumentu As Integer, ByVal NazwaBanku As String, ByVal NrRachunku As String, ByVal Nazwa As String) As tbRachunkiBankoweRow
+            Dim rowtbRachunkiBankoweRow As tbRachunkiBankoweRow = CType(Me.NewRow,tbRachunkiBankoweRow)
+            Dim columnValuesArray() As Object = New Object() {IdDokumentu, NazwaBanku, NrRachunku, Nazwa}
+            rowtbRachunkiBankoweRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowtbRachunkiBankoweRow)
+            Return rowtbRachunkiBankoweRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As tbRachunkiBankoweDataTable = CType(MyBase.Clone,tbRachunkiBankoweDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New tbRachunkiBankoweDataTable
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnIdDokumentu = MyBase.Columns("IdDokumentu")
+            Me.columnNazwaBanku = MyBase.Columns("NazwaBanku")
+            Me.columnNrRachunku = MyBase.Columns("NrRachunku")
+            Me.columnNazwa = MyBase.Columns("Nazwa")
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnIdDokumentu = New Global.System.Data.DataColumn("IdDokumentu", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdDokumentu)
+            Me.columnNazwaBanku = New Global.System.Data.DataColumn("NazwaBanku", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaBanku)
+            Me.columnNrRachunku = New Global.System.Data.DataColumn("NrRachunku", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNrRachunku)
+            Me.columnNazwa = New Global.System.Data.DataColumn("Nazwa", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwa)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewtbRachunkiBankoweRow() As tbRachunkiBankoweRow
+            Return CType(Me.NewRow,tbRachunkiBankoweRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New tbRachunkiBankoweRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(tbRachunkiBankoweRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            If (Not (Me.tbRachunkiBankoweRowChangedEvent) Is Nothing) Then
+                RaiseEvent tbRachunkiBankoweRowChanged(Me, New tbRachunkiBankoweRowChangeEvent(CType(e.Row,tbRachunkiBankoweRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            If (Not (Me.tbRachunkiBankoweRowChangingEvent) Is Nothing) Then
+                RaiseEvent tbRachunkiBankoweRowChanging(Me, New tbRachunkiBankoweRowChangeEvent(CType(e.Row,tbRachunkiBankoweRow), e.Action))
+            End If
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            If (Not (Me.tbRachunkiBankoweRowDeletedEvent) Is Nothing) Then
+                RaiseEvent tbRachunkiBankoweRowDeleted(Me, New tbRachunkiBankoweRowChangeEvent(CType(e.Row,tbRachunkiBankoweRow), e.Action))
+            End If
+        End Sub
+        
+    End Class
+    
+End Class

@@ -1,0 +1,505 @@
+Partial Public Class DocumentSettlementDataSet
+    Inherits Global.System.Data.DataSet
+    
+    Partial Public Class tbPozycjeDataTable
+        Inherits Global.System.Data.DataTable
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnId = New Global.System.Data.DataColumn("Id", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnId)
+            Me.columnOwnerId = New Global.System.Data.DataColumn("OwnerId", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnOwnerId)
+            Me.columnIdRozliczenia = New Global.System.Data.DataColumn("IdRozliczenia", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdRozliczenia)
+            Me.columnIdDokumentu = New Global.System.Data.DataColumn("IdDokumentu", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdDokumentu)
+            Me.columnIdSkladnika = New Global.System.Data.DataColumn("IdSkladnika", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdSkladnika)
+            Me.columnNazwaSkladnika = New Global.System.Data.DataColumn("NazwaSkladnika", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaSkladnika)
+            Me.columnSortSkladnika = New Global.System.Data.DataColumn("SortSkladnika", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnSortSkladnika)
+            Me._pkwiuColumnField = New Global.System.Data.DataColumn("Pkwiu", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me._pkwiuColumnField)
+            Me.columnIdJm = New Global.System.Data.DataColumn("IdJm", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdJm)
+            Me.columnNazwaJm = New Global.System.Data.DataColumn("NazwaJm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaJm)
+            Me.columnIdStawkiVat = New Global.System.Data.DataColumn("IdStawkiVat", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdStawkiVat)
+            Me.columnNazwaStawkiVat = New Global.System.Data.DataColumn("NazwaStawkiVat", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaStawkiVat)
+            Me.columnStawkaStawkiVat = New Global.System.Data.DataColumn("StawkaStawkiVat", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnStawkaStawkiVat)
+            Me.columnIlosc = New Global.System.Data.DataColumn("Ilosc", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIlosc)
+            Me.columnCenaNetto = New Global.System.Data.DataColumn("CenaNetto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnCenaNetto)
+            Me.columnWrNetto = New Global.System.Data.DataColumn("WrNetto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrNetto)
+            Me.columnWrVat = New Global.System.Data.DataColumn("WrVat", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrVat)
+            Me.columnWrBrutto = New Global.System.Data.DataColumn("WrBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrBrutto)
+            Me.columnWrZaliczkiNetto = New Global.System.Data.DataColumn("WrZaliczkiNetto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrZaliczkiNetto)
+            Me.columnWrZaliczkiVat = New Global.System.Data.DataColumn("WrZaliczkiVat", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrZaliczkiVat)
+            Me.columnWrZaliczkiBrutto = New Global.System.Data.DataColumn("WrZaliczkiBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrZaliczkiBrutto)
+            Me.columnIloscRoznic = New Global.System.Data.DataColumn("IloscRoznic", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIloscRoznic)
+            Me.columnWrRoznicNetto = New Global.System.Data.DataColumn("WrRoznicNetto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrRoznicNetto)
+            Me.columnWrRoznicVat = New Global.System.Data.DataColumn("WrRoznicVat", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrRoznicVat)
+            Me.columnWrRoznicBrutto = New Global.System.Data.DataColumn("WrRoznicBrutto", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWrRoznicBrutto)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewPositionRow() As tbPozycjeRow
+            Dim rowtbPozycjeRow As tbPozycjeRow = CType(Me.NewRow,tbPozycjeRow)
+            Return rowtbPozycjeRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New tbPozycjeRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(tbPozycjeRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            RaiseEvent tbPozycjeRowChanged(Me, New tbPozycjeRowChangeEvent(CType(e.Row,tbPozycjeRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            RaiseEvent tbPozycjeRowChanging(Me, New tbPozycjeRowChangeEvent(CType(e.Row,tbPozycjeRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            RaiseEvent tbPozycjeRowDeleted(Me, New tbPozycjeRowChangeEvent(CType(e.Row,tbPozycjeRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            RaiseEvent tbPozycjeRowDeleting(Me, New tbPozycjeRowChangeEvent(CType(e.Row,tbPozycjeRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub RemovetbPozycjeRow(ByVal row As tbPozycjeRow)
+            Me.Rows.Remove(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Shared Function GetTypedTableSchema(ByVal xs As Global.System.Xml.Schema.XmlSchemaSet) As Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim type As Global.System.Xml.Schema.XmlSchemaComplexType = New Global.System.Xml.Schema.XmlSchemaComplexType
+            Dim sequence As Global.System.Xml.Schema.XmlSchemaSequence = New Global.System.Xml.Schema.XmlSchemaSequence
+            Dim ds As DocumentSettlementDataSet = New DocumentSettlementDataSet
+            Dim any1 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any1.Namespace = "http://www.w3.org/2001/XMLSchema"
+            any1.MinOccurs = New Decimal(0)
+            any1.MaxOccurs = Decimal.MaxValue
+            any1.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any1)
+            Dim any2 As Global.System.Xml.Schema.XmlSchemaAny = New Global.System.Xml.Schema.XmlSchemaAny
+            any2.Namespace = "urn:schemas-microsoft-com:xml-diffgram-v1"
+            any2.MinOccurs = New Decimal(1)
+            any2.ProcessContents = Global.System.Xml.Schema.XmlSchemaContentProcessing.Lax
+            sequence.Items.Add(any2)
+            Dim attribute1 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute1.Name = "namespace"
+            attribute1.FixedValue = ds.Namespace
+            type.Attributes.Add(attribute1)
+            Dim attribute2 As Global.System.Xml.Schema.XmlSchemaAttribute = New Global.System.Xml.Schema.XmlSchemaAttribute
+            attribute2.Name = "tableTypeName"
+            attribute2.FixedValue = "tbPozycjeDataTable"
+            type.Attributes.Add(attribute2)
+            type.Particle = sequence
+            Dim dsSchema As Global.System.Xml.Schema.XmlSchema = ds.GetSchemaSerializable
+            If xs.Contains(dsSchema.TargetNamespace) Then
+                Dim s1 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Dim s2 As Global.System.IO.MemoryStream = New Global.System.IO.MemoryStream
+                Try 
+                    Dim schema As Global.System.Xml.Schema.XmlSchema = Nothing
+                    dsSchema.Write(s1)
+                    Dim schemas As Global.System.Collections.IEnumerator = xs.Schemas(dsSchema.TargetNamespace).GetEnumerator
+                    Do While schemas.MoveNext
+                        schema = CType(schemas.Current,Global.System.Xml.Schema.XmlSchema)
+                        s2.SetLength(0)
+                        schema.Write(s2)
+                        If (s1.Length = s2.Length) Then
+                            s1.Position = 0
+                            s2.Position = 0
+                            
+                            Do While ((s1.Position <> s1.Length)  _
+                                        AndAlso (s1.ReadByte = s2.ReadByte))
+                                
+                                
+                            Loop
+                            If (s1.Position = s1.Length) Then
+                                Return type
+                            End If
+                        End If
+                        
+                    Loop
+                Finally
+                    If (Not (s1) Is Nothing) Then
+                        s1.Close
+                    End If
+                    If (Not (s2) Is Nothing) Then
+                        s2.Close
+                    End If
+                End Try
+            End If
+            xs.Add(dsSchema)
+            Return type
+        End Function
+    End Class
+    
+    '''<summary>
+    '''Represents the strongly named DataTable class.
+    '''</summary>
+    <Global.System.Serializable(),  _
+     Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "2.0.0.0"),  _
+     Global.System.Xml.Serialization.XmlSchemaProviderAttribute("GetTypedTableSchema")>  _
+    Partial Public Class tbWskazaniaMiernikowDataTable
+        Inherits Global.System.Data.DataTable
+        Implements Global.System.Collections.IEnumerable
+        
+        Private columnId As Global.System.Data.DataColumn
+        
+        Private columnIdDokumentuRozliczenia As Global.System.Data.DataColumn
+        
+        Private columnIdRozliczenia As Global.System.Data.DataColumn
+        
+        Private columnIdMiernika As Global.System.Data.DataColumn
+        
+        Private columnIdTypuMiernika As Global.System.Data.DataColumn
+        
+        Private columnSymbolTypuMiernika As Global.System.Data.DataColumn
+        
+        Private columnNazwaTypuMiernika As Global.System.Data.DataColumn
+        
+        Private columnNrMiernika As Global.System.Data.DataColumn
+        
+        Private columnIdJm As Global.System.Data.DataColumn
+        
+        Private columnNazwaJm As Global.System.Data.DataColumn
+        
+        Private columnStanPoprzedni As Global.System.Data.DataColumn
+        
+        Private columnStanAktualny As Global.System.Data.DataColumn
+        
+        Private columnWskaznik As Global.System.Data.DataColumn
+        
+        Private columnIlosc As Global.System.Data.DataColumn
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub New()
+            MyBase.New
+            Me.TableName = "tbWskazaniaMiernikow"
+            Me.BeginInit
+            Me.InitClass
+            Me.EndInit
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub New(ByVal table As Global.System.Data.DataTable)
+            MyBase.New
+            Me.TableName = table.TableName
+            If (table.CaseSensitive <> table.DataSet.CaseSensitive) Then
+                Me.CaseSensitive = table.CaseSensitive
+            End If
+            If (table.Locale.ToString <> table.DataSet.Locale.ToString) Then
+                Me.Locale = table.Locale
+            End If
+            If (table.Namespace <> table.DataSet.Namespace) Then
+                Me.Namespace = table.Namespace
+            End If
+            Me.Prefix = table.Prefix
+            Me.MinimumCapacity = table.MinimumCapacity
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Sub New(ByVal info As Global.System.Runtime.Serialization.SerializationInfo, ByVal context As Global.System.Runtime.Serialization.StreamingContext)
+            MyBase.New(info, context)
+            Me.InitVars
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnId
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdDokumentuRozliczeniaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdDokumentuRozliczenia
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdRozliczeniaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdRozliczenia
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdMiernikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdMiernika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdTypuMiernikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdTypuMiernika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property SymbolTypuMiernikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnSymbolTypuMiernika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaTypuMiernikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwaTypuMiernika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NrMiernikaColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNrMiernika
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IdJmColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIdJm
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property NazwaJmColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnNazwaJm
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property StanPoprzedniColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnStanPoprzedni
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property StanAktualnyColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnStanAktualny
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property WskaznikColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnWskaznik
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public ReadOnly Property IloscColumn() As Global.System.Data.DataColumn
+            Get
+                Return Me.columnIlosc
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.ComponentModel.Browsable(false)>  _
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return Me.Rows.Count
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Default ReadOnly Property Item(ByVal index As Integer) As tbWskazaniaMiernikowRow
+            Get
+                Return CType(Me.Rows(index),tbWskazaniaMiernikowRow)
+            End Get
+        End Property
+        
+        Public Event tbWskazaniaMiernikowRowChanging As tbWskazaniaMiernikowRowChangeEventHandler
+        
+        Public Event tbWskazaniaMiernikowRowChanged As tbWskazaniaMiernikowRowChangeEventHandler
+        
+        Public Event tbWskazaniaMiernikowRowDeleting As tbWskazaniaMiernikowRowChangeEventHandler
+        
+        Public Event tbWskazaniaMiernikowRowDeleted As tbWskazaniaMiernikowRowChangeEventHandler
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Sub AddtbWskazaniaMiernikowRow(ByVal row As tbWskazaniaMiernikowRow)
+            Me.Rows.Add(row)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overloads Function AddtbWskazaniaMiernikowRow( _
+                    ByVal Id As Integer,  _
+                    ByVal IdDokumentuRozliczenia As Integer,  _
+                    ByVal IdRozliczenia As Integer,  _
+                    ByVal IdMiernika As Integer,  _
+                    ByVal IdTypuMiernika As Integer,  _
+                    ByVal SymbolTypuMiernika As String,  _
+                    ByVal NazwaTypuMiernika As String,  _
+                    ByVal NrMiernika As String,  _
+                    ByVal IdJm As Integer,  _
+                    ByVal NazwaJm As String,  _
+                    ByVal StanPoprzedni As Decimal,  _
+                    ByVal StanAktualny As Decimal,  _
+                    ByVal Wskaznik As Decimal,  _
+                    ByVal Ilosc As Decimal) As tbWskazaniaMiernikowRow
+            Dim rowtbWskazaniaMiernikowRow As tbWskazaniaMiernikowRow = CType(Me.NewRow,tbWskazaniaMiernikowRow)
+            Dim columnValuesArray() As Object = New Object() {Id, IdDokumentuRozliczenia, IdRozliczenia, IdMiernika, IdTypuMiernika, SymbolTypuMiernika, NazwaTypuMiernika, NrMiernika, IdJm, NazwaJm, StanPoprzedni, StanAktualny, Wskaznik, Ilosc}
+            rowtbWskazaniaMiernikowRow.ItemArray = columnValuesArray
+            Me.Rows.Add(rowtbWskazaniaMiernikowRow)
+            Return rowtbWskazaniaMiernikowRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overridable Function GetEnumerator() As Global.System.Collections.IEnumerator Implements Global.System.Collections.IEnumerable.GetEnumerator
+            Return Me.Rows.GetEnumerator
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Overrides Function Clone() As Global.System.Data.DataTable
+            Dim cln As tbWskazaniaMiernikowDataTable = CType(MyBase.Clone,tbWskazaniaMiernikowDataTable)
+            cln.InitVars
+            Return cln
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function CreateInstance() As Global.System.Data.DataTable
+            Return New tbWskazaniaMiernikowDataTable
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Friend Sub InitVars()
+            Me.columnId = MyBase.Columns("Id")
+            Me.columnIdDokumentuRozliczenia = MyBase.Columns("IdDokumentuRozliczenia")
+            Me.columnIdRozliczenia = MyBase.Columns("IdRozliczenia")
+            Me.columnIdMiernika = MyBase.Columns("IdMiernika")
+            Me.columnIdTypuMiernika = MyBase.Columns("IdTypuMiernika")
+            Me.columnSymbolTypuMiernika = MyBase.Columns("SymbolTypuMiernika")
+            Me.columnNazwaTypuMiernika = MyBase.Columns("NazwaTypuMiernika")
+            Me.columnNrMiernika = MyBase.Columns("NrMiernika")
+            Me.columnIdJm = MyBase.Columns("IdJm")
+            Me.columnNazwaJm = MyBase.Columns("NazwaJm")
+            Me.columnStanPoprzedni = MyBase.Columns("StanPoprzedni")
+            Me.columnStanAktualny = MyBase.Columns("StanAktualny")
+            Me.columnWskaznik = MyBase.Columns("Wskaznik")
+            Me.columnIlosc = MyBase.Columns("Ilosc")
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Private Sub InitClass()
+            Me.columnId = New Global.System.Data.DataColumn("Id", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnId)
+            Me.columnIdDokumentuRozliczenia = New Global.System.Data.DataColumn("IdDokumentuRozliczenia", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdDokumentuRozliczenia)
+            Me.columnIdRozliczenia = New Global.System.Data.DataColumn("IdRozliczenia", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdRozliczenia)
+            Me.columnIdMiernika = New Global.System.Data.DataColumn("IdMiernika", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdMiernika)
+            Me.columnIdTypuMiernika = New Global.System.Data.DataColumn("IdTypuMiernika", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdTypuMiernika)
+            Me.columnSymbolTypuMiernika = New Global.System.Data.DataColumn("SymbolTypuMiernika", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnSymbolTypuMiernika)
+            Me.columnNazwaTypuMiernika = New Global.System.Data.DataColumn("NazwaTypuMiernika", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaTypuMiernika)
+            Me.columnNrMiernika = New Global.System.Data.DataColumn("NrMiernika", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNrMiernika)
+            Me.columnIdJm = New Global.System.Data.DataColumn("IdJm", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIdJm)
+            Me.columnNazwaJm = New Global.System.Data.DataColumn("NazwaJm", GetType(String), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnNazwaJm)
+            Me.columnStanPoprzedni = New Global.System.Data.DataColumn("StanPoprzedni", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnStanPoprzedni)
+            Me.columnStanAktualny = New Global.System.Data.DataColumn("StanAktualny", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnStanAktualny)
+            Me.columnWskaznik = New Global.System.Data.DataColumn("Wskaznik", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnWskaznik)
+            Me.columnIlosc = New Global.System.Data.DataColumn("Ilosc", GetType(Decimal), Nothing, Global.System.Data.MappingType.Element)
+            MyBase.Columns.Add(Me.columnIlosc)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Function NewtbWskazaniaMiernikowRow() As tbWskazaniaMiernikowRow
+            Dim rowtbWskazaniaMiernikowRow As tbWskazaniaMiernikowRow = CType(Me.NewRow,tbWskazaniaMiernikowRow)
+            Return rowtbWskazaniaMiernikowRow
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function NewRowFromBuilder(ByVal builder As Global.System.Data.DataRowBuilder) As Global.System.Data.DataRow
+            Return New tbWskazaniaMiernikowRow(builder)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Function GetRowType() As Global.System.Type
+            Return GetType(tbWskazaniaMiernikowRow)
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanged(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanged(e)
+            RaiseEvent tbWskazaniaMiernikowRowChanged(Me, New tbWskazaniaMiernikowRowChangeEvent(CType(e.Row,tbWskazaniaMiernikowRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowChanging(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowChanging(e)
+            RaiseEvent tbWskazaniaMiernikowRowChanging(Me, New tbWskazaniaMiernikowRowChangeEvent(CType(e.Row,tbWskazaniaMiernikowRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleted(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleted(e)
+            RaiseEvent tbWskazaniaMiernikowRowDeleted(Me, New tbWskazaniaMiernikowRowChangeEvent(CType(e.Row,tbWskazaniaMiernikowRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Protected Overrides Sub OnRowDeleting(ByVal e As Global.System.Data.DataRowChangeEventArgs)
+            MyBase.OnRowDeleting(e)
+            RaiseEvent tbWskazaniaMiernikowRowDeleting(Me, New tbWskazaniaMiernikowRowChangeEvent(CType(e.Row,tbWskazaniaMiernikowRow), e.Action))
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+        Public Sub RemovetbWskazaniaMiernikowRow(ByVal row As tbWskazaniaMiernikowRow)
+            Me.Rows.Remove(row)
+        End Sub
+        
+    End Class
+    
+End Class

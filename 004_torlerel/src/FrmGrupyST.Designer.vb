@@ -1,0 +1,52 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FrmGrupyST
+   Inherits frmBaseListV
+
+   'Do usunięcia śmieci dla procedury Dispose
+   <System.Diagnostics.DebuggerNonUserCode()> _
+   Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+      If disposing AndAlso components IsNot Nothing Then
+         components.Dispose()
+      End If
+      MyBase.Dispose(disposing)
+   End Sub
+
+   'Wymagane dla Projektanta formularzy systemu Windows
+   Private components As System.ComponentModel.IContainer
+   Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+   Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+
+   'NOTE: The following procedure is required by the Windows Form Designer
+   'It can be modified using the Windows Form Designer.  
+   'Do not modify it using the code editor.
+   <System.Diagnostics.DebuggerStepThrough()> _
+   Private Sub InitializeComponent()
+      Me.ColumnHeader1 = New System.Windows.Forms.ColumnHeader
+      Me.ColumnHeader2 = New System.Windows.Forms.ColumnHeader
+      Me.PanelTop.SuspendLayout()
+      Me.SuspendLayout()
+      '
+      'ListV
+      '
+      Me.ListV.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2})
+      '
+      'ColumnHeader1
+      '
+      Me.ColumnHeader1.Text = "Nazwa"
+      Me.ColumnHeader1.Width = 200
+      '
+      'ColumnHeader2
+      '
+      Me.ColumnHeader2.Text = "Opis"
+      Me.ColumnHeader2.Width = 200
+      '
+      'FrmGrupyST
+      '
+      Me.ClientSize = New System.Drawing.Size(622, 385)
+      Me.Name = "FrmGrupyST"
+      Me.PanelTop.ResumeLayout(False)
+      Me.ResumeLayout(False)
+
+   End Sub
+
+End Class

@@ -1,0 +1,29 @@
+Partial Class PVDtPicker
+    Inherits DateTimePicker
+
+    'PVDtPicker overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'Required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        '
+        'PVDtPicker
+        '
+        Me.CustomFormat = "yyyy-MM-dd"
+        Me.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.Value = New Date(2005, 8, 20, 13, 8, 2, 78)
+
+    End Sub
+
+End Class

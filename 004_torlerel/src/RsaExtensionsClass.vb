@@ -1,0 +1,2 @@
+Public Class RsaExtensionsClass
+End Class

@@ -1,0 +1,50 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmKluczePodzialoweKosztow
+    Inherits torlerel.frmBaseListV
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmKluczePodzialoweKosztow))
+        Me.CHNazwa = New System.Windows.Forms.ColumnHeader()
+        Me.PanelTop.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'lblTitle
+        '
+        Me.lblTitle.Text = "Klucze podziałowe kosztów"
+        '
+        'ListV
+        '
+        Me.ListV.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.CHNazwa})
+        '
+        'CHNazwa
+        '
+        Me.CHNazwa.Text = "Nazwa"
+        Me.CHNazwa.Width = 450
+        '
+        'frmKluczePodzialoweKosztow
+        '
+        Me.ClientSize = New System.Drawing.Size(622, 385)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmKluczePodzialoweKosztow"
+        Me.Text = "Klucze podziałowe kosztów"
+        Me.PanelTop.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents CHNazwa As System.Windows.Forms.ColumnHeader
+End Class

@@ -1,0 +1,32 @@
+Partial Class frmMainConfig
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.SuspendLayout()
+        '
+        'frmMainConfig
+        '
+        Me.PanelFill.Size = New System.Drawing.Size(510, 363)
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
+        Me.ClientSize = New System.Drawing.Size(510, 363)
+        Me.Name = "frmMainConfig"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,84 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Public NotInheritable Class frmPlanKontKsOdDo
+    Inherits frmBaseListV
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPlanKontKsOdDo))
+        Me.CHNrKonta = New System.Windows.Forms.ColumnHeader()
+        Me.CHNazwa = New System.Windows.Forms.ColumnHeader()
+        Me.CHOpis = New System.Windows.Forms.ColumnHeader()
+        Me.ImgListV = New System.Windows.Forms.ImageList(Me.components)
+        Me.PanelTop.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'PanelTop
+        '
+        Me.PanelTop.Size = New System.Drawing.Size(621, 32)
+        '
+        'PanelLstVAddIn
+        '
+        Me.PanelLstVAddIn.Size = New System.Drawing.Size(515, 37)
+        '
+        'lblTitle
+        '
+        Me.lblTitle.Location = New System.Drawing.Point(206, 0)
+        Me.lblTitle.Text = "Konta księgowe"
+        '
+        'ListV
+        '
+        Me.ListV.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.CHNrKonta, Me.CHNazwa, Me.CHOpis})
+        Me.ListV.Size = New System.Drawing.Size(515, 338)
+        Me.ListV.StateImageList = Me.ImgListV
+        '
+        'CHNrKonta
+        '
+        Me.CHNrKonta.Text = "Nr konta"
+        Me.CHNrKonta.Width = 100
+        '
+        'CHNazwa
+        '
+        Me.CHNazwa.Text = "Nazwa"
+        Me.CHNazwa.Width = 200
+        '
+        'CHOpis
+        '
+        Me.CHOpis.Text = "Opis"
+        Me.CHOpis.Width = 200
+        '
+        'ImgListV
+        '
+        Me.ImgListV.ImageStream = CType(resources.GetObject("ImgListV.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgListV.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgListV.Images.SetKeyName(0, "Face.ico")
+        '
+        'frmPlanKontKsOdDo
+        '
+        Me.ClientSize = New System.Drawing.Size(621, 407)
+        Me.Name = "frmPlanKontKsOdDo"
+        Me.Text = "Konta księgowe"
+        Me.PanelTop.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents CHNrKonta As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHNazwa As System.Windows.Forms.ColumnHeader
+    Friend WithEvents CHOpis As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ImgListV As System.Windows.Forms.ImageList
+End Class

@@ -1,0 +1,46 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class frmPrzesylkiEmail
+    Inherits torlerel.frmBaseDataGrid
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmPrzesylkiEmail))
+        Me.SuspendLayout()
+        '
+        'PnlTopControls
+        '
+        Me.PnlTopControls.Location = New System.Drawing.Point(0, 28)
+        Me.PnlTopControls.Size = New System.Drawing.Size(1134, 0)
+        '
+        'PnlBottomControls
+        '
+        Me.PnlBottomControls.Location = New System.Drawing.Point(0, 629)
+        Me.PnlBottomControls.Size = New System.Drawing.Size(1134, 0)
+        '
+        'frmPrzesylkiEmail
+        '
+        Me.ClientSize = New System.Drawing.Size(1134, 629)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.IsEditable = True
+        Me.Name = "frmPrzesylkiEmail"
+        Me.Text = "Przesyłki e-mail"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,45 @@
+Partial Public NotInheritable Class frmRozliczenie
+    Inherits frmBaseDbItem
+
+    Friend WithEvents ToolStripWskazania As ToolStrip
+    Friend WithEvents ToolStripWskazaniaExportPV2 As ToolStripButton
+    Friend WithEvents CtxMnuStripListVDokumenty As ContextMenuStrip
+    Friend WithEvents CtxMnuStripListVDokumentyNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CtxMnuStripListVDokumentyOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CtxMnuStripListVDokumentySep01 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CtxMnuStripListVDokumentyDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripWskazaniaImport As ToolStripDropDownButton
+    Friend WithEvents ToolStripWskazaniaImportPlik As ToolStripMenuItem
+    Friend WithEvents ToolStripWskazaniaImportNotatnik As ToolStripMenuItem
+    Friend WithEvents CHDokumentyWrWynik As ColumnHeader
+    Friend WithEvents CHDokumentyWrZuzycia As ColumnHeader
+    Friend WithEvents TabPodsumowanie As TabPage
+    Friend WithEvents GBoxPodsumowanie As GroupBox
+    Friend WithEvents ListVPodsumowanie As ListView
+    Friend WithEvents CHPodsumowanieWrNetto As ColumnHeader
+    Friend WithEvents CHPodsumowanieWrVat As ColumnHeader
+    Friend WithEvents CHPodsumowanieWrBrutto As ColumnHeader
+    Friend WithEvents CHPodsumowanieIlosc As ColumnHeader
+    Friend WithEvents CHPodsumowanieJm As ColumnHeader
+    Friend WithEvents CHPodsumowanieStawkaVat As ColumnHeader
+    Friend WithEvents CHPodsumowanieNazwa As ColumnHeader
+    Friend WithEvents TabTypyMiernikow As TabPage
+    Friend WithEvents ListVTypyMiernikow As ListView
+    Friend WithEvents CHNazwaTypuMiernika As ColumnHeader
+    Friend WithEvents CHTypMiernikaInnaDataOdDo As ColumnHeader
+    Friend WithEvents CHWskazaniaWsp As ColumnHeader
+    Friend WithEvents CtxMnuStripListVRm As ContextMenuStrip
+    Friend WithEvents CtxMnuStripListVRmOpen As ToolStripMenuItem
+    Friend WithEvents CtxMnuStripListVSkladnikiPk As ContextMenuStrip
+    Friend WithEvents CtxMnuStripListVSkladnikiPkOpen As ToolStripMenuItem
+    Friend WithEvents CtxMnuStripListVSkladnikiDod As ContextMenuStrip
+    Friend WithEvents CtxMnuStripListVSkladnikiDodOpen As ToolStripMenuItem
+    Friend WithEvents TBarSkladnikiBtOpenOp As ToolBarButton
+    Friend WithEvents TBarSkladnikiBtOpenPk As ToolBarButton
+    Friend WithEvents TBarSkladnikiBtOpenDod As ToolBarButton
+    Friend WithEvents TBarSkladnikiBtOpenRm As ToolBarButton
+    Friend WithEvents ChkOkresFa As CheckBox
+    Friend WithEvents Label1 As Label
+    Friend WithEvents DtDataZdarzenia As PVDtPicker
+    Friend WithEvents CHDokumentyWrNiedobory As ColumnHeader
+End Class

@@ -1,0 +1,54 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmRozrachunkiKs
+    Inherits frmBaseDataGrid
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmRozrachunkiKs))
+        Me.PnlTBar.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'PnlTopControls
+        '
+        Me.PnlTopControls.Location = New System.Drawing.Point(0, 37)
+        Me.PnlTopControls.Size = New System.Drawing.Size(809, 0)
+        '
+        'PnlTBar
+        '
+        Me.PnlTBar.Size = New System.Drawing.Size(809, 37)
+        '
+        'PnlBottomControls
+        '
+        Me.PnlBottomControls.Location = New System.Drawing.Point(0, 478)
+        Me.PnlBottomControls.Size = New System.Drawing.Size(809, 0)
+        '
+        'frmRozrachunkiKs
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
+        Me.ClientSize = New System.Drawing.Size(809, 478)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmRozrachunkiKs"
+        Me.Text = "Rozrachunki dla kont"
+        Me.PnlTBar.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

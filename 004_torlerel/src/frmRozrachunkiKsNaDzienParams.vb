@@ -1,0 +1,7 @@
+''' <summary>
+''' Parameter dialog with no fields yet; only the OK and Close buttons.
+''' </summary>
+Public Class frmRozrachunkiKsNaDzienParams
+    Inherits frmBaseItem
+
+End Class

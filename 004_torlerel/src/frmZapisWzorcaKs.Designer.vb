@@ -1,0 +1,203 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmZapisWzorcaKs
+    Inherits torlerel.frmBaseItem
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+    Friend WithEvents GBox As System.Windows.Forms.GroupBox
+    Friend WithEvents LblSort As System.Windows.Forms.Label
+    Friend WithEvents TxtSort As System.Windows.Forms.TextBox
+    Friend WithEvents BtKonto As System.Windows.Forms.Button
+    Friend WithEvents ImgListBt As System.Windows.Forms.ImageList
+    Friend WithEvents LblNrKonta As System.Windows.Forms.Label
+    Friend WithEvents LblStrona As System.Windows.Forms.Label
+    Friend WithEvents CboStrona As System.Windows.Forms.ComboBox
+    Friend WithEvents LblWskaznik As System.Windows.Forms.Label
+    Friend WithEvents TxtWskaznik As System.Windows.Forms.TextBox
+    Friend WithEvents LblKwota As System.Windows.Forms.Label
+    Friend WithEvents TxtKwota As System.Windows.Forms.TextBox
+    Friend WithEvents TxtNrKonta As System.Windows.Forms.TextBox
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmZapisWzorcaKs))
+        Me.GBox = New System.Windows.Forms.GroupBox()
+        Me.TxtNrKonta = New System.Windows.Forms.TextBox()
+        Me.LblStrona = New System.Windows.Forms.Label()
+        Me.CboStrona = New System.Windows.Forms.ComboBox()
+        Me.LblWskaznik = New System.Windows.Forms.Label()
+        Me.TxtWskaznik = New System.Windows.Forms.TextBox()
+        Me.LblNrKonta = New System.Windows.Forms.Label()
+        Me.LblSort = New System.Windows.Forms.Label()
+        Me.TxtSort = New System.Windows.Forms.TextBox()
+        Me.BtKonto = New System.Windows.Forms.Button()
+        Me.ImgListBt = New System.Windows.Forms.ImageList(Me.components)
+        Me.LblKwota = New System.Windows.Forms.Label()
+        Me.TxtKwota = New System.Windows.Forms.TextBox()
+        Me.PanelFill.SuspendLayout()
+        Me.GBox.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'PanelFill
+        '
+        Me.PanelFill.Controls.Add(Me.GBox)
+        Me.PanelFill.Size = New System.Drawing.Size(722, 120)
+        '
+        'GBox
+        '
+        Me.GBox.Controls.Add(Me.LblKwota)
+        Me.GBox.Controls.Add(Me.TxtKwota)
+        Me.GBox.Controls.Add(Me.TxtNrKonta)
+        Me.GBox.Controls.Add(Me.LblStrona)
+        Me.GBox.Controls.Add(Me.CboStrona)
+        Me.GBox.Controls.Add(Me.LblWskaznik)
+        Me.GBox.Controls.Add(Me.TxtWskaznik)
+        Me.GBox.Controls.Add(Me.LblNrKonta)
+        Me.GBox.Controls.Add(Me.LblSort)
+        Me.GBox.Controls.Add(Me.TxtSort)
+        Me.GBox.Controls.Add(Me.BtKonto)
+        Me.GBox.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GBox.Location = New System.Drawing.Point(0, 0)
+        Me.GBox.Name = "GBox"
+        Me.GBox.Size = New System.Drawing.Size(722, 120)
+        Me.GBox.TabIndex = 104
+        Me.GBox.TabStop = False
+        '
+        'TxtNrKonta
+        '
+        Me.TxtNrKonta.Location = New System.Drawing.Point(110, 51)
+        Me.TxtNrKonta.MaxLength = 50
+        Me.TxtNrKonta.Name = "TxtNrKonta"
+        Me.TxtNrKonta.Size = New System.Drawing.Size(120, 22)
+        Me.TxtNrKonta.TabIndex = 1
+        '
+        'LblStrona
+        '
+        Me.LblStrona.Location = New System.Drawing.Point(408, 29)
+        Me.LblStrona.Name = "LblStrona"
+        Me.LblStrona.Size = New System.Drawing.Size(125, 17)
+        Me.LblStrona.TabIndex = 37
+        Me.LblStrona.Text = "Strona"
+        Me.LblStrona.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'CboStrona
+        '
+        Me.CboStrona.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CboStrona.Location = New System.Drawing.Point(408, 51)
+        Me.CboStrona.Name = "CboStrona"
+        Me.CboStrona.Size = New System.Drawing.Size(168, 24)
+        Me.CboStrona.TabIndex = 4
+        '
+        'LblWskaznik
+        '
+        Me.LblWskaznik.Location = New System.Drawing.Point(274, 29)
+        Me.LblWskaznik.Name = "LblWskaznik"
+        Me.LblWskaznik.Size = New System.Drawing.Size(115, 17)
+        Me.LblWskaznik.TabIndex = 30
+        Me.LblWskaznik.Text = "Wskaźnik"
+        Me.LblWskaznik.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'TxtWskaznik
+        '
+        Me.TxtWskaznik.Location = New System.Drawing.Point(278, 51)
+        Me.TxtWskaznik.MaxLength = 10
+        Me.TxtWskaznik.Name = "TxtWskaznik"
+        Me.TxtWskaznik.Size = New System.Drawing.Size(111, 22)
+        Me.TxtWskaznik.TabIndex = 3
+        Me.TxtWskaznik.Tag = ""
+        Me.TxtWskaznik.Text = "0,00"
+        Me.TxtWskaznik.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'LblNrKonta
+        '
+        Me.LblNrKonta.Location = New System.Drawing.Point(110, 29)
+        Me.LblNrKonta.Name = "LblNrKonta"
+        Me.LblNrKonta.Size = New System.Drawing.Size(140, 17)
+        Me.LblNrKonta.TabIndex = 28
+        Me.LblNrKonta.Text = "Konto księgowe"
+        Me.LblNrKonta.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'LblSort
+        '
+        Me.LblSort.Location = New System.Drawing.Point(24, 30)
+        Me.LblSort.Name = "LblSort"
+        Me.LblSort.Size = New System.Drawing.Size(72, 17)
+        Me.LblSort.TabIndex = 24
+        Me.LblSort.Text = "Kolejność"
+        Me.LblSort.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'TxtSort
+        '
+        Me.TxtSort.Location = New System.Drawing.Point(24, 52)
+        Me.TxtSort.MaxLength = 3
+        Me.TxtSort.Name = "TxtSort"
+        Me.TxtSort.Size = New System.Drawing.Size(67, 22)
+        Me.TxtSort.TabIndex = 0
+        Me.TxtSort.Tag = ""
+        '
+        'BtKonto
+        '
+        Me.BtKonto.ImageIndex = 0
+        Me.BtKonto.ImageList = Me.ImgListBt
+        Me.BtKonto.Location = New System.Drawing.Point(235, 51)
+        Me.BtKonto.Name = "BtKonto"
+        Me.BtKonto.Size = New System.Drawing.Size(24, 23)
+        Me.BtKonto.TabIndex = 2
+        '
+        'ImgListBt
+        '
+        Me.ImgListBt.ImageStream = CType(resources.GetObject("ImgListBt.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImgListBt.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImgListBt.Images.SetKeyName(0, "")
+        '
+        'LblKwota
+        '
+        Me.LblKwota.Location = New System.Drawing.Point(595, 29)
+        Me.LblKwota.Name = "LblKwota"
+        Me.LblKwota.Size = New System.Drawing.Size(115, 17)
+        Me.LblKwota.TabIndex = 39
+        Me.LblKwota.Text = "Kwota"
+        Me.LblKwota.TextAlign = System.Drawing.ContentAlignment.BottomLeft
+        '
+        'TxtKwota
+        '
+        Me.TxtKwota.Location = New System.Drawing.Point(599, 51)
+        Me.TxtKwota.MaxLength = 12
+        Me.TxtKwota.Name = "TxtKwota"
+        Me.TxtKwota.Size = New System.Drawing.Size(111, 22)
+        Me.TxtKwota.TabIndex = 38
+        Me.TxtKwota.Tag = ""
+        Me.TxtKwota.Text = "0,00"
+        Me.TxtKwota.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        '
+        'frmZapisWzorcaKs
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(6, 15)
+        Me.Buttons = "OK;CLOSE"
+        Me.ClientSize = New System.Drawing.Size(722, 157)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.Name = "frmZapisWzorcaKs"
+        Me.Text = "Zapis wzorca księgowania"
+        Me.PanelFill.ResumeLayout(False)
+        Me.GBox.ResumeLayout(False)
+        Me.GBox.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class
