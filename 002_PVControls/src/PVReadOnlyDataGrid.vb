@@ -231,7 +231,7 @@ Public Class PVReadOnlyDataGrid
 
             Case ControlChars.Cr
                 e.Handled = True
-            Case ControlChars.Escape
+            Case ChrW(27)
                 e.Handled = True
         End Select
 
