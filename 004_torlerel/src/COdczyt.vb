@@ -755,38 +755,3 @@ Public Class CTypMiernikaRozliczenia
 End Class
 
 
-''' <summary>
-''' Meter types selected for a notebook, keyed by IdOdczytu and loaded in IdTypuMiernika order.
-''' </summary>
-Public Class CTypyMiernikowOdczytu
-     Inherits CBaseDbCollection
-
-     Friend Sub New(ByVal lObjParent As COdczyt)
-          MyBase.New(lObjParent)
-     End Sub
-
-     Protected Overloads Overrides ReadOnly Property ParentFieldName() As String
-          Get
-               ParentFieldName = "IdOdczytu"
-          End Get
-     End Property
-
-
-     Protected Overrides Function TableName() As String
-          TableName = "tbTypyMiernikowOdczytow"
-     End Function
-
-     Protected Overrides Function OrderBy() As String
-          OrderBy = "ORDER BY IdTypuMiernika"
-     End Function
-
-     Protected Overrides Function GetDbObjectItem(ByVal lIntId As Integer, ByVal lObjParent As CBaseDbObject) As CBaseDbObject
-          GetDbObjectItem = New COdczyt.CTypMiernikaOdczytu(lObjParent)
-          GetDbObjectItem.Fill(lIntId)
-     End Function
-
-     Protected Overrides Function GetDbObjectItem(ByVal lObjXmlElement As System.Xml.XmlElement, ByVal lObjParent As CBaseDbObject) As CBaseDbObject
-          GetDbObjectItem = New COdczyt.CTypMiernikaOdczytu(lObjParent)
-          GetDbObjectItem.FillObjectFromXml(lObjXmlElement)
-     End Function
-End Class

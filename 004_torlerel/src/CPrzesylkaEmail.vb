@@ -377,7 +377,7 @@ Public NotInheritable Class CPrzesylkaEmail : Inherits CBaseDbObject
                     ' Explicit credentials are set only when authentication is enabled. Otherwise
                     ' the client's defaults apply.
                     lObjSmtpClient.UseDefaultCredentials = False
-                    lObjSmtpClient.Credentials = New Net.NetworkCredential(ObjApp.CurrentUser.SmtpUserName, ObjApp.CurrentUser.SmtpPassword)
+                    lObjSmtpClient.Credentials = New System.Net.NetworkCredential(ObjApp.CurrentUser.SmtpUserName, ObjApp.CurrentUser.SmtpPassword)
                 End If
                 If ObjApp.CurrentUser.SmtpSsl = CApp.YesNo.Yes Then
                     lObjSmtpClient.EnableSsl = True
@@ -417,7 +417,7 @@ Public NotInheritable Class CPrzesylkaEmail : Inherits CBaseDbObject
         Dim lRet As New CRet
         lObjMailMessage = New System.Net.Mail.MailMessage
         Try
-            Dim lObjMailAddressFrom As New Net.Mail.MailAddress(ObjApp.CurrentUser.SmtpUserEmail)
+            Dim lObjMailAddressFrom As New System.Net.Mail.MailAddress(ObjApp.CurrentUser.SmtpUserEmail)
             lObjMailMessage.From = lObjMailAddressFrom
             For Each lObjAdresat As CAdresatPrzesylkiEmail In Me.Adresaci
                 If lObjAdresat.Typ = CAdresatPrzesylkiEmail.eTyp.Do Then

@@ -38,11 +38,11 @@ Partial Public Class FrmMain
         Dim lObjDatabaseTools As New CDatabaseTools
         Dim lObjLogOnInfo As New CLogOnInfo("")
         Dim lObjInfoList As New CRet
-        Dim lFrmProgres As New PVControls.frmProgress
+        Dim lFrmProgres As New frmProgress
         Dim lFrmInfo As frmInfoList
 
         lFrmProgres.AllowCancel = False
-        lFrmProgres.ItemProgress = New PVControls.CProgress(0, "Proszę czekać ...", "Wykonywanie kopii")
+        lFrmProgres.ItemProgress = New CProgress(0, "Proszę czekać ...", "Wykonywanie kopii")
         lFrmProgres.Show()
 
         ' One timestamp (yyyyMMddHHmmss, 14 digits) is shared by every file of this run, so all
@@ -85,7 +85,7 @@ Partial Public Class FrmMain
                     ' same name is used for the file and for the logon below.
                     lStrPathName = lStrPath & lObjEwidencja(lObjOkres.Rok) & "_" & lStrFileName & ".bak"
                     lObjLogOnInfo.DatabaseName = lObjEwidencja(lObjOkres.Rok)
-                    lFrmProgres.ItemProgress = New PVControls.CProgress(0, "Tworzenie kopii ewidencji: " & lObjEwidencja.Nazwa & ". Proszę czekać ...", "Wykonywanie kopii")
+                    lFrmProgres.ItemProgress = New CProgress(0, "Tworzenie kopii ewidencji: " & lObjEwidencja.Nazwa & ". Proszę czekać ...", "Wykonywanie kopii")
                     ' A failed period is logged and the loop goes on. lObjRet keeps only the most
                     ' recent result.
                     lObjRet = lObjDatabaseTools.BackupDatabase(lObjLogOnInfo, lStrPathName)
@@ -108,7 +108,7 @@ Partial Public Class FrmMain
             If lObjRet.BResult Then
                 Cursor.Current = Cursors.WaitCursor
                 lStrPathName = lStrPath & ObjApp.LicenseOwner.DokZewnDatabaseName & "_" & lStrFileName & ".bak"
-                lFrmProgres.ItemProgress = New PVControls.CProgress(0, "Tworzenie kopii bazy danych dokumentów połączonych. Proszę czekać ...", "Wykonywanie kopii")
+                lFrmProgres.ItemProgress = New CProgress(0, "Tworzenie kopii bazy danych dokumentów połączonych. Proszę czekać ...", "Wykonywanie kopii")
                 lObjRet = lObjDatabaseTools.BackupDatabase(ObjApp.LicenseOwner.DokZewnLogOnInfo, lStrPathName)
                 If lObjRet.BResult Then
                     lObjInfoList.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Kopia bazy danych dokumentów połączonych wykonana do pliku: " & lStrPathName))
@@ -320,7 +320,6 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Declare Function BitBlt Lib "gdi32.dll" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer, ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr, ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Boolean
     Private Sub CaptureActiveForm()
         Dim lObjChildForm As Form
         Dim lGr As System.Drawing.Graphics

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Public NotInheritable Class frmFiltrPaczkiPolecenPrzelewu
+Partial Public NotInheritable Class frmFiltrPaczkiPolecenPrzelewu
     Inherits torlerel.frmBaseItem
 
     'Form overrides dispose to clean up the component list.

@@ -1,4 +1,4 @@
-Public NotInheritable Class frmFiltrPaczkiPolecenPrzelewu
+Partial Public NotInheritable Class frmFiltrPaczkiPolecenPrzelewu
     Inherits frmBaseItem
 
     Protected Overrides Sub PVFillForm()

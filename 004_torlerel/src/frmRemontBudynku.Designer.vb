@@ -49,12 +49,12 @@ Partial Public NotInheritable Class frmRemontBudynku
         Me.CHStawkaVat = New System.Windows.Forms.ColumnHeader
         Me.CHWrVat = New System.Windows.Forms.ColumnHeader
         Me.CHBrutto = New System.Windows.Forms.ColumnHeader
-        Me.CtxMnuListV = New pvContextMenu.PVContextMenu
+        Me.CtxMnuListV = New PVContextMenu
         Me.ImgListTb = New System.Windows.Forms.ImageList(Me.components)
-        Me.CtxMnuListVNew = New pvContextMenu.PVContextMenu.CMenuItem
-        Me.CtxMnuListVOpen = New pvContextMenu.PVContextMenu.CMenuItem
-        Me.CtxMnuListVSep01 = New pvContextMenu.PVContextMenu.CMenuItem
-        Me.CtxMnuListVDelete = New pvContextMenu.PVContextMenu.CMenuItem
+        Me.CtxMnuListVNew = New PVContextMenu.CMenuItem
+        Me.CtxMnuListVOpen = New PVContextMenu.CMenuItem
+        Me.CtxMnuListVSep01 = New PVContextMenu.CMenuItem
+        Me.CtxMnuListVDelete = New PVContextMenu.CMenuItem
         Me.ImgListV = New System.Windows.Forms.ImageList(Me.components)
         Me.PnlTBar = New System.Windows.Forms.Panel
         Me.TBar = New System.Windows.Forms.ToolBar
@@ -453,11 +453,11 @@ Partial Public NotInheritable Class frmRemontBudynku
     Friend WithEvents GBoxTop As System.Windows.Forms.GroupBox
     Friend WithEvents ImgListTb As System.Windows.Forms.ImageList
     Friend WithEvents ImgListV As System.Windows.Forms.ImageList
-    Friend WithEvents CtxMnuListV As pvContextMenu.PVContextMenu
-    Friend CtxMnuListVNew As pvContextMenu.PVContextMenu.CMenuItem
-    Friend CtxMnuListVOpen As pvContextMenu.PVContextMenu.CMenuItem
-    Friend CtxMnuListVSep01 As pvContextMenu.PVContextMenu.CMenuItem
-    Friend CtxMnuListVDelete As pvContextMenu.PVContextMenu.CMenuItem
+    Friend WithEvents CtxMnuListV As PVContextMenu
+    Friend CtxMnuListVNew As PVContextMenu.CMenuItem
+    Friend CtxMnuListVOpen As PVContextMenu.CMenuItem
+    Friend CtxMnuListVSep01 As PVContextMenu.CMenuItem
+    Friend CtxMnuListVDelete As PVContextMenu.CMenuItem
     Friend WithEvents LblDataOd As System.Windows.Forms.Label
     Friend WithEvents DtDataOd As pvDateTimePicker.PVDtPicker
     Friend WithEvents LblTypRemontu As System.Windows.Forms.Label

@@ -166,11 +166,11 @@ Public NotInheritable Class frmRemontBudynku
     Private Sub CtxMnu_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Menu item tags match the toolbar tags, so both routes share PVButtonClick.
-        PVButtonClick(CType(sender, pvContextMenu.PVContextMenu.CMenuItem).Tag)
+        PVButtonClick(CType(sender, PVContextMenu.CMenuItem).Tag)
 
     End Sub
     Private Sub CtxMnu_Popup(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim lobjMnu As pvContextMenu.PVContextMenu = CType(sender, pvContextMenu.PVContextMenu)
+        Dim lobjMnu As PVContextMenu = CType(sender, PVContextMenu)
         Dim lobjItem As CRemontBudynku = CType(Item, CRemontBudynku)
 
         ' Same enabling rules as PVKlawisze, worked out again each time the menu opens.

@@ -8,7 +8,7 @@ Namespace JPK_Schema_1
     ''' Builds the JPK_WB file for one bank account over the period DataOd to DataDo.
     ''' </summary>
     Public Class CJpkWB
-        Inherits torlerel.CBaseJpkFile_Schema_1
+        Inherits JPK_Schema_1.CBaseJpkFile_Schema_1
 
         Private lObjKonto As torlerel.CKonto = Nothing
 

@@ -3,39 +3,6 @@ Imports ksiegacore.ksiegacore
 
 Namespace SFKrs_1_0
 
-    ''' <summary>
-    ''' Balance sheet collection. Items read by Id get this collection's PozycjaNad after Fill.
-    ''' </summary>
-    Public Class CSFKrsPozycjeBilansu
-        Inherits CSFKrsBasePozycjeBRZR
-
-        Friend Sub New(lObjParent As CSFKrsSprawozdanie, ByVal lObjPozycjaNad As CSFKrsBasePozycjaBRZR)
-            MyBase.New(lObjParent, lObjPozycjaNad)
-            ' This is set after MyBase.New, so the base constructor runs with the default type.
-            mvarTyp = CSFKrsBasePozycjaBRZR.eTyp.Bilans
-        End Sub
-
-        Protected Overrides Function GetDbObjectItem(ByVal lIntId As Integer, ByVal lObjParent As ksiegacore.CBaseDbObject) As ksiegacore.CBaseDbObject
-            Dim lObjItem As CBaseDbObject
-
-            lObjItem = New CSFKrsPozycjaBilansu(lObjParent)
-            lObjItem.Fill(lIntId)
-            DirectCast(lObjItem, CSFKrsPozycjaBilansu).PozycjaNad = mvarPozycjaNad
-            Return lObjItem
-        End Function
-
-        ''' <summary>
-        ''' XML loads do not assign PozycjaNad here, the same as in the RP and ZZW collections.
-        ''' </summary>
-        Protected Overrides Function GetDbObjectItem(ByVal lObjXmlElement As System.Xml.XmlElement, ByVal lObjParent As CBaseDbObject) As CBaseDbObject
-            Dim lObjItem As CSFKrsPozycjaBilansu
-            lObjItem = New CSFKrsPozycjaBilansu(lObjParent)
-            lObjItem.FillObjectFromXml(lObjXmlElement)
-            Return lObjItem
-        End Function
-
-    End Class
-
     Public Class CSFKrsPozycjeRP
         Inherits CSFKrsBasePozycjeBRZR
 

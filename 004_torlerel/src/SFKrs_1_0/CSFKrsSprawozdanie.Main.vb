@@ -27,7 +27,6 @@ Namespace SFKrs_1_0
         Public WprP6_In As New CSFKrsP6_In(Me)
         Public WprP7_In As New CSFKrsP7_In(Me)
 
-        Friend WithEvents WprPozycjeUzytkownika As CSFKrsWprPozycjeUzytkownika
         Public WprP9 As String = ""
 
         'Informacje dodatkowe
@@ -40,12 +39,6 @@ Namespace SFKrs_1_0
         Public TypInfoDod As eTypSprawozdania = eTypSprawozdania.Brak
         Public TypIDPD As eTypIDPD = eTypIDPD.Brak
 
-        Friend WithEvents PozycjeBilansu As New CSFKrsPozycjeBilansu(Me, Nothing)
-        Friend WithEvents PozycjeRZiS As New CSFKrsPozycjeRZiS(Me, Nothing)
-        Friend WithEvents PozycjeZZW As New CSFKrsPozycjeZZW(Me, Nothing)
-        Friend WithEvents PozycjeRP As New CSFKrsPozycjeRP(Me, Nothing)
-        Friend WithEvents PozycjeIDPD As New CSFKrsPozycjeIDPD(Me, Nothing)
-        Friend WithEvents DodatkoweInformacje As New CSFKrsDodatkoweInformacje(Me)
 
 #Region "Constructors"
 

@@ -32,7 +32,7 @@ Public Class CBaseXmlElement
     ''' <summary>
     ''' Returns the first child with this name, or Nothing when none matches.
     ''' </summary>
-    Default Public ReadOnly Property Element(ByVal name As String) As CBaseXmlElement
+    Default Public ReadOnly Property Item(ByVal name As String) As CBaseXmlElement
         Get
             Return mvarElements.Item(name)
         End Get
