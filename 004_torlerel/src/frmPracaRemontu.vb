@@ -94,7 +94,7 @@ Public NotInheritable Class frmPracaRemontu
     ''' <summary>
     ''' Recalculates when the net field loses focus, not on each keystroke.
     ''' </summary>
-    Private Sub LblWrNetto_Leave(sender As Object, e As EventArgs) Handles TxtWrNetto.Leave
+    Private Sub LblWrNetto_Leave(sender As Object, e As EventArgs) Handles TxtWrNetto.Leave, LblWrNetto.Leave
         Call FillTxtWrVatBrutto()
     End Sub
 
