@@ -47,19 +47,23 @@ End Sub
                 If newItem.Text <> "-" Then
                     newItem.OwnerDraw = True
                 End If
-                MyBase.Add(newItem)
+                ' The owner's own collection: Mono gives each MenuItemCollection a list of its own.
+                mvarOwner.MenuItems.Add(newItem)
             Next
         End Sub
 
 
+        Private ReadOnly mvarOwner As Menu
+
         Sub New(ByVal owner As Menu)
             MyBase.New(owner)
+            mvarOwner = owner
         End Sub
 
         Default Public Overloads ReadOnly Property Item(ByVal index As Integer) As CMenuItem
             Get
                 ' Throws if a plain MenuItem was added through the base collection.
-                Return DirectCast(MyBase.Item(index), CMenuItem)
+                Return DirectCast(mvarOwner.MenuItems(index), CMenuItem)
             End Get
         End Property
     End Class
