@@ -78,6 +78,60 @@ Public Class CRet
 		End Set
 	End Property
 
+	''' <summary>
+	''' The messages by position: 0 is Description, 1 onwards the info items' texts (1-based, as
+	''' in InfoItems). Callers read and set message 0.
+	''' </summary>
+	Default Public Property Item(ByVal lIndex As Integer) As String
+		Get
+			If lIndex = 0 Then Return mvarDescription
+			Return CType(InfoItems.Item(lIndex), CInfoListItem).Opis
+		End Get
+		Set(ByVal Value As String)
+			If lIndex = 0 Then
+				mvarDescription = Value
+			Else
+				CType(InfoItems.Item(lIndex), CInfoListItem).Opis = Value
+			End If
+		End Set
+	End Property
+
+	''' <summary>
+	''' Message lIndex, as Item; GetValue, ArrStrMsg, StrResLst and Data read the same.
+	''' </summary>
+	Public Function GetMsg(ByVal lIndex As Integer) As String
+		Return Item(lIndex)
+	End Function
+
+	Public Function GetValue(ByVal lIndex As Integer) As String
+		Return Item(lIndex)
+	End Function
+
+	Public ReadOnly Property ArrStrMsg(ByVal lIndex As Integer) As String
+		Get
+			Return Item(lIndex)
+		End Get
+	End Property
+
+	Public ReadOnly Property StrResLst(ByVal lIndex As Integer) As String
+		Get
+			Return Item(lIndex)
+		End Get
+	End Property
+
+	Public ReadOnly Property Data(ByVal lIndex As Integer) As Object
+		Get
+			Return Item(lIndex)
+		End Get
+	End Property
+
+	''' <summary>
+	''' Sets message lIndex, as Item.
+	''' </summary>
+	Public Sub SetValueInfoPart(ByVal lIndex As Integer, ByVal lStrValue As String)
+		Item(lIndex) = lStrValue
+	End Sub
+
 	Friend ReadOnly Property InfoItems As Collection
 		Get
 			' Created on first use, so results without items allocate nothing.

@@ -186,6 +186,15 @@ Public Class CUser
         End Get
     End Property
 
+    ''' <summary>
+    ''' The footer as HTML text, its line breaks as br tags.
+    ''' </summary>
+    Public ReadOnly Property SmtpStopkaAsHtml() As String
+        Get
+            Return System.Net.WebUtility.HtmlEncode(SmtpStopka).Replace(vbNewLine, "<br>")
+        End Get
+    End Property
+
     Public ReadOnly Property SecurityRoles() As CUserSecurityRoles
         Get
             If IsNothing(mvarSecurityRoles) Then
