@@ -9,7 +9,7 @@ Partial Public Class DSDokRozlPowSaldaRapVat
         Implements Global.System.Collections.IEnumerable
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-        Public Function AddtbDokumentyRow( _
+        Public Overloads Function AddtbDokumentyRow( _
                     ByVal Id As Integer,  _
                     ByVal IdOkresu As Integer,  _
                     ByVal RokMiesiac As Integer,  _

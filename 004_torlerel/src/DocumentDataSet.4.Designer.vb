@@ -11,7 +11,7 @@ Partial Public Class DocumentDataSet
         Public Event tbRachunkiBankoweRowDeleted As tbRachunkiBankoweRowChangeEventHandler
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-        Public Sub AddtbRachunkiBankoweRow(ByVal row As tbRachunkiBankoweRow)
+        Public Overloads Sub AddtbRachunkiBankoweRow(ByVal row As tbRachunkiBankoweRow)
             Me.Rows.Add(row)
         End Sub
         
@@ -263,7 +263,7 @@ Partial Public Class DocumentDataSet
         Public Event tbTekstyRowDeleted As tbTekstyRowChangeEventHandler
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-        Public Sub AddtbTekstyRow(ByVal row As tbTekstyRow)
+        Public Overloads Sub AddtbTekstyRow(ByVal row As tbTekstyRow)
             Me.Rows.Add(row)
         End Sub
         
@@ -536,7 +536,7 @@ Partial Public Class DocumentDataSet
         Public Event tbOsiedlaRowDeleted As tbOsiedlaRowChangeEventHandler
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-        Public Sub AddtbOsiedlaRow(ByVal row As tbOsiedlaRow)
+        Public Overloads Sub AddtbOsiedlaRow(ByVal row As tbOsiedlaRow)
             Me.Rows.Add(row)
         End Sub
         
