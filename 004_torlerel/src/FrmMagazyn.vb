@@ -117,7 +117,7 @@ Public NotInheritable Class frmMagazyn
                 nrKonta = e.Item
                 ' A stock account must be analytical and start with 3 or 6. Any other pick is
                 ' rejected and the field keeps its old value.
-                If nrKonta.Analityczne And ((Left(nrKonta.NrKonta, 1) = "3") Or (Left(nrKonta.NrKonta, 1) = "6")) Then
+                If nrKonta.Analityczne And ((Strings.Left(nrKonta.NrKonta, 1) = "3") Or (Strings.Left(nrKonta.NrKonta, 1) = "6")) Then
                     TxtKonto.Text = nrKonta.NrKonta
                 Else
                     MsgBox("Wybrane konto nie jest prawidłowe!", 48, "Konto księgowe magazynu")
@@ -179,7 +179,7 @@ Public NotInheritable Class frmMagazyn
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 nrKonta = e.Item
                 ' A purchase settlement account must be analytical and start with 3.
-                If nrKonta.Analityczne And (Left(nrKonta.NrKonta, 1) = "3") Then
+                If nrKonta.Analityczne And (Strings.Left(nrKonta.NrKonta, 1) = "3") Then
                     TxtNrKontaRozlZakupu.Text = nrKonta.NrKonta
                 Else
                     MsgBox("Wybrane konto nie jest prawidłowe!", 48, "Konto księgowe: rozliczenie zakupu")

@@ -184,7 +184,7 @@ Public NotInheritable Class frmEmailTemplate
                 TxtBody.Cut()
 
             Case Else
-                If Left(lStrTag, Len("INSERTTEKST")) = "INSERTTEKST" Then
+                If Strings.Left(lStrTag, Len("INSERTTEKST")) = "INSERTTEKST" Then
                     Try
                         Dim lCTekst As CTekst = New CTekst(ObjApp.Db)
                         ' The suffix after "INSERTTEKST" is the tbTeksty Id put into the tag in
@@ -202,7 +202,7 @@ Public NotInheritable Class frmEmailTemplate
                     Catch ex As Exception
 
                     End Try
-                ElseIf Left(lStrTag, Len("INSERTVAR_")) = "INSERTVAR_" Then
+                ElseIf Strings.Left(lStrTag, Len("INSERTVAR_")) = "INSERTVAR_" Then
                     Try
                         Dim lStr As String = lStrTag.Substring(Len("INSERTVAR_"))
                         Dim lPos As Integer = TxtBody.SelectionStart

@@ -732,7 +732,7 @@ Public Class frmGlosowania
                                         ' Only a reply starting with "200" counts as success, and
                                         ' only then is the local Elvonix flag cleared. Any other reply
                                         ' leaves the voting marked as published.
-                                        If Left(ResTxt, 3) = "200" Then
+                                        If Strings.Left(ResTxt, 3) = "200" Then
 
                                             ObjGlosowanie.Elvonix = CApp.YesNo.No
                                             ObjRet = ObjGlosowanie.Save()

@@ -984,7 +984,7 @@ Public NotInheritable Class frmZasoby
                 ' For example, "ROZRKS123" gives Mid(tag, 7) = "123". None of the five prefixes
                 ' starts with another, so the order of the tests does not matter. A new prefix
                 ' must keep it that way.
-                If Left(lStrTag, Len("KARTKONTA_ALL")) = "KARTKONTA_ALL" Then
+                If Strings.Left(lStrTag, Len("KARTKONTA_ALL")) = "KARTKONTA_ALL" Then
                     lObjLokal = New CLokal(CType(ListVLokale.SelectedItems(0).Tag, CTag).Id)
                     lObjPlaLok = CType(lObjLokal, CLokal).Platnik(ObjApp.DataSystemowa)
                     If Not IsNothing(lObjPlaLok) Then
@@ -998,7 +998,7 @@ Public NotInheritable Class frmZasoby
                         lFrmBaseReport.SetReport(lObjReport)
                     End If
 
-                ElseIf Left(lStrTag, Len("ROZRKS")) = "ROZRKS" Then
+                ElseIf Strings.Left(lStrTag, Len("ROZRKS")) = "ROZRKS" Then
                     lObjKonto = New CKonto(Mid(lStrTag, Len("ROZRKS") + 1), "")
                     Dim lFrmRozrachunkiKonta As frmRozrachunkiKonta
                     lFrmRozrachunkiKonta = New frmRozrachunkiKonta
@@ -1006,7 +1006,7 @@ Public NotInheritable Class frmZasoby
                     lFrmRozrachunkiKonta.Show()
                     lFrmRozrachunkiKonta.PVSetFocus("DEFAULT")
 
-                ElseIf Left(lStrTag, Len("KARTKKS")) = "KARTKKS" Then
+                ElseIf Strings.Left(lStrTag, Len("KARTKKS")) = "KARTKKS" Then
                     lObjKonto = New CKonto(Mid(lStrTag, Len("KARTKKS") + 1), "")
                     lObjFiltrKartKonta = New CFiltrKartotekaKonta(lObjKonto, ObjApp.DataSystemowa, ObjApp.CurrentUser.Config.Okres, ObjApp.CurrentUser.Config.Okres)
                     ' The ledger runs from month 1 of ItemBo's year to the last period.
@@ -1020,7 +1020,7 @@ Public NotInheritable Class frmZasoby
                     lFrmBaseReport.Show()
                     lFrmBaseReport.SetReport(lObjReportKonta)
 
-                ElseIf Left(lStrTag, Len("ROZRPOZA")) = "ROZRPOZA" Then
+                ElseIf Strings.Left(lStrTag, Len("ROZRPOZA")) = "ROZRPOZA" Then
                     lObjKonto = New CKontoPozaksiegowe(Mid(lStrTag, Len("ROZRPOZA") + 1), "")
                     Dim lFrmRozrachunkiKonta As frmRozrachunkiKonta
                     lFrmRozrachunkiKonta = New frmRozrachunkiKonta
@@ -1028,7 +1028,7 @@ Public NotInheritable Class frmZasoby
                     lFrmRozrachunkiKonta.Show()
                     lFrmRozrachunkiKonta.PVSetFocus("DEFAULT")
 
-                ElseIf Left(lStrTag, Len("KARTKPOZA")) = "KARTKPOZA" Then
+                ElseIf Strings.Left(lStrTag, Len("KARTKPOZA")) = "KARTKPOZA" Then
                     lObjKonto = New CKontoPozaksiegowe(Mid(lStrTag, Len("KARTKPOZA") + 1), "")
                     lObjFiltrKartKontaPoza = New CFiltrKartotekaKontaPoza(lObjKonto, ObjApp.CurrentUser.Config.Okres, ObjApp.CurrentUser.Config.Okres)
                     ' Same period range as the book-keeping ledger above.
@@ -1224,7 +1224,7 @@ Public NotInheritable Class frmZasoby
                             lObjItem.SubItems.Add("<brak płatnika>")
                         End If
                         ' The description is cut to its first 100 characters.
-                        lObjItem.SubItems.Add(Left(lObjlokal.Opis, 100))
+                        lObjItem.SubItems.Add(Strings.Left(lObjlokal.Opis, 100))
                         lObjItem.SubItems.Add(lObjlokal.Cecha)
                         lObjItem.ImageIndex = 0
                         ' The tag carries the loaded CLokal itself. FillListVSkladniki uses that
