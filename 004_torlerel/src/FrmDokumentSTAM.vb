@@ -72,7 +72,7 @@ Public NotInheritable Class FrmDokumentSTAM
         If IsNothing(o_miejsce_uzytkowania) Then
             ' Falls back to the asset's value for the event date when the document has no place of
             ' use of its own.
-            o_miejsce_uzytkowania = o_dokument_st.SrodekTrwaly(o_dokument_st.DataZdarzenia)
+            o_miejsce_uzytkowania = o_dokument_st.SrodekTrwaly.MiejsceUzytkowania(o_dokument_st.DataZdarzenia)
         End If
 
         If Not IsNothing(o_miejsce_uzytkowania) Then

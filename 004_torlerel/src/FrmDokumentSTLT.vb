@@ -46,7 +46,7 @@ Public NotInheritable Class FrmDokumentSTLT
         MU = Dk.MiejsceUzytkowania
         ' When the document has no place of use, the asset's place of use as of the system date is
         ' shown instead.
-        If IsNothing(MU) Then MU = Dk.SrodekTrwaly(ObjApp.DataSystemowa)
+        If IsNothing(MU) Then MU = Dk.SrodekTrwaly.MiejsceUzytkowania(ObjApp.DataSystemowa)
         If Not IsNothing(MU) Then
             ObjApp.FillAnyCbo(CboMiejsceUzytkowania, "SELECT Id, Nazwa FROM tbMiejscaUzytkowaniaST ORDER BY Sort, Nazwa",
                               New CListItem(MU.Id))

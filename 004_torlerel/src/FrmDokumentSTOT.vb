@@ -74,7 +74,7 @@ Public NotInheritable Class FrmDokumentSTOT
             Dim LMiejscaUzytkowaniaST As CMiejsceUzytkowaniaST = .MiejsceUzytkowania
             ' If the document has no place of use, it falls back to the asset's place of use
             ' looked up by the event date.
-            If IsNothing(LMiejscaUzytkowaniaST) Then LMiejscaUzytkowaniaST = .SrodekTrwaly(.DataZdarzenia)
+            If IsNothing(LMiejscaUzytkowaniaST) Then LMiejscaUzytkowaniaST = .SrodekTrwaly.MiejsceUzytkowania(.DataZdarzenia)
             If Not IsNothing(LMiejscaUzytkowaniaST) Then
                 ObjApp.FillAnyCbo(CboMiejsceUzytkowania, "SELECT Id, Nazwa FROM tbMiejscaUzytkowaniaST ORDER BY Sort, Nazwa", New CListItem(LMiejscaUzytkowaniaST.Id))
             Else

@@ -178,7 +178,7 @@ Public NotInheritable Class FrmDokumentyST
                 Dim lObjNalAM As New CNaliczanieAM(ObjApp.CurrentUser.Config.Okres)
                 Dim lFrmNalAM As New FrmNaliczanieAM
                 lFrmNalAM.PVSetItem(lObjNalAM)
-                lFrmNalAM.ShowDialog()
+                lFrmNalAM.ShowDialog(Me)
                 lFrmNalAM.Close()
                 lFrmNalAM.Dispose()
                 Me.FillDataGrid()

@@ -180,7 +180,7 @@ Public NotInheritable Class FrmFiltrDokumentyST
         ' Only one dictionary window is opened at a time. The close event clears the reference so
         ' the button can open a new one.
         If IsNothing(FDostawcy) Then
-          FDostawcy = MdlMain.ObjApp.Item(CSlownik.eTypSlownika.Kontrahenci,
+          FDostawcy = MdlMain.ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci,
                                          CSlownik.eTypSlownika.Any,
                                          CSlownik.eTypSlownika.Any)
           FDostawcy.Show()

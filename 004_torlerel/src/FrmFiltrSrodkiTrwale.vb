@@ -243,7 +243,7 @@ Public NotInheritable Class FrmFiltrSrodkiTrwale
                 ' Only one supplier dictionary is open at a time; the field is cleared on its
                 ' close event so the button can open a new one.
                 If IsNothing(FDostawcy) Then
-                    FDostawcy = ObjApp.PVNewSlownik(CSlownik.eTypSlownika.Kontrahenci)
+                    FDostawcy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
                     FDostawcy.Show()
                     FDostawcy.PVSetFocus()
                 End If

@@ -66,14 +66,14 @@ Public NotInheritable Class FrmSrodkiTrwale
     ''' Rate is shown with two decimal places. Date columns use year-month-day.
     ''' </summary>
     Protected Overrides Sub PVFillDataGridColumns(lObjColumns As CFormDataGridColumns)
-        lObjColumns.Add(New CFormDataGridColumn("SymbolKST", "Symbol KST", 40, HorizontalAlignment.Left))
-        lObjColumns.Add(New CFormDataGridColumn("Nazwa", "Nazwa ST", 150, HorizontalAlignment.Left))
-        lObjColumns.Add(New CFormDataGridColumn("DataNabycia", "Data nab.", 80, HorizontalAlignment.Center, "yyyy-MM-dd"))
-        lObjColumns.Add(New CFormDataGridColumn("DataPrzDoUzytk", "Data prz.", 80, HorizontalAlignment.Center, "yyyy-MM-dd"))
-        lObjColumns.Add(New CFormDataGridColumn("NazwaMetodyAmortyzacji", "Metoda amort.", 100, HorizontalAlignment.Left))
-        lObjColumns.Add(New CFormDataGridColumn("StawkaPodProc", "Stawka", 120, HorizontalAlignment.Right, "### ### ##0.00"))
-        lObjColumns.Add(New CFormDataGridColumn("NazwaDostawcy", "Dostawca / wytwórca", 200, HorizontalAlignment.Left))
-        lObjColumns.Add(New CFormDataGridColumn("Likwidacja", "Likwidacja", 80, HorizontalAlignment.Center))
+        lObjColumns.Add(New CFormDataGridColumn("SymbolKST", "Symbol KST", 40, HorizontalAlignment.Left, "", False))
+        lObjColumns.Add(New CFormDataGridColumn("Nazwa", "Nazwa ST", 150, HorizontalAlignment.Left, "", False))
+        lObjColumns.Add(New CFormDataGridColumn("DataNabycia", "Data nab.", 80, HorizontalAlignment.Center, "yyyy-MM-dd", False))
+        lObjColumns.Add(New CFormDataGridColumn("DataPrzDoUzytk", "Data prz.", 80, HorizontalAlignment.Center, "yyyy-MM-dd", False))
+        lObjColumns.Add(New CFormDataGridColumn("NazwaMetodyAmortyzacji", "Metoda amort.", 100, HorizontalAlignment.Left, "", False))
+        lObjColumns.Add(New CFormDataGridColumn("StawkaPodProc", "Stawka", 120, HorizontalAlignment.Right, "### ### ##0.00", False))
+        lObjColumns.Add(New CFormDataGridColumn("NazwaDostawcy", "Dostawca / wytwórca", 200, HorizontalAlignment.Left, "", False))
+        lObjColumns.Add(New CFormDataGridColumn("Likwidacja", "Likwidacja", 80, HorizontalAlignment.Center, "", False))
 
 
         DtGrid.FullRowSelect = True
@@ -226,7 +226,7 @@ Public NotInheritable Class FrmSrodkiTrwale
 
                 Dim lFormNaliczanieAM As New FrmNaliczanieAM
                 lFormNaliczanieAM.PVSetItem(lNaliczanieAM)
-                lFormNaliczanieAM.ShowDialog()
+                lFormNaliczanieAM.ShowDialog(Me)
                 lFormNaliczanieAM.Close()
                 lFormNaliczanieAM.Dispose()
             Case "SCHEMATKS"
@@ -245,7 +245,7 @@ Public NotInheritable Class FrmSrodkiTrwale
                     Dim lZmianaSchematuKs As New CZmianaSchematuKs(lIdSrodkow)
                     Dim lFormZmianaSchematuKs As New FrmZmianaSchematuKsST
                     lFormZmianaSchematuKs.PVSetItem(lZmianaSchematuKs)
-                    lFormZmianaSchematuKs.ShowDialog()
+                    lFormZmianaSchematuKs.ShowDialog(Me)
                     lFormZmianaSchematuKs.Close()
                     lFormZmianaSchematuKs.Dispose()
                 End If
@@ -331,7 +331,7 @@ Public NotInheritable Class FrmSrodkiTrwale
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 FDokumentSTBO = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADDITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPDATEITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 FillDataGrid()
                 SetFocusRow(FindRowInDataView("Id", lDokument.SrodekTrwaly.Id))
 
@@ -344,7 +344,7 @@ Public NotInheritable Class FrmSrodkiTrwale
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 FDokumentSTOT = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADDITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPDATEITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 FillDataGrid()
                 SetFocusRow(FindRowInDataView("Id", lDokument.SrodekTrwaly.Id))
 

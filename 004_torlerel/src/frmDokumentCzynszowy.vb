@@ -682,7 +682,7 @@ Public NotInheritable Class frmDokumentCzynszowy
 
     Private Sub BtOdbiorca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOdbiorca.Click
         ' The picker lists contractors and owners.
-        fOdbiorcy = ObjApp.fPozycjeSlownika(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any)
+        fOdbiorcy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any)
         fOdbiorcy.Show()
         fOdbiorcy.PVSetFocus()
     End Sub

@@ -112,20 +112,20 @@ Public NotInheritable Class frmDokumentKasowy
         CboTypDokumentu.Enabled = False
         ' The date can be changed only on a new document (Id = 0).
         DtDataDokumentu.Enabled = (lObjDokument.Id = 0) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
-        TxtKontrahentNazwa.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
-        TxtKontrahentUlica.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
-        TxtKontrahentPoczta.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
+        TxtKontrahentNazwa.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
+        TxtKontrahentUlica.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
+        TxtKontrahentPoczta.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
         ' The account chooser is available only until an account is set. After that, the account
         ' can change only by typing into TxtKontoNr, which needs the DokumentyKsiegowe role.
-        BtPlanKont.Enabled = (mvarKonto.Id = 0) And (lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
+        BtPlanKont.Enabled = (mvarKonto.Id = 0) And (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
         ' The amount and title fields edit the selected line, so they need exactly one selected
         ' line.
-        TxtKwota.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0)
-        TxtTresc.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0)
+        TxtKwota.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0)
+        TxtTresc.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0)
         ' A line can be stored only when its amount is numeric and its title is not blank.
-        BtPozycjaSave.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0) And IsNumeric(TxtKwota.Text) And (Trim(TxtTresc.Text) <> "")
-        ListVPozycje.Enabled = lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
-        TxtKontoNr.Enabled = (lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany) And (MdlMain.ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DokumentyKsiegowe, CUserSecurityRole.eRoleType.Any, CUserSecurityRole.eRoleApply.Any))
+        BtPozycjaSave.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0) And IsNumeric(TxtKwota.Text) And (Trim(TxtTresc.Text) <> "")
+        ListVPozycje.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty)
+        TxtKontoNr.Enabled = (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi) And (MdlMain.ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DokumentyKsiegowe, CUserSecurityRole.eRoleType.Any, CUserSecurityRole.eRoleApply.Any))
 
         Select Case lObjDokument.TypDokumentuKasowego.TypKpw
             Case CTypDokumentuKasowego.eTypKpw.Kp
@@ -325,10 +325,10 @@ Public NotInheritable Class frmDokumentKasowy
         lObjDokument = DirectCast(Item, CDokumentKasowy)
 
         ' Adding lines needs a chosen account, an unposted document and an open cash report.
-        CtxMnuListVNew.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty))
-        CtxMnuListVDelete.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0) And (ListVPozycje.SelectedItems.Count = 1))
+        CtxMnuListVNew.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty))
+        CtxMnuListVDelete.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (mvarCurrentListVIndex >= 0) And (ListVPozycje.SelectedItems.Count = 1))
 
-        CtxMnuListVDelete.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDbObject.eStatus.Zaksiegowany) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (ListVPozycje.SelectedItems.Count >= 1))
+        CtxMnuListVDelete.Enabled = ((mvarKonto.Id > 0) And (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi) And (lObjDokument.RaportKasowy.Status = CRaportKasowy.eStatus.Otwarty) And (ListVPozycje.SelectedItems.Count >= 1))
 
     End Sub
 
@@ -412,8 +412,8 @@ Public NotInheritable Class frmDokumentKasowy
                                     ' to all debit items.
                                     If lObjCBaseRozrachunek.KwotaOdsetek > 0 And DtDataDokumentu.Value.Date <> lObjCBaseRozrachunek.DataOdsetek.Date Then
                                         If (MsgBox("Dla konta " & mvarKonto.NrKonta & " " & mvarKonto.Nazwa & " istnieją odsetki naliczone na inny dzień niż data dokumentu kasowego!" & vbNewLine & _
-                                                   "Obliczyć odsetki na " & Format(DtDataDokumentu.Value, "yyyy-MM-dd") & " ?") _
-                                                        , MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Dokument kasowy") = MsgBoxResult.Yes Then
+                                                   "Obliczyć odsetki na " & Format(DtDataDokumentu.Value, "yyyy-MM-dd") & " ?" _
+                                                        , MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Dokument kasowy")) = MsgBoxResult.Yes Then
                                             lBlnIsOdsetki = True
                                         End If
                                         Exit For
@@ -703,8 +703,8 @@ Public NotInheritable Class frmDokumentKasowy
             ' handler.
             If lObjRozrach.KwotaOdsetek > 0 And DtDataDokumentu.Value.Date <> lObjRozrach.DataOdsetek.Date Then
                 If (MsgBox("Dla konta " & lObjRozrachunek.Konto.NrKonta & " " & lObjRozrachunek.Konto.Nazwa & " istnieją odsetki naliczone na inny dzień niż data dokumentu kasowego!" & vbNewLine & _
-                           "Obliczyć odsetki na " & Format(DtDataDokumentu.Value, "yyyy-MM-dd") & " ?") _
-                            , MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Dokument kasowy") = MsgBoxResult.Yes Then
+                           "Obliczyć odsetki na " & Format(DtDataDokumentu.Value, "yyyy-MM-dd") & " ?" _
+                            , MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "Dokument kasowy")) = MsgBoxResult.Yes Then
                     lBlnIsOdsetki = True
                 End If
                 Exit For

@@ -508,7 +508,7 @@ Public NotInheritable Class frmDokumentMagazynowy
                 ' Only one dictionary window is open at a time. Its CLOSE event sets the field
                 ' back to Nothing.
                 If IsNothing(fPozycjeSlownikow) Then
-                    fPozycjeSlownikow = MdlMain.ObjApp(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any)
+                    fPozycjeSlownikow = MdlMain.ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any)
                     fPozycjeSlownikow.Show()
                     fPozycjeSlownikow.PVSetFocus()
                 End If

@@ -61,7 +61,7 @@ Public NotInheritable Class FrmDokumentSTMT
         If IsNothing(objMiejsce) Then
             ' With no place of use on the document, the value SrodekTrwaly gives for the event
             ' date is shown instead.
-            objMiejsce = objDok.SrodekTrwaly(objDok.DataZdarzenia)
+            objMiejsce = objDok.SrodekTrwaly.MiejsceUzytkowania(objDok.DataZdarzenia)
         End If
         If Not IsNothing(objMiejsce) Then
             ObjApp.FillAnyCbo(Me.CboMiejsceUzytkowania, _

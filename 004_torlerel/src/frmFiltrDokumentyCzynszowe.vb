@@ -244,13 +244,13 @@ Public Class frmFiltrDokumentyCzynszowe
             End If
          Case "PLATNIK"
             If IsNothing(Me.fPlatnicy) Then
-               Me.fPlatnicy = ObjApp(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+               Me.fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                Me.fPlatnicy.Show()
                Me.fPlatnicy.PVSetFocus()
             End If
          Case "WLASCICIEL"
             If IsNothing(Me.fWlasciciele) Then
-               Me.fWlasciciele = ObjApp(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+               Me.fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                Me.fWlasciciele.Show()
                Me.fWlasciciele.PVSetFocus()
             End If

@@ -188,7 +188,7 @@ Public Class frmFiltrDokumentyMagazynowe
         ' Only one counterparty window is open at a time; the reference is cleared on
         ' FORM_EVENT_CLOSE, and only then does the button open a new one.
         If IsNothing(fKontrahenci) Then
-            fKontrahenci = CType(ObjApp(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
+            fKontrahenci = CType(ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
             fKontrahenci.Show()
             fKontrahenci.PVSetFocus()
         End If

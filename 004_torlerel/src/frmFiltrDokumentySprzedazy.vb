@@ -190,7 +190,7 @@ Public Class frmFiltrDokumentySprzedazy
     Private Sub BtKontrahent_Click(sender As Object, e As EventArgs) Handles BtKontrahent.Click
         ' Only one picker is open at a time. Clicks are ignored while it is still open.
         If IsNothing(fKontrahenci) Then
-            fKontrahenci = ObjApp.PVDBFormShow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+            fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
             fKontrahenci.Show()
             fKontrahenci.PVSetFocus()
         End If

@@ -216,7 +216,7 @@ Public Class frmFiltrZasoby
                 ' At most one picker window per field; the reference is cleared on
                 ' FORM_EVENT_CLOSE so the next click opens a new one.
                 If IsNothing(fPlatnicy) Then
-                    fPlatnicy = ObjApp(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+                    fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fPlatnicy.Show()
                     fPlatnicy.PVSetFocus()
                 End If
@@ -224,7 +224,7 @@ Public Class frmFiltrZasoby
             Case "WLASCICIEL"
 
                 If IsNothing(fWlasciciele) Then
-                    fWlasciciele = ObjApp(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+                    fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fWlasciciele.Show()
                     fWlasciciele.PVSetFocus()
                 End If

@@ -291,14 +291,14 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
 
             Case "PLATNIK"
                 If IsNothing(fPlatnicy) Then
-                    fPlatnicy = ObjApp.fPozSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+                    fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fPlatnicy.Show()
                     Me.fPlatnicy.PVSetFocus()
                 End If
 
             Case "WLASCICIEL"
                 If IsNothing(fWlasciciele) Then
-                    fWlasciciele = ObjApp.fPozSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+                    fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fWlasciciele.Show()
                     Me.fWlasciciele.PVSetFocus()
                 End If

@@ -126,7 +126,7 @@ Public Class frmPrintMagRuchTow
 
         ' Opens at most one partner picker. The field is reset to Nothing when that picker closes.
         If IsNothing(fKontrahenci) Then
-            fKontrahenci = ObjApp(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any)
+            fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any)
 
             fKontrahenci.Show()
             fKontrahenci.PVSetFocus()
