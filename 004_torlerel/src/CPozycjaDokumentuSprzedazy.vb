@@ -196,9 +196,9 @@ Public Class CPozycjaDokumentuSprzedazy
         Dim lRet As New CRet
         Try
             If Not IsNothing(DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy) Then
-                mvarDostepnaIlosc = Towar(DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy)
+                mvarDostepnaIlosc = Towar.StanMagazynowy(DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy)
             Else
-                mvarDostepnaIlosc = Towar(DirectCast(Parent, CDokumentSprzedazy).DataDokumentu, DirectCast(Parent, CDokumentSprzedazy).Magazyn, -1)
+                mvarDostepnaIlosc = Towar.StanMagazynowy(DirectCast(Parent, CDokumentSprzedazy).DataDokumentu, DirectCast(Parent, CDokumentSprzedazy).Magazyn, -1)
             End If
 
         Catch ex As Exception

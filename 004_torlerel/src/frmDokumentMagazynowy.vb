@@ -89,7 +89,7 @@ Public NotInheritable Class frmDokumentMagazynowy
                             "tbPozycjeSlownikow.Ulica + ' ' + tbPozycjeSlownikow.Poczta AS Adres, tbPozycjeSlownikow.Nip " & _
                             "FROM tbPozycjeSlownikow INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id " & _
                             "WHERE tbSlowniki.Typ = " & CSlownik.eTypSlownika.PracownicyTechn & _
-                            " OR tbSlowniki.Typ = " & CSlownik.eTypSlownika.BrakTypu & _
+                            " OR tbSlowniki.Typ = " & CSlownik.eTypSlownika.Zwykly & _
                             " ORDER BY tbPozycjeSlownikow.Nazwa "
                     Case CRodzajDokumentuMagazynowego.eRodzaj.Zewnetrzny
                         Me.TxtKontrahentNazwa.SqlString = "SELECT tbPozycjeSlownikow.Id, tbPozycjeSlownikow.Nazwa, " & _
@@ -132,10 +132,10 @@ Public NotInheritable Class frmDokumentMagazynowy
 
             If Not IsNothing(lObjDokument.Magazyn) Then
                 ' The first warehouse can only be a warehouse of type Folder.
-                MdlMain.ObjApp.FillAnyCbo(Me.CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTypMagazynu.Folder & _
+                MdlMain.ObjApp.FillAnyCbo(Me.CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & _
                                                          " ORDER BY Sort, Nazwa", New CListItem(lObjDokument.Magazyn.Id), Nothing)
             Else
-                MdlMain.ObjApp.FillAnyCbo(Me.CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTypMagazynu.Folder & _
+                MdlMain.ObjApp.FillAnyCbo(Me.CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & _
                                                          " ORDER BY Sort, Nazwa", Nothing, Nothing)
             End If
             ' When the first warehouse is known, it is excluded from the second list.
@@ -308,13 +308,13 @@ Public NotInheritable Class frmDokumentMagazynowy
         Dim lBIsValid As Boolean
         ' Editing is allowed only while the status is not approved and no sales document is
         ' linked.
-        Dim lBAllowEdit As Boolean = lObjDokument.Status <> CApp.eDokumentStatus.Zatwierdzony And IsNothing(lObjDokument.DokumentSprzedazy)
+        Dim lBAllowEdit As Boolean = lObjDokument.Zatwierdzony <> CApp.YesNo.Yes And IsNothing(lObjDokument.DokumentSprzedazy)
 
         ' Approval can be ticked only on a saved document (Id <> 0) that is not yet approved, and
         ' only by a user with the approval role.
         Me.ChkZatwierdzony.Enabled = lObjDokument.Id <> 0 _
         And _
-        lObjDokument.Status <> CApp.eDokumentStatus.Zatwierdzony _
+        lObjDokument.Zatwierdzony <> CApp.YesNo.Yes _
         And _
         MdlMain.ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.SprzedazMagazynZatwierdzanieDokumentowMagazynowych, CUserSecurityRole.eRoleType.Any, CUserSecurityRole.eRoleApply.Any)
 
@@ -888,7 +888,7 @@ Public NotInheritable Class frmDokumentMagazynowy
                             "tbPozycjeSlownikow.Ulica + ' ' + tbPozycjeSlownikow.Poczta AS Adres, tbPozycjeSlownikow.Nip " & _
                             "FROM tbPozycjeSlownikow INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id " & _
                             "WHERE tbSlowniki.Typ = " & CSlownik.eTypSlownika.PracownicyTechn & _
-                            " OR tbSlowniki.Typ = " & CSlownik.eTypSlownika.BrakTypu & _
+                            " OR tbSlowniki.Typ = " & CSlownik.eTypSlownika.Zwykly & _
                             " ORDER BY tbPozycjeSlownikow.Nazwa "
                     Case CRodzajDokumentuMagazynowego.eRodzaj.Zewnetrzny
                         Me.TxtKontrahentNazwa.SqlString = "SELECT tbPozycjeSlownikow.Id, tbPozycjeSlownikow.Nazwa, " & _

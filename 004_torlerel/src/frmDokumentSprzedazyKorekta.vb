@@ -115,7 +115,7 @@ Public NotInheritable Class frmDokumentSprzedazyKorekta
 
         ' True for every status except Roboczy. This one flag decides which fields, toolbar
         ' buttons and OK/Save are enabled here and in CtxMnu_Popup.
-        Dim lHasStatusRoboczy As Boolean = lVDok.Status <> CDokumentSprzedazy.EDokumentSprzedazyStatus.Roboczy
+        Dim lHasStatusRoboczy As Boolean = lVDok.Status <> CBaseDokument.eStatusType.Ksiegi
 
         ' Period, date and number are fixed on a correction. They are always disabled.
         CboOkres.Enabled = False
@@ -295,7 +295,7 @@ Public NotInheritable Class frmDokumentSprzedazyKorekta
                              ByVal e As System.EventArgs)
 
         Dim lVDok As CDokumentSprzedazy = Item
-        Dim lHasStatusRoboczy As Boolean = lVDok.Status <> CDokumentSprzedazy.EDokumentSprzedazyStatus.Roboczy
+        Dim lHasStatusRoboczy As Boolean = lVDok.Status <> CBaseDokument.eStatusType.Ksiegi
 
         CtxMnuTowaryNew.Enabled = lHasStatusRoboczy
         CtxMnuTowaryOpen.Enabled = lHasStatusRoboczy And ListVPozycjeMaByc.SelectedItems.Count = 1

@@ -377,7 +377,7 @@ Public NotInheritable Class frmDokumentyMagazynowe
                                     ' The new document goes into January of the system date's
                                     ' year. All of its dates are set to the first day of that
                                     ' period.
-                                    lObjDokumentMagazynowy.Okres = ObjApp.Okresy.Item(CShort(Year(ObjApp.CurrentUser.Config.DataSystemowa)), CShort(1))
+                                    lObjDokumentMagazynowy.Okres = ObjApp.Okresy.ItemByRokMiesiac(CShort(Year(ObjApp.CurrentUser.Config.DataSystemowa)), CShort(1))
                                     lObjDokumentMagazynowy.DataDokumentu = lObjDokumentMagazynowy.Okres.MinDate()
                                     lObjDokumentMagazynowy.DataDowoduDostawy = lObjDokumentMagazynowy.Okres.MinDate()
                                     lObjDokumentMagazynowy.DataZdarzenia = lObjDokumentMagazynowy.Okres.MinDate()

@@ -271,7 +271,7 @@ Public NotInheritable Class frmDokumentySprzedazy
                                 ' The list spans every year from the first to the last period of
                                 ' the ledger, so a source invoice from an earlier year can be
                                 ' corrected.
-                                Dim uniList As New CUniList(ObjApp.Ewidencja.Symbol, ObjApp.Ewidencja.AktOkres.Rok, ObjApp.Ewidencja.Okresy.FirstItem.Rok, ObjApp.Ewidencja.Okresy.LastItem.Rok, sqlcmd)
+                                Dim uniList As New CUniList(ObjApp.Ewidencja.Symbol, ObjApp.Ewidencja.AktOkres.Rok, CType(ObjApp.Ewidencja.Okresy.FirstItem, COkresEwidencji).Rok, CType(ObjApp.Ewidencja.Okresy.LastItem, COkresEwidencji).Rok, sqlcmd)
                                 uniList.AddColumn("Data dok.", "DataDokumentu", 80, HorizontalAlignment.Center, "yyyy-MM-dd")
                                 uniList.AddColumn("Data zd.", "DataZdarzenia", 80, HorizontalAlignment.Center, "yyyy-MM-dd")
                                 uniList.AddColumn("Nr dokumentu", "NrDokumentu", 120, HorizontalAlignment.Left, "")

@@ -59,7 +59,7 @@ Public NotInheritable Class frmPozycjaDokumentuMagazynowegoPrzychod
 
         Dim Bmodify As Boolean = False
         ' Editable only for a receipt-type document that is not approved and whose period is open.
-        Bmodify = (CType(ObjItem.Parent, CDokumentMagazynowy).RodzajDokumentu.Typ = CRodzajDokumentuMagazynowego.eTyp.Przychod) And (CType(ObjItem.Parent, CDokumentMagazynowy).Status <> CDokumentMagazynowy.Status.Zatwierdzony) And (CType(ObjItem.Parent, CDokumentMagazynowy).Okres.Status = COkres.StatusOkresu.Otwarty)
+        Bmodify = (CType(ObjItem.Parent, CDokumentMagazynowy).RodzajDokumentu.Typ = CRodzajDokumentuMagazynowego.eTyp.Przychod) And (CType(ObjItem.Parent, CDokumentMagazynowy).Zatwierdzony <> CApp.YesNo.Yes) And (CType(ObjItem.Parent, CDokumentMagazynowy).Okres.Status = COkres.StatusOkresu.Otwarty)
 
         TxtCena.Enabled = (DecIloscUzyta = 0) And Bmodify
         CboJm.Enabled = (DecIloscUzyta = 0) And Bmodify

@@ -60,7 +60,7 @@ Partial Public NotInheritable Class frmPozycjaDokumentuMagazynowegoRozchodKopia
 
         FillTxtWr()
 
-        DecIloscDostepna = Poz.Towar(DokMag.DataDokumentu, DokMag.Magazyn, Poz.IdPozycjiRef)
+        DecIloscDostepna = Poz.Towar.StanMagazynowy(DokMag.DataDokumentu, DokMag.Magazyn, Poz.IdPozycjiRef)
 
         ' The shown limit adds this line's stored quantity to the stock figure, and PVValidateForm
         ' checks against the same sum, so both must change together.

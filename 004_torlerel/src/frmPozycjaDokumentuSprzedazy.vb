@@ -44,7 +44,7 @@ Public NotInheritable Class frmPozycjaDokumentuSprzedazy
             Dim BCanChange As Boolean = True
             ' Quantity and price are editable only while the parent document is not cancelled and
             ' its period is open.
-            BCanChange = (DirectCast(.Parent, CDokumentSprzedazy).Status <> CDokumentSprzedazy.eStatus.Anulowany) And (DirectCast(.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty)
+            BCanChange = (DirectCast(.Parent, CDokumentSprzedazy).Status <> CBaseDokument.eStatusType.Ksiegi) And (DirectCast(.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty)
             TxtIlosc.Enabled = BCanChange
             TxtCena.Enabled = BCanChange
             ' Unit and VAT rate are never editable here.

@@ -40,7 +40,7 @@ Public NotInheritable Class frmPozycjaDokumentuSprzedazyKorekta
 
         ' Quantity and price are editable only while the document is not Wystawiona and its period
         ' is open.
-        bEnabled = If((CType(obj.Parent, CDokumentSprzedazy).Status <> CDokumentSprzedazy.tpStatusDokumentuSprzedazy.Wystawiona) And (CType(obj.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty), True, False)
+        bEnabled = If((CType(obj.Parent, CDokumentSprzedazy).Status <> CBaseDokument.eStatusType.Ksiegi) And (CType(obj.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty), True, False)
 
         Me.TxtIlosc.Enabled = bEnabled
         Me.TxtCena.Enabled = bEnabled

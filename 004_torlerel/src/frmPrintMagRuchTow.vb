@@ -15,9 +15,9 @@ Public Class frmPrintMagRuchTow
         ' The stored warehouse is passed to the list as an Id and name pair. With no stored
         ' warehouse, Nothing is passed instead.
         If Not IsNothing(oP.Magazyn) Then
-            Call ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & CSlownik.eTypSlownika.Magazyny & "  ORDER BY Sort, Nazwa", New CListItem(oP.Magazyn.Id, oP.Magazyn.Nazwa), Nothing)
+            Call ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & "  ORDER BY Sort, Nazwa", New CListItem(oP.Magazyn.Id, oP.Magazyn.Nazwa), Nothing)
         Else
-            Call ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & CSlownik.eTypSlownika.Magazyny & "  ORDER BY Sort, Nazwa", Nothing, Nothing)
+            Call ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & "  ORDER BY Sort, Nazwa", Nothing, Nothing)
         End If
         If Not IsNothing(oP.RodzajDokumentu) Then
             Call ObjApp.FillAnyCbo(CboRodzajDokumentu, "SELECT Id, Nazwa FROM tbRodzajeDokumentowMagazynowych ORDER BY Sort, Nazwa", New CListItem(oP.RodzajDokumentu.Id, oP.RodzajDokumentu.Nazwa), Nothing)

@@ -74,7 +74,7 @@ Public NotInheritable Class frmTowar
         ' The unit can be chosen only for an item not yet saved (Id 0).
         CboJm.Enabled = Tmp.Id = 0
         If Not IsNothing(CboZwolnienie.SelectedItem) Then    'Pierwsze wywołanie
-            TxtZwolnieniePrzepis.Enabled = CType(CboZwolnienie.SelectedItem, CListItem).Id <> CTowar.EZwolnienie.No_Exemption
+            TxtZwolnieniePrzepis.Enabled = CType(CboZwolnienie.SelectedItem, CListItem).Id <> CTowar.EZwolnienie.Brak
         End If
         Dim Tmp2 As Boolean = PVValidateForm.BResult
         BtOk.Enabled = Tmp2
@@ -97,12 +97,12 @@ Public NotInheritable Class frmTowar
         If IsNothing(CboVatOd.SelectedItem) Then BRet = False
         If IsNothing(CboZwolnienie.SelectedItem) Then Return New CRet(False)
         ' Any chosen exemption needs its legal basis typed in.
-        If CType(CboZwolnienie.SelectedItem, CListItem).Id <> CTowar.EZwolnienie.No_Exemption And Trim(TxtZwolnieniePrzepis.Text) = "" Then Return New CRet(False)
+        If CType(CboZwolnienie.SelectedItem, CListItem).Id <> CTowar.EZwolnienie.Brak And Trim(TxtZwolnieniePrzepis.Text) = "" Then Return New CRet(False)
         ' The lookup uses the collection loaded in PVFillForm, not the combo's query.
         Dim ObjStawkaVat As CStawkaVat = ObjApp.StawkiVat.ItemById(CType(CboStawkaVat.SelectedItem, CListItem).Id)
         ' A rate whose SymbolKsef is "zw" needs an exemption reason, so "no exemption" is rejected
         ' for it.
-        If ObjStawkaVat.SymbolKsef = "zw" And CType(CboZwolnienie.SelectedItem, CListItem).Id = CTowar.EZwolnienie.No_Exemption Then Return New CRet(False)
+        If ObjStawkaVat.SymbolKsef = "zw" And CType(CboZwolnienie.SelectedItem, CListItem).Id = CTowar.EZwolnienie.Brak Then Return New CRet(False)
         Return New CRet(BRet)
     End Function
 
