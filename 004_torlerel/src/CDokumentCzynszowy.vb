@@ -698,9 +698,12 @@ Public Class CDokumentCzynszowy
                         Case CJm.eJmTyp.Osoba, _
                             CJm.eJmTyp.M2, _
                             CJm.eJmTyp.M2Dod, _
-                            CJm.eJmTyp.M2Wsp, _
-                            CJm.eJmTyp.Udzial, _
-                            CJm.eJmTyp.UdzialDod
+                            CJm.eJmTyp.M2Dod2, _
+                            CJm.eJmTyp.M2_M2Dod, _
+                            CJm.eJmTyp.M2_M2Dod2, _
+                            CJm.eJmTyp.M2Dod_M2Dod2, _
+                            CJm.eJmTyp.M2_M2Dod_M2Dod2, _
+                            CJm.eJmTyp.Udzial
 
                             lEnumKorekta = CKorektaPlusMinusDokCz.EKorekta.Ilosc
 
@@ -1340,7 +1343,7 @@ Public Class CDokumentCzynszowy
         ' Only SposobKsiegowania Ksiegowy posts to the general ledger; every other value produces
         ' an off-book document.
         Select Case Me.Lokal.Budynek.SposobKsiegowania
-            Case CBudynek.eSposobKsiegowania.Ksiegowy
+            Case CBudynek.eSposobKsiegowania.EwKsiegowa
                 lObjDokument = New CDokumentKsiegowy
                 lRet = Me.CreateDokumentKsiegowy(CType(lObjDokument, CDokumentKsiegowy), lApp)
             Case Else
@@ -1360,7 +1363,7 @@ Public Class CDokumentCzynszowy
 
             If lRet.BResult Then
                 Select Case Me.Lokal.Budynek.SposobKsiegowania
-                    Case CBudynek.eSposobKsiegowania.Ksiegowy
+                    Case CBudynek.eSposobKsiegowania.EwKsiegowa
 
                         ' A VAT document exists only when the type has a VAT register, so it is
                         ' saved only then.

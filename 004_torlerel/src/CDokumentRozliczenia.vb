@@ -169,7 +169,6 @@ Public Class CDokumentRozliczenia
                 lObjCmd.Parameters.Add(New System.Data.SqlClient.SqlParameter("@WrRazemBrutto", WrRazemBrutto))
                 ' Stored as Yes when any line carries its own date range.
                 lObjCmd.Parameters.Add(New System.Data.SqlClient.SqlParameter("@InnaDataOdDo", InnaDataOdDo()))
-            Case SqlCommandType.SqlCommandTypeEnableDisable
         End Select
     End Sub
 
@@ -199,7 +198,6 @@ Public Class CDokumentRozliczenia
     Protected Overrides Function AfterUpdate(ByVal e As CBaseDbObject.SqlCommandType) As CRet
         AfterUpdate = MyBase.AfterUpdate(e)
         Select Case e
-            Case SqlCommandType.SqlCommandTypeEnableDisable
             Case SqlCommandType.SqlCommandTypeInsert, SqlCommandType.SqlCommandTypeUpdate
                 If AfterUpdate.BResult Then
                     ' Saving is skipped only when there is nothing to write and nothing to delete,
@@ -727,7 +725,6 @@ Public Class CDokumentRozliczenia
                     If IloscDni <= 0 Then
                         Validate = New CRet(False, "Niepoprawny okres rozliczenia, lokal: " & Lokal.TypLokalu.Nazwa & " " & Lokal.NrLokalu)
                     End If
-                Case CBaseDbObject.eValidateType.SkipSaveControll
             End Select
         End If
     End Function

@@ -141,7 +141,7 @@ Public Class CReportDokCzPowZbDok
         ' The settlement tables do not go through mvarFiltr. They are limited only by the owner id
         ' or, without one, by the period range. They may therefore hold settlements for documents
         ' that tbDokumenty does not include.
-        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & eDokCzRefType.dokrozl)
+        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
         If (mvarIdWlasciciela > 0) Then
             lSqlCommand.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
         Else
@@ -179,7 +179,7 @@ Public Class CReportDokCzPowZbDok
                   "tbDokumentyRozliczen.NrDokumentu, tbPozycjeDokumentowRozliczen.IdSkladnika, tbSkladniki.Nazwa, " & _
                   "tbJm.Nazwa, tbPozycjeDokumentowRozliczen.CenaNetto"
 
-        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & eDokCzRefType.dokrozl)
+        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
         If (mvarIdWlasciciela > 0) Then
             lSqlCommand.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
         Else
@@ -259,14 +259,14 @@ Public Class CReportDokCzPowZbDok
                 ' The Salda choice here and in the balance query must stay in step. The account
                 ' list and the balances are read for the same dictionary type.
                 If mvarPrintDokCzPowZbDok.Salda = CApp.YesNo.Yes Then
-                    lSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Plat)
+                    lSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     ' When balances are off, the table is still added so its columns exist for the
                     ' report. The Typ = -1 condition replaces the payer dictionary type.
                     lSqlCommand.WhereItems.Add("tbSlowniki.Typ = -1")
                 End If
 
-                lSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & CKonto.eRozrachunkowe.Tak)
+                lSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.YesNo.Yes)
 
                 lSqlCommand.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
 
@@ -289,7 +289,7 @@ Public Class CReportDokCzPowZbDok
                                    "INNER JOIN tbRachunkiBankowe RB ON RB.Id = RBPS.IdRachunkuBankowego"
 
                 If mvarPrintDokCzPowZbDok.Salda = CApp.YesNo.Yes Then
-                    lSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Plat)
+                    lSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lSqlCommand.WhereItems.Add("SL.Typ = -1")
                 End If
@@ -321,12 +321,12 @@ Public Class CReportDokCzPowZbDok
 
 
                 If mvarPrintDokCzPowZbDok.Salda = CApp.YesNo.Yes Then
-                    lSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Plat)
+                    lSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lSqlCommand.WhereItems.Add("tbSlowniki.Typ = -1")
                 End If
 
-                lSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CKonto.eRozrachunkowe.Tak)
+                lSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CApp.YesNo.Yes)
 
                 ' Grouping on the select expressions removes duplicate rows here, as DISTINCT does
                 ' in the ledger query.
@@ -353,7 +353,7 @@ Public Class CReportDokCzPowZbDok
 
 
                 If mvarPrintDokCzPowZbDok.Salda = CApp.YesNo.Yes Then
-                    lSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Plat)
+                    lSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lSqlCommand.WhereItems.Add("SL.Typ = -1")
                 End If

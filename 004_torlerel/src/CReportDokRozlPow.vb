@@ -9,7 +9,7 @@ Public Class CReportDokRozlPow
 
 
     Public Sub New(ByVal lObjRozliczenie As CRozliczenie, Optional ByVal lObjDokumentRozliczenia As CDokumentRozliczenia = Nothing)
-        MyBase.New("DokRozlPow", lObjRozliczenie, lObjDokumentRozliczenia)
+        MyBase.New("DokRozlPow", lObjRozliczenie, lObjDokumentRozliczenia, CApp.EZakresOdbiorcow.All)
     End Sub
 
 

@@ -5,8 +5,8 @@
 Public Class CReportDokRozlPowSaldaRapVat
   Inherits CReportDokRozlPowSaldaRap
 
-  Public Sub New(ByVal lObjRozliczenie As CRozliczenie, ByVal lPrintSalda As CApp.YesNo, ByVal lPrintRaporty As CApp.YesNo, ByVal lObjTekst As CTekst, Optional ByVal lObjRaporty As Collection = Nothing, Optional ByVal lObjDokumentRozliczenia As CDokumentRozliczenia = Nothing)
-    MyBase.New("DokRozlPowSaldaRapVat", lObjRozliczenie, lPrintSalda, lPrintRaporty, lObjTekst, lObjRaporty, lObjDokumentRozliczenia)
+  Public Sub New(lPrintDokRozlPow As CPrintDokRozlPow)
+    MyBase.New("DokRozlPowSaldaRapVat", lPrintDokRozlPow)
   End Sub
 End Class
 
@@ -16,8 +16,8 @@ End Class
 Public Class CReportDokRozlPowSaldaRapBV
   Inherits CReportDokRozlPowSaldaRap
 
-  Public Sub New(ByVal lObjRozliczenie As CRozliczenie, ByVal lPrintSalda As CApp.YesNo, ByVal lPrintRaporty As CApp.YesNo, ByVal lObjTekst As CTekst, Optional ByVal lObjRaporty As Collection = Nothing, Optional ByVal lObjDokumentRozliczenia As CDokumentRozliczenia = Nothing)
-    MyBase.New("DokRozlPowSaldaRapBV", lObjRozliczenie, lPrintSalda, lPrintRaporty, lObjTekst, lObjRaporty, lObjDokumentRozliczenia)
+  Public Sub New(lPrintDokRozlPow As CPrintDokRozlPow)
+    MyBase.New("DokRozlPowSaldaRapBV", lPrintDokRozlPow)
   End Sub
 
 End Class

@@ -10,7 +10,14 @@ Public Class CReportDokRozlPowSaldaRap
     Protected mvarPrintDokRozlPow As CPrintDokRozlPow
 
     Public Sub New(lPrintDokRozlPow As CPrintDokRozlPow)
-        MyBase.New("DokRozlPowSaldaRap", lPrintDokRozlPow.Rozliczenie, lPrintDokRozlPow.DokumentRozliczenia, lPrintDokRozlPow.ZakresOdbiorcow)
+        Me.New("DokRozlPowSaldaRap", lPrintDokRozlPow)
+    End Sub
+
+    ''' <summary>
+    ''' The Vat and BV variants pass their own layout name.
+    ''' </summary>
+    Protected Sub New(lStrReportName As String, lPrintDokRozlPow As CPrintDokRozlPow)
+        MyBase.New(lStrReportName, lPrintDokRozlPow.Rozliczenie, lPrintDokRozlPow.DokumentRozliczenia, lPrintDokRozlPow.ZakresOdbiorcow)
         mvarPrintDokRozlPow = lPrintDokRozlPow
 
         ' Every report gets the settlement's DataOd/DataDo here, before GetDataSet calls Oblicz on
@@ -125,12 +132,12 @@ Public Class CReportDokRozlPowSaldaRap
                 ' With balances off, the filter on -1 still creates the table but makes it return
                 ' no rows.
                 If mvarPrintDokRozlPow.PrintSalda = CApp.YesNo.Yes Then
-                    lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & ObjApp.TypSlownika.TPA)
+                    lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & -1)
                 End If
 
-                lObjSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.Boolean.Typed)
+                lObjSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.YesNo.Yes)
                 ' When printing a single settlement document, only that document's payer is
                 ' listed.
                 If Not IsNothing(mvarDokumentRozliczenia) Then lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.Id = " & mvarDokumentRozliczenia.PlatnikLokalu.Platnik.Id)
@@ -155,7 +162,7 @@ Public Class CReportDokRozlPowSaldaRap
                                       "tbRachunkiBankowe RB ON RB.Id = RBPS.IdRachunkuBankowego"
 
                 If mvarPrintDokRozlPow.PrintSalda = CApp.YesNo.Yes Then
-                    lObjSqlCommand.WhereItems.Add("SL.Typ = " & ObjApp.TypSlownika.TPA)
+                    lObjSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lObjSqlCommand.WhereItems.Add("SL.Typ = " & -1)
                 End If
@@ -185,12 +192,12 @@ Public Class CReportDokRozlPowSaldaRap
                                       "tbSlowniki INNER JOIN tbPozycjeSlownikow ON tbSlowniki.Id = tbPozycjeSlownikow.IdSlownika ON tbKontaPozaksiegowe.IdSlownika = tbPozycjeSlownikow.IdSlownika"
 
                 If mvarPrintDokRozlPow.PrintSalda = CApp.YesNo.Yes Then
-                    lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & ObjApp.TypSlownika.TPA)
+                    lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & -1)
                 End If
 
-                lObjSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CApp.Boolean.Typed)
+                lObjSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CApp.YesNo.Yes)
                 If Not IsNothing(mvarDokumentRozliczenia) Then lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.Id = " & mvarDokumentRozliczenia.PlatnikLokalu.Platnik.Id)
                 ' Grouping collapses the duplicate rows the join yields for one payer and account.
                 lObjSqlCommand.GroupBy = "GROUP BY tbPozycjeSlownikow.Id, tbKontaPozaksiegowe.NrKontaValue + tbPozycjeSlownikow.NrKontaValue, tbKontaPozaksiegowe.Nazwa"
@@ -213,7 +220,7 @@ Public Class CReportDokRozlPowSaldaRap
                                       "tbRachunkiBankowe RB ON RB.Id = RBPS.IdRachunkuBankowego"
 
                 If mvarPrintDokRozlPow.PrintSalda = CApp.YesNo.Yes Then
-                    lObjSqlCommand.WhereItems.Add("SL.Typ = " & ObjApp.TypSlownika.TPA)
+                    lObjSqlCommand.WhereItems.Add("SL.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 Else
                     lObjSqlCommand.WhereItems.Add("SL.Typ = " & -1)
                 End If

@@ -468,7 +468,7 @@ Partial Public NotInheritable Class frmRozliczenie
                 ' Balances are printed only if each matched document flagged Ksiegi has a next
                 ' linked rent document that is itself flagged Ksiegi. Without a Rozliczenie, no
                 ' check is made.
-                If lObjPrintDokRozlPow.PrintSalda <> CPrintDokRozlPow.ePrintSaldaMode.Brak Then
+                If lObjPrintDokRozlPow.PrintSalda <> CApp.YesNo.No Then
                     If Not IsNothing(lObjPrintDokRozlPow.Rozliczenie) Then
 
                         For Each lObjDokRozliczenie In lObjPrintDokRozlPow.Rozliczenie.Dokumenty
@@ -528,7 +528,7 @@ Partial Public NotInheritable Class frmRozliczenie
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 lObjPrintDokRozlPow = e.Item
-                If lObjPrintDokRozlPow.PrintSalda <> CPrintDokRozlPow.ePrintSaldaMode.Brak Then
+                If lObjPrintDokRozlPow.PrintSalda <> CApp.YesNo.No Then
                     If Not IsNothing(lObjPrintDokRozlPow.Rozliczenie) Then
 
                         For Each lObjDokRozliczenie In lObjPrintDokRozlPow.Rozliczenie.Dokumenty

@@ -152,7 +152,7 @@ Partial Public NotInheritable Class frmRozliczenie
     Private Sub frmRozliczenie_PVDbItemAction(ByVal lObjDbItem As CBaseDbObject, ByVal e As CBaseDbObject.DbAction) Handles Me.PVDbItemAction
 
         ' Only insert or update marks the form saved; other actions leave the flag as is.
-        If e = CBaseDbObject.DbAction.eActionInsert Or e = CBaseDbObject.DbAction.eActionUpdate Then
+        If e = CBaseDbObject.DbAction.DbActionAdd Or e = CBaseDbObject.DbAction.DbActionUpdate Then
             mvarSaved = True
         End If
 
