@@ -285,13 +285,13 @@ Public MustInherit Class CImportWbFile
         ' Single quotes are doubled so the value stays inside the SQL string literal. Only the
         ' first matching row is used.
         Dim lObjDataTable As DataTable = ObjApp.Db.GetDataTableBySql("SELECT IdKonta, IdPozycjiSlownika FROM tbRachunkiBankowePozycjiSlownika " _
-                                                                     & " WHERE TypEwidencji = " & CStr(CRachunekBankowyPozycjiSlownika.eTypEwidencji.Zwykla) _
+                                                                     & " WHERE TypEwidencji = " & CStr(CEwidencja.eTypEwidencji.Ksiegi) _
                                                                      & " AND NrRachunku = '" & Replace(Trim(lStrVirtNrRachBankowego), "'", "''") & "' ")
 
         If lObjDataTable.Rows.Count > 0 Then
 
             Dim lObjRow As DataRow = lObjDataTable.Rows(0)
-            lObjKonto = New CKonto(lObjRow.Item("IdKonta"), lObjRow.Item("IdPozycjiSlownika"))
+            lObjKonto = New CKonto(CInt(lObjRow.Item("IdKonta")), CInt(lObjRow.Item("IdPozycjiSlownika")))
             If lObjKonto.Id > 0 Then
                 lBlOK = True
             End If
@@ -319,7 +319,7 @@ Public MustInherit Class CImportWbFile
         If lObjDataTable.Rows.Count > 0 Then
 
             Dim lObjRow As DataRow = lObjDataTable.Rows(0)
-            lObjKonto = New CKonto(lObjRow.Item("IdKonta"), lObjRow.Item("IdPozycjiSlownika"))
+            lObjKonto = New CKonto(CInt(lObjRow.Item("IdKonta")), CInt(lObjRow.Item("IdPozycjiSlownika")))
             If lObjKonto.Id > 0 Then
                 lBlOK = True
             End If

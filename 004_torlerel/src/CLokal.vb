@@ -709,10 +709,9 @@ Public Class CLokal
             lDbCmd.WhereItems.Add("tbRozliczenia.DataDo <= @DataDo")
             lDbCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", mdlPvFunctions.PVMinDate(lDataOd.Date)))
             lDbCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", mdlPvFunctions.PVMaxDate(lDataDo.Date)))
-            lDbCmd.WhereItems.Add("tbTypyRozliczen.Typ <> " & CTypRozliczenia.eTypRozliczenia.AutomatycznaRezerwa)
             lDbCmd.WhereItems.Add("tbPozycjeDokumentowRozliczen.IdSkladnika = " & lObjSkladnik.Id)
             lDbCmd.WhereItems.Add("tbSkladnikiRozliczen.IdSkladnika = " & lObjSkladnik.Id)
-            lDbCmd.WhereItems.Add("(tbSkladnikiRozliczen.Typ = " & CSkladnikRozliczenia.eTypSkladnikaRozliczenia.LiczonyWgMiernikow & " OR tbSkladnikiRozliczen.Typ = " & CSkladnikRozliczenia.eTypSkladnikaRozliczenia.LiczonyWgMiernikowLokalu & ")")
+            lDbCmd.WhereItems.Add("(tbSkladnikiRozliczen.Typ = " & CSkladnikRozliczenia.ETyp.ZMiernika & " OR tbSkladnikiRozliczen.Typ = " & CSkladnikRozliczenia.ETyp.ZPodzielnika & ")")
             lDt = Db.GetDataTable(lDbCmd)
             If lDt.Rows.Count > 0 Then
                 lDr = lDt.Rows(0)
@@ -750,8 +749,7 @@ Public Class CLokal
                 lDbCmd.WhereItems.Add("SDR.Nazwa = @NazwaSkladnika")
                 lDbCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@NazwaSkladnika", lObjSkladnik.Nazwa))
 
-                lDbCmd.WhereItems.Add("TR.Typ <> " & CTypRozliczenia.eTypRozliczenia.AutomatycznaRezerwa)
-                lDbCmd.WhereItems.Add("(SR.Typ = " & CSkladnikRozliczenia.eTypSkladnikaRozliczenia.LiczonyWgMiernikow & " OR SR.Typ = " & CSkladnikRozliczenia.eTypSkladnikaRozliczenia.LiczonyWgMiernikowLokalu & ")")
+                lDbCmd.WhereItems.Add("(SR.Typ = " & CSkladnikRozliczenia.ETyp.ZMiernika & " OR SR.Typ = " & CSkladnikRozliczenia.ETyp.ZPodzielnika & ")")
                 Dim lObjGlobalChanges As New CGlobalChanges()
                 lDt = New DataTable
                 ' If this lookup fails, the result is silently just the current-year sum.

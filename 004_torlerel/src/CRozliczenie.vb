@@ -702,7 +702,7 @@ Public Class CRozliczenie
                                 Case CSkladnikRozliczenia.EKluczKosztow.Osoba
                                     lKlucz = lObjDokumentRozliczenia.Lokal.IloscOsob * lKluczRoznic
                                 Case CSkladnikRozliczenia.EKluczKosztow.OsobaSrednia
-                                    lKlucz = lObjDokumentRozliczenia.Lokal.GetIloscOsob(lObjDokumentRozliczenia.PlatnikLokalu.Platnik, lObjSkladnikRozliczenia.Skladnik, lDataOd, lDataDo)
+                                    lKlucz = lObjDokumentRozliczenia.Lokal.GetIloscOsobOdDoSred(lObjDokumentRozliczenia.PlatnikLokalu.Platnik, lObjSkladnikRozliczenia.Skladnik, lDataOd, lDataDo)
                                 Case CSkladnikRozliczenia.EKluczKosztow.Powierzchnia
                                     lKlucz = lObjDokumentRozliczenia.Lokal.Powierzchnia * lKluczRoznic
                                 Case CSkladnikRozliczenia.EKluczKosztow.Udzial
@@ -776,7 +776,7 @@ Public Class CRozliczenie
                                         Case CSkladnikRozliczenia.EKluczKosztow.Osoba
                                             lSumaIlosc = lObjDokumentRozliczenia.Lokal.IloscOsob * lKluczRoznic
                                         Case CSkladnikRozliczenia.EKluczKosztow.OsobaSrednia
-                                            lSumaIlosc = lObjDokumentRozliczenia.Lokal.GetIloscOsob(lObjDokumentRozliczenia.PlatnikLokalu.Platnik, lObjSkladnikRozliczenia.Skladnik, lDataOd, lDataDo)
+                                            lSumaIlosc = lObjDokumentRozliczenia.Lokal.GetIloscOsobOdDoSred(lObjDokumentRozliczenia.PlatnikLokalu.Platnik, lObjSkladnikRozliczenia.Skladnik, lDataOd, lDataDo)
                                         Case CSkladnikRozliczenia.EKluczKosztow.Powierzchnia
                                             lSumaIlosc = lObjDokumentRozliczenia.Lokal.Powierzchnia * lKluczRoznic
                                         Case CSkladnikRozliczenia.EKluczKosztow.Udzial

@@ -231,7 +231,7 @@ Public Class CZmianaSkladnika
                     RaiseEvent OnProgress(lCurrentPercent)
 
                     lObjLokal = Nothing
-                    lObjLokal = New CLokal(lRowLokal("Id"))
+                    lObjLokal = New CLokal(CInt(lRowLokal("Id")))
 
                     ' ## Wykonanie akcji
                     Select Case ActionType

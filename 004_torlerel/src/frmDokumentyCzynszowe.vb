@@ -1262,7 +1262,7 @@ Public NotInheritable Class frmDokumentyCzynszowe
                         Dim lIntNum As Integer = 0
                         Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
                         For Each lObjDataRow In lObjDataTable.Rows
-                            lObjPozycjaSlownika = New CPozycjaSlownika(lObjDataRow("IdWlasciciela"))
+                            lObjPozycjaSlownika = New CPozycjaSlownika(CInt(lObjDataRow("IdWlasciciela")))
                             ' Each owner is reloaded and checked again. The progress counts only
                             ' owners that pass, so the bar can end below 100%.
                             If lObjPozycjaSlownika.EmailSendOplaty = CApp.YesNo.Yes And lObjPozycjaSlownika.Email <> "" Then
