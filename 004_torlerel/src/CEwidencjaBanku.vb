@@ -89,19 +89,19 @@ Inherits CBaseDbObject
     ''' </summary>
     Public ReadOnly Property Nazwa() As String
         Get
-            Return ObjApp.LicenseOwner.Ewidencje.Item(SymbolEwidencji).Nazwa
+            Return ObjApp.LicenseOwner.Ewidencje.ItemBySymbolEwidencji(SymbolEwidencji).Nazwa
         End Get
     End Property
 
     Public ReadOnly Property Ulica() As String
         Get
-            Return ObjApp.LicenseOwner.Ewidencje.Item(SymbolEwidencji).Ulica
+            Return ObjApp.LicenseOwner.Ewidencje.ItemBySymbolEwidencji(SymbolEwidencji).Ulica
         End Get
     End Property
 
     Public ReadOnly Property Poczta() As String
         Get
-            Return ObjApp.LicenseOwner.Ewidencje.Item(SymbolEwidencji).Poczta
+            Return ObjApp.LicenseOwner.Ewidencje.ItemBySymbolEwidencji(SymbolEwidencji).Poczta
         End Get
     End Property
 

@@ -4,7 +4,7 @@ Public Class CImportFileOdczytyFila
 
     Public Sub New(ByVal lStrFileName As String)
         ImportParams = New CImportOdczytyParams
-        ImportParams.FormatPliku = CImportOdczytyParams.eFormatPliku.FILA
+        ImportParams.FormatPliku = CImportOdczytyParams.eFormatPliku.FILA_NRMIERNIKA
         ImportParams.File = lStrFileName
     End Sub
 

@@ -3,7 +3,7 @@ Public Class CImportFileOdczytyHydrolink
 
     Public Sub New(ByVal lStrFileName As String)
         ImportParams = New CImportOdczytyParams
-        ImportParams.FormatPliku = CImportOdczytyParams.eFormatPliku.HYDROLINK
+        ImportParams.FormatPliku = CImportOdczytyParams.eFormatPliku.HYDROLINK_NRMIERNIKA
         ImportParams.File = lStrFileName
     End Sub
 

@@ -33,7 +33,7 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgPodz
         End If
         Me.TxtIloscBezMiernikow.Text = Format(lObjSkladnikRozliczenia.IloscBezMiernikow, "### ### ##0.00")
         ' Only the M2, M3HKWG, Osoby and Procent unit types are offered for units without meters.
-        Call ObjApp.FillAnyCbo(Me.CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & CJm.ETypJednostki.M2 & " OR Typ = " & CJm.ETypJednostki.M3HKWG & " OR Typ = " & CJm.ETypJednostki.Osoby & " OR Typ = " & CJm.ETypJednostki.Procent, New CListItem(lObjSkladnikRozliczenia.JmBezMiernikow.Id), Nothing)
+        Call ObjApp.FillAnyCbo(Me.CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & CJm.eJmTyp.M2 & " OR Typ = " & CJm.eJmTyp.m3 & " OR Typ = " & CJm.eJmTyp.Osoba & " OR Typ = " & CJm.eJmTyp.Udzial, New CListItem(lObjSkladnikRozliczenia.JmBezMiernikow.Id), Nothing)
 
         Me.ChkObInfEnCieplna.Checked = lObjSkladnikRozliczenia.ObInfEnCieplna = CApp.YesNo.Yes
 

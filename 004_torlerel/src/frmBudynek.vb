@@ -42,9 +42,9 @@ Public NotInheritable Class frmBudynek
         MdlMain.ObjApp.FillAnyCbo(CboNieruchomosc, "SELECT * FROM tbNieruchomosci ORDER BY Sort", New CListItem(lObjBudynek.Nieruchomosc.Id), Nothing)
         If IsNothing(lObjBudynek.Slownik) Then
             ' Only owner/tenant dictionaries are offered.
-            MdlMain.ObjApp.FillAnyCbo(CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & CSlownik.eTyp.Sl_NajemcaWlasciciel & " ORDER By Nazwa ", Nothing, Nothing)
+            MdlMain.ObjApp.FillAnyCbo(CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & CSlownik.eTypSlownika.Wlasciciele & " ORDER By Nazwa ", Nothing, Nothing)
         Else
-            MdlMain.ObjApp.FillAnyCbo(CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & CSlownik.eTyp.Sl_NajemcaWlasciciel & " ORDER By Nazwa ", _
+            MdlMain.ObjApp.FillAnyCbo(CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & CSlownik.eTypSlownika.Wlasciciele & " ORDER By Nazwa ", _
                                       New CListItem(lObjBudynek.Slownik.Id), Nothing)
         End If
 

@@ -16,7 +16,7 @@ Public NotInheritable Class frmCzlonek
         Me.Text = PozSlownika.Nazwa
 
         TxtNrWSlowniku.Text = PozSlownika.NrWSlowniku
-        TxtNazwaSlownika.Text = PozSlownika.Parent.Nazwa
+        TxtNazwaSlownika.Text = CType(PozSlownika.Parent, CSlownik).Nazwa
 
         TxtNazwa.Text = PozSlownika.Nazwa
         If Not IsNothing(PozSlownika.Kraj) Then

@@ -47,7 +47,7 @@ Public NotInheritable Class frmDokumentCzynszowy
         End If
 
         Select Case lItem.TypDokumentu.Typ
-            Case CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat, CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Czynsz, CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.NotaObciazeniowa
+            Case CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat, CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Naliczenie, CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Rachunek
                 ChkOdbiorca.Visible = True
                 TxtOdbiorca.Visible = True
                 BtOdbiorca.Visible = True

@@ -64,7 +64,7 @@ Public NotInheritable Class frmDokumentRozliczenia
         Dim lObjD As CDokumentRozliczenia = CType(Me.Item, CDokumentRozliczenia)
 
         MyBase.PVKlawisze()
-        Dim lBEdit As Boolean = (lObjD.Status <> CBaseDokument.eStatusType.Zatwierdzony)
+        Dim lBEdit As Boolean = (lObjD.Status <> CBaseDokument.eStatusType.Ksiegi)
 
         ' The number and dates are never edited here. The payer can be edited only before the
         ' first save.

@@ -13,7 +13,7 @@ Public NotInheritable Class frmEmailTemplate
         'wypełnij tekstami
         lCObjCommand.Command = "SELECT Id, Nazwa"
         lCObjCommand.From = "FROM tbTeksty"
-        lCObjCommand.WhereItems.Add("Typ = " & CTekst.eTypTekstu.Mail)
+        lCObjCommand.WhereItems.Add("Typ = " & CTekst.eTypTekstu.TrescEmail)
         lDataTable = ObjApp.Db.GetDataTable(lCObjCommand)
         For Each lDataRow In lDataTable.Rows
             ' The Id is appended to the tag so that PVButtonClick can parse it back out.

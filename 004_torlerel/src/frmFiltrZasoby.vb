@@ -63,7 +63,7 @@ Public Class frmFiltrZasoby
         ChkTekst.Checked = Obj.Tekst.Is
         Cbo = CboTekst
         ' Only texts of the fee reminder type are offered.
-        ObjApp.FillAnyCbo(Cbo, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.TekstPrzypomnieniaOOplacie, New CListItem(Obj.Tekst.Tekst.Id), Nothing)
+        ObjApp.FillAnyCbo(Cbo, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.WezwanieDoZaplaty, New CListItem(Obj.Tekst.Tekst.Id), Nothing)
         CboTekst = Cbo
 
         ChkEmailSendOplaty.Checked = Obj.EmailSendOplaty.Is

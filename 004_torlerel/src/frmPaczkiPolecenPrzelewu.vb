@@ -117,7 +117,7 @@ Public NotInheritable Class frmPaczkiPolecenPrzelewu
                 Dim lDlg As New SaveFileDialog()
 
                 lSrc = GetDbItemAtRow(DtGrid.CurrentRowIndex)
-                If lSrc.StatusWer = CPaczkaPolecenPrzelewu.eStatusWer.Bledy Then
+                If lSrc.StatusWer(False) = CPaczkaPolecenPrzelewu.eStatusWer.Bledy Then
                     If MsgBox("Paczka """ & lSrc.Nazwa & """ zawiera błędy! Czy mimo to chcesz ją wyeksportować?", MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation Or MsgBoxStyle.Question, "Eksport") = MsgBoxResult.No Then
                         Exit Sub
                     End If

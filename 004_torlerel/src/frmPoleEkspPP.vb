@@ -116,7 +116,7 @@ Public NotInheritable Class frmPoleEkspPP
         ' below fails.
         If Not IsNothing(CboTypWartosci.SelectedItem) Then
             Select Case CType(CType(CboTypWartosci.SelectedItem, CListItem).Id, CPoleEkspPP.eTypWartosci)
-                Case CPoleEkspPP.eTypWartosci.StalaWartosc
+                Case CPoleEkspPP.eTypWartosci.Stala
                     TxtStalaWartosc.Enabled = True
                     NumIloscPodpol.Enabled = False
                     NumDlugoscPodpola.Enabled = False

@@ -61,7 +61,7 @@ Public Class frmPrintPrzelew
 
     Private WithEvents fPozycjeSlownikow As frmPozycjeSlownikow
     Private Sub BtKontrahent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtKontrahent.Click
-        fPozycjeSlownikow = MdlMain.ObjApp.Slowniki.GetForm(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
+        fPozycjeSlownikow = MdlMain.ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
         fPozycjeSlownikow.Show()
         fPozycjeSlownikow.PVSetFocus()
     End Sub

@@ -22,7 +22,7 @@ Partial Public Class frmPrintSendDokCzPowWlDok
                     "Id, " & _
                     "Nazwa " & _
                     "FROM tbTeksty " & _
-                    "WHERE Typ = " & CInt(CTekst.Typy.WydrukPowiadomienieOOplatach), _
+                    "WHERE Typ = " & CInt(CTekst.eTypTekstu.DokumentCzynszowy), _
                     Nothing, New CListItem(0, "Brak"))
 
     End Sub

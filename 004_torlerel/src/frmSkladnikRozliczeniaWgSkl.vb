@@ -24,7 +24,7 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgSkl
         Text = objSkladnikRozliczenia.FriendName
 
         '---
-        mvarSaDokumenty = objSkladnikRozliczenia.Parent.SaDokumenty
+        mvarSaDokumenty = CType(objSkladnikRozliczenia.Parent, CRozliczenie).SaDokumenty
 
         '---
         TxtNazwaSkladnika.Text = objSkladnikRozliczenia.Skladnik.Nazwa
@@ -33,20 +33,20 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgSkl
         ChkInnaDataOdDo.Checked = (objSkladnikRozliczenia.InnaDataOdDo = CApp.YesNo.Yes)
 
         '---
-        DtDataOd.MinDate = objSkladnikRozliczenia.Parent.DataOd
-        DtDataOd.MaxDate = objSkladnikRozliczenia.Parent.DataDo
+        DtDataOd.MinDate = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataOd
+        DtDataOd.MaxDate = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataDo
         ' Value must fall inside the MinDate..MaxDate set just above, or the picker throws, so the
         ' range is set first.
         DtDataOd.Value = objSkladnikRozliczenia.DataOd.Date
 
         '---
-        DtDataDo.MinDate = objSkladnikRozliczenia.Parent.DataOd
-        DtDataDo.MaxDate = objSkladnikRozliczenia.Parent.DataDo
+        DtDataDo.MinDate = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataOd
+        DtDataDo.MaxDate = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataDo
 
         ' A component end date past the settlement's end is pulled back to it on the object
         ' itself, since the picker cannot take a value above its MaxDate.
-        If objSkladnikRozliczenia.DataDo.Date > objSkladnikRozliczenia.Parent.DataDo Then
-            objSkladnikRozliczenia.DataDo = objSkladnikRozliczenia.Parent.DataDo.Date
+        If objSkladnikRozliczenia.DataDo.Date > CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataDo Then
+            objSkladnikRozliczenia.DataDo = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataDo.Date
         Else
             DtDataDo.Value = objSkladnikRozliczenia.DataDo.Date
         End If
@@ -107,8 +107,8 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgSkl
         Else
             objSkladnikRozliczenia.InnaDataOdDo = CApp.YesNo.No
             ' With no own period, the component's dates always follow the settlement's.
-            objSkladnikRozliczenia.DataOd = objSkladnikRozliczenia.Parent.DataOd
-            objSkladnikRozliczenia.DataDo = objSkladnikRozliczenia.Parent.DataDo
+            objSkladnikRozliczenia.DataOd = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataOd
+            objSkladnikRozliczenia.DataDo = CType(objSkladnikRozliczenia.Parent, CRozliczenie).DataDo
         End If
 
         '---

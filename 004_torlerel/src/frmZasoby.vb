@@ -100,7 +100,7 @@ Public NotInheritable Class frmZasoby
         FillTreeViewZasoby()
 
         ' cbo zestawy skladnikow
-        ObjApp.FillAnyCbo(Me.CboZestawSkladnikow, "SELECT * FROM tbZestawySkladnikow ORDER BY Sort", lSzError, New CListItem(0, "Wszystkie zestawy składników"))
+        ObjApp.FillAnyCbo(Me.CboZestawSkladnikow, "SELECT * FROM tbZestawySkladnikow ORDER BY Sort", Nothing, New CListItem(0, "Wszystkie zestawy składników"))
 
     End Sub
 
@@ -725,7 +725,7 @@ Public NotInheritable Class frmZasoby
                             lObjFiltr.Wlasciciel.Item = lObjPrintDokCzPowZbDok.PozycjaSlownika
                             lObjFiltr.Wlasciciel.Is = True
 
-                            lObjReport = New CReportDokCzPowZbDok(ObjApp, lObjFiltr, lObjPrintDokCzPowZbDok, CApp.eTypeReportOrientation.Portrait)
+                            lObjReport = New CReportDokCzPowZbDok(ObjApp, lObjFiltr, lObjPrintDokCzPowZbDok, lObjPrintDokCzPowZbDok.PozycjaSlownika.Id)
                             lObjFrmBaseRepor = New frmBaseReport
                             lObjFrmBaseRepor.Show()
                             lObjFrmBaseRepor.SetReport(lObjReport)

@@ -162,7 +162,7 @@ Public Class CNieruchomosc
         Dim lSqlCmd As New CSqlCommand
         lSqlCmd.Command = "SELECT SUM(tbUsterki.IloscGodzin) AS IloscGodzin"
         lSqlCmd.From = "FROM  tbUsterki INNER JOIN tbPozycjeSlownikow ON tbUsterki.IdWykonawcy = tbPozycjeSlownikow.Id INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id INNER JOIN tbBudynki ON tbUsterki.IdBudynku = tbBudynki.Id"
-        lSqlCmd.WhereItems.Add("tbSlowniki.Typ = " & CInt(CSlowniki.eTyp.SlownikWykonawcowUsterek))
+        lSqlCmd.WhereItems.Add("tbSlowniki.Typ = " & CInt(CSlownik.eTypSlownika.PracownicyTechn))
         lSqlCmd.WhereItems.Add("tbUsterki.DataUsun >= @DataOd")
         lSqlCmd.WhereItems.Add("tbUsterki.DataUsun <= @DataDo")
         lSqlCmd.WhereItems.Add("tbBudynki.IdNieruchomosci = " & Me.Id)
