@@ -10,27 +10,27 @@ Public Class CTxtImportFilePVGalderel
 
         ' The first argument is the column index in the split line. Columns not listed are not
         ' read.
-        lObjFieldsDOK.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString))
-        lObjFieldsDOK.Add(New CBaseTxtImportField(3, "NrDokumentu", "NrDokumentu", CApp.eImportFieldType.eString))
-        lObjFieldsDOK.Add(New CBaseTxtImportField(4, "NazwaKontrahenta", "NazwaKontrahenta", CApp.eImportFieldType.eString))
-        lObjFieldsDOK.Add(New CBaseTxtImportField(5, "DataDokumentu", "DataDokumentu", CApp.eImportFieldType.eDate))
-        lObjFieldsDOK.Add(New CBaseTxtImportField(6, "DataZdarzenia", "DataZdarzenia", CApp.eImportFieldType.eDate))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(3, "NrDokumentu", "NrDokumentu", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(4, "NazwaKontrahenta", "NazwaKontrahenta", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(5, "DataDokumentu", "DataDokumentu", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(6, "DataZdarzenia", "DataZdarzenia", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
         ' Amounts in this layout use a dot as the decimal separator.
         lObjFieldsDOK.Add(New CBaseTxtImportField(8, "WrDokumentu", "WrDokumentu", CApp.eImportFieldType.eMoney, CApp.eImportDecimalFieldType.Kropka))
-        lObjFieldsDOK.Add(New CBaseTxtImportField(18, "SymbolRejestru", "SymbolRejestru", CApp.eImportFieldType.eString))
+        lObjFieldsDOK.Add(New CBaseTxtImportField(18, "SymbolRejestru", "SymbolRejestru", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
 
-        lObjFieldsPOZ.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString))
-        lObjFieldsPOZ.Add(New CBaseTxtImportField(1, "Strona", "Strona", CApp.eImportFieldType.eString))
+        lObjFieldsPOZ.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsPOZ.Add(New CBaseTxtImportField(1, "Strona", "Strona", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
         lObjFieldsPOZ.Add(New CBaseTxtImportField(2, "Kwota", "", CApp.eImportFieldType.eMoney, CApp.eImportDecimalFieldType.Kropka))
-        lObjFieldsPOZ.Add(New CBaseTxtImportField(3, "NrKonta", "NrKonta", CApp.eImportFieldType.eString))
-        lObjFieldsPOZ.Add(New CBaseTxtImportField(5, "NrPoz", "NrPoz", CApp.eImportFieldType.eInteger))
-        lObjFieldsPOZ.Add(New CBaseTxtImportField(6, "Opis", "Opis", CApp.eImportFieldType.eString))
+        lObjFieldsPOZ.Add(New CBaseTxtImportField(3, "NrKonta", "NrKonta", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsPOZ.Add(New CBaseTxtImportField(5, "NrPoz", "NrPoz", CApp.eImportFieldType.eInteger, CApp.eImportDecimalFieldType.None))
+        lObjFieldsPOZ.Add(New CBaseTxtImportField(6, "Opis", "Opis", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
 
-        lObjFieldsTRA.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString))
+        lObjFieldsTRA.Add(New CBaseTxtImportField(0, "TYP", "TYP", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
         lObjFieldsTRA.Add(New CBaseTxtImportField(2, "Kwota", "Kwota", CApp.eImportFieldType.eMoney, CApp.eImportDecimalFieldType.Kropka))
-        lObjFieldsTRA.Add(New CBaseTxtImportField(3, "Strona", "Strona", CApp.eImportFieldType.eString))
-        lObjFieldsTRA.Add(New CBaseTxtImportField(4, "NrKonta", "NrKonta", CApp.eImportFieldType.eString))
-        lObjFieldsTRA.Add(New CBaseTxtImportField(6, "TerminPlatnosci", "TerminPlatnosci", CApp.eImportFieldType.eDate))
+        lObjFieldsTRA.Add(New CBaseTxtImportField(3, "Strona", "Strona", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsTRA.Add(New CBaseTxtImportField(4, "NrKonta", "NrKonta", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFieldsTRA.Add(New CBaseTxtImportField(6, "TerminPlatnosci", "TerminPlatnosci", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
     End Sub
     Private lObjFieldsDOK As New CBaseTxtImportFields
     Private lObjFieldsPOZ As New CBaseTxtImportFields
@@ -114,7 +114,7 @@ Public Class CTxtImportFilePVGalderel
 
                 ' The period comes from the document date, not the event date. A document dated in
                 ' March of year Y maps to Okresy.Item(Y, 3).
-                lDok.Okres = ObjApp.Okresy.Item(Year(lDok.DataDokumentu), Month(lDok.DataDokumentu))
+                lDok.Okres = ObjApp.Okresy.ItemByRokMiesiac(Year(lDok.DataDokumentu), Month(lDok.DataDokumentu))
                 lDok.RejestrDokumentow = ObjApp.RejestryDokumentow.GetItemBySymbol(lRow.Fields("SymbolRejestru").Value)
                 ' An unknown register symbol yields an empty register object instead of Nothing,
                 ' so the document always has a register.
@@ -203,15 +203,15 @@ Public Class CTxtImportFilePVSimple
     Friend Sub New()
         MyBase.New(CBaseTxtImportFile.eFileType.AlreTraSimple, CBaseTxtImportFile.eSeparatorPol.TabulatorOrSrednik)
 
-        lObjFields.Add(New CBaseTxtImportField(0, "SymbolRejestru", "SymbolRejestru", CApp.eImportFieldType.eString))
-        lObjFields.Add(New CBaseTxtImportField(1, "DataDokumentu", "DataDokumentu", CApp.eImportFieldType.eDate))
-        lObjFields.Add(New CBaseTxtImportField(2, "DataZdarzenia", "DataZdarzenia", CApp.eImportFieldType.eDate))
-        lObjFields.Add(New CBaseTxtImportField(3, "TerminPlatnosci", "TerminPlatnosci", CApp.eImportFieldType.eDate))
-        lObjFields.Add(New CBaseTxtImportField(4, "NrDokumentu", "NrDokumentu", CApp.eImportFieldType.eString))
-        lObjFields.Add(New CBaseTxtImportField(5, "Tresc", "Tresc", CApp.eImportFieldType.eString))
-        lObjFields.Add(New CBaseTxtImportField(6, "Opis", "Opis", CApp.eImportFieldType.eString))
-        lObjFields.Add(New CBaseTxtImportField(7, "NrKontaWn", "NrKontaWn", CApp.eImportFieldType.eString))
-        lObjFields.Add(New CBaseTxtImportField(8, "NrKontaMa", "NrKontaMa", CApp.eImportFieldType.eString))
+        lObjFields.Add(New CBaseTxtImportField(0, "SymbolRejestru", "SymbolRejestru", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(1, "DataDokumentu", "DataDokumentu", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(2, "DataZdarzenia", "DataZdarzenia", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(3, "TerminPlatnosci", "TerminPlatnosci", CApp.eImportFieldType.eDate, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(4, "NrDokumentu", "NrDokumentu", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(5, "Tresc", "Tresc", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(6, "Opis", "Opis", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(7, "NrKontaWn", "NrKontaWn", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
+        lObjFields.Add(New CBaseTxtImportField(8, "NrKontaMa", "NrKontaMa", CApp.eImportFieldType.eString, CApp.eImportDecimalFieldType.None))
         ' Amounts in this layout use a comma as the decimal separator.
         lObjFields.Add(New CBaseTxtImportField(9, "Kwota", "Kwota", CApp.eImportFieldType.eMoney, CApp.eImportDecimalFieldType.Przecinek))
     End Sub
@@ -269,7 +269,7 @@ Public Class CTxtImportFilePVSimple
                 lDok.NrDokumentu = CStr(lRow.Fields("NrDokumentu").Value)
                 lDok.Tresc = CStr(lRow.Fields("Tresc").Value)
 
-                lDok.Okres = ObjApp.Okresy.Item(Year(lDok.DataDokumentu), Month(lDok.DataDokumentu))
+                lDok.Okres = ObjApp.Okresy.ItemByRokMiesiac(Year(lDok.DataDokumentu), Month(lDok.DataDokumentu))
                 lDok.RejestrDokumentow = ObjApp.RejestryDokumentow.GetItemBySymbol(lRow.Fields("SymbolRejestru").Value)
                 If IsNothing(lDok.RejestrDokumentow) Then lDok.RejestrDokumentow = New CRejestrDokumentow
 

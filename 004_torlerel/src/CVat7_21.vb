@@ -301,7 +301,7 @@ Public Class CVat7_21
         ' The first query leaves the outside-country total in lDec1. It is saved in lDec11
         ' because the next call overwrites lDec1 with the art. 100 amount.
         Dim lDec11 As Decimal = lDec1
-        GetWrSprzDokumentyVat(lDec1, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, , , lObjColl)
+        GetWrSprzDokumentyVat(lDec1, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, -1, -1, lObjColl)
         ' P_11 is the sum of both queries. P_12, set below, receives the second amount alone,
         ' which is why P_37 does not add P_12. lDec1 must not be reused before P_12 is set.
         ' Example: 800 outside the country and 300 under art. 100 give P_11 = 1100 and P_12 =
@@ -369,19 +369,19 @@ Public Class CVat7_21
         '21
         Dim lDecP21 As Decimal = 0
         ' Only the net total is used for P_21; the VAT output goes into lDec9 and is not read.
-        GetWrSprzDokumentyVat(lDecP21, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotDostTow, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP21, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotDostTow, -1, -1, lObjColl)
         SetPoleValue("P_21", Format(lDecP21, "0"))
         '22
         Dim lDecP22 As Decimal = 0
         ' P_22 likewise takes only the net total.
-        GetWrSprzDokumentyVat(lDecP22, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazEksport, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP22, lDec9, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazEksport, -1, -1, lObjColl)
         SetPoleValue("P_22", Format(lDecP22, "0"))
         '23
         Dim lDecP23 As Decimal = 0
         Dim lDecP24 As Decimal = 0
         ' Both outputs are used: the net total goes to P_23 and the tax to P_24. P_24 is part
         ' of P_38, while P_35 and P_36, loaded below, are subtracted from it.
-        GetWrSprzDokumentyVat(lDecP23, lDecP24, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotNabycie, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP23, lDecP24, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotNabycie, -1, -1, lObjColl)
         SetPoleValue("P_23", Format(lDecP23, "0"))
         SetPoleValue("P_24", Format(lDecP24, "0"))
         '25 + 26
@@ -390,50 +390,50 @@ Public Class CVat7_21
         ' Each of the pairs P_25/P_26, P_27/P_28, P_29/P_30 and P_31/P_32 comes from one query
         ' over its own register type. The net total goes to the odd field and the tax to the
         ' even one.
-        GetWrSprzDokumentyVat(lDecP25, lDecP26, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportTowArt33a, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP25, lDecP26, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportTowArt33a, -1, -1, lObjColl)
         SetPoleValue("P_25", Format(lDecP25, "0"))
         SetPoleValue("P_26", Format(lDecP26, "0"))
         '27 + 28
         Dim lDecP27 As Decimal = 0
         Dim lDecP28 As Decimal = 0
-        GetWrSprzDokumentyVat(lDecP27, lDecP28, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportUslZWylArt28b, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP27, lDecP28, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportUslZWylArt28b, -1, -1, lObjColl)
         SetPoleValue("P_27", Format(lDecP27, "0"))
         SetPoleValue("P_28", Format(lDecP28, "0"))
         '29 + 30            
         Dim lDecP29 As Decimal = 0
         Dim lDecP30 As Decimal = 0
-        GetWrSprzDokumentyVat(lDecP29, lDecP30, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportUslArt28b, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP29, lDecP30, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazImportUslArt28b, -1, -1, lObjColl)
         SetPoleValue("P_29", Format(lDecP29, "0"))
         SetPoleValue("P_30", Format(lDecP30, "0"))
         '31 + 32
         Dim lDecP31 As Decimal = 0
         Dim lDecP32 As Decimal = 0
-        GetWrSprzDokumentyVat(lDecP31, lDecP32, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, , , lObjColl)
+        GetWrSprzDokumentyVat(lDecP31, lDecP32, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, -1, -1, lObjColl)
         SetPoleValue("P_31", Format(lDecP31, "0"))
         SetPoleValue("P_32", Format(lDecP32, "0"))
         '33
         Dim lDecP33 As Decimal = 0
         ' P_33 needs only the tax amount, which arrives in the second argument; the net total
         ' lands in lDec1. No filter collection is passed.
-        GetWrSprzDokumentyVat(lDec1, lDecP33, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazSpisZNaturyArt14Ust5)
+        GetWrSprzDokumentyVat(lDec1, lDecP33, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazSpisZNaturyArt14Ust5, -1, -1)
         SetPoleValue("P_33", Format(lDecP33, "0"))
         '34
         Dim lDecP34 As Decimal = 0
         Dim lDecPom As Decimal = 0
         ' P_34 takes the first output of its query; the second goes into lDecPom.
-        GetWrSprzDokumentyVat(lDecP34, lDecPom, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazZwrotOdlZwrKwotyKasRejArt111Ust6)
+        GetWrSprzDokumentyVat(lDecP34, lDecPom, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazZwrotOdlZwrKwotyKasRejArt111Ust6, -1, -1)
         SetPoleValue("P_34", Format(lDecP34, "0"))
         '35
         Dim lDecP35 As Decimal = 0
         lDecPom = 0
         ' P_35 and P_36 take the tax output of their queries, and Przelicz subtracts both from
         ' P_38.
-        GetWrSprzDokumentyVat(lDecPom, lDecP35, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4)
+        GetWrSprzDokumentyVat(lDecPom, lDecP35, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1)
         SetPoleValue("P_35", Format(lDecP35, "0"))
         '36
         Dim lDecP36 As Decimal = 0
         lDecPom = 0
-        GetWrSprzDokumentyVat(lDecPom, lDecP36, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabTowArt103Ust5aa)
+        GetWrSprzDokumentyVat(lDecPom, lDecP36, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabTowArt103Ust5aa, -1, -1)
         SetPoleValue("P_36", Format(lDecP36, "0"))
         '40 + 41
         Dim lDecP39n As Decimal = 0
@@ -445,10 +445,10 @@ Public Class CVat7_21
         ' P_40 and P_41 add two purchase register types, ZakupSrTrwZwZeSprzOp and
         ' ZakupSrTrwZwZeSprzZwIOp. Each call overwrites the temporaries, so they are added to
         ' the totals straight after each call.
-        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupSrTrwZwZeSprzOp)
+        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupSrTrwZwZeSprzOp, -1, -1)
         lDecP39n += lDecTmpn
         lDecP39sw += lDecTmpsw
-        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupSrTrwZwZeSprzZwIOp)
+        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupSrTrwZwZeSprzZwIOp, -1, -1)
         lDecP39n += lDecTmpn
         lDecP39sw += lDecTmpsw
         SetPoleValue("P_40", Format(lDecP39n, "0"))
@@ -460,10 +460,10 @@ Public Class CVat7_21
         lDecTmpn = 0
         lDecTmpsw = 0
         ' P_42 and P_43 are built the same way, from ZakupZwZeSprzOp and ZakupZwZeSprzZwIOp.
-        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupZwZeSprzOp)
+        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupZwZeSprzOp, -1, -1)
         lDecP41n += lDecTmpn
         lDecP41sw += lDecTmpsw
-        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupZwZeSprzZwIOp)
+        GetWrZakDokumentyVat(lDecTmpn, lDecTmpsw, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.ZakupZwZeSprzZwIOp, -1, -1)
         lDecP41n += lDecTmpn
         lDecP41sw += lDecTmpsw
         SetPoleValue("P_42", Format(lDecP41n, "0"))
@@ -474,22 +474,22 @@ Public Class CVat7_21
         Dim lDecKorSrTrwsw As Decimal = 0
         ' For P_44 to P_47, the field takes the second output of GetWrInneDokumentyVat. Each
         ' of these is one addend of P_48 in Przelicz.
-        GetWrInneDokumentyVat(lDecKorSrTrwsw, lDecKorSrTrwn, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_NabSrTrw)
+        GetWrInneDokumentyVat(lDecKorSrTrwsw, lDecKorSrTrwn, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_NabSrTrw, -1, -1)
         SetPoleValue("P_44", Format(lDecKorSrTrwn, "0"))
         '45
         Dim lDecPOzn As Decimal = 0
         Dim lDecPOzsw As Decimal = 0
-        GetWrInneDokumentyVat(lDecPOzsw, lDecPOzn, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_PozNab)
+        GetWrInneDokumentyVat(lDecPOzsw, lDecPOzn, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_PozNab, -1, -1)
         SetPoleValue("P_45", Format(lDecPOzn, "0"))
         '46
         Dim lDecART89bUst1n As Decimal = 0
         Dim lDecART89bUst1sw As Decimal = 0
-        GetWrInneDokumentyVat(lDecART89bUst1sw, lDecART89bUst1n, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_Art89b_Ust1)
+        GetWrInneDokumentyVat(lDecART89bUst1sw, lDecART89bUst1n, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_Art89b_Ust1, -1, -1)
         SetPoleValue("P_46", Format(lDecART89bUst1n, "0"))
         '47
         Dim lDecART89bUst4n As Decimal = 0
         Dim lDecART89bUst4sw As Decimal = 0
-        GetWrInneDokumentyVat(lDecART89bUst4sw, lDecART89bUst4n, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_Art89b_Ust4)
+        GetWrInneDokumentyVat(lDecART89bUst4sw, lDecART89bUst4n, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.InneKorPodNal_Art89b_Ust4, -1, -1)
         SetPoleValue("P_47", Format(lDecART89bUst4n, "0"))
 
         'P_48 powinno być przeliczone.
@@ -517,7 +517,7 @@ Public Class CVat7_21
         ' P_68 and P_69 come from the SprzedazTowUslKorArt89aUst1_Ust4 register type at any
         ' rate, without the filter. The Przelicz call below then keeps only totals that are
         ' zero or negative.
-        GetWrSprzDokumentyVat(lDecP68, lDecP69, CStawkaVat.eTypPtu.Opodatkowane, CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1_Ust4)
+        GetWrSprzDokumentyVat(lDecP68, lDecP69, CStawkaVat.eTypPtu.Opodatkowane, CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1_Ust4, -1, -1)
         SetPoleValue("P_68", Format(lDecP68, "0"))
         SetPoleValue("P_69", Format(lDecP69, "0"))
 

@@ -33,7 +33,7 @@ Friend NotInheritable Class frmKontoPozaksiegowe
   End Sub
 
   Protected Overrides Sub PVFillForm()
-    With Item
+    With CType(Item, CKontoPozaksiegowe)
       TxtNrKonta.Text = .NrKonta
       TxtNazwa.Text = .Nazwa
       ' CboTyp must be filled first, because FillCboSlownik and FillCboRodzajOdsetek read its
@@ -94,7 +94,7 @@ Friend NotInheritable Class frmKontoPozaksiegowe
   End Sub
 
   Protected Overrides Sub PVFillObject()
-    With Me.Item
+    With CType(Me.Item, CKontoPozaksiegowe)
       .Nr = TxtNrKonta.Text
       .Nazwa = TxtNazwa.Text
       .Typ = New CTypKontaPoza(CType(CboTyp.SelectedItem, CListItem).Id)

@@ -93,8 +93,8 @@ Namespace JPK3
 
                         '--- Uzupełnienie podsumowań K_10 - K_39
                         lObjSprzedazWiersz("K_10").Value = lObjDokVat.WrNettoTypVatTypPtu(CTypVat.eTypPod.SprzedazTowUslKraj, CStawkaVat.eTypPtu.Zwolnione, lObjOkresOd, lObjOkresDo)
-                        lObjSprzedazWiersz("K_11").Value = lObjDokVat(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
-                        lObjSprzedazWiersz("K_12").Value = lObjDokVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_11").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_12").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
                         ' K_11 ends up holding both types and K_12 only the second, so K_12 is
                         ' counted inside K_11. For example, 100 and 40 give K_11 = 140 and K_12 =
                         ' 40.
@@ -144,32 +144,32 @@ Namespace JPK3
 
                         lDecWrVat += lObjSprzedazWiersz("K_20").Value
 
-                        lObjSprzedazWiersz("K_21").Value = lObjDokVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
-                        lObjSprzedazWiersz("K_22").Value = lObjDokVat(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
-                        lObjSprzedazWiersz("K_23").Value = lObjDokVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_21").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_22").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_23").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
                         ' K_24 is the VAT for the same type whose net amount is in K_23. The same
                         ' net/VAT pairing holds for K_25/K_26, K_27/K_28, K_29/K_30, K_32/K_33 and
                         ' K_34/K_35.
                         lObjSprzedazWiersz("K_24").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
                         lDecWrVat += lObjSprzedazWiersz("K_24").Value
-                        lObjSprzedazWiersz("K_25").Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_25").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
                         lObjSprzedazWiersz("K_26").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
                         lDecWrVat += lObjSprzedazWiersz("K_26").Value
 
-                        lObjSprzedazWiersz("K_27").Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_27").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
                         lObjSprzedazWiersz("K_28").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
                         lDecWrVat += lObjSprzedazWiersz("K_28").Value
 
-                        lObjSprzedazWiersz("K_29").Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_29").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
                         lObjSprzedazWiersz("K_30").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
                         lDecWrVat += lObjSprzedazWiersz("K_30").Value
 
-                        lObjSprzedazWiersz("K_31").Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost, lObjOkresOd, lObjOkresDo)
-                        lObjSprzedazWiersz("K_32").Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_31").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_32").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
                         lObjSprzedazWiersz("K_33").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
                         lDecWrVat += lObjSprzedazWiersz("K_33").Value
 
-                        lObjSprzedazWiersz("K_34").Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
+                        lObjSprzedazWiersz("K_34").Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
                         lObjSprzedazWiersz("K_35").Value = lObjDokVat.WrVatTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
 
                         lDecWrVat += lObjSprzedazWiersz("K_35").Value

@@ -127,7 +127,7 @@ Public Class SprzedazWiersz
     ''' call throws NullReferenceException.
     ''' </summary>
     Friend Function GetDecFieldValue(ByVal lStrFieldName As String) As Decimal
-        Return CType(Element(lStrFieldName).Value, Decimal)
+        Return CType(Item(lStrFieldName).Value, Decimal)
     End Function
 End Class
 
@@ -160,7 +160,7 @@ Public Class ZakupWiersz
     ''' Same rule as the sales row: an unknown field name throws NullReferenceException.
     ''' </summary>
     Friend Function GetDecFieldValue(ByVal lStrFieldName As String) As Decimal
-        Return CType(Element(lStrFieldName).Value, Decimal)
+        Return CType(Item(lStrFieldName).Value, Decimal)
     End Function
 End Class
 

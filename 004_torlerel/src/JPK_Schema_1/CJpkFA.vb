@@ -149,8 +149,8 @@ Public Class CJpkFA
           ' Amounts at 22 and at 23 percent both go into P_13_1. For example, 1000 at 23 plus 200
           ' at 22 gives P_13_1 = 1200. P_14_1 sums the VAT of the same two rates, and
           ' P_13_2/P_14_2 pair 8 with 7 in the same way.
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 22)
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 23)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 22)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 23)
 
           mObjFaktura.Item("P_13_1").Value = mPodstawaOpodatkowania
 
@@ -161,8 +161,8 @@ Public Class CJpkFA
           mObjFaktura.Item("P_14_1").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 8)
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 7)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 8)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 7)
           mObjFaktura.Item("P_13_2").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
@@ -171,7 +171,7 @@ Public Class CJpkFA
           mObjFaktura.Item("P_14_2").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 5)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 5)
           mObjFaktura.Item("P_13_3").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
@@ -186,11 +186,11 @@ Public Class CJpkFA
           mPodstawaOpodatkowania = 0
           ' Taxed items at 0 percent go to P_13_6, while exempt items (Zwolnione) go separately to
           ' P_13_7.
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Opodatkowane, 0)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 0)
           mObjFaktura.Item("P_13_6").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.Item(CStawkaVat.eTypPtu.Zwolnione, 0)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokumentCzynszowy.WrNettoStawkaVat(CStawkaVat.eTypPtu.Zwolnione, 0)
           mObjFaktura.Item("P_13_7").Value = mPodstawaOpodatkowania
 
 
@@ -317,8 +317,8 @@ Public Class CJpkFA
           mPodstawaOpodatkowania = 0
           ' Same rate grouping as the rent invoices: 22+23 into P_13_1/P_14_1, 8+7 into
           ' P_13_2/P_14_2, and 5 into P_13_3/P_14_3.
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 22)
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 23)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 22)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 23)
 
           mObjFaktura.Item("P_13_1").Value = mPodstawaOpodatkowania
 
@@ -329,8 +329,8 @@ Public Class CJpkFA
           mObjFaktura.Item("P_14_1").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 8)
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 7)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 8)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 7)
           mObjFaktura.Item("P_13_2").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
@@ -339,7 +339,7 @@ Public Class CJpkFA
           mObjFaktura.Item("P_14_2").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 5)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 5)
           mObjFaktura.Item("P_13_3").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
@@ -351,11 +351,11 @@ Public Class CJpkFA
 
           ' P_13_6 - tylko gdy istnieje pozycja Opodatkowane 0%
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Opodatkowane, 0)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Opodatkowane, 0)
           mObjFaktura.Item("P_13_6").Value = mPodstawaOpodatkowania
 
           mPodstawaOpodatkowania = 0
-          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.Item(CStawkaVat.eTypPtu.Zwolnione, 0)
+          mPodstawaOpodatkowania = mPodstawaOpodatkowania + mObjDokSprz.WrNettoStawkaVat(CStawkaVat.eTypPtu.Zwolnione, 0)
           mObjFaktura.Item("P_13_7").Value = mPodstawaOpodatkowania
 
 
@@ -622,7 +622,7 @@ Public Class CJpkFA
     mObjSqlComm.From = "FROM  tbDokumentyCzynszowe INNER JOIN tbTypyDokumentowCzynszowych ON tbDokumentyCzynszowe.IdTypuDokumentu = tbTypyDokumentowCzynszowych.Id"
     mObjSqlComm.OrderBy = "ORDER BY tbTypyDokumentowCzynszowych.Id, tbDokumentyCzynszowe.IdOkresu, tbDokumentyCzynszowe.NrKolejny"
     mObjSqlComm.WhereItems.Add("(tbDokumentyCzynszowe.DataDokumentu >= @DataOd AND tbDokumentyCzynszowe.DataDokumentu <= @DataDo)")
-    mObjSqlComm.WhereItems.Add("(tbTypyDokumentowCzynszowych.IdTypu = " & enumTypTypuDokumentuCzynszowego.etFV & " OR tbTypyDokumentowCzynszowych.IdTypu = " & enumTypTypuDokumentuCzynszowego.etFK & ")")
+    mObjSqlComm.WhereItems.Add("(tbTypyDokumentowCzynszowych.IdTypu = " & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat & " OR tbTypyDokumentowCzynszowych.IdTypu = " & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVatKorekta & ")")
 
     ' The dates go in as parameters. Only the type ids, which are enum values, are concatenated
     ' into the SQL text.
@@ -636,8 +636,8 @@ Public Class CJpkFA
   End Function
 
   ''' <summary>
-  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose type is Sprzedaz or
-  ''' Magazyn, and the Id must likewise stay in column 0.
+  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose kind is a VAT invoice or
+  ''' its correction, and the Id must likewise stay in column 0.
   ''' </summary>
   Private Function GetDataTableFakturySprzMag(ByRef lObjDataTable As DataTable, ByVal lDataOd As Date, ByVal lDataDo As Date) As CRet
     Dim mObjRet As New CRet
@@ -649,7 +649,7 @@ Public Class CJpkFA
     mObjSqlComm.From = "FROM  tbDokumentySprzedazy INNER JOIN tbRodzajeDokumentowSprzedazy ON tbDokumentySprzedazy.IdRodzajuDokumentu = tbRodzajeDokumentowSprzedazy.Id"
     mObjSqlComm.OrderBy = "ORDER BY tbRodzajeDokumentowSprzedazy.Id, tbDokumentySprzedazy.IdOkresu, tbDokumentySprzedazy.NrKolejny"
     mObjSqlComm.WhereItems.Add("(tbDokumentySprzedazy.DataDokumentu >= @DataOd AND tbDokumentySprzedazy.DataDokumentu <= @DataDo)")
-    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CTypDokumentuSprzedazy.eTypDokumentuSprzedazy.Sprzedaz & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CTypDokumentuSprzedazy.eTypDokumentuSprzedazy.Magazyn & ")")
+    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVat & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVatKorekta & ")")
 
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", PVMinDate(lDataOd)))
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", PVMaxDate(lDataDo)))

@@ -33,7 +33,7 @@ Public NotInheritable Class CJpk_V7
         Attribs.Add(New CXmlElementAttrib("xmlns:xsi", "http://www.w3.org/2001/XMLSchema-instance"))
 
         Elements.Add(New TNaglowek(lStrKodSystemowy, lStrWersjaSchemy, lStrCelZlozenia, lStrKodUS, lRok, lMiesiac))
-        Elements.Add(New Podmiot1)
+        Elements.Add(New JPK_V7_2.Podmiot1)
         ' A missing company e-mail only adds a warning; construction still completes.
         If Trim(MdlMain.ObjApp.Config.FirmaEMail) = "" Then CollWarningMessages.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Brak adresu e-mail! (Ustawienia -> Konfiguracja programu)"))
     End Sub
@@ -70,7 +70,7 @@ Public NotInheritable Class CJpk_V7
         ' below with a count of 0 and a total of 0.
         If bRet.BResult AndAlso dt.Rows.Count > 0 Then
             For Each dr In dt.Rows
-                objDokumentVat = New CDokumentVat(dr.Item(0))
+                objDokumentVat = New CDokumentVat(CInt(dr.Item(0)))
                 ' A document whose Id is 0 or less is skipped and does not use a number. This
                 ' keeps LpSprzedazy consecutive and makes i equal to the number of rows written.
                 If objDokumentVat.Id > 0 Then
@@ -184,8 +184,8 @@ Public NotInheritable Class CJpk_V7
 
                     Dim dc2 As Decimal
                     Dim dc3 As Decimal
-                    dc2 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
-                    dc3 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
+                    dc2 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
+                    dc3 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
                     ' K_11 includes the K_12 amount, so dc3 is reported in both fields. Example:
                     ' dc2 = 1000.00 and dc3 = 200.00 give K_11 = 1200.00 and K_12 = 200.00.
                     dc = dc2 + dc3
@@ -259,16 +259,16 @@ Public NotInheritable Class CJpk_V7
                     End If
 
                     Dim dc12 As Decimal
-                    dc12 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
+                    dc12 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
                     If dc12 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("K_21", objPrefixNameSpace)).Value = dc12
 
                     Dim dc13 As Decimal
-                    dc13 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
+                    dc13 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
                     If dc13 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("K_22", objPrefixNameSpace)).Value = dc13
 
                     Dim dc14 As Decimal
                     Dim dc15 As Decimal
-                    dc14 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
+                    dc14 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
                     If dc14 <> 0 Then
                         objElem.AppendChild(New CXmlElementDecimal("K_23", objPrefixNameSpace)).Value = dc14
 
@@ -280,7 +280,7 @@ Public NotInheritable Class CJpk_V7
 
                     Dim dc16 As Decimal
                     Dim dc17 As Decimal
-                    dc16 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
+                    dc16 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
                     If dc16 <> 0 Then
                         objElem.AppendChild(New CXmlElementDecimal("K_25", objPrefixNameSpace)).Value = dc16
 
@@ -290,7 +290,7 @@ Public NotInheritable Class CJpk_V7
 
                     Dim dc18 As Decimal
                     Dim dc19 As Decimal
-                    dc18 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
+                    dc18 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
                     If dc18 <> 0 Then
                         objElem.AppendChild(New CXmlElementDecimal("K_27", objPrefixNameSpace)).Value = dc18
 
@@ -300,7 +300,7 @@ Public NotInheritable Class CJpk_V7
 
                     Dim dc20 As Decimal
                     Dim dc21 As Decimal
-                    dc20 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
+                    dc20 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
                     If dc20 <> 0 Then
                         objElem.AppendChild(New CXmlElementDecimal("K_29", objPrefixNameSpace)).Value = dc20
 
@@ -310,7 +310,7 @@ Public NotInheritable Class CJpk_V7
 
                     Dim dc22 As Decimal
                     Dim dc23 As Decimal
-                    dc22 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
+                    dc22 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
                     If dc22 <> 0 Then
                         objElem.AppendChild(New CXmlElementDecimal("K_31", objPrefixNameSpace)).Value = dc22
 
@@ -338,7 +338,7 @@ Public NotInheritable Class CJpk_V7
                     Dim dc28 As Decimal
                     ' SprzedazVAT_Marza is the Item value plus the VAT for the margin type, not
                     ' either amount alone. Example: 1000.00 + 230.00 = 1230.00.
-                    dc28 = objDokumentVat.Item(CTypVat.eTypPod.SprzedazTowUslMarzaArt119_Art120, lObjOkresOd, lObjOkresDo)
+                    dc28 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslMarzaArt119_Art120, lObjOkresOd, lObjOkresDo)
                     dc28 += objDokumentVat.WrVatTypVat(CTypVat.eTypPod.SprzedazTowUslMarzaArt119_Art120, lObjOkresOd, lObjOkresDo)
                     If dc28 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("SprzedazVAT_Marza", objPrefixNameSpace)).Value = dc28
 
@@ -379,7 +379,7 @@ Public NotInheritable Class CJpk_V7
         End If
         ' The control element is appended after all sales rows. Ewidencja therefore holds, in this
         ' order: sales rows, SprzedazCtrl, purchase rows, ZakupCtrl.
-        lObjEwidencja.Elements.Add(New SprzedazCtrl)
+        lObjEwidencja.Elements.Add(New JPK_V7_2.SprzedazCtrl)
         ' i counts only the rows appended above, so LiczbaWierszySprzedazy matches the number of
         ' SprzedazWiersz elements.
         lObjEwidencja("SprzedazCtrl")("LiczbaWierszySprzedazy").Value = i
@@ -400,7 +400,7 @@ Public NotInheritable Class CJpk_V7
         bRet = CRejestrVat.FillDTDokumentyVat(MdlMain.ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, dt)
         If bRet.BResult AndAlso dt.Rows.Count > 0 Then
             For Each dr In dt.Rows
-                objDokumentVat = New CDokumentVat(dr.Item(0))
+                objDokumentVat = New CDokumentVat(CInt(dr.Item(0)))
                 If objDokumentVat.Id > 0 Then
 
                     i += 1
@@ -478,7 +478,7 @@ Public NotInheritable Class CJpk_V7
                     Dim K_48 As Decimal
                     ' ZakupVAT_Marza is built like SprzedazVAT_Marza: the Item value plus the VAT
                     ' for the margin type. It is not added to PodatekNaliczony.
-                    K_48 = objDokumentVat.Item(CTypVat.eTypPod.ZakupTowUslMarzaArt120, lObjOkresOd, lObjOkresDo)
+                    K_48 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.ZakupTowUslMarzaArt120, lObjOkresOd, lObjOkresDo)
                     K_48 += objDokumentVat.WrVatTypVat(CTypVat.eTypPod.ZakupTowUslMarzaArt120, lObjOkresOd, lObjOkresDo)
                     If K_48 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("ZakupVAT_Marza", objPrefixNameSpace)).Value = K_48
 
@@ -501,7 +501,7 @@ Public NotInheritable Class CJpk_V7
         End If
         ' ZakupCtrl is added even when no purchase rows were written, with a count of 0 and a
         ' total of 0.
-        lObjEwidencja.Elements.Add(New ZakupCtrl)
+        lObjEwidencja.Elements.Add(New JPK_V7_2.ZakupCtrl)
         lObjEwidencja("ZakupCtrl")("LiczbaWierszyZakupow").Value = i
         lObjEwidencja("ZakupCtrl")("PodatekNaliczony").Value = Pole_80_00
 

@@ -69,7 +69,7 @@ Namespace JPK_V7_3
             If lObjRet.BResult Then
                 If lDTDokumenty.Rows.Count > 0 Then
                     For Each lDRDokument In lDTDokumenty.Rows
-                        lObjDokumentVat = New CDokumentVat(lDRDokument.Item(0))
+                        lObjDokumentVat = New CDokumentVat(CInt(lDRDokument.Item(0)))
 
                         ' Rows whose document loads with Id of zero or below are skipped without
                         ' taking a number. LpSprzedazy therefore stays consecutive from 1, and its
@@ -602,7 +602,7 @@ Namespace JPK_V7_3
             If lObjRet.BResult Then
                 If lDTDokumenty.Rows.Count > 0 Then
                     For Each lDRDokument In lDTDokumenty.Rows
-                        lObjDokumentVat = New CDokumentVat(lDRDokument.Item(0))
+                        lObjDokumentVat = New CDokumentVat(CInt(lDRDokument.Item(0)))
 
                         ' This uses the same skip rule as on the sales side. LpZakupu counts only
                         ' rows whose document loads with a positive Id.

@@ -106,7 +106,7 @@ Public Class CJpk_Vat_1
         lObjRet = CRejestrVat.FillDTDokumentyVat(ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Sprzedaz, CRejestrVat.eRodzajVat.Sprzedaz, lDtRes)
         If lObjRet.BResult Then
             For Each lDrRes In lDtRes.Rows
-                lObjDokVat = New CDokumentVat(lDrRes.Item(0))
+                lObjDokVat = New CDokumentVat(CInt(lDrRes.Item(0)))
                 ' Documents with Id 0 or less get no row and no number. LpSprzedazy therefore runs
                 ' 1, 2, 3 with no gaps and always equals the row count.
                 If lObjDokVat.Id > 0 Then
@@ -126,7 +126,7 @@ Public Class CJpk_Vat_1
                                                                         , CStawkaVat.eTypPtu.Zwolnione _
                                                                         , lObjOkresOd _
                                                                         , lObjOkresDo)
-                    lObjSprzedazWiersz.K_11.Value = lObjDokVat(CTypVat.eTypPod.SprzedazTowUslZagranica _
+                    lObjSprzedazWiersz.K_11.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslZagranica _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -208,15 +208,15 @@ Public Class CJpk_Vat_1
                     lObjSprzedazWiersz.K_20.Value = lDecForSum
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_20.Value
 
-                    lObjSprzedazWiersz.K_21.Value = lObjDokVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow _
+                    lObjSprzedazWiersz.K_21.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
-                    lObjSprzedazWiersz.K_22.Value = lObjDokVat(CTypVat.eTypPod.SprzedazEksport _
+                    lObjSprzedazWiersz.K_22.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazEksport _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
-                    lObjSprzedazWiersz.K_23.Value = lObjDokVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie _
+                    lObjSprzedazWiersz.K_23.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -225,7 +225,7 @@ Public Class CJpk_Vat_1
                                                                            , lObjOkresDo)
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_24.Value
 
-                    lObjSprzedazWiersz.K_25.Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportTowArt33a _
+                    lObjSprzedazWiersz.K_25.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -234,7 +234,7 @@ Public Class CJpk_Vat_1
                                                                            , lObjOkresDo)
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_26.Value
 
-                    lObjSprzedazWiersz.K_27.Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b _
+                    lObjSprzedazWiersz.K_27.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -243,7 +243,7 @@ Public Class CJpk_Vat_1
                                                                            , lObjOkresDo)
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_28.Value
 
-                    lObjSprzedazWiersz.K_29.Value = lObjDokVat(CTypVat.eTypPod.SprzedazImportUslArt28b _
+                    lObjSprzedazWiersz.K_29.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -252,11 +252,11 @@ Public Class CJpk_Vat_1
                                                                            , lObjOkresDo)
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_30.Value
 
-                    lObjSprzedazWiersz.K_31.Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost _
+                    lObjSprzedazWiersz.K_31.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
-                    lObjSprzedazWiersz.K_32.Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab _
+                    lObjSprzedazWiersz.K_32.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -265,7 +265,7 @@ Public Class CJpk_Vat_1
                                                                            , lObjOkresDo)
                     lDecPodatekNalezny += lObjSprzedazWiersz.K_33.Value
 
-                    lObjSprzedazWiersz.K_34.Value = lObjDokVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab _
+                    lObjSprzedazWiersz.K_34.Value = lObjDokVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab _
                                                                            , lObjOkresOd _
                                                                            , lObjOkresDo)
 
@@ -314,7 +314,7 @@ Public Class CJpk_Vat_1
         lObjRet = CRejestrVat.FillDTDokumentyVat(ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, lDtRes)
         If lObjRet.BResult Then
             For Each lDrRes In lDtRes.Rows
-                lObjDokVat = New CDokumentVat(lDrRes.Item(0))
+                lObjDokVat = New CDokumentVat(CInt(lDrRes.Item(0)))
                 ' Same rule as for sales: only documents with Id above 0 are numbered and counted.
                 If lObjDokVat.Id > 0 Then
                     lLngLpSprzedaz += 1

@@ -145,8 +145,8 @@ Public Class CJpk_Vat_2
                     objSprzedazWiersz.DataWystawienia.Value = objDokument.DataDokumentu
                     objSprzedazWiersz.DataSprzedazy.Value = objDokument.DataZdarzenia
                     objSprzedazWiersz.K_10.Value = objDokument.WrNettoTypVatTypPtu(CTypVat.eTypPod.SprzedazTowUslKraj, CStawkaVat.eTypPtu.Zwolnione, lObjOkresOd, lObjOkresDo)
-                    objSprzedazWiersz.K_11.Value = objDokument(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
-                    objSprzedazWiersz.K_12.Value = objDokument(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_11.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslZagranica, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_12.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, lObjOkresOd, lObjOkresDo)
                     ' This must run after K_12 is set, because K_11 then carries both amounts; for
                     ' example K_11 = 100 and K_12 = 40 give K_11 = 140. The sum of K_11 shown in
                     ' GetCollInfoListItems therefore already includes K_12.
@@ -186,25 +186,25 @@ Public Class CJpk_Vat_2
                     lTmpDec += objDokument.WrVatStawkaTypPtuTypVat(23, CStawkaVat.eTypPtu.Opodatkowane, CTypVat.eTypPod.SprzedazTowUslKraj, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_20.Value = lTmpDec
                     lTotalPodatekNalezny += objSprzedazWiersz.K_20.Value
-                    objSprzedazWiersz.K_21.Value = objDokument(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
-                    objSprzedazWiersz.K_22.Value = objDokument(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
-                    objSprzedazWiersz.K_23.Value = objDokument(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_21.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotDostTow, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_22.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazEksport, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_23.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_24.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazWewWspolnotNabycie, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_24.Value
-                    objSprzedazWiersz.K_25.Value = objDokument(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_25.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_26.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazImportTowArt33a, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_26.Value
-                    objSprzedazWiersz.K_27.Value = objDokument(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_27.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_28.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazImportUslZWylArt28b, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_28.Value
-                    objSprzedazWiersz.K_29.Value = objDokument(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_29.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_30.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazImportUslArt28b, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_30.Value
-                    objSprzedazWiersz.K_31.Value = objDokument(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost, lObjOkresOd, lObjOkresDo)
-                    objSprzedazWiersz.K_32.Value = objDokument(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_31.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Dost, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_32.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_33.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt5Nab, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_33.Value
-                    objSprzedazWiersz.K_34.Value = objDokument(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
+                    objSprzedazWiersz.K_34.Value = objDokument.WrNettoTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
                     objSprzedazWiersz.K_35.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazArt17Ust1Pkt78Nab, lObjOkresOd, lObjOkresDo)
                     lTotalPodatekNalezny += objSprzedazWiersz.K_35.Value
                     objSprzedazWiersz.K_36.Value = objDokument.WrVatTypVat(CTypVat.eTypPod.SprzedazSpisZNaturyArt14Ust5, lObjOkresOd, lObjOkresDo)
