@@ -389,13 +389,13 @@ Public MustInherit Class CBaseFormularz
                             " INNER JOIN tbTypyVat ON tbPozycjeDokumentowVat.IdTypuVat = tbTypyVat.Id" & _
                             " INNER JOIN tbRejestryVat ON tbDokumentyVat.IdRejestruVat = tbRejestryVat.Id"
         'Separator
-        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzaj.Sprzedaz))
+        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzajVat.Sprzedaz))
         ' The period range is inclusive at both ends and compares the RokMiesiac values of OkresOd
         ' and OkresDo.
         cCmd.WhereItems.Add("tbOkresy.RokMiesiac >= " & OkresOd.RokMiesiac & " AND tbOkresy.RokMiesiac <= " & OkresDo.RokMiesiac)
         cCmd.WhereItems.Add("tbTypyVat.TypPod = " & lTypPod)
-        ' eTypPtu.Inne disables the TypPtu filter and sums every PTU type.
-        If lTypPtu <> CStawkaVat.eTypPtu.Inne Then
+        ' eTypPtu.Any disables the TypPtu filter and sums every PTU type.
+        If lTypPtu <> CStawkaVat.eTypPtu.Any Then
             cCmd.WhereItems.Add("tbStawkiVat.TypPtu = " & lTypPtu)
         End If
 
@@ -456,10 +456,10 @@ Public MustInherit Class CBaseFormularz
                             " INNER JOIN tbTypyVat ON tbPozycjeDokumentowVat.IdTypuVat = tbTypyVat.Id" & _
                             " INNER JOIN tbRejestryVat ON tbDokumentyVat.IdRejestruVat = tbRejestryVat.Id"
         'Separator
-        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzaj.Zakup))
+        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzajVat.Zakup))
         cCmd.WhereItems.Add("tbOkresy.RokMiesiac >= " & OkresOd.RokMiesiac & " AND tbOkresy.RokMiesiac <= " & OkresDo.RokMiesiac)
         cCmd.WhereItems.Add("tbTypyVat.TypPod = " & lTypPod)
-        If lTypPtu <> CStawkaVat.eTypPtu.Inne Then
+        If lTypPtu <> CStawkaVat.eTypPtu.Any Then
             cCmd.WhereItems.Add("tbStawkiVat.TypPtu = " & lTypPtu)
         End If
 
@@ -507,10 +507,10 @@ Public MustInherit Class CBaseFormularz
                             " INNER JOIN tbTypyVat ON tbPozycjeDokumentowVat.IdTypuVat = tbTypyVat.Id" & _
                             " INNER JOIN tbRejestryVat ON tbDokumentyVat.IdRejestruVat = tbRejestryVat.Id"
         'Separator
-        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzaj.Inne))
+        cCmd.WhereItems.Add("tbRejestryVat.Rodzaj = " & CInt(CRejestrVat.eRodzajVat.Inne))
         cCmd.WhereItems.Add("tbOkresy.RokMiesiac >= " & OkresOd.RokMiesiac & " AND tbOkresy.RokMiesiac <= " & OkresDo.RokMiesiac)
         cCmd.WhereItems.Add("tbTypyVat.TypPod = " & lTypPod)
-        If lTypPtu <> CStawkaVat.eTypPtu.Inne Then
+        If lTypPtu <> CStawkaVat.eTypPtu.Any Then
             cCmd.WhereItems.Add("tbStawkiVat.TypPtu = " & lTypPtu)
         End If
 

@@ -210,7 +210,7 @@ Public Class CDefaultRaportKs
                     Else
                         lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
                         lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-                        lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDrSkladniki("NrKontaMaNetto")))
+                        CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDrSkladniki("NrKontaMaNetto")))
                         lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyMaKonta
                         lObjPozycjaRaportu.Kwoty.Add(lObjKwotaRaportu)
                     End If
@@ -266,7 +266,7 @@ Public Class CDefaultRaportKs
                 '
                 lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
                 lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-                lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDrKontaZKR00400("NrKonta")))
+                CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDrKontaZKR00400("NrKonta")))
                 lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyWnKonta
                 lObjPozycjaRaportuK.Kwoty.Add(lObjKwotaRaportu)
                 '
@@ -304,7 +304,7 @@ Public Class CDefaultRaportKs
             lObjPozycjaBO = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "NAL_" & Format(CInt(lDr("Id")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
             lObjKwotaBO = New CKwotaRaportuKs(lObjDb)
             lObjKwotaBO.Konto = New CKonto(lObjDb)
-            lObjKwotaBO.Konto.FillNrKonta(CStr(lDr("NrKonta")))
+            CType(lObjKwotaBO.Konto, CKonto).FillNrKonta(CStr(lDr("NrKonta")))
             ' This section uses SumaSaldWn. The liabilities section builds lines from the same
             ' account list with SumaSaldMa.
             lObjKwotaBO.TypKwoty = CKwotaRaportuKs.eTypKwoty.SumaSaldWn
@@ -337,7 +337,7 @@ Public Class CDefaultRaportKs
             lObjPozycjaBO = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "NAL_" & Format(CInt(lDr("Id")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-            lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDr("NrKonta")))
+            CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKonta")))
             lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.SumaSaldMa
             '
             lObjPozycjaBO.Kwoty.Add(lObjKwotaRaportu)
@@ -372,7 +372,7 @@ Public Class CDefaultRaportKs
             lObjPozycjaBS = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "SRODKI_" & Format(CInt(lDr("Id")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-            lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDr("NrKonta")))
+            CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKonta")))
             lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.SaldoWn
             '
             lObjPozycjaBS.Kwoty.Add(lObjKwotaRaportu)
@@ -422,21 +422,21 @@ Public Class CDefaultRaportKs
         For Each lDr In lDt.Rows
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-            lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDr("NrKontaMaNetto")))
+            CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKontaMaNetto")))
             lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyMaKonta
             lObjPozycjaB.Kwoty.Add(lObjKwotaRaportu)
         Next
         For Each lDr In lDt.Rows
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-            lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDr("NrKontaMaNetto")))
+            CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKontaMaNetto")))
             lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyWnKonta
             lObjPozycjaU.Kwoty.Add(lObjKwotaRaportu)
         Next
         For Each lDr In lDt.Rows
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
-            lObjKwotaRaportu.Konto.FillNrKonta(CStr(lDr("NrKontaMaNetto")))
+            CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKontaMaNetto")))
             lObjKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.SaldoWymuszoneMa
             lObjPozycjaBR.Kwoty.Add(lObjKwotaRaportu)
         Next

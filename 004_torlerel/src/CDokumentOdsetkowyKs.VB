@@ -126,8 +126,8 @@ Public Class CDokumentOdsetkowyKs
     lObjZapis2.KwotaMa = Me.Kwota
     lObjPozycja.Zapisy.Add(lObjZapis2)
 
-    lObjDokument.Pozycje(0).Zapisy(0).AddRozrachunek(CApp.eTypRozrachunku.Wn)
-    lObjDokument.Pozycje(0).Zapisy(0).Rozrachunek.RodzajOdsetek = Nothing
+    lObjDokument.Pozycje.Item(0).Zapisy(0).AddRozrachunek(CApp.eTypRozrachunku.Wn)
+    lObjDokument.Pozycje.Item(0).Zapisy(0).Rozrachunek.RodzajOdsetek = Nothing
 
     lRet = lObjDokument.Save
     If lRet.BResult Then

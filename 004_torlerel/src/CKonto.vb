@@ -346,7 +346,7 @@ Public Class CKonto
 				End If
 
 				If lRet.BResult And TypKonta = CBaseKonto.eTypKonta.Slownikowe Then
-					lRet = db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & eTypEwidSRB.Pracownicy & " AND IdKonta = " & Id)
+					lRet = db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & CEwidencja.eTypEwidencji.Ksiegi & " AND IdKonta = " & Id)
 				End If
 			Case CBaseDbObject.SqlCommandType.SqlCommandTypeUpdate, CBaseDbObject.SqlCommandType.SqlCommandTypeInsert
 				If lRet.BResult Then
@@ -842,7 +842,7 @@ Public Class CKonto
 				End If
 				lConto.Rozrachunkowe = True
 				lSlownik = New CSlownik(lObjDb)
-				lRet = lSlownik.FillByAny("Typ = " & CApp.eTypSlownika.Kontrahenci)
+				lRet = lSlownik.FillByAny("Typ = " & CSlownik.eTypSlownika.Kontrahenci)
 				If lRet.BResult Then
 					lConto.Slownik = lSlownik
 				Else
@@ -867,7 +867,7 @@ Public Class CKonto
 				End If
 				lConto.Rozrachunkowe = True
 				lSlownik = New CSlownik(lObjDb)
-				lRet = lSlownik.FillByAny("Typ = " & CApp.eTypSlownika.Najemcy)
+				lRet = lSlownik.FillByAny("Typ = " & CSlownik.eTypSlownika.Wlasciciele)
 				If lRet.BResult Then
 					lConto.Slownik = lSlownik
 				Else

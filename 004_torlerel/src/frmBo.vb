@@ -714,7 +714,7 @@ Public NotInheritable Class frmBo
         Else
             lObjZapKsiegowy.Konto = New CKonto(lObjKonto.Id, 0)
         End If
-        lObjDokument.Pozycje(0).Zapisy.Add(lObjZapKsiegowy)
+        lObjDokument.Pozycje.Item(0).Zapisy.Add(lObjZapKsiegowy)
 
         Return lObjDokument
     End Function
@@ -732,8 +732,8 @@ Public NotInheritable Class frmBo
                 Dim lObjDok As CDokumentKsiegowy = CType(e.Item, CDokumentKsiegowy)
                 ' The row is refocused only when the document has at least one position with one
                 ' entry.
-                If lObjDok.Pozycje.Count > 0 AndAlso lObjDok.Pozycje(0).Zapisy.Count > 0 Then
-                    SetFocusRow(FindRowInDataView("NrKontaValue", lObjDok.Pozycje(0).Zapisy(0).Konto.NrKontaValue))
+                If lObjDok.Pozycje.Count > 0 AndAlso lObjDok.Pozycje.Item(0).Zapisy.Count > 0 Then
+                    SetFocusRow(FindRowInDataView("NrKontaValue", lObjDok.Pozycje.Item(0).Zapisy(0).Konto.NrKontaValue))
                 End If
 
             Case CBaseDataGridFormEventArgs.eDataGridFormEventType.CurrentRowChange

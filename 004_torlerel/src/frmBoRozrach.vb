@@ -139,7 +139,7 @@ Public NotInheritable Class frmBoRozrach
             LObjZapis.Konto = New CKonto(lObjKonto.Id, 0)
         End If
         ' The entry goes under the single position added above, at index 0.
-        LObjDokument.Pozycje(0).Zapisy.Add(LObjZapis)
+        LObjDokument.Pozycje.Item(0).Zapisy.Add(LObjZapis)
 
         Return LObjDokument
     End Function

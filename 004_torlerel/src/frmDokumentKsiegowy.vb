@@ -831,7 +831,7 @@ Public NotInheritable Class frmDokumentKsiegowy
 
         ' Wskaźnik na obiekt Zapis
         mvarSaveBeforeRozrachunki = True
-        lObjDokumentKsiegowy.Pozycje(lObjPozycjaDokumentu.Index).Zapisy(lObjZapisKsiegowy.Index) = lObjZapisKsiegowy
+        lObjDokumentKsiegowy.Pozycje.Item(lObjPozycjaDokumentu.Index).Zapisy(lObjZapisKsiegowy.Index) = lObjZapisKsiegowy
 
 
         lIntListVIndex = FindListVItemIndex(lObjZapisKsiegowy)

@@ -141,7 +141,7 @@ Public NotInheritable Class frmDokumentyKsiegowe
 
                 lobjDokumentKsiegowy = CType(e.Item, CDokumentKsiegowy)
 
-                If lobjDokumentKsiegowy.Pozycje.Count > 0 AndAlso lobjDokumentKsiegowy.Pozycje(0).Zapisy.Count > 0 Then
+                If lobjDokumentKsiegowy.Pozycje.Count > 0 AndAlso lobjDokumentKsiegowy.Pozycje.Item(0).Zapisy.Count > 0 Then
                 End If
                 ' Put the focus back on the saved document by its Id, because its row position may
                 ' differ after the save.

@@ -130,7 +130,7 @@ Public NotInheritable Class frmDokumentyPozaksiegowe
   End Function
 
   Protected Overrides Sub PVButtonClick(ByVal lStrButtonTag As String)
-    Select Case Left(lStrButtonTag, 3)
+    Select Case Strings.Left(lStrButtonTag, 3)
       Case "NEW"
         ' A tag with a non-numeric suffix, or a type whose Id is not positive, does nothing.
         If IsNumeric(Mid(lStrButtonTag, 4)) Then

@@ -116,7 +116,7 @@ Public NotInheritable Class frmKartotekaKonta
         PVSetEnabledToolStripItem(BaseToolStripPrint, "ANALODDO", Not lObjFiltr.FiltrKonto.Konto.Analityczne)
         ' The cash report needs all three: a date-range filter, grouping by documents, and an
         ' account number starting with "10".
-        PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTRK", lObjFiltr.FiltrDataOdDo.Is And (lObjFiltr.TypGrupowania = CFiltrKartotekaKonta.eTypGrupowania.Dokumenty) And Left(lObjFiltr.FiltrKonto.Konto.NrKonta, 2) = "10")
+        PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTRK", lObjFiltr.FiltrDataOdDo.Is And (lObjFiltr.TypGrupowania = CFiltrKartotekaKonta.eTypGrupowania.Dokumenty) And Strings.Left(lObjFiltr.FiltrKonto.Konto.NrKonta, 2) = "10")
         ' Settlements are offered only for settlement accounts. ROZRACH checks again after
         ' reloading the account.
         PVSetEnabledToolStripItem(Me.BaseToolStripExt, "ROZRACH", lObjFiltr.FiltrKonto.Konto.Rozrachunkowe)

@@ -37,7 +37,7 @@ Public NotInheritable Class frmPozycjaRaportuKs
         TxtNazwa.ForeColor = System.Drawing.Color.FromArgb(loItem.ForeColorR, loItem.ForeColorG, loItem.ForeColorB)
         TxtNazwa.BackColor = System.Drawing.Color.FromArgb(loItem.BackColorR, loItem.BackColorG, loItem.BackColorB)
 
-        TxtOpisDod.Text = Left(Trim(loItem.OpisDodAsNormalText), 100)
+        TxtOpisDod.Text = Strings.Left(Trim(loItem.OpisDodAsNormalText), 100)
 
         FillListV()
 
@@ -212,7 +212,7 @@ Public NotInheritable Class frmPozycjaRaportuKs
                 ' OpisDod is replaced only on OK. The editor is closed and disposed either way.
                 If lfText.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     loItem.OpisDod = loRtfItem.RtfValue
-                    TxtOpisDod.Text = Left(Trim(loItem.OpisDodAsNormalText), 100)
+                    TxtOpisDod.Text = Strings.Left(Trim(loItem.OpisDodAsNormalText), 100)
                 End If
                 lfText.Close()
                 lfText.Dispose()

@@ -78,7 +78,7 @@ Public NotInheritable Class frmSFKrsDodatkowaInformacja
                     If lOpenFileDialog.ShowDialog(Me) = DialogResult.OK Then
                         ' The dialog filter does not stop the user typing another file name, so
                         ' the extension is checked again, ignoring case.
-                        If UCase(Right(lOpenFileDialog.FileName, 4)) = ".PDF" Then
+                        If UCase(Strings.Right(lOpenFileDialog.FileName, 4)) = ".PDF" Then
                             lRet = LOBJ2xml.ValidateFileName(lOpenFileDialog.FileName)
                             If lRet.BResult Then
                                 lRet = LOBJ2xml.LoadFromFile(lOpenFileDialog.FileName)

@@ -163,7 +163,7 @@ Public NotInheritable Class frmSFKrsWprowadzenieIn
             lItem = New ListViewItem(lPoz.NazwaPozycji)
             ' " ..." is always appended, even to short text. A 250-character Opis shows its first
             ' 100 characters plus " ...", and an 8-character one shows all 8 plus " ...".
-            lItem.SubItems.Add(Left(lPoz.Opis, 100) & " ...")
+            lItem.SubItems.Add(Strings.Left(lPoz.Opis, 100) & " ...")
             lItem.ImageIndex = 0
             Me.ListVPozycje.Items.Add(lItem)
         Next

@@ -232,7 +232,7 @@ Public NotInheritable Class frmSFKrsWprowadzenieMaMi
             lItemLvPozycja = New ListViewItem(lItemPozycjaUzytkownika.NazwaPozycji)
             ' " ..." is always appended. For example, a 30-character description shows as those 30
             ' characters plus " ...".
-            lItemLvPozycja.SubItems.Add(Left(lItemPozycjaUzytkownika.Opis, 100) & " ...")
+            lItemLvPozycja.SubItems.Add(Strings.Left(lItemPozycjaUzytkownika.Opis, 100) & " ...")
             lItemLvPozycja.ImageIndex = 0
             ListVPozycje.Items.Add(lItemLvPozycja)
 
