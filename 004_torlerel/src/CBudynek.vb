@@ -577,7 +577,7 @@ Public Class CBudynek
         "INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id " & _
         "INNER JOIN tbBudynki ON tbUsterki.IdBudynku = tbBudynki.Id"
 
-        lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & eTypSlownika.Konserwator)
+        lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.PracownicyTechn)
         ' Dates go in as parameters. The integer Ids and the enum value are written into the SQL
         ' text.
         lObjSqlCommand.WhereItems.Add("tbUsterki.DataUsun >= @DataOd")

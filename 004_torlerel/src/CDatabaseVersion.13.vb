@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports CDSDatabase.CSqlDatabaseTools
+Imports torlerel.CSqlDatabaseTools
 Imports KDBaseResources.CResource
 
 Partial Public Class CDatabaseVersion

@@ -1436,7 +1436,7 @@ Public Class CGlobalChanges
 
                     ' An account that requires posting features is reported as an error whenever
                     ' it has a feature group and WymagajCechZapisow is anything but Nie.
-                    If Not IsNothing(lObjKonto.GrupaCechyZapisu) AndAlso lObjKonto.WymagajCechZapisow <> CBaseCechaZapisu.eWymagajCech.Nie Then
+                    If Not IsNothing(lObjKonto.GrupaCechyZapisu) AndAlso lObjKonto.WymagajCechZapisow <> CApp.YesNo.No Then
                         lObjImpExp.AddChkInfoListItemError("W ewidencji " & lObjImpExpEwidencja.Nazwa & " konto nr " & lObjGlobalImpExpKonto.NrKonta & " wymaga cech zapisów księgowych!")
                     End If
                 Else

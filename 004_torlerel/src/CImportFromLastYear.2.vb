@@ -504,28 +504,28 @@ Partial Public Class CImportFromLastYear
                 'tbInstalacje
                 If lObjRet.BResult = True Then
                     RaiseEvent Status(0, "Instalacje ...")
-                    ' Archived installations are filtered out in the query. The enum value is
+                    ' Installations out of use are filtered out in the query. The enum value is
                     ' joined into the SQL text, and the & operator turns it into its underlying
                     ' number, not its name.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje WHERE Status <> " & eStatusInstalacji.Archiwalny & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje WHERE Status <> " & CInstalacja.eStatus.Nieczynna & " ORDER BY Id")
                     lObjRet = ImportInstalacje(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
                 'tbUsterki
                 If lObjRet.BResult = True Then
                     RaiseEvent Status(0, "Usterki ...")
-                    ' Only faults with status Nowa are carried over; faults with any other status
+                    ' Only faults still reported (Zgloszona) are carried over; faults with any other status
                     ' stay in the source database.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbUsterki WHERE Status = " & eStatusUsterki.Nowa & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbUsterki WHERE Status = " & CUsterka.EStatus.Zgloszona & " ORDER BY Id")
                     lObjRet = ImportUsterki(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
                 'tbRemontyBudynkow
                 If lObjRet.BResult = True Then
                     RaiseEvent Status(0, "Remonty ...")
-                    ' Archived renovations are left out, in the same way as archived installations
+                    ' Finished renovations are left out, in the same way as installations out of use
                     ' above.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow WHERE Status <> " & eStatusRemontu.Archiwalny & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow WHERE Status <> " & CRemontBudynku.eStatus.Wykonany & " ORDER BY Id")
                     lObjRet = ImportRemonty(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 

@@ -285,7 +285,7 @@ Public MustInherit Class CImportWbFile
         ' Single quotes are doubled so the value stays inside the SQL string literal. Only the
         ' first matching row is used.
         Dim lObjDataTable As DataTable = ObjApp.Db.GetDataTableBySql("SELECT IdKonta, IdPozycjiSlownika FROM tbRachunkiBankowePozycjiSlownika " _
-                                                                     & " WHERE TypEwidencji = " & CStr(CRachunekBankowyPozycjiSlownika.eTypEwidencji.Zwykla) _
+                                                                     & " WHERE TypEwidencji = " & CStr(CEwidencja.eTypEwidencji.Ksiegi) _
                                                                      & " AND NrRachunku = '" & Replace(Trim(lStrVirtNrRachBankowego), "'", "''") & "' ")
 
         If lObjDataTable.Rows.Count > 0 Then

@@ -195,7 +195,7 @@ Public Class CImportWbFileBankPocztowyPelny
             ' Jezeli kwota jest mniejsza od zera to plik nie kwalifikuje
             ' sie do importu
             If lObjFileRow.Kwota <= 0 Then lRetVal = False
-            lRet = New CRet(lRetVal, eRetType.Info, "")
+            lRet = New CRet(lRetVal)
         Else
             lRet = New CRet(False)
         End If

@@ -346,7 +346,7 @@ Public Class CKonto
 				End If
 
 				If lRet.BResult And TypKonta = CBaseKonto.eTypKonta.Slownikowe Then
-					lRet = db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & eTypEwidSRB.Pracownicy & " AND IdKonta = " & Id)
+					lRet = db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & CEwidencja.eTypEwidencji.Ksiegi & " AND IdKonta = " & Id)
 				End If
 			Case CBaseDbObject.SqlCommandType.SqlCommandTypeUpdate, CBaseDbObject.SqlCommandType.SqlCommandTypeInsert
 				If lRet.BResult Then

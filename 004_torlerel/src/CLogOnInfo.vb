@@ -21,6 +21,13 @@ Public Class CLogOnInfo
         LocalMachine = 2
     End Enum
 
+    ''' <summary>
+    ''' Settings of no section: the defaults, nothing read from the registry.
+    ''' </summary>
+    Friend Sub New()
+        Me.New("")
+    End Sub
+
     Friend Sub New(ByVal lStrSectionName As String)
         mvarSectionName = lStrSectionName
         mvarSubKey = "SOFTWARE\" & _

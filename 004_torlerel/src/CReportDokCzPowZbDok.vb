@@ -141,7 +141,7 @@ Public Class CReportDokCzPowZbDok
         ' The settlement tables do not go through mvarFiltr. They are limited only by the owner id
         ' or, without one, by the period range. They may therefore hold settlements for documents
         ' that tbDokumenty does not include.
-        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & eDokCzRefType.dokrozl)
+        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
         If (mvarIdWlasciciela > 0) Then
             lSqlCommand.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
         Else
@@ -179,7 +179,7 @@ Public Class CReportDokCzPowZbDok
                   "tbDokumentyRozliczen.NrDokumentu, tbPozycjeDokumentowRozliczen.IdSkladnika, tbSkladniki.Nazwa, " & _
                   "tbJm.Nazwa, tbPozycjeDokumentowRozliczen.CenaNetto"
 
-        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & eDokCzRefType.dokrozl)
+        lSqlCommand.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
         If (mvarIdWlasciciela > 0) Then
             lSqlCommand.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
         Else

@@ -50,7 +50,7 @@ Public Class CReportTarczaEnergetyczna
         lSqlCommand.OrderBy = "ORDER BY OS.Sort,OS.Id,BUD.Sort,BUD.id,LOK.Sort,LOK.id"
         ' Only units whose charge-document type is flagged as an advance charge (Zaliczka) take
         ' part in the notice.
-        lSqlCommand.WhereItems.Add("TDC.Zaliczka = " & eBoolean.Yes)
+        lSqlCommand.WhereItems.Add("TDC.Zaliczka = " & CApp.YesNo.Yes)
 
         ' The component ids are joined into a comma list. For example, ids 3 and 7 give
         ' "PDC.IdSkladnika IN (3,7)".
@@ -80,9 +80,9 @@ Public Class CReportTarczaEnergetyczna
         If mvarFiltrDokumentyCzynszowe.StatusDokumentu.Is = True Then
             Select Case mvarFiltrDokumentyCzynszowe.StatusDokumentu.Value
                 Case CBaseDokument.eStatusType.Bufor
-                    lSqlCommand.WhereItems.Add("DC.Ksiegi = " & eBoolean.No)
+                    lSqlCommand.WhereItems.Add("DC.Ksiegi = " & CApp.YesNo.No)
                 Case CBaseDokument.eStatusType.Ksiegi
-                    lSqlCommand.WhereItems.Add("DC.Ksiegi = " & eBoolean.Yes)
+                    lSqlCommand.WhereItems.Add("DC.Ksiegi = " & CApp.YesNo.Yes)
             End Select
         End If
         If mvarFiltrDokumentyCzynszowe.TypLokalu.Is = True Then lSqlCommand.WhereItems.Add("TL.Id = " & mvarFiltrDokumentyCzynszowe.TypLokalu.Item.Id)
@@ -125,8 +125,8 @@ Public Class CReportTarczaEnergetyczna
                 lDataRow = lDataTable.NewRow
                 lDataRow("IdSkladnika") = lObjSkladnik.Skladnik.Id
                 ' BPozycje tells the report whether a component has price sub-items, stored as the
-                ' eBoolean value rather than a Boolean.
-                If lObjSkladnik.Pozycje.Count > 0 Then lDataRow("BPozycje") = eBoolean.Yes Else lDataRow("BPozycje") = eBoolean.No
+                ' CApp.YesNo value rather than a Boolean.
+                If lObjSkladnik.Pozycje.Count > 0 Then lDataRow("BPozycje") = CApp.YesNo.Yes Else lDataRow("BPozycje") = CApp.YesNo.No
                 lDataRow("NazwaSkladnika") = lObjSkladnik.Skladnik.Nazwa
                 lDataRow("CenaZalBezTarczy") = lObjSkladnik.CenaZalBezTarczy
                 lDataRow("CenaZalTarcza") = lObjSkladnik.CenaZalTarcza

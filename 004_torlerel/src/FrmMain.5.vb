@@ -255,11 +255,11 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ' The form is obtained by calling Slownik a second time with the same three
+                ' The form is obtained by calling fPozycjeSlownikow a second time with the same three
                 ' arguments. Both calls must keep the same arguments or focus goes to a different
                 ' list.
-                ObjApp.Slownik(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "SLOWNIKI_CZ"
@@ -269,8 +269,8 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ' Same dictionary form, opened with Wlasciciele as the first type instead of Any.
-                ObjApp.Slownik(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "PLANKONT"
@@ -965,8 +965,8 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ObjApp.Slownik(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "FULLBACKUP"

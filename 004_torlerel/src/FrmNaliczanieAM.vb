@@ -31,9 +31,9 @@ Public NotInheritable Class FrmNaliczanieAM
         DtDataDokumentu.Value = lObject.Okres.MaxDate
 
         If Not IsNothing(lObject.RodzajDokumentuST) Then
-            ObjApp.FillAnyCbo(CboRodzajDokumentuST, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowST WHERE Rola = " & CInt(eRolaRodzajuDokumentuST.Amortyzacja) & " ORDER BY Sort", New CListItem(lObject.RodzajDokumentuST.Id), Nothing)
+            ObjApp.FillAnyCbo(CboRodzajDokumentuST, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowST WHERE Rola = " & CInt(CRodzajDokumentuST.ERola.AM_POD) & " ORDER BY Sort", New CListItem(lObject.RodzajDokumentuST.Id), Nothing)
         Else
-            ObjApp.FillAnyCbo(CboRodzajDokumentuST, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowST WHERE Rola = " & CInt(eRolaRodzajuDokumentuST.Amortyzacja) & " ORDER BY Sort", Nothing, Nothing)
+            ObjApp.FillAnyCbo(CboRodzajDokumentuST, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowST WHERE Rola = " & CInt(CRodzajDokumentuST.ERola.AM_POD) & " ORDER BY Sort", Nothing, Nothing)
         End If
 
         ' The document date is held to the period's range, defaulting to its last day.

@@ -15,7 +15,7 @@ Public Class frmCreateRachunkiWirt
         ObjApp.FillAnyCbo(CboRachunekRankowy, "SELECT Id, Nazwa FROM tbRachunkiBankowe ORDER BY Sort, Nazwa", Nothing, Nothing)
         ' Only dictionaries whose Typ equals the counterparty kind are listed; the enum goes into
         ' the SQL as its number.
-        ObjApp.FillAnyCbo(CboSlownik, "SELECT Id, Nazwa FROM tbSlowniki WHERE Typ = " & eRodzajeSlownikow.Kontrahenci & " ORDER BY Nazwa", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboSlownik, "SELECT Id, Nazwa FROM tbSlowniki WHERE Typ = " & CSlownik.eTypSlownika.Kontrahenci & " ORDER BY Nazwa", Nothing, Nothing)
     End Sub
 
 

@@ -311,7 +311,7 @@ Public NotInheritable Class frmPaczkaPolecenPrzelewu
                 Case "ZMIANADATY"
                     Dim lFrm2 As New frmData
                     Dim lItem As CDateTime
-                    Dim lDateOd As Date = CToolsDateTime.FirstDayInMonth(Now.Date)
+                    Dim lDateOd As Date = PVFirstDateOfMonth(Now.Date)
 
                     Dim ldt As Date = Now.Date
                     ' The date dialog gets the first day of the current month, today, and today

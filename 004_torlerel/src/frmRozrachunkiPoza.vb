@@ -329,7 +329,7 @@ Public NotInheritable Class frmRozrachunkiPoza
         '----------------------------------------------------------
         '       WYZEROWANIE ODSETEK
         '----------------------------------------------------------
-        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiPoza SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & CStr(CBaseRozrachunekKontaPoza.eTypRozrachunku.Zobowiazanie))
+        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiPoza SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & CStr(CApp.eTypRozrachunku.Ma))
 
         '----------------------------------------------------------
         '       TWORZENIE ZAPYTANIA
@@ -346,7 +346,7 @@ Public NotInheritable Class frmRozrachunkiPoza
         ' IdRozrachunkuWn and compared with the absolute entry amount, so the sign of the entry
         ' does not matter.
         lObjSqlCmd.Having = "HAVING (SUM(ISNULL(tbPozycjeRozrachunkowPoza.Kwota, 0)) < ABS(tbZapisyPozaksiegowe.Kwota))"
-        lObjSqlCmd.WhereItems.Add("(tbRozrachunkiPoza.Typ = " & CStr(CBaseRozrachunekKontaPoza.eTypRozrachunku.Naleznosc) & ")")
+        lObjSqlCmd.WhereItems.Add("(tbRozrachunkiPoza.Typ = " & CStr(CApp.eTypRozrachunku.Wn) & ")")
         ' Settlements without an interest type are never charged interest.
         lObjSqlCmd.WhereItems.Add("(NOT (tbRozrachunkiPoza.IdRodzajuOdsetek IS NULL))")
 

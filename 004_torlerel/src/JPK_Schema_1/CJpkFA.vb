@@ -622,7 +622,7 @@ Public Class CJpkFA
     mObjSqlComm.From = "FROM  tbDokumentyCzynszowe INNER JOIN tbTypyDokumentowCzynszowych ON tbDokumentyCzynszowe.IdTypuDokumentu = tbTypyDokumentowCzynszowych.Id"
     mObjSqlComm.OrderBy = "ORDER BY tbTypyDokumentowCzynszowych.Id, tbDokumentyCzynszowe.IdOkresu, tbDokumentyCzynszowe.NrKolejny"
     mObjSqlComm.WhereItems.Add("(tbDokumentyCzynszowe.DataDokumentu >= @DataOd AND tbDokumentyCzynszowe.DataDokumentu <= @DataDo)")
-    mObjSqlComm.WhereItems.Add("(tbTypyDokumentowCzynszowych.IdTypu = " & enumTypTypuDokumentuCzynszowego.etFV & " OR tbTypyDokumentowCzynszowych.IdTypu = " & enumTypTypuDokumentuCzynszowego.etFK & ")")
+    mObjSqlComm.WhereItems.Add("(tbTypyDokumentowCzynszowych.IdTypu = " & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat & " OR tbTypyDokumentowCzynszowych.IdTypu = " & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVatKorekta & ")")
 
     ' The dates go in as parameters. Only the type ids, which are enum values, are concatenated
     ' into the SQL text.
@@ -636,8 +636,8 @@ Public Class CJpkFA
   End Function
 
   ''' <summary>
-  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose type is Sprzedaz or
-  ''' Magazyn, and the Id must likewise stay in column 0.
+  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose type is FakturaVat or
+  ''' FakturaVatKorekta, and the Id must likewise stay in column 0.
   ''' </summary>
   Private Function GetDataTableFakturySprzMag(ByRef lObjDataTable As DataTable, ByVal lDataOd As Date, ByVal lDataDo As Date) As CRet
     Dim mObjRet As New CRet
@@ -649,7 +649,7 @@ Public Class CJpkFA
     mObjSqlComm.From = "FROM  tbDokumentySprzedazy INNER JOIN tbRodzajeDokumentowSprzedazy ON tbDokumentySprzedazy.IdRodzajuDokumentu = tbRodzajeDokumentowSprzedazy.Id"
     mObjSqlComm.OrderBy = "ORDER BY tbRodzajeDokumentowSprzedazy.Id, tbDokumentySprzedazy.IdOkresu, tbDokumentySprzedazy.NrKolejny"
     mObjSqlComm.WhereItems.Add("(tbDokumentySprzedazy.DataDokumentu >= @DataOd AND tbDokumentySprzedazy.DataDokumentu <= @DataDo)")
-    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CTypDokumentuSprzedazy.eTypDokumentuSprzedazy.Sprzedaz & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CTypDokumentuSprzedazy.eTypDokumentuSprzedazy.Magazyn & ")")
+    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVat & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVatKorekta & ")")
 
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", PVMinDate(lDataOd)))
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", PVMaxDate(lDataDo)))
