@@ -331,7 +331,7 @@ Public NotInheritable Class FrmSrodkiTrwale
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 FDokumentSTBO = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADDITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPDATEITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 FillDataGrid()
                 SetFocusRow(FindRowInDataView("Id", lDokument.SrodekTrwaly.Id))
 
@@ -344,7 +344,7 @@ Public NotInheritable Class FrmSrodkiTrwale
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 FDokumentSTOT = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADDITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPDATEITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 FillDataGrid()
                 SetFocusRow(FindRowInDataView("Id", lDokument.SrodekTrwaly.Id))
 

@@ -978,7 +978,7 @@ Public NotInheritable Class frmBo
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fDokumentKsiegowy = Nothing
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_SAVE_COMPLETED, CFormEvent.FORM_EVENT.FORM_EVENT_DELETE_COMPLETED
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 ' The grid is refreshed only when NrKontaBo resolves back to an account with the
                 ' same NrKonta.
                 lKonto = New CKonto(lDokument.NrKontaBo, "")

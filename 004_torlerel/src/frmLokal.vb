@@ -538,8 +538,8 @@ Inherits torlerel.frmBaseDbItem
     Select Case e.Event
       Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
         fMiernikLokalu = Nothing
-      ' NEXT is committed just like OK, so saving and moving on both store the meter.
-      Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_NEXT
+      ' A saved meter, added or changed, is stored just like on OK.
+      Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
         Dim lMiernikLokalu As CMiernikLokalu = e.Item
         If (lMiernikLokalu.Index >= 0) Then
           lLokal.Mierniki(lMiernikLokalu.Index) = lMiernikLokalu

@@ -417,7 +417,7 @@ Public NotInheritable Class frmNaliczanie
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fTekst = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_RECORD_ADDED, CFormEvent.FORM_EVENT.FORM_EVENT_RECORD_SAVED
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 lObjTekst = CType(e.Item, CTekst)
                 Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & 0 & " ORDER BY Data DESC, Nazwa", New CListItem(lObjTekst.Id, Format(lObjTekst.Data, "yyyy-MM-dd") & " - " & lObjTekst.Nazwa), New CListItem(0, "Brak"))
         End Select

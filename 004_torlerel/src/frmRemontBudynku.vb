@@ -272,7 +272,7 @@ Public NotInheritable Class frmRemontBudynku
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fPracaRemontu = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_APPLY
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 lobjPrace = CType(e.Item, CPracaRemontu)
                 ' An index of 0 or more replaces that entry in place; otherwise the work is
                 ' appended.

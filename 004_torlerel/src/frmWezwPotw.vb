@@ -127,7 +127,7 @@ Public NotInheritable Class frmWezwPotw
         ' Add and Save both store the returned template and rebuild the list. Close clears the
         ' reference so the button can open a new editor.
         Select Case e.Event
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM
                 wp.Tekst = CType(e.Item, CTekst)
                 FillCboTekst()
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
