@@ -636,8 +636,8 @@ Public Class CJpkFA
   End Function
 
   ''' <summary>
-  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose kind is a VAT invoice or
-  ''' its correction, and the Id must likewise stay in column 0.
+  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose type is FakturaVat or
+  ''' FakturaVatKorekta, and the Id must likewise stay in column 0.
   ''' </summary>
   Private Function GetDataTableFakturySprzMag(ByRef lObjDataTable As DataTable, ByVal lDataOd As Date, ByVal lDataDo As Date) As CRet
     Dim mObjRet As New CRet
