@@ -40,7 +40,7 @@ Public Class CKsefService
     Public Shared Sub FillCboService(lObjCbo As ComboBox, lSelectedName As String)
         lObjCbo.Items.Clear()
         For Each lService In Services
-            lObjCbo.Items.Add(New CListItem(, lService.Name))
+            lObjCbo.Items.Add(New CListItem(0, lService.Name))
         Next
         ' These indexes assume the order built in Services: TEST, DEMO, KSEF. Any other name
         ' leaves the box with no selection after Clear.

@@ -7,7 +7,7 @@ Public Class CMiesiace
   Inherits CBaseDbCollection
 
   Friend Sub New()
-    MyBase.New(Nothing)
+    MyBase.New()
     PrepareDefaultValues()
   End Sub
 

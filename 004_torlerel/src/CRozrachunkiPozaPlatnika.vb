@@ -17,7 +17,7 @@ Public Class CRozrachunkiPozaPlatnika
     Dim mvarRozliczone As CApp.YesNo = CApp.YesNo.No
 
     Friend Sub New(ByVal lObjPlatnik As CPozycjaSlownika, ByVal lObjOkres As COkres, ByVal lTyp As CApp.eTypRozrachunku, ByVal lRozliczone As CApp.YesNo)
-        MyBase.New(Nothing)
+        MyBase.New()
         mvarPlatnik = lObjPlatnik
         mvarTyp = lTyp
         mvarOkres = lObjOkres

@@ -98,7 +98,7 @@ Public Class CTxtImportFileAlreTraKsiegi01
             lObjDokumentImport.Tresc = lObjRow.Fields("Tresc").Value
 
             ' The period is chosen by the year and month of DataDokumentu.
-            lObjDokumentImport.Okres = ObjApp.Okresy.Item(Year(lObjDokumentImport.DataDokumentu), Month(lObjDokumentImport.DataDokumentu))
+            lObjDokumentImport.Okres = ObjApp.Okresy.ItemByRokMiesiac(Year(lObjDokumentImport.DataDokumentu), Month(lObjDokumentImport.DataDokumentu))
             lObjDokumentImport.RejestrDokumentow = ObjApp.RejestryDokumentow.GetItemBySymbol(lObjRow.Fields("SymbolRejestru").Value)
 
             ' An unknown register symbol gets an empty register instead of Nothing, because

@@ -71,7 +71,7 @@ Public Class PVZapisPozaksiegowy
             Dim TypZapisu As String = ""
             If PVIsDecimal(TxtKwota.Text) Then
                 Kwota = PVToDecimal(TxtKwota.Text, 2)
-                TypZapisu = .TypZapisuPoza(Konto, Kwota)
+                TypZapisu = .GetTypZapisuAsText(Konto, Kwota)
             End If
 
             TxtTypZapisu.Text = TypZapisu

@@ -677,12 +677,12 @@ Public NotInheritable Class frmDokumentKsiegowy
 
                     If IsNothing(lObjZapisKsiegowy) Then Exit Sub
 
-                    If Not IsNothing(lObjZapisKsiegowy.Konto.GrupaCechyZapisu) Then
+                    If Not IsNothing(CType(lObjZapisKsiegowy.Konto, CKonto).GrupaCechyZapisu) Then
                         Dim lObjCechaZapisu As CCechaZapisu
                         If Not IsNothing(lObjZapisKsiegowy.CechaZapisu) Then
                             lObjCechaZapisu = lObjZapisKsiegowy.CechaZapisu
                         Else
-                            lObjCechaZapisu = lObjZapisKsiegowy.Konto.GrupaCechyZapisu.GetCecha(Nothing)
+                            lObjCechaZapisu = CType(lObjZapisKsiegowy.Konto, CKonto).GrupaCechyZapisu.GetCecha(Nothing)
                         End If
                         mvarBCechy = True
                         Dim fCechaZapisu As New frmCechyZapisow

@@ -496,7 +496,7 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
         lObjListVItem.SubItems.Add(lObjZapis.Konto.ToText)
         ' Trim removes any leading blanks the pattern's literal spaces can leave.
         lObjListVItem.SubItems.Add(Trim(Format(lObjZapis.Kwota, "### ### ##0.00")))
-        lObjListVItem.SubItems.Add(lObjZapis.TypOperacji(lObjZapis.Konto, lObjZapis.Kwota))
+        lObjListVItem.SubItems.Add(lObjZapis.GetTypZapisuAsText(lObjZapis.Konto, lObjZapis.Kwota))
         lObjListVItem.SubItems.Add(lObjZapis.Opis)
         If lObjZapis.Konto.Rozrachunkowe Then
             ' Image 1 marks a settlement account, image 0 any other account.

@@ -209,7 +209,7 @@ Public NotInheritable Class frmDokumentyPozaksiegowe
                   fDokumentPozaZak.Show()
                   fDokumentPozaZak.PVSetFocus("DEFAULT")
 
-                Case CDokumentPozaksiegowy.eRola.WBIn, CDokumentPozaksiegowy.eRola.WBOut, CDokumentPozaksiegowy.eRola.WBWplata, CDokumentPozaksiegowy.eRola.WBWyplata
+                Case CDokumentPozaksiegowy.eRola.WBPrzychody, CDokumentPozaksiegowy.eRola.WBKoszty, CDokumentPozaksiegowy.eRola.WBWplata, CDokumentPozaksiegowy.eRola.WBWyplata
                   fDokumentPozaWb = New frmDokumentPozaWb
                   fDokumentPozaWb.Item = lObjDokument
                   fDokumentPozaWb.Show()

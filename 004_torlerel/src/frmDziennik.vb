@@ -37,16 +37,16 @@ Public NotInheritable Class frmDziennik
 
     Protected Overrides Sub PVFillDataGridColumns(ByVal lObjColumns As CFormDataGridColumns)
         Dim lFiltr As CFiltrDziennik = Filtr
-        lObjColumns.Add(New CFormDataGridColumn("NrKolejny", "Nr kolejny", 80, HorizontalAlignment.Right, , True))
-        lObjColumns.Add(New CFormDataGridColumn("DataDokumentu", "Data dok.", 80, HorizontalAlignment.Center, , True))
-        lObjColumns.Add(New CFormDataGridColumn("NrKsiegowy", "Nr księgowy", 100, HorizontalAlignment.Left, , True))
-        lObjColumns.Add(New CFormDataGridColumn("NrDokumentu", "Nr dokumentu", 100, HorizontalAlignment.Left, , True))
-        lObjColumns.Add(New CFormDataGridColumn("NrKonta", "Nr konta", 100, HorizontalAlignment.Left, , True))
+        lObjColumns.Add(New CFormDataGridColumn("NrKolejny", "Nr kolejny", 80, HorizontalAlignment.Right, "", True))
+        lObjColumns.Add(New CFormDataGridColumn("DataDokumentu", "Data dok.", 80, HorizontalAlignment.Center, "", True))
+        lObjColumns.Add(New CFormDataGridColumn("NrKsiegowy", "Nr księgowy", 100, HorizontalAlignment.Left, "", True))
+        lObjColumns.Add(New CFormDataGridColumn("NrDokumentu", "Nr dokumentu", 100, HorizontalAlignment.Left, "", True))
+        lObjColumns.Add(New CFormDataGridColumn("NrKonta", "Nr konta", 100, HorizontalAlignment.Left, "", True))
         ' Spaces group the thousands, e.g. 1234567.5 shows as 1 234 567.50, with the decimal mark
         ' taken from the culture.
         lObjColumns.Add(New CFormDataGridColumn("KwotaWn", "Kwota Wn", 100, HorizontalAlignment.Right, "### ### ##0.00", True))
         lObjColumns.Add(New CFormDataGridColumn("KwotaMa", "Kwota Ma", 100, HorizontalAlignment.Right, "### ### ##0.00", True))
-        lObjColumns.Add(New CFormDataGridColumn("Opis", "Opis operacji", 100, HorizontalAlignment.Left, , True))
+        lObjColumns.Add(New CFormDataGridColumn("Opis", "Opis operacji", 100, HorizontalAlignment.Left, "", True))
         DtGrid.FullRowSelect = True
         DtGrid.IsEditable = False
         DtGrid.AllowSorting = False

@@ -15,8 +15,8 @@ Public NotInheritable Class frmJpkParams
         Text = "JPK_VAT"
 
         ' If CelZlozenia is neither value, both buttons stay unchecked.
-        RbCelZlozeniaZlozenie.Checked = (mItem.CelZlozenia = CJpkParams.eCelZlozenia.Zlozenie)
-        RbCelZlozeniaKorekta.Checked = (mItem.CelZlozenia = CJpkParams.eCelZlozenia.Korekta)
+        RbCelZlozeniaZlozenie.Checked = (mItem.CelZlozenia = CJpkParams.V_JPK_CELZLOZENIA_ZLOZENIE)
+        RbCelZlozeniaKorekta.Checked = (mItem.CelZlozenia = CJpkParams.V_JPK_CELZLOZENIA_KOREKTA)
 
         PVKlawisze()
 
@@ -29,9 +29,9 @@ Public NotInheritable Class frmJpkParams
 
         ' Anything other than Zlozenie is saved as Korekta, even when neither button is checked.
         If (RbCelZlozeniaZlozenie.Checked) Then
-            mItem.CelZlozenia = CJpkParams.eCelZlozenia.Zlozenie
+            mItem.CelZlozenia = CJpkParams.V_JPK_CELZLOZENIA_ZLOZENIE
         Else
-            mItem.CelZlozenia = CJpkParams.eCelZlozenia.Korekta
+            mItem.CelZlozenia = CJpkParams.V_JPK_CELZLOZENIA_KOREKTA
         End If
 
     End Sub

@@ -276,8 +276,8 @@ Public NotInheritable Class frmJpkV7Params
         If aInfoList.BResult And aItem.Ewidencja = CApp.YesNo.Yes Then
             Dim aXml As PVXML.CBaseXmlElement = Nothing
             'Wybieram okresy JPK
-            Dim AktOk As COkres = ObjApp.Okresy.Item(CShort(aItem.Rok), CShort(aItem.Miesiac))
-            Dim NastOk As COkres = ObjApp.Okresy.Item(CShort(aItem.Rok), CShort(aItem.Miesiac))
+            Dim AktOk As COkres = ObjApp.Okresy.ItemByRokMiesiac(CShort(aItem.Rok), CShort(aItem.Miesiac))
+            Dim NastOk As COkres = ObjApp.Okresy.ItemByRokMiesiac(CShort(aItem.Rok), CShort(aItem.Miesiac))
             aInfoList = aJpkV7_Base.FillEwidencja(aXml, AktOk, NastOk)
             If aInfoList.BResult Then
                 aJpkV7_Base.AddEwidencja(aXml)

@@ -45,7 +45,7 @@ Public NotInheritable Class frmOkresy
         Return New CSecurityRole(ObjApp.Db, CSecurityRoles.eRoleValue.Okresy)
     End Function
     Protected Overloads Overrides Sub PVFillListVItem(ByRef lObjListVItem As System.Windows.Forms.ListViewItem, ByVal lObjRow As System.Data.DataRow)
-        Dim cls As COkres = New COkres(lObjRow.Item("Id"))
+        Dim cls As COkres = New COkres(CInt(lObjRow.Item("Id")))
         ' Any status other than Zamkniety is shown as open.
         lObjListVItem.Text = cls.Nazwa & " (" & IIf(cls.Status = COkres.StatusOkresu.Zamkniety, "Zamknięty", "Otwarty") & ")"
         lObjListVItem.Tag = New CTag(cls.Id)

@@ -112,7 +112,7 @@ Public NotInheritable Class frmPlanKont
     ''' </summary>
     Protected Overrides Sub PVFillTreeVNode(ByVal lObjNode As System.Windows.Forms.TreeNode, ByVal lObjDataRow As System.Data.DataRow)
         lObjNode.Text = lObjDataRow.Item("NrKonta") & "   " & lObjDataRow.Item("Nazwa")
-        lObjNode.Tag = New CTag(lObjDataRow.Item("Id"), "CKonto")
+        lObjNode.Tag = New CTag(CInt(lObjDataRow.Item("Id")), "CKonto")
         If Not IsDBNull(lObjDataRow.Item("IdSlownika")) Then
             lObjNode.ImageIndex = 2
             lObjNode.SelectedImageIndex = 2

@@ -350,9 +350,9 @@ Public NotInheritable Class frmPozycjaRaportuKs
                 ' Cost groups default to ObrotyWnKonta and revenue to ObrotyMaKonta. Any other
                 ' group keeps the default of CKwotaRaportuKs.
                 Select Case lKonto.Zespol
-                    Case CKonto.eZespol.ZKosztyRodzajowe, CKonto.eZespol.ZKosztyFunkcjonalne
+                    Case 4, 5
                         lKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyWnKonta
-                    Case CKonto.eZespol.ZPrzychody
+                    Case 7
                         lKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyMaKonta
                 End Select
 
@@ -484,9 +484,9 @@ Public NotInheritable Class frmPozycjaRaportuKs
                                 loKwotaRaportu.Konto = loKontoNr
 
                                 Select Case loKontoNr.Zespol
-                                    Case CKonto.eZespol.ZKosztyRodzajowe, CKonto.eZespol.ZKosztyFunkcjonalne
+                                    Case 4, 5
                                         loKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyWnKonta
-                                    Case CKonto.eZespol.ZPrzychody
+                                    Case 7
                                         loKwotaRaportu.TypKwoty = CKwotaRaportuKs.eTypKwoty.ObrotyMaKonta
                                 End Select
 

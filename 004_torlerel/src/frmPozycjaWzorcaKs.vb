@@ -120,7 +120,7 @@ Public NotInheritable Class frmPozycjaWzorcaKs
                     ' A new entry takes the side opposite the first entry's side; with an empty
                     ' list it keeps its default side.
                     If loObj.Zapisy.Count > 0 Then
-                        Select Case loObj.Zapisy.FirstItem.Strona
+                        Select Case CType(loObj.Zapisy.FirstItem, CZapisWzorcaKs).Strona
                             Case CApp.WnMa.Wn
                                 loZapis.Strona = CApp.WnMa.Ma
                             Case CApp.WnMa.Ma

@@ -15,9 +15,9 @@ Public Class frmPrintRozrNotaOds
   Protected Overrides Sub PVFillForm()
     With CType(Me.Item, CPrintRozrNotaOds)
       ' If Zakres matches no option, all three buttons start unchecked.
-      RbAll.Checked = .Zakres = CPrintRozrNotaOds.eZakres.All
-      RbNotyNie.Checked = .Zakres = CPrintRozrNotaOds.eZakres.NieZaksiegowane
-      RbNotyTak.Checked = .Zakres = CPrintRozrNotaOds.eZakres.Zaksiegowane
+      RbAll.Checked = .Zakres = CBaseReportRozrNotaOds.eZakres.All
+      RbNotyNie.Checked = .Zakres = CBaseReportRozrNotaOds.eZakres.NieZaksiegowane
+      RbNotyTak.Checked = .Zakres = CBaseReportRozrNotaOds.eZakres.Zaksiegowane
     End With
   End Sub
 
@@ -26,9 +26,9 @@ Public Class frmPrintRozrNotaOds
   ''' </summary>
   Protected Overrides Sub PVFillObject()
     With CType(Me.Item, CPrintRozrNotaOds)
-      If RbAll.Checked Then .Zakres = CPrintRozrNotaOds.eZakres.All
-      If RbNotyNie.Checked Then .Zakres = CPrintRozrNotaOds.eZakres.NieZaksiegowane
-      If RbNotyTak.Checked Then .Zakres = CPrintRozrNotaOds.eZakres.Zaksiegowane
+      If RbAll.Checked Then .Zakres = CBaseReportRozrNotaOds.eZakres.All
+      If RbNotyNie.Checked Then .Zakres = CBaseReportRozrNotaOds.eZakres.NieZaksiegowane
+      If RbNotyTak.Checked Then .Zakres = CBaseReportRozrNotaOds.eZakres.Zaksiegowane
     End With
   End Sub
 

@@ -83,7 +83,7 @@ Public NotInheritable Class frmRaportKsImportEw
             Dim oOkres As COkresEwidencji = oEwidencja.Okresy.ItemByRok(oItem.Text)
 
             Dim sDbName As String = ""
-            sDbName = oEwidencja.PathName(oOkres.Rok)
+            sDbName = oEwidencja.DatabaseNameSql(oOkres.Rok)
 
             Dim oRet As New CRet
             Dim oDb As New CDb

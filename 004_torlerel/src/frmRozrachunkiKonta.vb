@@ -1209,7 +1209,7 @@ Public NotInheritable Class frmRozrachunkiKonta
       lObjDokument = lObjDokumentOdsetkowy.Dokument
       ' A booked note can be deleted only when its accounting document exists and that document's
       ' status is not Zaksiegowany.
-      Me.CtxMnuNotyTakDelete.Enabled = (Not IsNothing(lObjDokument)) AndAlso (lObjDokument.Status <> CApp.StatusDokumentu.Zaksiegowany)
+      Me.CtxMnuNotyTakDelete.Enabled = (Not IsNothing(lObjDokument)) AndAlso (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi)
     Else
       Me.CtxMnuNotyTakDelete.Enabled = False
     End If
@@ -1235,7 +1235,7 @@ Public NotInheritable Class frmRozrachunkiKonta
         ' note delete succeeded, and ObjApp.Db is committed only when both succeeded.
         lObjDokument = lObjDokumentOdsetkowy.Dokument
 
-        If lObjDokument.Status <> CApp.StatusDokumentu.Zaksiegowany Then
+        If lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi Then
 
           ObjApp.Db.BeginTransaction()
           lObjDokumentOdsetkowy.BeginTrans()

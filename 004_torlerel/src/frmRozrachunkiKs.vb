@@ -72,13 +72,13 @@ Public NotInheritable Class frmRozrachunkiKs
     End Property
 
     Protected Overrides Sub PVFillDataGridColumns(ByVal lObjColumns As CFormDataGridColumns)
-        lObjColumns.Add(New CFormDataGridColumn("NrKonta", "Nr konta", 70, HorizontalAlignment.Left))
-        lObjColumns.Add(New CFormDataGridColumn("NazwaKonta", "Nazwa konta", 200, HorizontalAlignment.Left))
+        lObjColumns.Add(New CFormDataGridColumn("NrKonta", "Nr konta", 70, HorizontalAlignment.Left, "", True))
+        lObjColumns.Add(New CFormDataGridColumn("NazwaKonta", "Nazwa konta", 200, HorizontalAlignment.Left, "", True))
         ' Kwota is the principal balance. A negative value means the account is in arrears, which
         ' is the sign the SMS and e-mail rules depend on.
-        lObjColumns.Add(New CFormDataGridColumn("Kwota", "Saldo nal. gł.", 120, HorizontalAlignment.Right, "### ### ##0.00"))
-        lObjColumns.Add(New CFormDataGridColumn("KwotaOdsetek", "Odsetki", 80, HorizontalAlignment.Right, "### ### ##0.00"))
-        lObjColumns.Add(New CFormDataGridColumn("Saldo", "Saldo", 120, HorizontalAlignment.Right, "### ### ##0.00"))
+        lObjColumns.Add(New CFormDataGridColumn("Kwota", "Saldo nal. gł.", 120, HorizontalAlignment.Right, "### ### ##0.00", True))
+        lObjColumns.Add(New CFormDataGridColumn("KwotaOdsetek", "Odsetki", 80, HorizontalAlignment.Right, "### ### ##0.00", True))
+        lObjColumns.Add(New CFormDataGridColumn("Saldo", "Saldo", 120, HorizontalAlignment.Right, "### ### ##0.00", True))
         DtGrid.FullRowSelect = True
         DtGrid.IsEditable = True
     End Sub
@@ -701,7 +701,7 @@ Public NotInheritable Class frmRozrachunkiKs
         Dim mIdRozrachunku As Integer = 0
 
         'USUNIECIE ZAPISOW POSREDNICH - ODSETKI
-        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & CBaseRozrachunek.eTypRozrachunku.Odsetki)
+        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & CApp.eTypRozrachunku.Ma)
         ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Rozliczony = " & CApp.YesNo.Yes)
 
         ' Only principal rows that have an interest kind are read. Kwota is the booking's absolute
@@ -713,7 +713,7 @@ Public NotInheritable Class frmRozrachunkiKs
         ' Keeps rows that are still partly unpaid, and rows that are fully paid but not yet
         ' flagged Rozliczony. Rows where payments exceed the amount are never returned.
         mSqlCmd.Having = "HAVING (SUM(ISNULL(tbPozycjeRozrachunkowKs.Kwota, 0)) < ABS(tbZapisy.KwotaWn - tbZapisy.KwotaMa)) OR ((SUM(ISNULL(tbPozycjeRozrachunkowKs.Kwota, 0)) = ABS(tbZapisy.KwotaWn - tbZapisy.KwotaMa)) AND tbRozrachunkiKs.Rozliczony = " & CApp.YesNo.No & ")"
-        mSqlCmd.WhereItems.Add("(tbRozrachunkiKs.Typ = " & CBaseRozrachunek.eTypRozrachunku.NaleznoscGlowna & ")")
+        mSqlCmd.WhereItems.Add("(tbRozrachunkiKs.Typ = " & CApp.eTypRozrachunku.Wn & ")")
         mSqlCmd.WhereItems.Add("(NOT (tbRozrachunkiKs.IdRodzajuOdsetek IS NULL))")
         mFiltrKonta = New CFiltrKonto(mObjFiltr.FiltrKonto.Konto, "tbZapisy.IdKonta", "tbZapisy.IdPozycjiSlownika", "tbZapisy.NrKontaValue")
         ' The account filter is applied to the tbZapisy columns, so only the SELECT is narrowed,

@@ -237,7 +237,7 @@ Public NotInheritable Class frmSaldaKontPoza
                     lObjLogOnInfo.ServerName = ObjApp.MainConfig.LogOnInfo.ServerName
                     ' The connection copies the current server and user but points at the database
                     ' for year Rok - 1. That year must have an entry in ObjApp.Ewidencja.
-                    lObjLogOnInfo.DatabaseName = ObjApp.Ewidencja.Item(ObjApp.Ewidencja.AktOkres.Rok - 1)
+                    lObjLogOnInfo.DatabaseName = ObjApp.Ewidencja.DatabaseNameSql(ObjApp.Ewidencja.AktOkres.Rok - 1)
                     lObjLogOnInfo.UserName = ObjApp.MainConfig.LogOnInfo.UserName
                     lObjLogOnInfo.Password = ObjApp.MainConfig.LogOnInfo.Password
 
@@ -287,7 +287,7 @@ Public NotInheritable Class frmSaldaKontPoza
                     lObjLogOnInfo = New CLogOnInfo("")
                     lObjLogOnInfo.ComputerName = ObjApp.MainConfig.LogOnInfo.ComputerName
                     lObjLogOnInfo.ServerName = ObjApp.MainConfig.LogOnInfo.ServerName
-                    lObjLogOnInfo.DatabaseName = ObjApp.Ewidencja.Item(ObjApp.Ewidencja.AktOkres.Rok - 1)
+                    lObjLogOnInfo.DatabaseName = ObjApp.Ewidencja.DatabaseNameSql(ObjApp.Ewidencja.AktOkres.Rok - 1)
                     lObjLogOnInfo.UserName = ObjApp.MainConfig.LogOnInfo.UserName
                     lObjLogOnInfo.Password = ObjApp.MainConfig.LogOnInfo.Password
 
