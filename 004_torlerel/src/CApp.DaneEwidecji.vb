@@ -468,7 +468,7 @@ Partial Public Class CApp
         lDt = Db.GetDataTable(lSqlCmd)
         If Not IsNothing(lDt) Then
             If lDt.Rows.Count > 0 Then
-                lFolderPrzesylekEmail = New CFolderPrzesylekEmail(lDt.Rows(0).Item("Id"))
+                lFolderPrzesylekEmail = New CFolderPrzesylekEmail(CInt(lDt.Rows(0).Item("Id")))
             End If
         End If
         GetFolderPrzesylekEmail = lFolderPrzesylekEmail

@@ -110,9 +110,9 @@ Partial Public Class CApp
         lSqlCmd.OrderBy = "ORDER BY Sort, Nazwa"
         Select Case lRodzaj
             Case ERodzajRachunkuBankowego.Glowny
-                lSqlCmd.WhereItems.Add("RachunkiWirt = " & CRachunekBankowy.eRachunkiWirt.GlowneEwidencji)
+                lSqlCmd.WhereItems.Add("RachunkiWirt = " & CApp.YesNo.No)
             Case ERodzajRachunkuBankowego.Wirtualny
-                lSqlCmd.WhereItems.Add("RachunkiWirt = " & CRachunekBankowy.eRachunkiWirt.Wirtualne)
+                lSqlCmd.WhereItems.Add("RachunkiWirt = " & CApp.YesNo.Yes)
         End Select
         lObjCbo.Items.Clear()
         lDt = Me.Db.GetDataTable(lSqlCmd)
@@ -141,7 +141,7 @@ Partial Public Class CApp
         lSqlCmd.Command = "SELECT Id, Nazwa, NrRachunku"
         lSqlCmd.From = "FROM tbRachunkiBankowe"
         lSqlCmd.OrderBy = "ORDER BY Sort, Nazwa"
-        lSqlCmd.WhereItems.Add("RachunkiWirt = " & CRachunekBankowy.eRachunkiWirt.GlowneEwidencji)
+        lSqlCmd.WhereItems.Add("RachunkiWirt = " & CApp.YesNo.No)
         lObjCbo.Items.Clear()
         lDt = Me.Db.GetDataTable(lSqlCmd)
         For Each lDr In lDt.Rows

@@ -22,7 +22,7 @@ Partial Public Class CDatabaseVersion
             ' default of 1 passed here.
             lTableName = "tbSkladnikiRozliczen"
             If Not lDbTools.ExistColumn(lTableName, "Zaliczki") Then
-                lRet = lDbTools.CreateColumn(lTableName, "Zaliczki", CSqlDatabaseTools.eFieldType.bit, 0, 0, False, 1)
+                lRet = lDbTools.CreateColumn(lTableName, "Zaliczki", CSqlDatabaseTools.eFieldType.boolean, 0, 0, False, 1)
             End If
         End If
 

@@ -378,7 +378,7 @@ Public Class CDb
       ObjApp.Okresy.FillCollection(True)
       If ObjApp.Okresy.Count > 0 Then
         lObjUser.Config.Okres = New COkres(ObjApp.Okresy.LastItem.Id)
-        lObjUser.Config.DataSystemowa = ObjApp.Okresy.LastItem.MaxDate
+        lObjUser.Config.DataSystemowa = CType(ObjApp.Okresy.LastItem, COkres).MaxDate
       End If
       BeginTransaction()
       lRet = lObjUser.Save

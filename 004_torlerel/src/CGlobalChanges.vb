@@ -28,7 +28,7 @@ Public Class CGlobalChanges
         Try
             lObjLogInfo.ComputerName = ObjApp.MainConfig.LogOnInfo.ComputerName
             lObjLogInfo.ServerName = ObjApp.MainConfig.LogOnInfo.ServerName
-            lObjLogInfo.DatabaseName = lObjEwidencja.DatabaseName(lObjOkresEwidencji.Rok)
+            lObjLogInfo.DatabaseName = lObjEwidencja.DatabaseNameSql(lObjOkresEwidencji.Rok)
             lObjLogInfo.UserName = ObjApp.MainConfig.LogOnInfo.UserName
             lObjLogInfo.Password = ObjApp.MainConfig.LogOnInfo.Password
 
@@ -1078,7 +1078,7 @@ Public Class CGlobalChanges
                             lObjSqlComm = ObjApp.Db.CreateCommand
                             ' VB's & operator turns the enum into its numeric value, so the filter
                             ' compares RachunkiWirt with a number.
-                            lObjSqlComm.CommandText = "SELECT * FROM tbRachunkiBankowe WHERE RachunkiWirt = " & CApp.YesNo.eYes
+                            lObjSqlComm.CommandText = "SELECT * FROM tbRachunkiBankowe WHERE RachunkiWirt = " & CApp.YesNo.Yes
                             lDs = ObjApp.Db.GetDataTable(lObjSqlComm)
 
                             Try
@@ -1177,7 +1177,7 @@ Public Class CGlobalChanges
                 lObjLogOnInfo = New CLogOnInfo("")
                 lObjLogOnInfo.ComputerName = ObjApp.MainConfig.LogOnInfo.ComputerName
                 lObjLogOnInfo.ServerName = ObjApp.MainConfig.LogOnInfo.ServerName
-                lObjLogOnInfo.DatabaseName = lObjEwidencja.DatabaseName(lObjOkres.Rok)
+                lObjLogOnInfo.DatabaseName = lObjEwidencja.DatabaseNameSql(lObjOkres.Rok)
                 lObjLogOnInfo.UserName = ObjApp.MainConfig.LogOnInfo.UserName
                 lObjLogOnInfo.Password = ObjApp.MainConfig.LogOnInfo.Password
                 lObjDb = New CSqlDatabaseTools
@@ -1436,7 +1436,7 @@ Public Class CGlobalChanges
 
                     ' An account that requires posting features is reported as an error whenever
                     ' it has a feature group and WymagajCechZapisow is anything but Nie.
-                    If Not IsNothing(lObjKonto.GrupaCechyZapisu) AndAlso lObjKonto.WymagajCechZapisow <> CBaseCechaZapisu.eWymagajCech.Nie Then
+                    If Not IsNothing(lObjKonto.GrupaCechyZapisu) AndAlso lObjKonto.WymagajCechZapisow <> CApp.YesNo.No Then
                         lObjImpExp.AddChkInfoListItemError("W ewidencji " & lObjImpExpEwidencja.Nazwa & " konto nr " & lObjGlobalImpExpKonto.NrKonta & " wymaga cech zapisów księgowych!")
                     End If
                 Else

@@ -905,7 +905,7 @@ Public Class CGlobalImpExp
                 End If
             Next
         Else
-            vObjDok.NrKontaWn = lObjDokCz.Pozycje(0).Skladnik.NrKonta4XXEksport
+            vObjDok.NrKontaWn = CType(lObjDokCz.Pozycje(0), CPozycjaDokumentuCzynszowego).Skladnik.NrKonta4XXEksport
             vObjDok.KwotaWn = lObjDokCz.WrBrutto
         End If
         Return vObjDok

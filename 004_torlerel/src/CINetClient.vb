@@ -626,7 +626,7 @@ Public Class CINetClient
                                         ", tbKonta.NrKontaValue" &
                                         ", tbKonta.Rozrachunkowe"
                                 lObjSqlCmd.From = "FROM tbKonta INNER JOIN tbSlowniki ON tbKonta.IdSlownika = tbSlowniki.Id LEFT OUTER JOIN tbKonta AS tbKonta_1 ON tbKonta.IdParent = tbKonta_1.Id"
-                                lObjSqlCmd.WhereItems.Add("(tbSlowniki.Typ = " & CApp.eTypSlownika.tsPlanKont & ")")
+                                lObjSqlCmd.WhereItems.Add("(tbSlowniki.Typ = " & CSlownik.eTypSlownika.KontaKsiegowe & ")")
                                 ' tbZapisy below uses the same NrKontaValue prefix filter. Keep
                                 ' the two in step, or exported entries will point at accounts that
                                 ' were not exported.
@@ -660,7 +660,7 @@ Public Class CINetClient
                                         ", tbZapisy.IdPozycjiSlownika" &
                                         ", tbZapisy.NrKontaValue"
                                 lObjSqlCmd.From = "FROM tbZapisy INNER JOIN tbPozycjeDokumentow ON tbZapisy.IdPozycjiDokumentu = tbPozycjeDokumentow.Id INNER JOIN tbDokumenty ON tbPozycjeDokumentow.IdDokumentu = tbDokumenty.Id INNER JOIN tbPozycjeSlownikow ON tbZapisy.IdPozycjiSlownika = tbPozycjeSlownikow.Id INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id"
-                                lObjSqlCmd.WhereItems.Add("(tbSlowniki.Typ = " & CApp.eTypSlownika.tsPlanKont & ")")
+                                lObjSqlCmd.WhereItems.Add("(tbSlowniki.Typ = " & CSlownik.eTypSlownika.KontaKsiegowe & ")")
                                 lObjSqlCmd.WhereItems.Add("(tbPozycjeSlownikow.INet = " & CApp.YesNo.Yes & ")")
                                 lObjSqlCmd.WhereItems.Add("(tbZapisy.RokMiesiac >= " & lObjINetParams.RokMiesiacOd & ")")
                                 lObjSqlCmd.WhereItems.Add("(tbZapisy.RokMiesiac <= " & lObjINetParams.RokMiesiacDo & ")")
@@ -690,7 +690,7 @@ Public Class CINetClient
                                 lObjSqlCmd.From = "tbTeksty"
                                 ' Only texts of type Pismo are exported, and without a period
                                 ' filter.
-                                lObjSqlCmd.WhereItems.Add("Typ = " & CApp.eTyp.Pismo)
+                                lObjSqlCmd.WhereItems.Add("Typ = " & CTekst.eTypTekstu.Pismo)
 
                                 lObjDT = GetDataTable(lStrTableName, lObjSqlCmd)
 

@@ -101,39 +101,39 @@ Public Class CImportAltador
 			If lRet.BResult = True Then
 				RaiseEvent Status(20, "Tworzenie definicji krajów ...")
 				lObjKredyt = New CKraj
-				lObjKredyt.CreateDefaultValues()
+				lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(20, "Tworzenie definicji rodzajów odsetek ...")
 				lObjKredyt = New CRodzajOdsetek
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(22, "Tworzenie definicji typów podatku vat ...")
 				lObjKredyt = New CTypVat
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(23, "Tworzenie definicji sposobów zapłaty ...")
 				lObjKredyt = New CSposobZaplaty
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(25, "Tworzenie definicji dokumentów czynszowych ...")
 				lObjKredyt = New CTypDokumentuCzynszowego
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(25, "Tworzenie definicji rachunków bankowych ...")
 				lObjKredyt = New CRachunekBankowy
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(25, "Tworzenie definicji stawek vat ...")
 				lObjKredyt = New CStawkaVat
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(25, "Tworzenie definicji rejestrów dokumentów księgowych ...")
 				lObjKredyt = New CRejestrDokumentow
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 
 				RaiseEvent Status(25, "Tworzenie definicji rejestrów vat ...")
 				lObjKredyt = New CRejestrVat
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 			End If
 
 			' The steps below depend on one another through the mapping rows. SLOWNIKL,
@@ -177,13 +177,13 @@ Public Class CImportAltador
 			If lRet.BResult = True Then
 				RaiseEvent Status(25, "Tworzenie jednostek miar ...")
 				lObjKredyt = New CJm
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 			End If
 
 			If lRet.BResult = True Then
 				RaiseEvent Status(25, "Tworzenie zestawów składników ...")
 				lObjKredyt = New CZestawSkladnikow
-				Call lObjKredyt.CreateDefaultValues()
+				Call lObjKredyt.CreateDefaultValues(ObjApp.Db)
 			End If
 
 			If lRet.BResult = True Then
@@ -302,7 +302,7 @@ Public Class CImportAltador
 					lObjDBZap = Nothing
 					lObjDBZap = New CZapisKsiegowy(lObjDBPoz)
 
-					lObjDBZap.Konto = New CKonto(lStrNewNrKonta)
+					lObjDBZap.Konto = New CKonto(lStrNewNrKonta, "")
 					lObjDBZap.KwotaWn = lWnMa.KwotaWn
 					lObjDBZap.KwotaMa = lWnMa.KwotaMa
 
@@ -324,7 +324,7 @@ Public Class CImportAltador
 					' & binds looser than -, so this reads "ODS " & (Rok - 1): for a first period
 					' in 2009 the number is "ODS 2008".
 					lObjOds.NrDokumentu = "ODS " & lObjDB.Okres.Rok - 1
-					lObjOds.Okres = ObjApp.Okresy.Item(lObjDB.Okres.Rok, 1)
+					lObjOds.Okres = ObjApp.Okresy.ItemByRokMiesiac(lObjDB.Okres.Rok, 1)
 					lObjOds.Tresc = "Odsetki " & lObjDB.Okres.Rok - 1
 					lRet = lObjOds.Save
 
@@ -1164,7 +1164,7 @@ Public Class CImportAltador
 
 					For Each lRow In lTable.Rows
 						lObjPozycjaSlownika = Nothing
-						lObjPozycjaSlownika = New CPozycjaSlownika(lSlownik)
+						lObjPozycjaSlownika = New CPozycjaSlownika(ObjApp.Db, lSlownik)
 
 						lObjPozycjaSlownika.Kraj = lObjOwner
 

@@ -380,7 +380,7 @@ Public Class CImportFrom55
         ' Creates any missing period of the year from month 0 up to the last month used.
         ' Example: a maximum month of 12 ensures 13 periods, 0 to 12.
         For lIntMiesiac = 0 To lShtMaxMiesiac
-            If IsNothing(lObjOkresy.Item(lIntRok, CShort(lIntMiesiac))) = True Then
+            If IsNothing(lObjOkresy.ItemByRokMiesiac(lIntRok, CShort(lIntMiesiac))) = True Then
                 lObjOkres = New COkres(mvarDstDb)
                 lObjOkres.Rok = lIntRok
                 lObjOkres.Miesiac = CShort(lIntMiesiac)
@@ -415,7 +415,7 @@ Public Class CImportFrom55
             ' The period is looked up again only when the year or month of the row differs
             ' from the cached one.
             If lObjOkres.Rok <> lObjDataRow("Rok") Or lObjOkres.Miesiac <> lObjDataRow("Miesiac") Then
-                lObjOkres = lObjOkresy.Item(CShort(lObjDataRow("Rok")), CShort(lObjDataRow("Miesiac")))
+                lObjOkres = lObjOkresy.ItemByRokMiesiac(CShort(lObjDataRow("Rok")), CShort(lObjDataRow("Miesiac")))
             End If
             lObjDokument.Okres = lObjOkres
 
@@ -505,7 +505,7 @@ Public Class CImportFrom55
             lIntMaxMiesiac = CType(lObjScalar, Integer)
         End If
         For lIntMiesiac = 0 To lIntMaxMiesiac
-            If IsNothing(lObjOkresy.Item(lIntRok, CShort(lIntMiesiac))) = True Then
+            If IsNothing(lObjOkresy.ItemByRokMiesiac(lIntRok, CShort(lIntMiesiac))) = True Then
                 lObjOkres = New COkres(mvarDstDb)
                 lObjOkres.Rok = lIntRok
                 lObjOkres.Miesiac = CShort(lIntMiesiac)
@@ -535,7 +535,7 @@ Public Class CImportFrom55
                 lObjDokument.NrDokumentu = CStr(lObjDataRow("NrFaktury"))
             End If
 
-            lObjDokument.Okres = lObjOkresy.Item(lIntRok, CShort(lObjDataRow("Miesiac")))
+            lObjDokument.Okres = lObjOkresy.ItemByRokMiesiac(lIntRok, CShort(lObjDataRow("Miesiac")))
 
             lObjDokument.DataDokumentu = CDate(lObjDataRow("DataNaliczenia"))
             lObjDokument.DataZdarzenia = CDate(lObjDataRow("DataNaliczenia"))
@@ -820,7 +820,7 @@ ExitProcedure:
                 lObjDokumentOdsetkowy.Kwota = lDecOdsetkiRazem
                 ' The interest document's period comes from the current user's configured
                 ' year, month 1, not from the first period used above.
-                lObjDokumentOdsetkowy.Okres = lObjOkresy.Item(mvarDstDb.CurrentUser.Config.Okres.Rok, 1)
+                lObjDokumentOdsetkowy.Okres = lObjOkresy.ItemByRokMiesiac(mvarDstDb.CurrentUser.Config.Okres.Rok, 1)
                 lObjDokumentOdsetkowy.Tresc = "Odsetki naliczone przed " & Format(lObjDokumentOdsetkowy.DataZdarzenia, "yyyy-MM-dd")
                 lDecBoRazem = lDecBoRazem + lDecOdsetkiRazem
                 lObjRet = lObjDokumentOdsetkowy.Save

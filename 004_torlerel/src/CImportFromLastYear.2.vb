@@ -507,7 +507,7 @@ Partial Public Class CImportFromLastYear
                     ' Archived installations are filtered out in the query. The enum value is
                     ' joined into the SQL text, and the & operator turns it into its underlying
                     ' number, not its name.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje WHERE Status <> " & eStatusInstalacji.Archiwalny & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje WHERE Status <> " & CInstalacja.eStatus.Nieczynna & " ORDER BY Id")
                     lObjRet = ImportInstalacje(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
@@ -516,7 +516,7 @@ Partial Public Class CImportFromLastYear
                     RaiseEvent Status(0, "Usterki ...")
                     ' Only faults with status Nowa are carried over; faults with any other status
                     ' stay in the source database.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbUsterki WHERE Status = " & eStatusUsterki.Nowa & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbUsterki WHERE Status = " & CUsterka.EStatus.Zgloszona & " ORDER BY Id")
                     lObjRet = ImportUsterki(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
@@ -525,7 +525,7 @@ Partial Public Class CImportFromLastYear
                     RaiseEvent Status(0, "Remonty ...")
                     ' Archived renovations are left out, in the same way as archived installations
                     ' above.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow WHERE Status <> " & eStatusRemontu.Archiwalny & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow WHERE Status <> " & CRemontBudynku.eStatus.Wykonany & " ORDER BY Id")
                     lObjRet = ImportRemonty(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 

@@ -331,7 +331,7 @@ Partial Public Class CImportFromLastYear
     Dim lObjRejestryDokumentow As CRejestryDokumentow
     Dim lObjOkresy As COkresy
 
-    RaiseEvent StatusEvent(0, "Aktualizacja bilansu otwarcia ...")
+    RaiseEvent Status(0, "Aktualizacja bilansu otwarcia ...")
 
     lObjRejestryDokumentow = New CRejestryDokumentow(lObjDstDb)
     lObjRejestryDokumentow.FillCollection(True)
@@ -341,7 +341,7 @@ Partial Public Class CImportFromLastYear
 
     lObjOkresBo = lObjOkresy.ItemBo
 
-    RaiseEvent StatusEvent(1, "Przygotowywanie danych ...")
+    RaiseEvent Status(1, "Przygotowywanie danych ...")
 
     ' Restricts the run to accounts whose NrKontaValue starts with the given prefix. For example,
     ' "20" matches "201" and "2015".
@@ -375,7 +375,7 @@ Partial Public Class CImportFromLastYear
 
       ' The loop runs only when rows exist, so the division never divides by zero. Math.Round
       ' rounds halves to even, so 1 of 8 gives 12.5, shown as 12.
-      RaiseEvent StatusEvent(System.Math.Round((lIntCount / lIntCountAll) * 100), "Konto: " & lObjKonto.NrKonta)
+      RaiseEvent Status(System.Math.Round((lIntCount / lIntCountAll) * 100), "Konto: " & lObjKonto.NrKonta)
 
       ' Settlement and non-settlement accounts are handled in separate calls, selected by
       ' lBRozrachunkowe. Only analytic accounts with an Id are processed.

@@ -228,7 +228,7 @@ Partial Public Class CImportFromLastYear
       lObjZapisKsiegowy.KwotaMa = lObjWnMaSaldo.KwotaMa
     End If
 
-    lObjDokumentKsiegowy.Pozycje(0).Zapisy.Add(lObjZapisKsiegowy)
+    CType(lObjDokumentKsiegowy.Pozycje(0), CPozycjaDokumentu).Zapisy.Add(lObjZapisKsiegowy)
     Return lObjDokumentKsiegowy
   End Function
 

@@ -20,7 +20,7 @@ Public Class CDokumentyZewnetrzneLokalu
     ''' </summary>
     Protected Overrides ReadOnly Property SqlWhere As String
         Get
-            Return "ParentUniId = " & Parent.UniId & " AND ParentType = " & CRodzajUtworu.Lokal
+            Return "ParentUniId = " & Parent.UniId & " AND ParentType = " & CBaseDbObject.eUniObjectType.Lokal
         End Get
     End Property
 
@@ -178,7 +178,7 @@ Public Class CPozycjeDokumentuCzynszowegoMaByc
     ''' </summary>
     Protected Overrides ReadOnly Property SqlWhere As String
         Get
-            Return " TypPozycji = " & CRodzajPozycjiDokumentuCzynszowego.MaByc
+            Return " TypPozycji = " & CPozycjaDokumentuCzynszowego.eTypPozycji.MaByc
         End Get
     End Property
 
@@ -249,7 +249,7 @@ Public Class CPozycjeDokumentuCzynszowegoKorekty
     ''' </summary>
     Protected Overrides ReadOnly Property SqlWhere As String
         Get
-            Return " TypPozycji = " & CRodzajPozycjiDokumentuCzynszowego.korekta
+            Return " TypPozycji = " & CPozycjaDokumentuCzynszowego.eTypPozycji.Korekta
         End Get
     End Property
 

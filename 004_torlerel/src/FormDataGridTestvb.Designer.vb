@@ -30,10 +30,9 @@ Partial Class FormDataGridTestvb
         '
         Me.PnlTBar.Visible = True
         '
-        'BaseTBar
+        'BaseToolStrip
         '
-        Me.BaseTBar.ButtonSize = New System.Drawing.Size(23, 22)
-        Me.BaseTBar.Visible = True
+        Me.BaseToolStrip.Visible = True
         '
         'FormDataGridTestvb
         '

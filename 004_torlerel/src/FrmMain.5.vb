@@ -45,7 +45,7 @@ Partial Public Class FrmMain
                 FrmGenJpk.Item = New JPK_Schema_1.CJpkParams_1_0
                 FrmGenJpk.Show()
                 FrmGenJpk.PVSetFocus("")
-            Case "HELP" : ShowHelp("frmMain")
+            Case "HELP" : ShowHelp("frmMain", "")
             Case "HELPEMAIL"
                 System.Diagnostics.Process.Start("mailto:pomoc@producent.example?subject=Dotyczy programu " & Application.ProductName)
             Case "HELPPHONE"
@@ -67,7 +67,7 @@ Partial Public Class FrmMain
                     fLicenseOwner = ObjApp.FrmLicenseOwner
                     fLicenseOwner.Item = ObjApp.MainConfig
                     fLicenseOwner.Show()
-                    fLicenseOwner.PVSetFocus()
+                    fLicenseOwner.PVSetFocus("DEFAULT")
                 End If
                 Cursor.Current = Cursors.Default
             Case "USTAWIENIAEWIDENCJE"
@@ -76,7 +76,7 @@ Partial Public Class FrmMain
                     fEwidencje = ObjApp.fEwidencje
                     fEwidencje.Item = ObjApp.MainConfig
                     fEwidencje.Show()
-                    fEwidencje.PVSetFocus()
+                    fEwidencje.PVSetFocus("DEFAULT")
                 End If
                 Cursor.Current = Cursors.Default
             Case "REGISTER"
@@ -88,7 +88,7 @@ Partial Public Class FrmMain
                         fRegister = New frmRegister
                         fRegister.Item = ObjApp.MainConfig.LicenseOwner
                         fRegister.Show()
-                        fRegister.PVSetFocus()
+                        fRegister.PVSetFocus("DEFAULT")
                         Cursor.Current = Cursors.Default
                     Else
                         MsgBox("Wypełnij informacje dotyczące właściciela licencji. Wprowadź je tak jak w dokumencie zakupu (nabywca).")
@@ -100,7 +100,7 @@ Partial Public Class FrmMain
                     fPvRegister = New frmPvRegister
                     fPvRegister.Item = New CLicenseOwner
                     fPvRegister.Show()
-                    fPvRegister.PVSetFocus()
+                    fPvRegister.PVSetFocus("DEFAULT")
                     Cursor.Current = Cursors.Default
                 End If
             Case "GLOBALCONFIG"
@@ -109,7 +109,7 @@ Partial Public Class FrmMain
                     fGlobalConfig = New frmGlobalConfig
                     fGlobalConfig.Item = New CGlobalConfig(ObjApp.Db)
                     fGlobalConfig.Show()
-                    fGlobalConfig.PVSetFocus()
+                    fGlobalConfig.PVSetFocus("DEFAULT")
                     Cursor.Current = Cursors.Default
                 End If
 
@@ -146,7 +146,7 @@ Partial Public Class FrmMain
                 Dim Frm55 As New frmImportFrom55
                 Frm55.Item = Nothing
                 Frm55.Show()
-                Frm55.PVSetFocus()
+                Frm55.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "LOGONINFO"
             ' CloseAllChildForms returning False stops the whole login, leaving the open child
@@ -204,7 +204,7 @@ Partial Public Class FrmMain
                         ' it.
                         fLogOnInfo.LblOpis.Text = "Serwer bazy danych prawdopodobnie nie został zainstalowany lub jest wyłączony." & vbNewLine & vbNewLine & _
                         "Aby uruchomić ręcznie serwer bazy danych uruchom program 'Start->Ustawienia->Panel sterowania->Narzędzia administracyjne->Usługi', a następnie przy usłudze ""SQL Server (PV)"" naciśnij przycisk 'Uruchom'. Jeżeli na liście usług nie ma usługi o nazwie ""SQL Server (PV)"" zainstaluj ją z płyty instalacyjnej."
-                        fLogOnInfo.PVSetFocus()
+                        fLogOnInfo.PVSetFocus("DEFAULT")
                     End If
                     Cursor.Current = Cursors.Default
                 End If
@@ -258,8 +258,8 @@ Partial Public Class FrmMain
                 ' The form is obtained by calling Slownik a second time with the same three
                 ' arguments. Both calls must keep the same arguments or focus goes to a different
                 ' list.
-                ObjApp.Slownik(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
             Case "SLOWNIKI_CZ"
@@ -269,8 +269,8 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ' Same dictionary form, opened with Wlasciciele as the first type instead of Any.
-                ObjApp.Slownik(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
             Case "PLANKONT"
@@ -280,7 +280,7 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.FrmPlanKont.Show()
-                ObjApp.FrmPlanKont.PVSetFocus()
+                ObjApp.FrmPlanKont.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "KONTAZNACZNIKIJPK"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.PlanKont, CUserSecurityRole.eRoleType.Any) Then
@@ -646,7 +646,7 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.fZasoby.Show()
-                ObjApp.fZasoby.PVSetFocus()
+                ObjApp.fZasoby.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "CZYNSZE_ROZRACHUNKI"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.RozrachunkiKontKsWlascicieliLokali, CUserSecurityRole.eRoleType.Any) Then
@@ -677,7 +677,7 @@ Partial Public Class FrmMain
                         fNaliczanie = New frmNaliczanie
                         fNaliczanie.Item = Naliczanie
                         fNaliczanie.Show()
-                        fNaliczanie.PVSetFocus()
+                        fNaliczanie.PVSetFocus("DEFAULT")
                     Else
                         MsgBox("Została przekroczona licencjonowana ilość zasobów!", MsgBoxStyle.OkOnly, "Ograniczenie wersji")
                     End If
@@ -882,7 +882,7 @@ Partial Public Class FrmMain
                 ' is called before Show so the form opens on the right list.
                 ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Lokale)
                 ObjApp.fZasobyTech.Show()
-                ObjApp.fZasobyTech.PVSetFocus()
+                ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
             Case "USTERKI"
@@ -893,7 +893,7 @@ Partial Public Class FrmMain
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Usterki)
                 ObjApp.fZasobyTech.Show()
-                ObjApp.fZasobyTech.PVSetFocus()
+                ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "REMONTY"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DzialTechZasoby, CUserSecurityRole.eRoleType.Any) Then
@@ -903,7 +903,7 @@ Partial Public Class FrmMain
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Remonty)
                 ObjApp.fZasobyTech.Show()
-                ObjApp.fZasobyTech.PVSetFocus()
+                ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "INSTALACJE"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DzialTechZasoby, CUserSecurityRole.eRoleType.Any) Then
@@ -913,7 +913,7 @@ Partial Public Class FrmMain
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Instalacje)
                 ObjApp.fZasobyTech.Show()
-                ObjApp.fZasobyTech.PVSetFocus()
+                ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "NEWUSTERKA"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DzialTechUsterki, CUserSecurityRole.eRoleType.Any) Then
@@ -926,7 +926,7 @@ Partial Public Class FrmMain
                 Dim Frm As New frmUsterka
                 Frm.Item = New CUsterka
                 Frm.Show()
-                Frm.PVSetFocus()
+                Frm.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
             Case "TYPYINSTALACJI"
@@ -965,8 +965,8 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ObjApp.Slownik(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.Slownik(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
             Case "FULLBACKUP"
@@ -1060,12 +1060,12 @@ Partial Public Class FrmMain
                     fINetExport = New frmINetExport
                     fINetExport.Item = New CINetExportParams(Year(Now()), Month(Now()))
                     fINetExport.Show()
-                    fINetExport.PVSetFocus()
+                    fINetExport.PVSetFocus("DEFAULT")
                 Else
                     fINetExport = New frmINetExport
                     fINetExport.Item = New CINetExportParams(ObjApp.CurrentUser.Config.Okres.Rok, ObjApp.CurrentUser.Config.Okres.Miesiac)
                     fINetExport.Show()
-                    fINetExport.PVSetFocus()
+                    fINetExport.PVSetFocus("DEFAULT")
                 End If
             Case "INETCFG"
                 ' Same either-role rule as above, with InternetCfg or Ustawienia.
@@ -1079,7 +1079,7 @@ Partial Public Class FrmMain
                     fInetCfg = ObjApp.fINetCfg
                     fInetCfg.Item = ObjApp.MainConfig
                     fInetCfg.Show()
-                    fInetCfg.PVSetFocus()
+                    fInetCfg.PVSetFocus("DEFAULT")
                 End If
                 Cursor.Current = Cursors.Default
             Case "CHANGEINETPWD"
@@ -1094,7 +1094,7 @@ Partial Public Class FrmMain
                 fOldNewPwd = New frmOldNewPwd
                 fOldNewPwd.Item = New COldNewPwd
                 fOldNewPwd.Show()
-                fOldNewPwd.PVSetFocus()
+                fOldNewPwd.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "DOKZEWNCFG"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.Ustawienia, CUserSecurityRole.eRoleType.Any) Then
@@ -1106,7 +1106,7 @@ Partial Public Class FrmMain
                     fDokZewnCfg = ObjApp.fDokZewnCfg
                     fDokZewnCfg.Item = ObjApp.MainConfig
                     fDokZewnCfg.Show()
-                    fDokZewnCfg.PVSetFocus()
+                    fDokZewnCfg.PVSetFocus("DEFAULT")
                 End If
                 Cursor.Current = Cursors.Default
             Case "SEARCH"
@@ -1121,7 +1121,7 @@ Partial Public Class FrmMain
                 Dim Item As New CSearch("")
                 FrmSzukaj.Item = Item
                 FrmSzukaj.Show()
-                FrmSzukaj.PVSetFocus()
+                FrmSzukaj.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "ZMIENROK"
                 ' Reads the active period of the open register directly, so a register must be
@@ -1129,7 +1129,7 @@ Partial Public Class FrmMain
                 fZmienRok = New frmZmienRok
                 fZmienRok.Item = New CAnyValue(ObjApp.Ewidencja.AktOkres.Rok)
                 fZmienRok.Show()
-                fZmienRok.PVSetFocus()
+                fZmienRok.PVSetFocus("DEFAULT")
             Case "MAGAZYNY"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.SprzedazMagazynMagazyny, CUserSecurityRole.eRoleType.Any) Then
                     MsgBox("Brak wystarczających uprawnień.")
@@ -1765,7 +1765,7 @@ Partial Public Class FrmMain
                 ' NrLokalu and NazwaTypuLokalu NULL. Changing either RIGHT join to INNER would
                 ' hide every defect not tied to a flat.
                 vSqlCmd.From = "FROM  tbTypyLokali RIGHT OUTER JOIN tbLokale ON tbTypyLokali.Id = tbLokale.IdTypuLokalu RIGHT OUTER JOIN tbUsterki INNER JOIN tbTypyUsterek ON tbUsterki.IdTypuUsterki = tbTypyUsterek.Id LEFT OUTER JOIN tbBudynki ON tbUsterki.IdBudynku = tbBudynki.Id ON tbLokale.Id = tbUsterki.IdLokalu"
-                vSqlCmd.WhereItems.Add("tbUsterki.Status = " & CUsterka.eStatus.Open)
+                vSqlCmd.WhereItems.Add("tbUsterki.Status = " & CUsterka.EStatus.Zgloszona)
                 vSqlCmd.OrderBy = "ORDER BY tbUsterki.DataZgl"
                 Dim Item As New CUniListAllEw(ObjApp.LicenseOwner.EwidencjeAsCCollection, Year(ObjApp.DataSystemowa), vSqlCmd, CSecurityRoles.eRoleValue.DzialTechUsterki)
                 Item.AddColumn("Typ usterki", "NazwaTypuUsterki", 150, HorizontalAlignment.Left)

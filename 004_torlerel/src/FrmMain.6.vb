@@ -590,7 +590,7 @@ Partial Public Class FrmMain
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fGlobalConfig = Nothing
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPDATE_ITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 ObjApp.Config = New CGlobalConfig(ObjApp.Db)
         End Select
     End Sub

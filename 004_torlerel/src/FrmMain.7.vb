@@ -499,17 +499,17 @@ Partial Public Class FrmMain
             For Each lObjEwidencja In ObjApp.MainConfig.LicenseOwner.Ewidencje
                 ' A ledger with no period in lIntRok is skipped and gets no list entry.
                 If Not IsNothing(lObjEwidencja.Okresy.ItemByRok(lIntRok)) Then
-                    lStrBackupFileFullName = lStrPath & lObjEwidencja.Item(lIntRok) & "_" & lStrFileName & ".bak"
+                    lStrBackupFileFullName = lStrPath & lObjEwidencja.DatabaseNameSql(lIntRok) & "_" & lStrFileName & ".bak"
                     ' lObjLogOnInfo keeps the configuration server's computer, server, user and
                     ' password. Only DatabaseName changes, so every ledger database must be
                     ' reachable with those credentials.
-                    lObjLogOnInfo.DatabaseName = lObjEwidencja.Item(lIntRok)
+                    lObjLogOnInfo.DatabaseName = lObjEwidencja.DatabaseNameSql(lIntRok)
                     lObjfrmProgress.ItemProgress = New CProgress(0, "Tworzenie kopii ewidencji: " & lObjEwidencja.Nazwa & ". Proszę czekać ...", "Wykonywanie kopii")
                     lObjRet = lObjDatabaseTools.BackupDatabase(lObjLogOnInfo, lStrBackupFileFullName)
                     If lObjRet.BResult Then
                         lObjItems.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Kopia danych roku " & lIntRok & " ewidencji: " & lObjEwidencja.Nazwa & " wykonana do pliku: " & lStrBackupFileFullName))
                     Else
-                        lObjItems.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Błąd kopii bazy: " & lObjEwidencja.Item(lIntRok) & ". " & lObjRet.Item(0)))
+                        lObjItems.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Błąd kopii bazy: " & lObjEwidencja.DatabaseNameSql(lIntRok) & ". " & lObjRet.Item(0)))
                     End If
                 End If
             Next

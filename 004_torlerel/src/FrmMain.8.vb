@@ -540,7 +540,7 @@ Partial Public Class FrmMain
                     lStrResult = lObjPvInetKsiegiService.RunAction(ObjApp.LicenseOwner.INetKod, lObjOldNewPwd.OldPwd, "SPLO", lObjOldNewPwd.NewPwd)
                     ' Only a reply starting with "200" counts as success. Any other reply is shown
                     ' to the user as is.
-                    If Left(lStrResult, 3) <> "200" Then
+                    If Strings.Left(lStrResult, 3) <> "200" Then
                         lObjRet = New CRet(False, lStrResult)
                     End If
                 Catch ex As Exception

@@ -5,7 +5,7 @@ Public Class FrmWyborTekstu
         With CType(Item, CTekst)
 
             ' Only invoice texts are listed, plus an extra entry with Id 0 labelled "Brak".
-            ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eType.Faktury, , New CListItem(0, "Brak"))
+            ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.DokumentCzynszowy, , New CListItem(0, "Brak"))
 
         End With
 

@@ -62,7 +62,7 @@ Module MdlMain
         Try
             ' The help topic is chosen by the form name alone, as "<form>.html" inside
             ' torlerel.chm next to the executable.
-            Help.ShowHelp(ObjApp.FrmMdi, Application.StartupPath & "\torlerel.chm", HelpNavigator.Topic, lStrFormName & ".html")
+            System.Windows.Forms.Help.ShowHelp(ObjApp.FrmMdi, Application.StartupPath & "\torlerel.chm", HelpNavigator.Topic, lStrFormName & ".html")
         Catch ex As Exception
 
         End Try

@@ -227,11 +227,11 @@ Module mdlPvFunctions
 
     Public Function PVCrpDateMinAsFormula(ByVal lDate As Date) As String
         ' Numbers are concatenated without padding, e.g. DateTime(2024,3,5,0,0,0).
-        Return "DateTime(" & Year(lDate) & "," & Month(lDate) & "," & Day(lDate) & ",0,0,0)"
+        Return "DateTime(" & Year(lDate) & "," & Month(lDate) & "," & DateAndTime.Day(lDate) & ",0,0,0)"
     End Function
 
     Public Function PVCrpDateMaxAsFormula(ByVal lDate As Date) As String
-        Return "DateTime(" & Year(lDate) & "," & Month(lDate) & "," & Day(lDate) & ",23,59,59)"
+        Return "DateTime(" & Year(lDate) & "," & Month(lDate) & "," & DateAndTime.Day(lDate) & ",23,59,59)"
     End Function
 
     ' ###############################################################################################################

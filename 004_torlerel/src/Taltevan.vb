@@ -685,7 +685,7 @@ Public Class COsiedle
 
     ' Only hours of executors from the dictionary type OsobaUsuwajaca count, and only for
     ' buildings of this estate.
-    mCSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.OsobaUsuwajaca)
+    mCSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.PracownicyTechn)
     ' Both date bounds are inclusive.
     mCSqlCommand.WhereItems.Add("tbUsterki.DataUsun >= @DataOd")
     mCSqlCommand.WhereItems.Add("tbUsterki.DataUsun <= @DataDo")
@@ -773,11 +773,9 @@ Public Class CParametryKsiegowaniaNoty
     Me.NrDokumentu = lObjDokumentOdsetkowy.NrDokumentu
     Me.Tresc = lObjDokumentOdsetkowy.Tresc
 
-    ' The interest credit account is set only for the Czynszowa, Wodna and Pozaksiegowa register
-    ' types. For any other type NrKonta stays an empty string.
+    ' The interest credit account is set only for the Pozaksiegowa register
+    ' type. For any other type NrKonta stays an empty string.
     Select Case lTypEwidencji
-      Case CEwidencja.eTypEwidencji.Czynszowa, CEwidencja.eTypEwidencji.Wodna
-        Me.NrKonta = lObjDokumentOdsetkowy.Konto.NrKontaMaOdsetek
       Case CEwidencja.eTypEwidencji.Pozaksiegowa
         Me.NrKonta = lObjDokumentOdsetkowy.Konto.NrKontaMaOdsetek
       Case Else

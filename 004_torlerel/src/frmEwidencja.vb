@@ -265,7 +265,7 @@ Public NotInheritable Class frmEwidencja
                     lOldDbLogonInfo.ServerName = ObjApp.MainConfig.LogOnInfo.ServerName
                     ' The source database is the one registered for the previous year (Rok - 1).
                     ' The arithmetic is done in Integer and narrowed back to Short.
-                    lOldDbLogonInfo.DatabaseName = CStr(lObjEwidencja.Item(CShort(CInt(lObjOkresEwidencji.Rok) - 1)))
+                    lOldDbLogonInfo.DatabaseName = CStr(lObjEwidencja.DatabaseNameSql(CShort(CInt(lObjOkresEwidencji.Rok) - 1)))
                     lOldDbLogonInfo.UserName = ObjApp.MainConfig.LogOnInfo.UserName
                     lOldDbLogonInfo.Password = ObjApp.MainConfig.LogOnInfo.Password
 

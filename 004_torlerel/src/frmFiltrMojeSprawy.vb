@@ -91,7 +91,7 @@ Public NotInheritable Class frmFiltrMojeSprawy
                 ' Only one dictionary window is opened at a time; the reference is cleared on its
                 ' close event so the button can open another.
                 If IsNothing(fKontrahenci) Then
-                    fKontrahenci = ObjApp.PVForm(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
+                    fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
                     fKontrahenci.Show()
                     fKontrahenci.PVSetFocus()
                 End If

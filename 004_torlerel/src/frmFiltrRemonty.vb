@@ -187,7 +187,7 @@ Public Class frmFiltrRemonty
     End Sub
     Private Sub BtWykonawca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
         If IsNothing(fWykonawcy) Then
-            fWykonawcy = CType(ObjApp(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
+            fWykonawcy = CType(ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
             fWykonawcy.Show()
             fWykonawcy.PVSetFocus()
         End If

@@ -154,7 +154,7 @@ Public NotInheritable Class frmFiltrSprawy
             ' Only one dictionary window is kept at a time. The field is cleared again on the
             ' window's CLOSE event, so a later click can open a new one.
             If IsNothing(Me.fKontrahenci) Then
-                Me.fKontrahenci = ObjApp(CSlownik.eTypSlownika.Kontrahenci, _
+                Me.fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, _
                   CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
                 Me.fKontrahenci.Show()
                 Me.fKontrahenci.PVSetFocus()

@@ -145,7 +145,7 @@ Public Class frmFiltrUmowy
 
                 ' Only one dictionary window at a time; a click while it is open does nothing.
                 If IsNothing(Me.fKontrahenci) Then
-                    Me.fKontrahenci = ObjApp(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
+                    Me.fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
                     Me.fKontrahenci.Show()
                     Me.fKontrahenci.PVSetFocus()
                 End If

@@ -213,7 +213,7 @@ Public Class frmFiltrUsterki
                 ' Only one lookup window of each kind is open at a time. The field is reset to
                 ' Nothing when that window closes, so the next click opens a new one.
                 If IsNothing(fWykonawcy) Then
-                    fWykonawcy = MdlMain.ObjApp.New_frmPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any)
+                    fWykonawcy = MdlMain.ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any)
                     fWykonawcy.Show()
                     fWykonawcy.PVSetFocus()
                 End If

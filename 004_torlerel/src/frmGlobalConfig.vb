@@ -255,13 +255,13 @@ Public NotInheritable Class frmGlobalConfig
         ' Right takes the last four characters and the comparison is case-sensitive. A path like
         ' "C:\Ksef\app.EXE", or one shorter than four characters, fails, and OK stays disabled
         ' while receiving is ticked.
-        If ChkKsef.Checked And Right(TxtKsefApp.Text, 4) <> ".exe" Then
+        If ChkKsef.Checked And Strings.Right(TxtKsefApp.Text, 4) <> ".exe" Then
             lBoolOkFlag = False
         End If
         If ChkKsefSend.Checked And IsNothing(CboKsefService.SelectedItem) Then
             Return New CRet(False)
         End If
-        If ChkKsefSend.Checked And Right(TxtKsefApp.Text, 4) <> ".exe" Then
+        If ChkKsefSend.Checked And Strings.Right(TxtKsefApp.Text, 4) <> ".exe" Then
             Return New CRet(False)
         End If
         If IsNothing(CboStatusPodatnika.SelectedItem) Then

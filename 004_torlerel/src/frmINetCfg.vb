@@ -36,7 +36,7 @@ Public NotInheritable Class frmINetCfg
 
     Protected Overrides Sub PVKlawisze()
 
-        BtINetTestService.Enabled = Len(Trim(TxtINetServiceName.Text)) > 9 And (Left(TxtINetServiceName.Text, 7) = "http://" Or Left(TxtINetServiceName.Text, 8) = "https://") _
+        BtINetTestService.Enabled = Len(Trim(TxtINetServiceName.Text)) > 9 And (Strings.Left(TxtINetServiceName.Text, 7) = "http://" Or Strings.Left(TxtINetServiceName.Text, 8) = "https://") _
                                                                           And Len(Trim(TxtINetKod.Text)) = 3 And IsNumeric(TxtINetKod.Text)
 
         ' Must run after the button state is set, since validation reads it.

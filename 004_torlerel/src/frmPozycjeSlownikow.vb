@@ -140,7 +140,7 @@ Public NotInheritable Class frmPozycjeSlownikow
     Protected Overrides Sub PVFillTreeVNode(ByVal lObjNode As TreeNode, ByVal lObjDataRow As DataRow)
 
         lObjNode.Text = lObjDataRow("Nazwa")
-        lObjNode.Tag = New CTag(lObjDataRow("Id"), "CSlownik")
+        lObjNode.Tag = New CTag(CInt(lObjDataRow("Id")), "CSlownik")
         lObjNode.ImageIndex = 0
         lObjNode.SelectedImageIndex = 0
 
@@ -252,7 +252,7 @@ Public NotInheritable Class frmPozycjeSlownikow
                 If lObjDataRow("Akt") = CApp.YesNo.Yes Then lObjListViewItem.ImageIndex = 1 Else lObjListViewItem.ImageIndex = 2
         End Select
 
-        lObjListViewItem.Tag = New CTag(lObjDataRow("Id"), "CPozycjaSlownika")
+        lObjListViewItem.Tag = New CTag(CInt(lObjDataRow("Id")), "CPozycjaSlownika")
 
     End Sub
 
@@ -1085,7 +1085,7 @@ Public NotInheritable Class frmPozycjeSlownikow
             lFrmProgress.AllowCancel = False
             lFrmProgress.ItemProgress = New CProgress(50, "Przypisywanie ...", "Przypisywanie rachunków bankowych")
             For Each lDtr In lDtb.Rows
-                lObj = New CPozycjaSlownika(lDtr("Id"))
+                lObj = New CPozycjaSlownika(CInt(lDtr("Id")))
                 lRet = lObj.PrzypiszRachunkiBankowe(ObjApp.Ewidencja.TypEwidencji, CApp.YesNo.Yes)
                 If lRet.BResult Then
                     lObj.BeginTrans()
@@ -1130,7 +1130,7 @@ Public NotInheritable Class frmPozycjeSlownikow
 
             For Each lDtr In lDtb.Rows
 
-                lObj = New CPozycjaSlownika(lDtr("Id"))
+                lObj = New CPozycjaSlownika(CInt(lDtr("Id")))
 
                 lObj.INetUserName = lObj.GenINetUserName()
                 lObj.INetPwd = lObj.GenPwd("")

@@ -235,7 +235,7 @@ Public NotInheritable Class frmRemontBudynku
     Private Sub BtWykonawca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
 
         If IsNothing(fPozycjeSlownikow) Then
-            fPozycjeSlownikow = ObjApp.objKsiegi.MdlSlowniki.CreateExplorerChooseMode(CSlownik.eTypSlownika.PracownicyTechn,
+            fPozycjeSlownikow = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn,
                                                                               CSlownik.eTypSlownika.Kontrahenci,
                                                                               CSlownik.eTypSlownika.Any)
             fPozycjeSlownikow.Show()
@@ -272,7 +272,7 @@ Public NotInheritable Class frmRemontBudynku
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fPracaRemontu = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_APPLY
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 lobjPrace = CType(e.Item, CPracaRemontu)
                 ' An index of 0 or more replaces that entry in place; otherwise the work is
                 ' appended.

@@ -151,7 +151,7 @@ Public NotInheritable Class frmSendAnySms
 
     Private Sub BtSlownik_Click(sender As Object, e As System.EventArgs) Handles BtSlownik.Click
 
-        fPozycjeSlownikow = ObjApp.OpenXSlowniki(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.KsiazkaAdresowa)
+        fPozycjeSlownikow = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.KsiazkaAdresowa)
         fPozycjeSlownikow.Show()
         fPozycjeSlownikow.PVSetFocus()
 

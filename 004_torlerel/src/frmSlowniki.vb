@@ -27,7 +27,7 @@ Public Class frmSlowniki
     ''------------------------------------------------------------------------------------------------------------
     Protected Overrides Function PVGetSecurityRole() As CSecurityRole
         ' Access to this list is checked against the Slowniki role value.
-        Return New CSecurityRole(CSecurityRole.eBy.ByRoleValue, CSecurityRoles.eRoleValue.Slowniki)
+        Return New CSecurityRole(ObjApp.Db, CSecurityRoles.eRoleValue.Slowniki)
     End Function
 
     ''------------------------------------------------------------------------------------------------------------

@@ -385,7 +385,7 @@ Public NotInheritable Class frmSprawa
     Private Sub BtKontrahent_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtKontrahent.Click
         ' Offers Kontrahenci, Wlasciciele and KsiazkaAdresowa. The choice arrives in
         ' fKontrahenci_PVFormEvent.
-        fKontrahenci = ObjApp.NewFormPozSlown(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
+        fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
         fKontrahenci.Show()
         fKontrahenci.PVSetFocus()
 

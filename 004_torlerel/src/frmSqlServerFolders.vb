@@ -118,7 +118,7 @@ Public NotInheritable Class frmSqlServerFolders
 
         ' Clearing first stops names from the previously selected folder from staying in the list.
         CboFileName.Items.Clear()
-        cbfiles = lObjFolder(objFolder.RetFileExt)
+        cbfiles = lObjFolder.Files(objFolder.RetFileExt)
         For Each strFileName As String In cbfiles
             CboFileName.Items.Add(strFileName)
         Next

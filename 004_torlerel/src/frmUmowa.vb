@@ -200,7 +200,7 @@ Public NotInheritable Class frmUmowa
     Private Sub BtKontrahent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtKontrahent.Click
         ' The picker is shown modeless, and the chosen item arrives through
         ' fKontrahenci_PVFormEvent.
-        fKontrahenci = ObjApp(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
+        fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.KsiazkaAdresowa)
         fKontrahenci.Show()
         fKontrahenci.PVSetFocus()
     End Sub

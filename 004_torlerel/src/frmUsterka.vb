@@ -200,7 +200,7 @@ Public NotInheritable Class frmUsterka
 
     Private Sub BtWykonawca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
         If (IsNothing(Me.fPozycjeSlownikow)) Then
-            Me.fPozycjeSlownikow = MdlMain.ObjApp.New_frmPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any)
+            Me.fPozycjeSlownikow = MdlMain.ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any)
             Me.fPozycjeSlownikow.Show()
             Me.fPozycjeSlownikow.PVSetFocus()
         End If

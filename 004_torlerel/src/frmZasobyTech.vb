@@ -1405,7 +1405,7 @@ Public NotInheritable Class frmZasobyTech
                 ' The reference is cleared on close, so the next action creates a new window.
                 Me.fUsterka = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_OK_AND_NEW
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 ObjUsterka = CType(e.Item, CUsterka)
                 ' Switches the list to fault reports and reloads it, so the saved record can be
                 ' selected. It is only found if it passes the current status filter.
@@ -1424,7 +1424,7 @@ Public NotInheritable Class frmZasobyTech
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 Me.fInstalacja = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_OK_AND_NEW
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 ObjInstalacja = CType(e.Item, CInstalacja)
                 Me.SetTypListy(eTypListy.Instalacje)
                 Me.FillListV()
@@ -1441,7 +1441,7 @@ Public NotInheritable Class frmZasobyTech
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 Me.fRemontBudynku = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_OK_AND_NEW
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 ObjRemontBudynku = CType(e.Item, CRemontBudynku)
                 ' The list type is not switched here. The saved renovation is selected only while
                 ' renovations are listed.
