@@ -259,7 +259,7 @@ Partial Public Class FrmMain
                 ' arguments. Both calls must keep the same arguments or focus goes to a different
                 ' list.
                 ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "SLOWNIKI_CZ"
@@ -270,7 +270,7 @@ Partial Public Class FrmMain
                 Cursor.Current = Cursors.WaitCursor
                 ' Same dictionary form, opened with Wlasciciele as the first type instead of Any.
                 ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "PLANKONT"
@@ -280,7 +280,7 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.FrmPlanKont.Show()
-                ObjApp.FrmPlanKont.PVSetFocus("DEFAULT")
+                ObjApp.FrmPlanKont.PVSetFocus()
                 Cursor.Current = Cursors.Default
             Case "KONTAZNACZNIKIJPK"
                 If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.PlanKont, CUserSecurityRole.eRoleType.Any) Then
@@ -966,7 +966,7 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
-                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus("DEFAULT")
+                ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).PVSetFocus()
                 Cursor.Current = Cursors.Default
 
             Case "FULLBACKUP"
