@@ -255,7 +255,7 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ' The form is obtained by calling Slownik a second time with the same three
+                ' The form is obtained by calling fPozycjeSlownikow a second time with the same three
                 ' arguments. Both calls must keep the same arguments or focus goes to a different
                 ' list.
                 ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any).Show()
