@@ -125,7 +125,7 @@ Public Class CReportTarczaEnergetyczna
                 lDataRow = lDataTable.NewRow
                 lDataRow("IdSkladnika") = lObjSkladnik.Skladnik.Id
                 ' BPozycje tells the report whether a component has price sub-items, stored as the
-                ' eBoolean value rather than a Boolean.
+                ' CApp.YesNo value rather than a Boolean.
                 If lObjSkladnik.Pozycje.Count > 0 Then lDataRow("BPozycje") = CApp.YesNo.Yes Else lDataRow("BPozycje") = CApp.YesNo.No
                 lDataRow("NazwaSkladnika") = lObjSkladnik.Skladnik.Nazwa
                 lDataRow("CenaZalBezTarczy") = lObjSkladnik.CenaZalBezTarczy

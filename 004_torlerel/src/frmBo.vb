@@ -714,7 +714,7 @@ Public NotInheritable Class frmBo
         Else
             lObjZapKsiegowy.Konto = New CKonto(lObjKonto.Id, 0)
         End If
-        lObjDokument.Pozycje(0).Zapisy.Add(lObjZapKsiegowy)
+        lObjDokument.Pozycje.Item(0).Zapisy.Add(lObjZapKsiegowy)
 
         Return lObjDokument
     End Function
@@ -732,8 +732,8 @@ Public NotInheritable Class frmBo
                 Dim lObjDok As CDokumentKsiegowy = CType(e.Item, CDokumentKsiegowy)
                 ' The row is refocused only when the document has at least one position with one
                 ' entry.
-                If lObjDok.Pozycje.Count > 0 AndAlso lObjDok.Pozycje(0).Zapisy.Count > 0 Then
-                    SetFocusRow(FindRowInDataView("NrKontaValue", lObjDok.Pozycje(0).Zapisy(0).Konto.NrKontaValue))
+                If lObjDok.Pozycje.Count > 0 AndAlso lObjDok.Pozycje.Item(0).Zapisy.Count > 0 Then
+                    SetFocusRow(FindRowInDataView("NrKontaValue", lObjDok.Pozycje.Item(0).Zapisy(0).Konto.NrKontaValue))
                 End If
 
             Case CBaseDataGridFormEventArgs.eDataGridFormEventType.CurrentRowChange
@@ -978,7 +978,7 @@ Public NotInheritable Class frmBo
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fDokumentKsiegowy = Nothing
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_SAVE_COMPLETED, CFormEvent.FORM_EVENT.FORM_EVENT_DELETE_COMPLETED
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 ' The grid is refreshed only when NrKontaBo resolves back to an account with the
                 ' same NrKonta.
                 lKonto = New CKonto(lDokument.NrKontaBo, "")
