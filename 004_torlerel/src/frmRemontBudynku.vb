@@ -235,7 +235,7 @@ Public NotInheritable Class frmRemontBudynku
     Private Sub BtWykonawca_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
 
         If IsNothing(fPozycjeSlownikow) Then
-            fPozycjeSlownikow = ObjApp.objKsiegi.MdlSlowniki.CreateExplorerChooseMode(CSlownik.eTypSlownika.PracownicyTechn,
+            fPozycjeSlownikow = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn,
                                                                               CSlownik.eTypSlownika.Kontrahenci,
                                                                               CSlownik.eTypSlownika.Any)
             fPozycjeSlownikow.Show()
