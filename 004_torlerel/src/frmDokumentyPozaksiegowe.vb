@@ -130,7 +130,7 @@ Public NotInheritable Class frmDokumentyPozaksiegowe
   End Function
 
   Protected Overrides Sub PVButtonClick(ByVal lStrButtonTag As String)
-    Select Case Left(lStrButtonTag, 3)
+    Select Case Strings.Left(lStrButtonTag, 3)
       Case "NEW"
         ' A tag with a non-numeric suffix, or a type whose Id is not positive, does nothing.
         If IsNumeric(Mid(lStrButtonTag, 4)) Then
@@ -209,7 +209,7 @@ Public NotInheritable Class frmDokumentyPozaksiegowe
                   fDokumentPozaZak.Show()
                   fDokumentPozaZak.PVSetFocus("DEFAULT")
 
-                Case CDokumentPozaksiegowy.eRola.WBIn, CDokumentPozaksiegowy.eRola.WBOut, CDokumentPozaksiegowy.eRola.WBWplata, CDokumentPozaksiegowy.eRola.WBWyplata
+                Case CDokumentPozaksiegowy.eRola.WBPrzychody, CDokumentPozaksiegowy.eRola.WBKoszty, CDokumentPozaksiegowy.eRola.WBWplata, CDokumentPozaksiegowy.eRola.WBWyplata
                   fDokumentPozaWb = New frmDokumentPozaWb
                   fDokumentPozaWb.Item = lObjDokument
                   fDokumentPozaWb.Show()
