@@ -1,0 +1,104 @@
+Imports Xunit
+
+' The KSeF FA(3) export of a sales invoice (frmDokumentySprzedazy > KSeF: CKsefFa3Tools.CreateFa3XmlHtmlAndValidateAndSave
+' calls CDokumentSprzedazy.CreateFa3XmlHtmlAndValidate): the invoice is built from the document, checked
+' against the embedded Fa3.xsd and turned into the HTML preview.
+<Collection("App")>
+Public Class Fa3ExportTests
+    Implements IDisposable
+
+    Private ReadOnly mvarPrevApp As CApp = MdlMain.ObjApp
+    Private ReadOnly mvarApp As CApp = DataTestApp.OpenApp()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MdlMain.ObjApp = mvarPrevApp
+    End Sub
+
+    ' A cash sales invoice of March 2025, net-priced, one line of 2 × 100.00 at 23% (gross 246.00), as
+    ' the sales document form fills it.
+    Private Function NewFaktura() As CDokumentSprzedazy
+        Dim lDb As CDb = mvarApp.Db
+        Dim lDok As New CDokumentSprzedazy(lDb)
+        lDok.Okres = New COkres(lDb)
+        lDok.Okres.Rok = 2025
+        lDok.Okres.Miesiac = 3
+        lDok.Magazyn = New CMagazyn(lDb)
+        lDok.Magazyn.Symbol = "M1"
+        lDok.DataDokumentu = #3/10/2025#
+        lDok.DataZdarzenia = #3/10/2025#
+        lDok.TerminPlatnosci = #3/24/2025#
+        lDok.RodzajDokumentu = New CRodzajDokumentuSprzedazy(lDb)
+        lDok.RodzajDokumentu.Symbol = "FV"
+        lDok.RodzajDokumentu.Typ = CRodzajDokumentuSprzedazy.eTyp.FakturaVat
+        lDok.RodzajDokumentu.Ksef = CApp.YesNo.Yes
+        lDok.SposobZaplaty = New CSposobZaplaty(lDb)
+        lDok.SposobZaplaty.FormaPlatnosci = CSposobZaplaty.EFormaPlatnosci.Gotowka
+        lDok.Kontrahent = New CPozycjaSlownika(lDb)
+        lDok.Kontrahent.Nip = "1234563218"
+        lDok.Kontrahent.Kraj = New CKraj(lDb)
+        lDok.Kontrahent.Kraj.Kod = "PL"
+        lDok.KNazwa = "Hurtownia Kowalski sp. z o.o."
+        lDok.KUlica = "ul. Polna 3"
+        lDok.KPoczta = "30-001 Kraków"
+
+        Dim lPoz As New CPozycjaDokumentuSprzedazy(lDok)
+        lPoz.StawkaVat = New CStawkaVat(lDb)
+        lPoz.StawkaVat.Stawka = 23
+        lPoz.StawkaVat.SymbolKsef = CStawkaVat.SymbolKsef_23
+        lPoz.Towar = New CTowar(lDb)
+        lPoz.Jm = New CJm(lDb)
+        lPoz.Jm.Nazwa = "szt"
+        lPoz.TNazwa = "Przegląd instalacji gazowej"
+        lPoz.Ilosc = 2
+        lPoz.Cena = 100
+        lDok.Pozycje.Add(lPoz)
+        Return lDok
+    End Function
+
+    <Fact>
+    Public Sub InvoiceValidatesAndPreviews()
+        Dim lDok As CDokumentSprzedazy = NewFaktura()
+
+        Dim lRet As CRet = lDok.CreateFa3XmlHtmlAndValidate(mvarApp)
+
+        Assert.True(lRet.BResult, lRet.Description)
+        Dim lXml As XDocument = XDocument.Parse(lDok.Xml)
+        Dim lNs As XNamespace = lXml.Root.Name.Namespace
+        Assert.Equal(FirmaNip, lXml.Descendants(lNs + "Podmiot1").Descendants(lNs + "NIP").Single().Value)
+        Assert.Equal("1234563218", lXml.Descendants(lNs + "Podmiot2").Descendants(lNs + "NIP").Single().Value)
+        Assert.Equal("FV M1/2025/0", lXml.Descendants(lNs + "P_2").Single().Value)
+        Assert.Equal("200.00", lXml.Descendants(lNs + "P_13_1").Single().Value)
+        Assert.Equal("46.00", lXml.Descendants(lNs + "P_14_1").Single().Value)
+        Assert.Equal("246.00", lXml.Descendants(lNs + "P_15").Single().Value)
+        Assert.Contains("Spółdzielnia Mieszkaniowa Testowa", lDok.HtmlPreview)
+        Assert.Contains("Hurtownia Kowalski sp. z o.o.", lDok.HtmlPreview)
+        Assert.Contains("246,00 PLN", lDok.HtmlPreview)
+    End Sub
+
+    ' A buyer without a name gives an invoice that breaks the schema (Nazwa is TTekst, at least one
+    ' character): the export stops with the validator's message and the document keeps no XML.
+    <Fact>
+    Public Sub InvoiceBreakingSchemaIsRefused()
+        Dim lDok As CDokumentSprzedazy = NewFaktura()
+        lDok.KNazwa = ""
+
+        Dim lRet As CRet = lDok.CreateFa3XmlHtmlAndValidate(mvarApp)
+
+        Assert.False(lRet.BResult)
+        Assert.StartsWith("Wystąpił problem podczas sprawdzania poprawności technicznej FA3 FV M1/2025/0. Walidacja struktury FA3 nie powiodła się.", lRet.Description)
+        Assert.Contains("Nazwa", lRet.Description)
+        Assert.Equal("", lDok.Xml)
+        Assert.Equal("", lDok.HtmlPreview)
+    End Sub
+
+    ' The invoice number (P_2) of a document in a yearly period (Miesiac 0) is the one it holds, not one
+    ' generated; a sales or warehouse document not yet numbered reads an empty number.
+    <Fact>
+    Public Sub YearlyPeriodDocumentKeepsItsNumber()
+        Dim lDok As CDokumentSprzedazy = NewFaktura()
+        lDok.Okres.Miesiac = 0
+        Assert.Equal("", lDok.NrDokumentu)
+        Assert.Equal("", New CDokumentMagazynowy(mvarApp.Db).NrDokumentu)
+    End Sub
+
+End Class
