@@ -91,7 +91,7 @@ Public Class CImportWbFilePeKaOSACSV
                     If objRetVal.BResult Then
                         mvarFileRows.Add(objTmp)
                     Else
-                        InfoList.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Wiersz=" & CStr(lintPoz + 1) & "; " & Trim(strParts(15)) & "; Kwota=" & CStr(objTmp.Kwota) & "; Nr rach. głównego=" & objTmp.NrRachunkuGlownego & "; Opis=" & objTmp.Opis))
+                        InfoList.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Wiersz=" & CStr(lintPoz + 1) & "; " & Trim(strParts(5)) & "; Kwota=" & CStr(objTmp.Kwota) & "; Nr rach. głównego=" & objTmp.NrRachunkuGlownego & "; Opis=" & objTmp.Opis))
                     End If
                 End If
             Next lintPoz

@@ -58,6 +58,8 @@ Public Class CSmtpTools
             End If
             ' This closing line is appended to every message after the footer.
             lObjMailMessage.Body = lObjMailMessage.Body & vbNewLine & vbNewLine & "Wiadomość wygenerowana przez oprogramowanie Pro Norsarix Księgowość SM/WM"
+            ' Set last: the first Body set fixed ASCII when the text and footer had no Polish letters.
+            lObjMailMessage.BodyEncoding = System.Text.Encoding.UTF8
             ' The caller's Attachment objects are added as they are, and their streams are read
             ' during sending.
             For Each lCrpAttachment In lObjEmailMessage.Attachments

@@ -98,7 +98,7 @@ Public Class CImportWbFileAssecoDef3000_2_27_C_Lin
                     If lObjRet.BResult = True Then
                         mvarFileRows.Add(lObjFileRow)
                     Else
-                        InfoList.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Wiersz=" & (i + 1) & "; " & Trim(lStrRowSplit(15)) & "; Kwota=" & lObjFileRow.Kwota & "; Nr rach. głównego=" & lObjFileRow.NrRachunkuGlownego & "; Opis=" & lObjFileRow.Opis))
+                        InfoList.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, "Wiersz=" & (i + 1) & "; " & Trim(lStrRowSplit(4)) & "; Kwota=" & lObjFileRow.Kwota & "; Nr rach. głównego=" & lObjFileRow.NrRachunkuGlownego & "; Opis=" & lObjFileRow.Opis))
                     End If
 
                 End If
