@@ -185,7 +185,7 @@ Public Class CToolsKwota
             Case 13
                 LiczbaSlownie = "trzynaście"
             Case 14
-                LiczbaSlownie = "czternascie"
+                LiczbaSlownie = "czternaście"
             Case 15
                 LiczbaSlownie = "piętnaście"
             Case 16

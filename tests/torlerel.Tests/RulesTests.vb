@@ -1,0 +1,130 @@
+Imports System.Globalization
+Imports System.IO
+Imports System.Threading
+Imports Xunit
+
+' Rules of the program's own code that jobs rest on and that run without SQL Server.
+<Collection("App")>
+Public Class RulesTests
+
+    Public Sub New()
+        If IsNothing(MdlMain.ObjApp) Then MdlMain.ObjApp = New CApp
+    End Sub
+
+    ' The program runs under the Polish culture (decimal comma); amounts are parsed and formatted in it.
+    Private Shared Sub InPolish(lAction As Action)
+        Dim lCulture As CultureInfo = Thread.CurrentThread.CurrentCulture
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("pl-PL")
+        Try
+            lAction()
+        Finally
+            Thread.CurrentThread.CurrentCulture = lCulture
+        End Try
+    End Sub
+
+    ' SPRNIP (CKsefTools.SprawdzNumeryNipKontrahentow) and the KSeF checks.
+    <Fact>
+    Public Sub NipChecksum()
+        Assert.True(CApp.ValidateNip("1234563218"))
+        Assert.False(CApp.ValidateNip("1234563217"))
+        Assert.False(CApp.ValidateNip("123456321"))
+        Assert.False(CApp.ValidateNip("123 563218"))
+        Assert.False(CApp.ValidateNip("12345632x8"))
+        ' The internal id of a KSeF recipient is a valid NIP, "-" and five digits.
+        Assert.True(CApp.ValidateIDWew("1234563218-00001"))
+        Assert.False(CApp.ValidateIDWew("1234563217-00001"))
+    End Sub
+
+    ' A contractor's bank account in FrmNewPozycjaSlownikaKsef.
+    <Fact>
+    Public Sub BankAccountCheckDigits()
+        Assert.True(CApp.ValidateRachunekBankowyIBAN("61109010140000071219812874"))
+        Assert.False(CApp.ValidateRachunekBankowyIBAN("61109010140000071219812875"))
+        Assert.False(CApp.ValidateRachunekBankowyIBAN("PL61109010140000071219812874"))
+        Assert.False(CApp.ValidateRachunekBankowyIBAN("6110901014000007121981287A"))
+    End Sub
+
+    ' Users' passwords are stored encrypted (CUser) and handed to the KSeF module as Base64.
+    <Fact>
+    Public Sub PasswordRoundTrips()
+        Dim lObjCr As New CSimpleCr
+        Dim lBytes() As Byte = lObjCr.EnCrypt("Hasło-1")
+        Assert.NotEqual(Text.Encoding.Unicode.GetBytes("Hasło-1"), lBytes)
+        Assert.Equal("Hasło-1", lObjCr.DeCrypt(lBytes))
+        ' An empty password is stored as NULL.
+        Assert.Null(lObjCr.EnCrypt(""))
+
+        Dim lObjUser As New CUser
+        lObjUser.Haslo = "Zażółć"
+        Assert.Equal("Zażółć", lObjCr.DecryptString(lObjUser.HasloAsBase64Crypted()))
+        Assert.Equal("", lObjCr.DecryptString("nie base64"))
+    End Sub
+
+    ' The licence gate: no user.key here, so no signature verifies.
+    <Fact>
+    Public Sub LicenceRefusedWithoutValidSignature()
+        Dim lObjOwner As New CLicenseOwner(MdlMain.ObjApp.Db)
+        lObjOwner.Wersja = Left(Application.ProductVersion, 2)
+        Dim lRet As CRet = lObjOwner.IsRegistered()
+        Assert.False(lRet.BResult)
+        Assert.Equal("Błędna sygnatura licencji!", lRet(0))
+
+        lObjOwner.Sygnatura = Convert.ToBase64String(New Byte(127) {})
+        lObjOwner.SFKrs = CApp.YesNo.Yes
+        Assert.False(lObjOwner.IsRegistered().BResult)
+        Assert.False(lObjOwner.IsSFKrs)
+    End Sub
+
+    ' The payment QR code printed on rent documents and reminders (CReportDokCzPowZbDok and others).
+    <Fact>
+    Public Sub QrPaymentStringAndBitmap()
+        Dim lStr As String = CApp.QrCodePayString("1234563218", "61109010140000071219812874", -123.45D, "Spółdzielnia ""Dom"" Mieszkaniowa", " ", "PL")
+        Assert.Equal("1234563218|PL|61109010140000071219812874|012345|Spółdzielnia Dom Mie|Opłaty|||", lStr)
+        lStr = CApp.QrCodePayString("1234563218", "61109010140000071219812874", 5D, "SM", New String("T"c, 40))
+        Assert.Equal("1234563218|PL|61109010140000071219812874|000500|SM|" & New String("T"c, 32) & "|||", lStr)
+
+        Dim lBytes() As Byte = CApp.QrCodeBitmap(lStr, 0, 2, CApp.EQrCodeErrorCorrection.L)
+        Using lImage As Image = Image.FromStream(New MemoryStream(lBytes))
+            Assert.Equal(lImage.Width, lImage.Height)
+            Assert.Equal(0, lImage.Width Mod 2)
+            Assert.True(lImage.Width >= 21 * 2)
+        End Using
+        ' Text beyond a QR code's capacity gives no bitmap.
+        Assert.Null(CApp.QrCodeBitmap(New String("x"c, 5000)))
+    End Sub
+
+    ' The gross amount in words on rent and sales documents (PVSlownie).
+    <Fact>
+    Public Sub AmountInWords()
+        Assert.Equal("jeden mil. dwieście trzydzieści cztery tys. pięćset sześćdziesiąt siedem zł i 89/100", PVSlownie(1234567.89D))
+        Assert.Equal("dwieście czternaście zł i 05/100", PVSlownie(214.05D))
+        Assert.Equal("minus dwanaście zł i 50/100", PVSlownie(-12.5D))
+        Assert.Equal("zero zł i 00/100", PVSlownie(0D))
+    End Sub
+
+    ' Net, gross and VAT of document items (CToolsKwota), and amounts typed or imported (PVToDecimal).
+    <Fact>
+    Public Sub VatAmountsAndParsing()
+        InPolish(Sub()
+                     Dim lObjKwota As New CToolsKwota
+                     Assert.Equal(100D, lObjKwota.GetKwotaNetto(123D, 23D))
+                     Assert.Equal(12300D, lObjKwota.GetKwotaBrutto(10000D, 23D))
+                     Assert.Equal(23D, lObjKwota.GetKwotaVat(123D, 23D, CApp.eVatOd.Brutto))
+                     Assert.Equal(0.8D, lObjKwota.GetKwotaVat(9.99D, 8D, CApp.eVatOd.Netto))
+                     Assert.Equal(1234.57D, PVToDecimal("1 234.567"))
+                     Assert.Equal(1234.567D, PVToDecimal("1234,567", -1))
+                 End Sub)
+    End Sub
+
+    ' Month bounds: days of a rent item's period (frmDokumentCzynszowy), the transfer-order filter
+    ' (CFiltrPaczkiPolecenPrzelewu) and the monthly average of settlements (CDokumentRozliczenia).
+    <Fact>
+    Public Sub MonthBounds()
+        Assert.Equal(New Date(2024, 2, 1), PVFirstDateOfMonth(New Date(2024, 2, 10, 15, 30, 0)))
+        Assert.Equal(New Date(2024, 2, 29, 23, 59, 59), PVLastDateOfMonth(New Date(2024, 2, 10)))
+        Assert.Equal(New Date(2023, 12, 31, 23, 59, 59), PVLastDateOfMonth(New Date(2023, 12, 31, 23, 59, 59)))
+        Assert.Equal(29L, DateDiff(DateInterval.Day, PVFirstDateOfMonth(New Date(2024, 2, 10)), PVLastDateOfMonth(New Date(2024, 2, 20))) + 1)
+        Assert.Equal(30, CApp.SredniaIloscDniNaMiesiac(New Date(2024, 1, 15), New Date(2024, 3, 2)))
+    End Sub
+
+End Class
