@@ -36,7 +36,7 @@ Partial Public Class CDatabaseVersion
                 ' NrKsiegowy joins register symbol, period name and sequence number. For example,
                 ' symbol 'FV', period name 'P1' and number 12 give 'FV P1/12'. Status is 'K' when
                 ' Ksiegi is 1 and 'B' for any other value.
-                oSqlCommand.Command = "SELECT tbDokumenty.Id, tbRejestryDokumentow.Symbol + ' ' + tbOkresy.Nazwa + '/' + CAST(tbDokumenty.NrKolejny AS varchar) AS NrKsiegowy, tbDokumenty.DataDokumentu, tbDokumenty.NrDokumentu, tbDokumenty.Tresc, SUM(tbZapisy.KwotaWn) AS SumaWn, SUM(tbZapisy.KwotaMa) AS SumaMa, tbDokumenty.RokMiesiac, tbDokumenty.OwnerId, tbDokumenty.IdRejestru, tbDokumenty.NrKolejny, tbRejestryDokumentow.Nazwa AS NazwaRejestru, tbDokumenty.Ksiegi, CASE tbDokumenty.Ksiegi WHEN 1 THEN 'K' ELSE 'B' END AS Status, tbDokumenty.DataWprowadzenia, tbDokumenty.DataZdarzenia, tbDokumenty.TerminPlatnosci, tbDokumenty.KsefNumber"
+                oSqlCommand.Command = "SELECT TOP (100) PERCENT tbDokumenty.Id, tbRejestryDokumentow.Symbol + ' ' + tbOkresy.Nazwa + '/' + CAST(tbDokumenty.NrKolejny AS varchar) AS NrKsiegowy, tbDokumenty.DataDokumentu, tbDokumenty.NrDokumentu, tbDokumenty.Tresc, SUM(tbZapisy.KwotaWn) AS SumaWn, SUM(tbZapisy.KwotaMa) AS SumaMa, tbDokumenty.RokMiesiac, tbDokumenty.OwnerId, tbDokumenty.IdRejestru, tbDokumenty.NrKolejny, tbRejestryDokumentow.Nazwa AS NazwaRejestru, tbDokumenty.Ksiegi, CASE tbDokumenty.Ksiegi WHEN 1 THEN 'K' ELSE 'B' END AS Status, tbDokumenty.DataWprowadzenia, tbDokumenty.DataZdarzenia, tbDokumenty.TerminPlatnosci, tbDokumenty.KsefNumber"
                 ' The right outer join keeps documents that have no items. For such documents
                 ' SumaWn and SumaMa come out NULL rather than 0.
                 oSqlCommand.From = "FROM tbPozycjeDokumentow RIGHT OUTER JOIN tbDokumenty INNER JOIN tbOkresy ON tbDokumenty.RokMiesiac = tbOkresy.RokMiesiac INNER JOIN tbRejestryDokumentow ON tbDokumenty.IdRejestru = tbRejestryDokumentow.Id ON tbPozycjeDokumentow.IdDokumentu = tbDokumenty.Id LEFT OUTER JOIN tbZapisy ON tbPozycjeDokumentow.Id = tbZapisy.IdPozycjiDokumentu"
@@ -44,6 +44,7 @@ Partial Public Class CDatabaseVersion
                 ' included. A column added to the SELECT without being added here makes the view
                 ' definition fail.
                 oSqlCommand.GroupBy = "GROUP BY tbDokumenty.Id, tbRejestryDokumentow.Symbol + ' ' + tbOkresy.Nazwa + '/' + CAST(tbDokumenty.NrKolejny AS varchar), tbDokumenty.DataDokumentu, tbDokumenty.NrDokumentu, tbDokumenty.Tresc, tbOkresy.Nazwa, tbDokumenty.RokMiesiac, tbDokumenty.OwnerId, tbDokumenty.IdRejestru, tbDokumenty.NrKolejny, tbRejestryDokumentow.Nazwa, tbDokumenty.Ksiegi, tbDokumenty.DataWprowadzenia, tbDokumenty.DataZdarzenia, tbDokumenty.TerminPlatnosci, tbDokumenty.KsefNumber"
+                ' TOP (100) PERCENT in the SELECT is what lets SQL Server accept this ORDER BY.
                 oSqlCommand.OrderBy = "ORDER BY tbDokumenty.RokMiesiac, tbDokumenty.IdRejestru, tbDokumenty.DataDokumentu"
                 lDbTools.AlterView("V_DOKUMENTY_KSIEGOWE", oSqlCommand)
             End If

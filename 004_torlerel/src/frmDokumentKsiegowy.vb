@@ -1257,7 +1257,7 @@ Public NotInheritable Class frmDokumentKsiegowy
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fDokumentVat = Nothing
 
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_OK, CFormEvent.FORM_EVENT.FORM_EVENT_SAVE
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 lObjDokKs.DokumentVat = DirectCast(e.Item, CDokumentVat)
                 FillTxtVat()
                 ' Postings are generated automatically only while the list is empty; later the

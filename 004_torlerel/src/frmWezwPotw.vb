@@ -124,7 +124,7 @@ Public NotInheritable Class frmWezwPotw
     Private Sub fTekst_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fTekst.PVFormEvent
         Dim wp As CWezwPotw
         wp = Item
-        ' Add and Save both store the returned template and rebuild the list. Close clears the
+        ' Add and update both store the returned template and rebuild the list. Close clears the
         ' reference so the button can open a new editor.
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM
@@ -132,7 +132,7 @@ Public NotInheritable Class frmWezwPotw
                 FillCboTekst()
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fTekst = Nothing
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_SAVE
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 wp.Tekst = CType(e.Item, CTekst)
                 FillCboTekst()
         End Select
