@@ -5,18 +5,7 @@ Public NotInheritable Class frmGrupaCechyZapisu
   Private WithEvents fCechaZapisu As frmCechaZapisu
 
   Private Sub frmCechyZapisow_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-    AddHandler CtxMnuStripPodgrupyNew.Click, AddressOf CtxMnuStrip_Click
-    AddHandler CtxMnuStripPodgrupyOpen.Click, AddressOf CtxMnuStrip_Click
-    AddHandler CtxMnuStripPodgrupyDelete.Click, AddressOf CtxMnuStrip_Click
-    AddHandler ToolStripPodgrupyNew.Click, AddressOf ToolStrip_Click
-    AddHandler ToolStripPodgrupyOpen.Click, AddressOf ToolStrip_Click
-    AddHandler ToolStripPodgrupyDelete.Click, AddressOf ToolStrip_Click
-    AddHandler CtxMnuStripCechyNew.Click, AddressOf CtxMnuStrip_Click
-    AddHandler CtxMnuStripCechyOpen.Click, AddressOf CtxMnuStrip_Click
-    AddHandler CtxMnuStripCechyDelete.Click, AddressOf CtxMnuStrip_Click
-    AddHandler ToolStripCechyNew.Click, AddressOf ToolStrip_Click
-    AddHandler ToolStripCechyOpen.Click, AddressOf ToolStrip_Click
-    AddHandler ToolStripCechyDelete.Click, AddressOf ToolStrip_Click
+    ' frmBaseDbItem already wires the list menus and tool strips to PVButtonClick.
   End Sub
 
   ''' <summary>

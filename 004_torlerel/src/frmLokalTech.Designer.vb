@@ -541,7 +541,6 @@ Partial Class frmLokalTech
         'ListVDokumenty
         '
         Me.ListVDokumenty.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.CHDokumentyNazwa, Me.CHDokumentyTyp})
-        Me.ListVDokumenty.ContextMenu = Me.CtxMnuMierniki
         Me.ListVDokumenty.Dock = System.Windows.Forms.DockStyle.Fill
         Me.ListVDokumenty.FullRowSelect = True
         Me.ListVDokumenty.HideSelection = False

@@ -9,12 +9,7 @@ Public NotInheritable Class frmLokalTech
     Private WithEvents fDokumentZewnetrzny As frmDokumentZewnetrzny
 
     Private Sub frmLokalTech_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The menu items are not declared WithEvents, so their handlers are attached here. All
-        ' three items share one handler that sends on their Tag.
         AddHandler CtxMnuMierniki.Popup, AddressOf CtxMnu_Popup
-        AddHandler CtxMnuMiernikiNew.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuMiernikiOpen.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuMiernikiDelete.Click, AddressOf CtxMnu_Click
     End Sub
 
 #Region "Implementation of abstract procedures"
@@ -249,11 +244,11 @@ Public NotInheritable Class frmLokalTech
         End If
     End Sub
 
-    Private Sub TBarMierniki_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles TBarMierniki.ButtonClick
+    Private Sub TBarMierniki_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
         PVButtonClick(CStr(e.Button.Tag))
     End Sub
 
-    Private Sub TBarDokumenty_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles TBarDokumenty.ButtonClick
+    Private Sub TBarDokumenty_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
         'ToolBar dokumentów
         PVButtonClick(CStr(e.Button.Tag))
     End Sub

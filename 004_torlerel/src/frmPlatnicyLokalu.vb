@@ -155,7 +155,7 @@ Public NotInheritable Class frmPlatnicyLokalu
 
     End Sub
 
-    Private Sub TBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles TBar.ButtonClick
+    Private Sub TBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
         PVButtonClick(CType(e.Button.Tag, String))
     End Sub
 

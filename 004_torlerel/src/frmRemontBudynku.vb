@@ -14,11 +14,6 @@ Public NotInheritable Class frmRemontBudynku
 
         '  add handlers
         AddHandler CtxMnuListV.Popup, AddressOf CtxMnu_Popup
-        ' The menu items are not declared WithEvents, so their clicks are wired here by hand to
-        ' the shared handler.
-        AddHandler CtxMnuListVNew.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuListVOpen.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuListVDelete.Click, AddressOf CtxMnu_Click
 
     End Sub
 
@@ -182,7 +177,7 @@ Public NotInheritable Class frmRemontBudynku
 #End Region
 
 #Region " ToolBar "
-    Private Sub TBar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles TBar.ButtonClick
+    Private Sub TBar_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs)
         PVButtonClick(CStr(e.Button.Tag))
 
     End Sub

@@ -8,9 +8,6 @@ Public NotInheritable Class frmSFKrsWprowadzenieIn
     Private Sub frmSFKrsNew_Load(sender As Object, e As EventArgs) Handles Me.Load
         AddHandler Me.ChkP4In.CheckedChanged, AddressOf Chk_CheckedChanged
         AddHandler Me.ChkP5A.CheckedChanged, AddressOf Chk_CheckedChanged
-        AddHandler Me.CtxMnuPozycjeNew.Click, AddressOf CtxMnu_Click
-        AddHandler Me.CtxMnuPozycjeOpen.Click, AddressOf CtxMnu_Click
-        AddHandler Me.CtxMnuPozycjeDelete.Click, AddressOf CtxMnu_Click
         ' Enter and Escape do not press a form button here, so a return typed into the multiline
         ' boxes never closes the form.
         Me.AcceptButton = Nothing

@@ -10,9 +10,6 @@ Public NotInheritable Class frmSFKrsWprowadzenieMaMi
 
         AddHandler ChkP5A.CheckedChanged, AddressOf Chk_CheckedChanged
 
-        AddHandler CtxMnuPozycjeNew.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuPozycjeOpen.Click, AddressOf CtxMnu_Click
-        AddHandler CtxMnuPozycjeDelete.Click, AddressOf CtxMnu_Click
 
         'Ustawienia
 
