@@ -32,6 +32,8 @@ Module MdlMain
         ' Refresh paints the splash at once, because the thread then sleeps with no message loop
         ' running.
         lObjSplash.Refresh()
+        ' Under Mono the window is mapped and painted only once its messages are handled.
+        Application.DoEvents()
 
         System.Threading.Thread.Sleep(2500)
 

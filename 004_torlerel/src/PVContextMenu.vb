@@ -82,6 +82,41 @@ Inherits ContextMenu
             End Set
         End Property
 
+        ''' <summary>
+        ''' Mono's MergeMenu adds CloneMenu copies that share nothing with their source, where .NET's
+        ''' merged items share its state. The copy is a CMenuItem with the Tag, so the click handler
+        ''' can dispatch on it, and Visible/Enabled set on the source later reach the copies.
+        ''' </summary>
+        Private mvarClones As New List(Of CMenuItem)
+
+        Public Overrides Function CloneMenu() As MenuItem
+            Dim lObjItem As New CMenuItem
+            lObjItem.CloneMenu(Me)
+            lObjItem.Tag = Me.Tag
+            mvarClones.Add(lObjItem)
+            Return lObjItem
+        End Function
+
+        Public Shadows Property Visible() As Boolean
+            Get
+                Return MyBase.Visible
+            End Get
+            Set(ByVal Value As Boolean)
+                MyBase.Visible = Value
+                For Each lObjItem In mvarClones : lObjItem.Visible = Value : Next
+            End Set
+        End Property
+
+        Public Shadows Property Enabled() As Boolean
+            Get
+                Return MyBase.Enabled
+            End Get
+            Set(ByVal Value As Boolean)
+                MyBase.Enabled = Value
+                For Each lObjItem In mvarClones : lObjItem.Enabled = Value : Next
+            End Set
+        End Property
+
 
         <System.ComponentModel.TypeConverterAttribute(GetType(System.Windows.Forms.ImageIndexConverter)), _
          System.ComponentModel.Editor("System.Windows.Forms.Design.ImageIndexEditor, System.Design", GetType(System.Drawing.Design.UITypeEditor)), _
