@@ -166,7 +166,7 @@ Public Class PVDataGridColumnKonto
 
             ' Focus is set by handle before BringToFront, so the combo is both focused and
             ' above the grid.
-            SetFocus(ObjHostedControl.Handle)
+            ObjHostedControl.Focus()
             ObjHostedControl.BringToFront()
 
         Else
