@@ -164,7 +164,7 @@ Public Class PVDataGridColumnKonto
             ObjHostedControl.Bounds = New System.Drawing.Rectangle(bounds.X, bounds.Y, bounds.Width, bounds.Height)
             ObjHostedControl.Visible = True
 
-            ' Focus is set by handle before BringToFront, so the combo is both focused and
+            ' Focus is set before BringToFront, so the combo is both focused and
             ' above the grid.
             ObjHostedControl.Focus()
             ObjHostedControl.BringToFront()
