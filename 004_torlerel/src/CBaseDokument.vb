@@ -12,7 +12,7 @@ Public MustInherit Class CBaseDokument
     Private mvarDataDokumentu As Date = Nothing
     Private mvarDataZdarzenia As Date = Nothing
     Private mvarTerminPlatnosci As Date = Nothing
-    Private mvarNrDokumentu As String = ""
+    Protected mvarNrDokumentu As String = ""
     Private mvarTresc As String = ""
     Private mvarKsiegi As CApp.YesNo = CApp.YesNo.No
     '    

@@ -67,7 +67,7 @@ Public Class CDokumentMagazynowy
     Protected Overrides Function GetAutoNrDokumentu() As String
         ' A period with month 0 keeps the number as entered instead of building one.
         If Okres.Miesiac = 0 Then
-            Return NrDokumentu
+            Return mvarNrDokumentu
         Else
             If IsNothing(Magazyn) Then
                 Return "Nowy dokument " & Trim(RodzajDokumentu.Symbol)

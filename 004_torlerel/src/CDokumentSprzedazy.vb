@@ -137,7 +137,7 @@ Public Class CDokumentSprzedazy
 
     Protected Overrides Function GetAutoNrDokumentu() As String
         ' A period with Miesiac 0 keeps the number already entered on the document.
-        If Me.Okres.Miesiac = 0 Then Return Me.NrDokumentu
+        If Me.Okres.Miesiac = 0 Then Return mvarNrDokumentu
         ' For example, symbol "FV", warehouse " M1 ", year 2025 and NrKolejny 7 give "FV
         ' M1/2025/7".
         Return Me.RodzajDokumentu.Symbol & " " & Trim(Me.Magazyn.Symbol) & "/" & Me.Okres.Rok & "/" & Me.NrKolejny
