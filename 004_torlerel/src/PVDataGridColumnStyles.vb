@@ -164,9 +164,9 @@ Public Class PVDataGridColumnKonto
             ObjHostedControl.Bounds = New System.Drawing.Rectangle(bounds.X, bounds.Y, bounds.Width, bounds.Height)
             ObjHostedControl.Visible = True
 
-            ' Focus is set by handle before BringToFront, so the combo is both focused and
+            ' Focus is set before BringToFront, so the combo is both focused and
             ' above the grid.
-            SetFocus(ObjHostedControl.Handle)
+            ObjHostedControl.Focus()
             ObjHostedControl.BringToFront()
 
         Else
