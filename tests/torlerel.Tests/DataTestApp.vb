@@ -1,7 +1,8 @@
-' The application state the export and report jobs read, as after Program > Otwórz ewidencję, without
-' SQL Server: a CApp with a CDb that holds the opened ewidencja and the company settings. CDb keeps the
-' open ewidencja private (only OtworzEwidencje, which logs on to SQL Server, sets it), so it is set by
-' reflection here.
+' The application state the export jobs read, as after Program > Otwórz ewidencję, without SQL Server: a
+' CApp with a CDb that holds the opened ewidencja and the company settings. CDb keeps the open ewidencja
+' private (only OtworzEwidencje, which logs on to SQL Server, sets it), so it is set by reflection here.
+' The program reckons amounts under Polish regional settings (PVToDecimal reads "," as the decimal
+' separator), so the calling thread gets pl-PL; the caller puts back its culture when done.
 Friend Module DataTestApp
 
     Friend Const FirmaNip As String = "5260001246"

@@ -8,10 +8,12 @@ Public Class Fa3ExportTests
     Implements IDisposable
 
     Private ReadOnly mvarPrevApp As CApp = MdlMain.ObjApp
+    Private ReadOnly mvarPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
     Private ReadOnly mvarApp As CApp = DataTestApp.OpenApp()
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MdlMain.ObjApp = mvarPrevApp
+        Threading.Thread.CurrentThread.CurrentCulture = mvarPrevCulture
     End Sub
 
     ' A cash sales invoice of March 2025, net-priced, one line of 2 × 100.00 at 23% (gross 246.00), as

@@ -8,11 +8,13 @@ Public Class JpkV7Tests
     Implements IDisposable
 
     Private ReadOnly mvarPrevApp As CApp = MdlMain.ObjApp
+    Private ReadOnly mvarPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
     Private ReadOnly mvarApp As CApp = DataTestApp.OpenApp()
     Private ReadOnly mvarFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "JPK_V7_" & Guid.NewGuid().ToString("N") & ".xml")
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MdlMain.ObjApp = mvarPrevApp
+        Threading.Thread.CurrentThread.CurrentCulture = mvarPrevCulture
         IO.File.Delete(mvarFile)
     End Sub
 
