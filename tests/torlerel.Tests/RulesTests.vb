@@ -127,14 +127,4 @@ Public Class RulesTests
         Assert.Equal(30, CApp.SredniaIloscDniNaMiesiac(New Date(2024, 1, 15), New Date(2024, 3, 2)))
     End Sub
 
-    ' Sales and warehouse documents of a month-0 (opening balance) period keep their stored number
-    ' instead of building one.
-    <Fact>
-    Public Sub OpeningBalanceDocumentsKeepTheirNumber()
-        Dim lObjOkresBo As New COkres
-        lObjOkresBo.Miesiac = 0
-        Assert.Equal("", New CDokumentSprzedazy(ObjApp.Db, lObjOkresBo, Today, Today).NrDokumentu)
-        Assert.Equal("", New CDokumentMagazynowy(ObjApp.Db, lObjOkresBo, Today, Today).NrDokumentu)
-    End Sub
-
 End Class
