@@ -67,7 +67,7 @@ Public Class CHttpClient
         lCollHeaders.Add("L", lLc) 'Licencja
 
         ' The computer name goes both in header H and in the URL.
-        lStrUrl = lStrUrl & "H=" & Lh
+        lStrUrl = lStrUrl & "?H=" & Lh
 
         Dim lObjHttpClient As CHttpClientRet = Await Me.GetAsync(lStrUrl, lCollHeaders)
         Return lObjHttpClient
