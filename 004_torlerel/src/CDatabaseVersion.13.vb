@@ -16,7 +16,7 @@ Partial Public Class CDatabaseVersion
             If Chk028RachunkiBankoweNrKontaNieIdentyfikowane.BResult Then
                 ' The default "''" is SQL text for an empty string, so existing rows get '' rather
                 ' than NULL.
-                If Not lDbTools.ExistColumn(sTable, "NrKontaNieIdent") Then Chk028RachunkiBankoweNrKontaNieIdentyfikowane = lDbTools.CreateColumn(sTable, "NrKontaNieIdent", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
+                If Not lDbTools.ExistColumn(sTable, "NrKontaNieIdent") Then Chk028RachunkiBankoweNrKontaNieIdentyfikowane = lDbTools.CreateColumn(sTable, "NrKontaNieIdent", eFieldType.varchar, 50, 0, False, "''")
             End If
         End If
     End Function
@@ -30,7 +30,7 @@ Partial Public Class CDatabaseVersion
             If Chk027ZasobyLokaleCechaOpis.BResult Then
                 If Not lDbTools.ExistColumn(sTable, "Sort") Then
                     ' Existing dictionary rows all get Sort 0 until edited.
-                    Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Sort", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                    Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Sort", eFieldType.int, 0, 0, False, "0")
                     Chk027ZasobyLokaleCechaOpis = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_Sort", "Sort", False)
                 End If
             End If
@@ -40,11 +40,11 @@ Partial Public Class CDatabaseVersion
             If Chk027ZasobyLokaleCechaOpis.BResult Then
                 ' Cecha must exist on tbLokale before V_ZASOBY below is altered to select it.
                 If Not lDbTools.ExistColumn(sTable, "Cecha") Then
-                    Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Cecha", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
+                    Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Cecha", eFieldType.varchar, 50, 0, False, "''")
                     Chk027ZasobyLokaleCechaOpis = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_Cecha", "Cecha", False)
                 End If
             End If
-            If Chk027ZasobyLokaleCechaOpis.BResult Then If Not lDbTools.ExistColumn(sTable, "Opis") Then Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Opis", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
+            If Chk027ZasobyLokaleCechaOpis.BResult Then If Not lDbTools.ExistColumn(sTable, "Opis") Then Chk027ZasobyLokaleCechaOpis = lDbTools.CreateColumn(sTable, "Opis", eFieldType.varchar, 250, 0, False, "''")
         End If
         sTable = "V_ZASOBY"
         If Chk027ZasobyLokaleCechaOpis.BResult Then
@@ -80,7 +80,7 @@ Partial Public Class CDatabaseVersion
         sTable = "tbSkladnikiRozliczen"
         If Chk026RozliczeniaOkresZaliczki.BResult Then
             If Chk026RozliczeniaOkresZaliczki.BResult Then
-                If Not lDbTools.ExistColumn(sTable, "OkresZaliczki") Then Chk026RozliczeniaOkresZaliczki = lDbTools.CreateColumn(sTable, "OkresZaliczki", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+                If Not lDbTools.ExistColumn(sTable, "OkresZaliczki") Then Chk026RozliczeniaOkresZaliczki = lDbTools.CreateColumn(sTable, "OkresZaliczki", eFieldType.smallint, 0, 0, False, "0")
             End If
         End If
     End Function
@@ -96,14 +96,14 @@ Partial Public Class CDatabaseVersion
         If Chk025SekcjeSprFinPoza.BResult Then
             ' These columns are added only while BResult still reports success, so a failed table
             ' creation skips them.
-            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "TekstWynikDod") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "TekstWynikDod", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
-            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "TekstWynikUj") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "TekstWynikUj", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
-            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "Suma") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "Suma", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "TekstWynikDod") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "TekstWynikDod", eFieldType.varchar, 100, 0, False, "''")
+            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "TekstWynikUj") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "TekstWynikUj", eFieldType.varchar, 100, 0, False, "''")
+            If Chk025SekcjeSprFinPoza.BResult Then If Not lDbTools.ExistColumn(sTable, "Suma") Then Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "Suma", eFieldType.smallint, 0, 0, False, "0")
         End If
         sTable = "tbKontaPozaksiegowe"
         If Chk025SekcjeSprFinPoza.BResult Then
             If Not lDbTools.ExistColumn(sTable, "IdSekcjiSprFinPoza") Then
-                Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "IdSekcjiSprFinPoza", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "")
+                Chk025SekcjeSprFinPoza = lDbTools.CreateColumn(sTable, "IdSekcjiSprFinPoza", eFieldType.int, 0, 0, True, "")
                 Chk025SekcjeSprFinPoza = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdSekcjiSprFinPoza", "IdSekcjiSprFinPoza", False)
                 ' The column comes before its index and relation. The relation needs
                 ' tbSekcjeSprFinPoza, which is created at the top of this method.
@@ -116,12 +116,12 @@ Partial Public Class CDatabaseVersion
         Chk024PozycjeSlownikow = New CRet
         Dim sTable As String = "", sColumn As String = ""
         sTable = "tbPozycjeSlownikow"
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Telefon") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Telefon", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Fax") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Fax", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Email") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Email", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INet") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INet", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INetUserName") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INetUserName", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INetPwd") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INetPwd", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Telefon") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Telefon", eFieldType.varchar, 50, 0, False, "''")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Fax") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Fax", eFieldType.varchar, 50, 0, False, "''")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "Email") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "Email", eFieldType.varchar, 50, 0, False, "''")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INet") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INet", eFieldType.smallint, 0, 0, False, "0")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INetUserName") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INetUserName", eFieldType.varchar, 50, 0, False, "''")
+        If Chk024PozycjeSlownikow.BResult Then If Not lDbTools.ExistColumn(sTable, "INetPwd") Then Chk024PozycjeSlownikow = lDbTools.CreateColumn(sTable, "INetPwd", eFieldType.varchar, 50, 0, False, "''")
     End Function
 
     Friend Function Chk023RaportyRozliczen() As CRet
@@ -129,24 +129,24 @@ Partial Public Class CDatabaseVersion
         Dim sTable As String = ""
         sTable = "tbRaportyRozliczen"
         If Not lDbTools.ExistTable(sTable) Then Chk023RaportyRozliczen = lDbTools.CreatePVTableDbItemSort(sTable)
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "Suma") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "Suma", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "Suma") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "Suma", eFieldType.smallint, 0, 0, False, "0")
         sTable = "tbPozycjeRaportowRozliczen"
         ' Created after tbRaportyRozliczen because IdRaportuRozliczenia below relates to it.
         If Not lDbTools.ExistTable(sTable) Then Chk023RaportyRozliczen = lDbTools.CreatePVTableDbItemSort(sTable)
         If Chk023RaportyRozliczen.BResult Then
             If Not lDbTools.ExistColumn(sTable, "IdRaportuRozliczenia") Then
-                Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "IdRaportuRozliczenia", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "IdRaportuRozliczenia", eFieldType.int, 0, 0, False, "0")
                 Chk023RaportyRozliczen = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdRaportuRozliczenia", "IdRaportuRozliczenia", False)
                 Chk023RaportyRozliczen = lDbTools.CreateRelation(sTable, "IdRaportuRozliczenia", "tbRaportyRozliczen", "Id", "")
             End If
         End If
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "NrKontaValue") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "NrKontaValue", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "TypKwoty") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "TypKwoty", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "TypOkresu") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "TypOkresu", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "OpisKwotyUjemnej") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "OpisKwotyUjemnej", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "OpisKwotyDodatniej") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "OpisKwotyDodatniej", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "NrKontaValue") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "NrKontaValue", eFieldType.varchar, 50, 0, False, "''")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "TypKwoty") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "TypKwoty", eFieldType.smallint, 0, 0, False, "0")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "TypOkresu") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "TypOkresu", eFieldType.smallint, 0, 0, False, "0")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "OpisKwotyUjemnej") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "OpisKwotyUjemnej", eFieldType.varchar, 50, 0, False, "''")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "OpisKwotyDodatniej") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "OpisKwotyDodatniej", eFieldType.varchar, 50, 0, False, "''")
         ' Existing rows get 1 here, unlike the other flags of this step, which start at 0.
-        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "WrBezwzgledna") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "WrBezwzgledna", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "1")
+        If Chk023RaportyRozliczen.BResult Then If Not lDbTools.ExistColumn(sTable, "WrBezwzgledna") Then Chk023RaportyRozliczen = lDbTools.CreateColumn(sTable, "WrBezwzgledna", eFieldType.smallint, 0, 0, False, "1")
     End Function
 
     Friend Function Chk022RozliczeniaLiczCeneNazwaPozycji() As CRet
@@ -155,7 +155,7 @@ Partial Public Class CDatabaseVersion
         sTable = "tbSkladnikiRozliczen"
         If Chk022RozliczeniaLiczCeneNazwaPozycji.BResult Then If Not lDbTools.ExistColumn(sTable, "LiczCene") Then Chk022RozliczeniaLiczCeneNazwaPozycji = lDbTools.CreateColumn(sTable, "LiczCene", 1, 0, 0, False, "1")
         ' The default text must fit varchar(20); 'Koszt / zużycie' has 15 characters.
-        If Chk022RozliczeniaLiczCeneNazwaPozycji.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaPozycji") Then Chk022RozliczeniaLiczCeneNazwaPozycji = lDbTools.CreateColumn(sTable, "NazwaPozycji", CSqlDatabaseTools.eFieldType.varchar, 20, 0, False, "'Koszt / zużycie'")
+        If Chk022RozliczeniaLiczCeneNazwaPozycji.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaPozycji") Then Chk022RozliczeniaLiczCeneNazwaPozycji = lDbTools.CreateColumn(sTable, "NazwaPozycji", eFieldType.varchar, 20, 0, False, "'Koszt / zużycie'")
     End Function
 
     Friend Function Chk021RozliczeniaOpisRoznicDodKlucz() As CRet
@@ -164,8 +164,8 @@ Partial Public Class CDatabaseVersion
         sTable = "tbSkladnikiRozliczen"
         ' Defaults are SQL literal text, hence the inner single quotes. Existing components
         ' receive these names.
-        If Chk021RozliczeniaOpisRoznicDodKlucz.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaRoznicUjemnych") Then Chk021RozliczeniaOpisRoznicDodKlucz = lDbTools.CreateColumn(sTable, "NazwaRoznicUjemnych", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "'Nadwyżki'")
-        If Chk021RozliczeniaOpisRoznicDodKlucz.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaRoznicDodatnich") Then Chk021RozliczeniaOpisRoznicDodKlucz = lDbTools.CreateColumn(sTable, "NazwaRoznicDodatnich", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "'Niedobory'")
+        If Chk021RozliczeniaOpisRoznicDodKlucz.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaRoznicUjemnych") Then Chk021RozliczeniaOpisRoznicDodKlucz = lDbTools.CreateColumn(sTable, "NazwaRoznicUjemnych", eFieldType.varchar, 100, 0, False, "'Nadwyżki'")
+        If Chk021RozliczeniaOpisRoznicDodKlucz.BResult Then If Not lDbTools.ExistColumn(sTable, "NazwaRoznicDodatnich") Then Chk021RozliczeniaOpisRoznicDodKlucz = lDbTools.CreateColumn(sTable, "NazwaRoznicDodatnich", eFieldType.varchar, 100, 0, False, "'Niedobory'")
     End Function
 
     Friend Function Chk020ObrotySaldaAllAnal() As CRet
@@ -196,7 +196,7 @@ Partial Public Class CDatabaseVersion
         sTable = "tbZapisy"
         ' The column must exist before the view below is altered, because its SELECT reads
         ' tbZapisy.KontaP.
-        If Chk019KontaPrzeciwstawne.BResult Then If Not lDbTools.ExistColumn(sTable, "KontaP") Then Chk019KontaPrzeciwstawne = lDbTools.CreateColumn(sTable, "KontaP", CSqlDatabaseTools.eFieldType.varchar, 200, 0, False, "''")
+        If Chk019KontaPrzeciwstawne.BResult Then If Not lDbTools.ExistColumn(sTable, "KontaP") Then Chk019KontaPrzeciwstawne = lDbTools.CreateColumn(sTable, "KontaP", eFieldType.varchar, 200, 0, False, "''")
         sTable = "V_ZAPISY_KONT"
         If Chk019KontaPrzeciwstawne.BResult Then
             If Not lDbTools.ExistColumn(sTable, "KontaP") Then
@@ -230,26 +230,26 @@ Partial Public Class CDatabaseVersion
         Chk018VatWTerminiePlatnosci = New CRet
         Dim sTable As String = ""
         sTable = "tbStawkiVat"
-        If Chk018VatWTerminiePlatnosci.BResult Then If Not lDbTools.ExistColumn(sTable, "IdKontaVatNaleznyTerPlat") Then Chk018VatWTerminiePlatnosci = lDbTools.CreateColumn(sTable, "IdKontaVatNaleznyTerPlat", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "0")
+        If Chk018VatWTerminiePlatnosci.BResult Then If Not lDbTools.ExistColumn(sTable, "IdKontaVatNaleznyTerPlat") Then Chk018VatWTerminiePlatnosci = lDbTools.CreateColumn(sTable, "IdKontaVatNaleznyTerPlat", eFieldType.int, 0, 0, True, "0")
         sTable = "tbTypyDokumentowCzynszowych"
-        If Chk018VatWTerminiePlatnosci.BResult Then If Not lDbTools.ExistColumn(sTable, "VatTerminPlatnosci") Then Chk018VatWTerminiePlatnosci = lDbTools.CreateColumn(sTable, "VatTerminPlatnosci", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If Chk018VatWTerminiePlatnosci.BResult Then If Not lDbTools.ExistColumn(sTable, "VatTerminPlatnosci") Then Chk018VatWTerminiePlatnosci = lDbTools.CreateColumn(sTable, "VatTerminPlatnosci", eFieldType.smallint, 0, 0, False, "0")
     End Function
 
     Friend Function Chk017RejestryPozycjiRaportuKs() As CRet
         Chk017RejestryPozycjiRaportuKs = New CRet
         Dim sTable As String = ""
         sTable = "tbRaportyKs"
-        If Chk017RejestryPozycjiRaportuKs.BResult Then If Not lDbTools.ExistColumn(sTable, "SumRejestry") Then Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "SumRejestry", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If Chk017RejestryPozycjiRaportuKs.BResult Then If Not lDbTools.ExistColumn(sTable, "SumRejestry") Then Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "SumRejestry", eFieldType.smallint, 0, 0, False, "0")
         sTable = "tbRejestryPozycjiRaportowKs"
         If Chk017RejestryPozycjiRaportuKs.BResult Then If Not lDbTools.ExistTable(sTable) Then Chk017RejestryPozycjiRaportuKs = lDbTools.CreatePVTableDbObject(sTable)
         If Chk017RejestryPozycjiRaportuKs.BResult Then
             If Not lDbTools.ExistColumn(sTable, "IdPozycji") Then
-                Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "IdPozycji", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "IdPozycji", eFieldType.int, 0, 0, False, "0")
                 Chk017RejestryPozycjiRaportuKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdPozycji", "IdPozycji", False)
                 Chk017RejestryPozycjiRaportuKs = lDbTools.CreateRelation(sTable, "IdPozycji", "tbRaportyKs", "Id", "")
             End If
             If Not lDbTools.ExistColumn(sTable, "IdRejestruDokumentow") Then
-                Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "IdRejestruDokumentow", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk017RejestryPozycjiRaportuKs = lDbTools.CreateColumn(sTable, "IdRejestruDokumentow", eFieldType.int, 0, 0, False, "0")
                 Chk017RejestryPozycjiRaportuKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdRejestruDokumentow", "IdRejestruDokumentow", False)
                 Chk017RejestryPozycjiRaportuKs = lDbTools.CreateRelation(sTable, "IdRejestruDokumentow", "tbRejestryDokumentow", "Id", "")
             End If
@@ -276,18 +276,18 @@ Partial Public Class CDatabaseVersion
         Dim sTable As String = ""
         sTable = "tbRachunkiBankowe"
         ' 26 characters, the same width as NrRachunku in tbRachunkiBankowePozycjiSlownika.
-        If Not lDbTools.ExistColumn(sTable, "NrRachunkuGl") Then Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "NrRachunkuGl", CSqlDatabaseTools.eFieldType.varchar, 26, 0, False, "''")
+        If Not lDbTools.ExistColumn(sTable, "NrRachunkuGl") Then Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "NrRachunkuGl", eFieldType.varchar, 26, 0, False, "''")
         sTable = "tbKonta"
         If Not lDbTools.ExistColumn(sTable, "IdRachunkuBankowego") Then
             ' Existing accounts start with NULL, so the relation to tbRachunkiBankowe can be added
             ' without assigning a bank account to each row.
-            Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "null")
+            Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", eFieldType.int, 0, 0, True, "null")
             Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdRachunkuBankowego", "IdRachunkuBankowego", False)
             Chk015RachunkiBankoweKontKs = lDbTools.CreateRelation(sTable, "IdRachunkuBankowego", "tbRachunkiBankowe", "Id", "")
         End If
         sTable = "tbKontaPozaksiegowe"
         If Not lDbTools.ExistColumn(sTable, "IdRachunkuBankowego") Then
-            Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "null")
+            Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", eFieldType.int, 0, 0, True, "null")
             Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdRachunkuBankowego", "IdRachunkuBankowego", False)
             Chk015RachunkiBankoweKontKs = lDbTools.CreateRelation(sTable, "IdRachunkuBankowego", "tbRachunkiBankowe", "Id", "")
         End If
@@ -295,12 +295,12 @@ Partial Public Class CDatabaseVersion
         If Not lDbTools.ExistTable(sTable) Then Chk015RachunkiBankoweKontKs = lDbTools.CreatePVTableDbObject(sTable)
         If Chk015RachunkiBankoweKontKs.BResult Then
             If Not lDbTools.ExistColumn(sTable, "IdPozycjiSlownika") Then
-                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdPozycjiSlownika", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdPozycjiSlownika", eFieldType.int, 0, 0, False, "0")
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdPozycjiSlownika", "IdPozycjiSlownika", False)
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateRelation(sTable, "IdPozycjiSlownika", "tbPozycjeSlownikow", "Id", "")
             End If
             If Not lDbTools.ExistColumn(sTable, "IdKonta") Then
-                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdKonta", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdKonta", eFieldType.int, 0, 0, False, "0")
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdKonta", "IdKonta", False)
                 ' This composite index is created after the IdPozycjiSlownika block, so both of
                 ' its columns already exist. It is not unique, so the same pair may appear more
@@ -308,19 +308,19 @@ Partial Public Class CDatabaseVersion
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdPozycjiSlownika_IdKonta", "IdPozycjiSlownika, IdKonta", False)
             End If
             If Not lDbTools.ExistColumn(sTable, "IdRachunkuBankowego") Then
-                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "IdRachunkuBankowego", eFieldType.int, 0, 0, False, "0")
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdRachunkuBankowego", "IdRachunkuBankowego", False)
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateRelation(sTable, "IdRachunkuBankowego", "tbRachunkiBankowe", "Id", "")
             End If
             If Not lDbTools.ExistColumn(sTable, "NrRachunku") Then
-                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "NrRachunku", CSqlDatabaseTools.eFieldType.varchar, 26, 0, False, "''")
+                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "NrRachunku", eFieldType.varchar, 26, 0, False, "''")
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrRachunku", "NrRachunku", False)
             End If
             If Not lDbTools.ExistColumn(sTable, "TypEwidencji") Then
-                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "TypEwidencji", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+                Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "TypEwidencji", eFieldType.smallint, 0, 0, False, "0")
                 Chk015RachunkiBankoweKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_TypEwidencji", "TypEwidencji", False)
             End If
-            If Not lDbTools.ExistColumn(sTable, "Auto") Then Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "Auto", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+            If Not lDbTools.ExistColumn(sTable, "Auto") Then Chk015RachunkiBankoweKontKs = lDbTools.CreateColumn(sTable, "Auto", eFieldType.smallint, 0, 0, False, "0")
         End If
     End Function
 
@@ -344,7 +344,7 @@ Partial Public Class CDatabaseVersion
         Chk013Auto45 = New CRet
         Dim sTable As String = ""
         sTable = "tbGlobalConfig"
-        If Chk013Auto45.BResult Then If Not lDbTools.ExistColumn(sTable, "Auto45") Then Chk013Auto45 = lDbTools.CreateColumn(sTable, "Auto45", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If Chk013Auto45.BResult Then If Not lDbTools.ExistColumn(sTable, "Auto45") Then Chk013Auto45 = lDbTools.CreateColumn(sTable, "Auto45", eFieldType.smallint, 0, 0, False, "0")
     End Function
 
     Friend Function Chk012ObrotyKontKs() As CRet
@@ -354,16 +354,16 @@ Partial Public Class CDatabaseVersion
         If Not lDbTools.ExistTable(sTable) Then Chk012ObrotyKontKs = lDbTools.CreatePVTableDbObject(sTable)
         If Chk012ObrotyKontKs.BResult Then
             If Not lDbTools.ExistColumn(sTable, "IdOkresu") Then
-                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "IdOkresu", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "IdOkresu", eFieldType.int, 0, 0, False, "0")
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdOkresu", "IdOkresu", False)
                 Chk012ObrotyKontKs = lDbTools.CreateRelation(sTable, "IdOkresu", "tbOkresy", "Id", "")
             End If
             If Not lDbTools.ExistColumn(sTable, "RokMiesiac") Then
-                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "RokMiesiac", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "RokMiesiac", eFieldType.int, 0, 0, False, "0")
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_RokMiesiac", "RokMiesiac", False)
             End If
             If Not lDbTools.ExistColumn(sTable, "IdKonta") Then
-                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "IdKonta", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "IdKonta", eFieldType.int, 0, 0, False, "0")
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdKonta", "IdKonta", False)
                 Chk012ObrotyKontKs = lDbTools.CreateRelation(sTable, "IdKonta", "tbKonta", "Id", "")
                 ' Unique: at most one turnover row per period and account.
@@ -371,11 +371,11 @@ Partial Public Class CDatabaseVersion
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrKontaValue_RokMiesiac", "NrKontaValue, RokMiesiac", True)
             End If
             If Not lDbTools.ExistColumn(sTable, "NrKontaValue") Then
-                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "NrKontaValue", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
+                Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "NrKontaValue", eFieldType.varchar, 50, 0, False, "''")
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrKontaValue", "NrKontaValue", False)
             End If
-            If Not lDbTools.ExistColumn(sTable, "KwotaWn") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaWn", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
-            If Not lDbTools.ExistColumn(sTable, "KwotaMa") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaMa", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
+            If Not lDbTools.ExistColumn(sTable, "KwotaWn") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaWn", eFieldType.money, 0, 0, False, "0")
+            If Not lDbTools.ExistColumn(sTable, "KwotaMa") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaMa", eFieldType.money, 0, 0, False, "0")
         End If
         If Chk012ObrotyKontKs.BResult Then
             Dim lSqlCommand = New CSqlCommand()
@@ -397,7 +397,7 @@ Partial Public Class CDatabaseVersion
         Chk011EwPozaDokNew = New CRet
         Dim sTable As String = ""
         sTable = "tbDokumentyPozaksiegowe"
-        If Chk011EwPozaDokNew.BResult Then If Not lDbTools.ExistColumn(sTable, "Rola") Then Chk011EwPozaDokNew = lDbTools.CreateColumn(sTable, "Rola", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If Chk011EwPozaDokNew.BResult Then If Not lDbTools.ExistColumn(sTable, "Rola") Then Chk011EwPozaDokNew = lDbTools.CreateColumn(sTable, "Rola", eFieldType.smallint, 0, 0, False, "0")
     End Function
 
     Friend Function Chk010RozksKosztow() As CRet
@@ -406,8 +406,8 @@ Partial Public Class CDatabaseVersion
         sTable = "tbKonta"
         If Chk010RozksKosztow.BResult Then
             ' Both columns default to 0, which existing accounts keep until set.
-            If Not lDbTools.ExistColumn(sTable, "IdRefTypeZasoby") Then Chk010RozksKosztow = lDbTools.CreateColumn(sTable, "IdRefTypeZasoby", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-            If Not lDbTools.ExistColumn(sTable, "IdRefObjectZasoby") Then Chk010RozksKosztow = lDbTools.CreateColumn(sTable, "IdRefObjectZasoby", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+            If Not lDbTools.ExistColumn(sTable, "IdRefTypeZasoby") Then Chk010RozksKosztow = lDbTools.CreateColumn(sTable, "IdRefTypeZasoby", eFieldType.smallint, 0, 0, False, "0")
+            If Not lDbTools.ExistColumn(sTable, "IdRefObjectZasoby") Then Chk010RozksKosztow = lDbTools.CreateColumn(sTable, "IdRefObjectZasoby", eFieldType.int, 0, 0, False, "0")
         End If
     End Function
 
