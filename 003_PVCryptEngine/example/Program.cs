@@ -16,17 +16,20 @@ class Program
         using (var aes = CAesCryptoEngine.Create(new CBaseCryptoEngine.CCryptParams(Convert.ToBase64String(aesKey.Key), Convert.ToBase64String(aesKey.IV))))
         {
             string enc = null;
-            aes.EncryptToBase64String(text, ref enc);
-            Console.WriteLine("AES:     " + enc + " -> " + aes.DecryptFromBase64String(enc));
+            if (aes.EncryptToBase64String(text, ref enc))
+                Console.WriteLine("AES:     " + enc + " -> " + aes.DecryptFromBase64String(enc));
+            else
+                Console.WriteLine("AES:     text refused");
         }
         using (var desKey = DES.Create())
         using (var des = CDesCryptoEngine.Create(new CBaseCryptoEngine.CCryptParams(Convert.ToBase64String(desKey.Key), Convert.ToBase64String(desKey.IV))))
         {
             byte[] enc = null;
             string dec = null;
-            des.EncryptToBytes(text, ref enc);
-            des.DecryptFromBytes(enc, ref dec);
-            Console.WriteLine("DES:     " + enc.Length + " bytes -> " + dec);
+            if (des.EncryptToBytes(text, ref enc) && des.DecryptFromBytes(enc, ref dec))
+                Console.WriteLine("DES:     " + enc.Length + " bytes -> " + dec);
+            else
+                Console.WriteLine("DES:     text refused");
         }
 
         // RSA: sign with a new key pair, verify the text and a changed text.
