@@ -195,7 +195,7 @@ Public Class CImportWbFileBankPocztowyPelny
             ' Jezeli kwota jest mniejsza od zera to plik nie kwalifikuje
             ' sie do importu
             If lObjFileRow.Kwota <= 0 Then lRetVal = False
-            lRet = New CRet(lRetVal, CInfoListItem.eInfoType.Uwaga, "")
+            lRet = New CRet(lRetVal, CInfoListItem.eInfoType.Info, "")
         Else
             lRet = New CRet(False)
         End If

@@ -176,7 +176,7 @@ Public Class CImportWbFileBankPocztowyZb
             ' sie do importu
             If lObjFileRow.Kwota <= 0 Then lRetVal = False
             If Len(lObjFileRow.Identyfikator) <> 26 Then lRetVal = False
-            lRet = New CRet(lRetVal, CInfoListItem.eInfoType.Uwaga, "")
+            lRet = New CRet(lRetVal, CInfoListItem.eInfoType.Info, "")
         Else
             lRet = New CRet(False)
         End If
