@@ -696,7 +696,7 @@ Public Class frmBaseListV
                 If fDbItem IsNot Nothing Then
                     fDbItem = Nothing
                 End If
-            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM
                 Call Me.RefreshListV()
                 Dim objItem As CBaseDbObject = e.Item
                 Call SetFocusItem(objItem.Id)
