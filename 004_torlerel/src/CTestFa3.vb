@@ -341,12 +341,12 @@ Public Class CTestFa3
                 .FormaPlatnosci = New CFa3.CFaktura.CFa.CPlatnosc.CFormaPlatnosciChoice.CFormaPlatnosciEnum(CFa3.CFaktura.CFa.CPlatnosc.CFormaPlatnosciChoice.CFormaPlatnosciEnum.CFormaPlatnosci.EFormaPlatnosci.Przelew)
                 .FormaPlatnosci = New CFa3.CFaktura.CFa.CPlatnosc.CFormaPlatnosciChoice.CFormaPlatnosciInna("Dostawa krypto")
                 ' The arguments are the account number, bank name and description, then an
-                ' empty string and an account type. Both entries share one account number and
-                ' differ only in description.
-                .RachunekBankowyColl.Add("3546546546546546546465465", "BankSA", "Rachunek funduszu remontowego", "", CFa3.CFaktura.CFa.CPlatnosc.CBaseRachunekBankowy.CRachunekWlasnyBanku.ETypRachunku.Wierzytelnosci)
-                .RachunekBankowyColl.Add("3546546546546546546465465", "BankSA", "Rachunek eksploatacja", "", CFa3.CFaktura.CFa.CPlatnosc.CBaseRachunekBankowy.CRachunekWlasnyBanku.ETypRachunku.Wierzytelnosci)
-                .RachunekBankowyFaktoraColl.Add("86483546543132132455348", "Bank Sp", "Rachunek faktora 1", "", CFa3.CFaktura.CFa.CPlatnosc.CBaseRachunekBankowy.CRachunekWlasnyBanku.ETypRachunku.Wierzytelnosci)
-                .RachunekBankowyFaktoraColl.Add("86483546543132132455348", "Bank Sp", "Rachunek faktora 2", "", CFa3.CFaktura.CFa.CPlatnosc.CBaseRachunekBankowy.CRachunekWlasnyBanku.ETypRachunku.Wierzytelnosci)
+                ' empty SWIFT; the account type is left out (a plain account). Both entries
+                ' share one account number and differ only in description.
+                .RachunekBankowyColl.Add("3546546546546546546465465", "BankSA", "Rachunek funduszu remontowego", "")
+                .RachunekBankowyColl.Add("3546546546546546546465465", "BankSA", "Rachunek eksploatacja", "")
+                .RachunekBankowyFaktoraColl.Add("86483546543132132455348", "Bank Sp", "Rachunek faktora 1", "")
+                .RachunekBankowyFaktoraColl.Add("86483546543132132455348", "Bank Sp", "Rachunek faktora 2", "")
                 .Skonto = New CFa3.CFaktura.CFa.CPlatnosc.CSkonto("warunki", "wysokosc")
 
                 ' The link ends with the same value that is passed to CIPKSeF on the next
