@@ -560,7 +560,7 @@ Public Class CBudynek
     End Function
 
     ''' <summary>
-    ''' Hours on faults whose contractor is an entry of a Konserwator-type dictionary and whose
+    ''' Hours on faults whose contractor is an entry of a PracownicyTechn-type dictionary and whose
     ''' removal date lies between the period's MinDate and MaxDate, both ends included. No matching
     ''' faults give 0.
     ''' </summary>

@@ -693,8 +693,7 @@ Public Class CLokal
             Dim lDbCmd As New CSqlCommand
 
             ' Quantity plus differences, from settlements lying wholly inside the range.
-            ' Reserve-type settlements and the settlement IdRozliczeniaPomin are left out, and
-            ' only meter-based items count.
+            ' Only the settlement IdRozliczeniaPomin is left out, and only meter-based items count.
             lDbCmd.Command = "SELECT SUM(tbPozycjeDokumentowRozliczen.Ilosc + tbPozycjeDokumentowRozliczen.IloscRoznic) AS Ilosc"
             lDbCmd.From = "FROM tbRozliczenia " &
                           "INNER JOIN tbDokumentyRozliczen ON tbRozliczenia.Id = tbDokumentyRozliczen.IdRozliczenia " &

@@ -1,6 +1,7 @@
 ' The report classes that Crystal generates from each X.rpt and that the Cached* wrappers create (New X).
 ' Like DokRozlPow.Designer.vb, each names its layout, the embedded resource torlerel.X.rpt; the .rpt
-' files are not in the tree, so the section accessors generated from them are left out.
+' files ship as Reports/*.rpt, copied beside the program; the section accessors generated from them
+' are left out.
 
 Public Class DokCzSkl
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass

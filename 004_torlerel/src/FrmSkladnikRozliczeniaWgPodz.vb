@@ -32,7 +32,7 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgPodz
             Me.RbIloscBezMiernikowWskaz.Checked = True
         End If
         Me.TxtIloscBezMiernikow.Text = Format(lObjSkladnikRozliczenia.IloscBezMiernikow, "### ### ##0.00")
-        ' Only the M2, M3HKWG, Osoby and Procent unit types are offered for units without meters.
+        ' Only the M2, m3, Osoba and Udzial unit types are offered for units without meters.
         Call ObjApp.FillAnyCbo(Me.CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & CJm.eJmTyp.M2 & " OR Typ = " & CJm.eJmTyp.m3 & " OR Typ = " & CJm.eJmTyp.Osoba & " OR Typ = " & CJm.eJmTyp.Udzial, New CListItem(lObjSkladnikRozliczenia.JmBezMiernikow.Id), Nothing)
 
         Me.ChkObInfEnCieplna.Checked = lObjSkladnikRozliczenia.ObInfEnCieplna = CApp.YesNo.Yes

@@ -700,8 +700,8 @@ Public NotInheritable Class frmBo
         lObjDokument.RejestrDokumentow = New CRejestrDokumentow(ObjApp.RejestryDokumentow.GetItemByRole(CRejestrDokumentow.eRole.Bo).Id)
         lObjDokument.TerminPlatnosci = ObjApp.DataSystemowa
         lObjDokument.Tresc = "Bilans otwarcia konta: " & lObjKonto.NrKonta
-        ' NrKontaBo travels with the document so that save and delete events can find the grid row
-        ' again.
+        ' NrKontaBo travels with the document so that save events (ADD_ITEM/UPD_ITEM) can find the
+        ' grid row again.
         lObjDokument.NrKontaBo = lObjKonto.NrKonta
 
         lObjPozDokumentu = New CPozycjaDokumentu

@@ -131,7 +131,7 @@ Public NotInheritable Class frmDokumentMagazynowy
             Me.DtDataDokumentuDostawy.Value = lObjDokument.DataDowoduDostawy.Date
 
             If Not IsNothing(lObjDokument.Magazyn) Then
-                ' The first warehouse can only be a warehouse of type Folder.
+                ' The first warehouse can only be a warehouse of type Lokalny.
                 MdlMain.ObjApp.FillAnyCbo(Me.CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & _
                                                          " ORDER BY Sort, Nazwa", New CListItem(lObjDokument.Magazyn.Id), Nothing)
             Else

@@ -113,7 +113,7 @@ Public NotInheritable Class frmDokumentSprzedazyKorekta
         MyBase.PVKlawisze()
         Dim lPVValidate As Boolean
 
-        ' True for every status except Roboczy. This one flag decides which fields, toolbar
+        ' True for every status except Ksiegi. This one flag decides which fields, toolbar
         ' buttons and OK/Save are enabled here and in CtxMnu_Popup.
         Dim lHasStatusRoboczy As Boolean = lVDok.Status <> CBaseDokument.eStatusType.Ksiegi
 

@@ -105,7 +105,7 @@ Public NotInheritable Class frmImportOdczyty
 
         PVKlawisze()
 
-        ' Obj's default member returns the description for a format Id.
+        ' Obj's OpisPliku returns the description for a format Id.
         LblOpis.Text = Obj.OpisPliku(CboFormatPliku.SelectedItem.Id)
 
     End Sub

@@ -42,7 +42,7 @@ Public NotInheritable Class frmPozycjaDokumentuSprzedazy
         Dim BtOKEnabled As Boolean
         With DirectCast(Item, CPozycjaDokumentuSprzedazy)
             Dim BCanChange As Boolean = True
-            ' Quantity and price are editable only while the parent document is not cancelled and
+            ' Quantity and price are editable only while the parent document is not Ksiegi and
             ' its period is open.
             BCanChange = (DirectCast(.Parent, CDokumentSprzedazy).Status <> CBaseDokument.eStatusType.Ksiegi) And (DirectCast(.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty)
             TxtIlosc.Enabled = BCanChange

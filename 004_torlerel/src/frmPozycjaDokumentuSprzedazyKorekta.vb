@@ -38,7 +38,7 @@ Public NotInheritable Class frmPozycjaDokumentuSprzedazyKorekta
         Dim obj As CPozycjaDokumentuSprzedazy = CType(Me.Item, CPozycjaDokumentuSprzedazy)
         Dim bEnabled As Boolean = True
 
-        ' Quantity and price are editable only while the document is not Wystawiona and its period
+        ' Quantity and price are editable only while the document is not Ksiegi and its period
         ' is open.
         bEnabled = If((CType(obj.Parent, CDokumentSprzedazy).Status <> CBaseDokument.eStatusType.Ksiegi) And (CType(obj.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty), True, False)
 

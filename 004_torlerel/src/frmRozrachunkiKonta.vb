@@ -1208,7 +1208,7 @@ Public NotInheritable Class frmRozrachunkiKonta
     If Not IsNothing(lObjDokumentOdsetkowy) Then
       lObjDokument = lObjDokumentOdsetkowy.Dokument
       ' A booked note can be deleted only when its accounting document exists and that document's
-      ' status is not Zaksiegowany.
+      ' status is not Ksiegi.
       Me.CtxMnuNotyTakDelete.Enabled = (Not IsNothing(lObjDokument)) AndAlso (lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi)
     Else
       Me.CtxMnuNotyTakDelete.Enabled = False

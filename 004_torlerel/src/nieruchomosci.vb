@@ -151,8 +151,8 @@ Public Class CNieruchomosc
     End Function
 
     ''' <summary>
-    ''' Hours of defects removed within the period, counting only performers from the
-    ''' defect-performer dictionary. Both date bounds are inclusive, and a month-0 period covers
+    ''' Hours of defects removed within the period, counting only performers from a
+    ''' PracownicyTechn-type dictionary. Both date bounds are inclusive, and a month-0 period covers
     ''' January.
     ''' </summary>
     Friend Overloads Function GetIloscGodzinKonserwatorowUsterki(ByVal lObjOkres As COkres) As Decimal

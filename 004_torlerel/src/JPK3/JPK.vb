@@ -123,7 +123,7 @@ Public Class SprzedazWiersz
     End Sub
 
     ''' <summary>
-    ''' The name must match a child exactly. For an unknown name, Element returns Nothing and this
+    ''' The name must match a child exactly. For an unknown name, Item returns Nothing and this
     ''' call throws NullReferenceException.
     ''' </summary>
     Friend Function GetDecFieldValue(ByVal lStrFieldName As String) As Decimal

@@ -336,7 +336,7 @@ Public NotInheritable Class CJpk_V7
                     If dc27 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("K_36", objPrefixNameSpace)).Value = dc27
 
                     Dim dc28 As Decimal
-                    ' SprzedazVAT_Marza is the Item value plus the VAT for the margin type, not
+                    ' SprzedazVAT_Marza is the WrNettoTypVat value plus the VAT for the margin type, not
                     ' either amount alone. Example: 1000.00 + 230.00 = 1230.00.
                     dc28 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.SprzedazTowUslMarzaArt119_Art120, lObjOkresOd, lObjOkresDo)
                     dc28 += objDokumentVat.WrVatTypVat(CTypVat.eTypPod.SprzedazTowUslMarzaArt119_Art120, lObjOkresOd, lObjOkresDo)
@@ -476,7 +476,7 @@ Public NotInheritable Class CJpk_V7
                     If K_47 <> 0 Then objElem.AppendChild(New CXmlElementDecimal("K_47", objPrefixNameSpace)).Value = K_47
 
                     Dim K_48 As Decimal
-                    ' ZakupVAT_Marza is built like SprzedazVAT_Marza: the Item value plus the VAT
+                    ' ZakupVAT_Marza is built like SprzedazVAT_Marza: the WrNettoTypVat value plus the VAT
                     ' for the margin type. It is not added to PodatekNaliczony.
                     K_48 = objDokumentVat.WrNettoTypVat(CTypVat.eTypPod.ZakupTowUslMarzaArt120, lObjOkresOd, lObjOkresDo)
                     K_48 += objDokumentVat.WrVatTypVat(CTypVat.eTypPod.ZakupTowUslMarzaArt120, lObjOkresOd, lObjOkresDo)

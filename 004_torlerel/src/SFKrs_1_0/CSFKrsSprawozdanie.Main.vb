@@ -52,9 +52,9 @@ Namespace SFKrs_1_0
             Me.WprP3_DataOd = Format(MdlMain.ObjApp.DataSystemowa.Year, "0000") & "-01-01"
             Me.WprP3_DataDo = Format(MdlMain.ObjApp.DataSystemowa.Year, "0000") & "-12-31"
 
-            ' These replace the collections created by the field initializers. Assigning
-            ' WithEvents fields rewires any handlers to the new instances, each owned by this
-            ' statement.
+            ' These create the collections through their Friend properties. Each setter links the
+            ' new instance back to this statement (Parent), which owns it, and stores it in its mvar
+            ' field.
             Me.WprPozycjeUzytkownika = New CSFKrsWprPozycjeUzytkownika(Me)
             Me.PozycjeBilansu = New CSFKrsPozycjeBilansu(Me, Nothing)
             Me.PozycjeRZiS = New CSFKrsPozycjeRZiS(Me, Nothing)
