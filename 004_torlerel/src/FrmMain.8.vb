@@ -268,7 +268,7 @@ Partial Public Class FrmMain
 
                     ' The register is looked up by symbol before it is closed, so the same
                     ' register is reopened with the chosen year's period.
-                    lObjOldEwidencja = ObjApp.MainConfig.LicenseOwner.Ewidencje.item(ObjApp.Ewidencja.Symbol)
+                    lObjOldEwidencja = ObjApp.MainConfig.LicenseOwner.Ewidencje.ItemBySymbolEwidencji(ObjApp.Ewidencja.Symbol)
                     ObjApp.Db.ZamknijEwidencje()
                     lObjRet = ObjApp.Db.OtworzEwidencje(lObjOldEwidencja, lObjOldEwidencja.Okresy.ItemByRok(lObjRokObrachunkowy.Int16Value), ObjApp.CurrentUserName, ObjApp.CurrentUserPwd, True)
 
