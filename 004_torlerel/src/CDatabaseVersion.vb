@@ -134,6 +134,9 @@ Partial Public Class CDatabaseVersion
       Dim lTable As String = "tbRozliczenia"
 
       If lObjRet.BResult = True Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "OkresFa", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, 0)
+      ' Sales and rent documents read and write OkresFa too, so both tables get it here as well.
+      If lObjRet.BResult = True Then lObjRet = lDbTools.CreateColumnIfNotExist("tbDokumentySprzedazy", "OkresFa", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, 0)
+      If lObjRet.BResult = True Then lObjRet = lDbTools.CreateColumnIfNotExist("tbDokumentyCzynszowe", "OkresFa", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, 0)
   
       If lDbTools.ExistColumn(lTable, "DataZdarzenia") = False Then
         ' The getdate() default lets a NOT NULL column be added to rows that already exist. Those
