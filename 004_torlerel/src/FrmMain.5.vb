@@ -879,9 +879,9 @@ Partial Public Class FrmMain
                 End If
                 Cursor.Current = Cursors.WaitCursor
                 ' The tags ZASOBYTECH, USTERKI, REMONTY and INSTALACJE share one form. SetTypListy
-                ' is called before Show so the form opens on the right list.
-                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Lokale)
+                ' is called after Show, because the form's first Load fills it again on Usterki.
                 ObjApp.fZasobyTech.Show()
+                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Lokale)
                 ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
 
@@ -901,8 +901,8 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Remonty)
                 ObjApp.fZasobyTech.Show()
+                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Remonty)
                 ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "INSTALACJE"
@@ -911,8 +911,8 @@ Partial Public Class FrmMain
                     Exit Sub
                 End If
                 Cursor.Current = Cursors.WaitCursor
-                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Instalacje)
                 ObjApp.fZasobyTech.Show()
+                ObjApp.fZasobyTech.SetTypListy(frmZasobyTech.eTypListy.Instalacje)
                 ObjApp.fZasobyTech.PVSetFocus("DEFAULT")
                 Cursor.Current = Cursors.Default
             Case "NEWUSTERKA"
