@@ -121,6 +121,7 @@ Partial Public NotInheritable Class frmZasobyTech
         Me.TBarBtNew.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TBarBtNew.Name = "TBarBtNew"
         Me.TBarBtNew.Size = New System.Drawing.Size(29, 25)
+        Me.TBarBtNew.Tag = "NEW"
         Me.TBarBtNew.ToolTipText = "Dodaj ..."
         '
         'TBarBtOpen
@@ -131,6 +132,7 @@ Partial Public NotInheritable Class frmZasobyTech
         Me.TBarBtOpen.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TBarBtOpen.Name = "TBarBtOpen"
         Me.TBarBtOpen.Size = New System.Drawing.Size(29, 25)
+        Me.TBarBtOpen.Tag = "OPEN"
         Me.TBarBtOpen.ToolTipText = "Edycja ..."
         '
         'TBarBtSep01
@@ -145,6 +147,7 @@ Partial Public NotInheritable Class frmZasobyTech
         Me.TBarBtDelete.ImageTransparentColor = System.Drawing.Color.Magenta
         Me.TBarBtDelete.Name = "TBarBtDelete"
         Me.TBarBtDelete.Size = New System.Drawing.Size(29, 25)
+        Me.TBarBtDelete.Tag = "DELETE"
         Me.TBarBtDelete.ToolTipText = "Usuń ..."
         '
         'TBarBtSep02

@@ -668,11 +668,11 @@ Public NotInheritable Class frmZasobyTech
     ' PASEK NAROZJE - WYBÓR ZDARZENIA
     ' -------------------------------------------------------------------
 
-    Private Sub TBar_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles TBar.ItemClicked
+    Private Sub TBar_ItemClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs)
         Dim StrTag As String = CType(e.ClickedItem.Tag, String)
         Select Case StrTag
-            ' Only these three tags are dispatched from the toolbar. Clicks on the print button
-            ' and the combos are ignored here.
+            ' Not attached to TBar: frmBaseItem already sends every toolbar button's Tag to
+            ' PVButtonClick, so each click runs once.
             Case "NEW", "OPEN", "DELETE"
                 Me.PVButtonClick(CType(e.ClickedItem.Tag, String))
         End Select
