@@ -82,6 +82,7 @@ Public NotInheritable Class frmPracaRemontu
             Dim mPraca As New CPracaRemontu
 
             mPraca.WrNetto = PVToDecimal(Me.TxtWrNetto.Text, 2)
+            mPraca.StawkaVat = New CStawkaVat(CType(Me.CboStawkaVat.SelectedItem, CListItem).Id)
             Me.TxtWrVat.Text = Format(mPraca.WrVat, "### ### ##0.00")
             Me.TxtWrBrutto.Text = Format(mPraca.WrBrutto, "### ### ##0.00")
         Else
