@@ -23,7 +23,7 @@ Public NotInheritable Class frmTypyMiernikow
     End Function
 
     Protected Overrides Function PVGetSecurityRole() As CSecurityRole
-        Return New CSecurityRole(ObjApp.Db, CSecurityRoles.eRoleValue.TypyLokali)
+        Return New CSecurityRole(ObjApp.Db, CSecurityRoles.eRoleValue.TypyMiernikow)
     End Function
 
     Protected Overrides Sub PVBeforeFillListV()
