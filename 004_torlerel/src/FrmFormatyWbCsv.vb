@@ -8,6 +8,7 @@ Public Class FrmFormatyWbCsv
         ListV.ContextMenu = Nothing
         ListV.ContextMenuStrip = BaseCtxMnuStrip
         Call PVAddStripMenuItem(BaseCtxMnuStrip, New ToolStripSeparator)
+        Call PVAddStripMenuItem(BaseCtxMnuStrip, "Eksportuj format do pliku", "EXPORT_TO_FILE", Nothing)
         ' Import needs no selection, so it is left out of the enabling done when the menu opens.
         Call PVAddStripMenuItem(BaseCtxMnuStrip, "Importuj format z pliku", "IMPORT_FROM_FILE", Nothing)
 
