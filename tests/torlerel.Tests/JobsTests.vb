@@ -1,0 +1,67 @@
+Imports Xunit
+
+''' <summary>
+''' Jobs of issue 20 that run without SQL Server, on the application state DataTestApp opens (no
+''' server: the program's queries come back empty).
+''' </summary>
+<Collection("App")>
+Public Class JobsTests
+    Implements IDisposable
+
+    Private ReadOnly mvarPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+    Private ReadOnly mvarApp As CApp = DataTestApp.OpenApp()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each lFrm As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Assembly Is GetType(CApp).Assembly).ToList()
+            lFrm.Dispose()
+        Next
+        Threading.Thread.CurrentThread.CurrentCulture = mvarPrevCulture
+    End Sub
+
+    ''' <summary>Dodaj on the defects list under a building opens one new defect window per click.</summary>
+    <Fact>
+    Public Sub ZasobyTech_ToolbarNewOpensOneDefectForm()
+        ' One estate with one building, put in place of CZasobyTech's read of tbOsiedla and tbBudynki.
+        Dim lZasoby As New CZasobyTech(mvarApp.Db)
+        Dim lOsiedle As New COsiedle With {.Nazwa = "Osiedle Zielone"}
+        lOsiedle.Budynki.Add(New CBudynek With {.Nazwa = "Budynek 1"})
+        For Each lStrField As String In {"mvarOsiedla", "mvarNieruchomosci"}
+            Dim lColl As CBaseDbCollection = GetType(CZasobyTech).GetField(lStrField, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(lZasoby)
+            lColl.FillFromXmlNode(New Xml.XmlDocument().CreateElement("x"))
+            If lStrField = "mvarOsiedla" Then lColl.Add(lOsiedle)
+        Next
+        Dim lFrm As New frmZasobyTech
+        lFrm.Item = lZasoby
+        lFrm.Show()
+        lFrm.TreeV.SelectedNode = lFrm.TreeV.Nodes(0).Nodes(0).Nodes(0)
+
+        ' Clicked with the mouse (Mono's PerformClick skips the tool strip's ItemClicked).
+        Dim lPt As Point = lFrm.TBarBtNew.Bounds.Location + New Size(3, 3)
+        For Each lStrOn As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+            GetType(ToolStrip).GetMethod(lStrOn, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lFrm.TBar, {New MouseEventArgs(MouseButtons.Left, 1, lPt.X, lPt.Y, 0)})
+        Next
+
+        Assert.Single(Application.OpenForms.OfType(Of frmUsterka))
+        Assert.Equal({"NEW", "OPEN", "DELETE"}, {lFrm.TBarBtNew.Tag, lFrm.TBarBtOpen.Tag, lFrm.TBarBtDelete.Tag})
+    End Sub
+
+    ''' <summary>A user holding TypyMiernikow, the role the menu checks, may view the list (not Id = -1).</summary>
+    <Fact>
+    Public Sub TypyMiernikow_ListFollowsTheRoleTheMenuChecks()
+        Dim lRole As New CUserSecurityRole With {.SecurityRole = New CSecurityRole(CSecurityRoles.eRoleValue.TypyMiernikow, "Typy mierników", ""), .AllowView = CApp.YesNo.Yes}
+        mvarApp.CurrentUser.SecurityRoles.Add(lRole)
+
+        Assert.True(mvarApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.TypyMiernikow, CUserSecurityRole.eRoleType.Any))
+        Assert.True(mvarApp.fTypyMiernikow.FiltrSecurity().AllowView)
+    End Sub
+
+    <Fact>
+    Public Sub FormatyWbCsv_MenuOffersExportToFile()
+        Dim lFrm As FrmFormatyWbCsv = mvarApp.FrmFormatyWbCsv
+        lFrm.Show()
+
+        Dim lItem As ToolStripItem = lFrm.ListV.ContextMenuStrip.Items.Cast(Of ToolStripItem)().Single(Function(i) "EXPORT_TO_FILE".Equals(i.Tag))
+        Assert.Equal("Eksportuj format do pliku", lItem.Text)
+    End Sub
+
+End Class
