@@ -167,7 +167,7 @@ Inherits CBaseDbObjectItem
 
         '########################################################################################
         For Each lObjEwdBank In Ewidencje
-            lObjEwd = ObjApp.LicenseOwner.Ewidencje.Item(lObjEwdBank.SymbolEwidencji)
+            lObjEwd = ObjApp.LicenseOwner.Ewidencje.ItemBySymbolEwidencji(lObjEwdBank.SymbolEwidencji)
             If Not IsNothing(lObjEwd) Then
                 lCollEwd.Add(lObjEwd.Symbol, lObjEwd)
             End If
