@@ -15,7 +15,7 @@ Public NotInheritable Class frmBank
         TxtNazwa.Text = lItem.Nazwa
         TxtIdentyfikator.Text = lItem.Identyfikator
 
-        ObjApp.FillAnyCbo(CboFormatEkspPP, "SELECT Id, Nazwa FROM tbFormatyEkspPP ORDER BY Id", New CListItem(lItem.Id, lItem.Nazwa), Nothing)
+        ObjApp.FillAnyCbo(CboFormatEkspPP, "SELECT Id, Nazwa FROM tbFormatyEkspPP ORDER BY Id", New CListItem(lItem.FormatEkspPP.Id, lItem.FormatEkspPP.Nazwa), Nothing)
 
         FillListVEwidencje()
         FillListVOddzialy()
