@@ -37,6 +37,7 @@ Public NotInheritable Class frmJpkV7Params
     Protected Overrides Sub PVFillObject()
         Dim aItem As CJpkV7Params = DirectCast(Item, CJpkV7Params)
         ObjApp.Config.FirmaUrzadSkarbowyKod = TxtKodUrzedu.Text
+        aItem.KodUrzedu = TxtKodUrzedu.Text
         aItem.DataWytworzenia = CDate(TxtDataWytworzenia.Text)
         aItem.Rok = CInt(TxtRok.Text)
         aItem.Miesiac = CInt(TxtMiesiac.Text)
