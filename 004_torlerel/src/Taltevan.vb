@@ -773,9 +773,11 @@ Public Class CParametryKsiegowaniaNoty
     Me.NrDokumentu = lObjDokumentOdsetkowy.NrDokumentu
     Me.Tresc = lObjDokumentOdsetkowy.Tresc
 
-    ' The interest credit account is set only for the Pozaksiegowa register
-    ' type. For any other type NrKonta stays an empty string.
+    ' The interest credit account is set only for the Ksiegi and Pozaksiegowa register
+    ' types. For any other type NrKonta stays an empty string.
     Select Case lTypEwidencji
+      Case CEwidencja.eTypEwidencji.Ksiegi
+        Me.NrKonta = lObjDokumentOdsetkowy.Konto.NrKontaMaOdsetek
       Case CEwidencja.eTypEwidencji.Pozaksiegowa
         Me.NrKonta = lObjDokumentOdsetkowy.Konto.NrKontaMaOdsetek
       Case Else
