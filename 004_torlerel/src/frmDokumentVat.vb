@@ -335,9 +335,9 @@ Public NotInheritable Class frmDokumentVat
         Dim lBValid As Boolean
         lObjDok = Item
 
-        ' A document that is not yet booked can be edited by anyone, as in frmDokumentKsiegowy. A
-        ' booked one can be edited only with the Admin role.
-        lBAdmin = lObjDok.Status <> CBaseDokument.eStatusType.Ksiegi Or
+        ' A document that is not yet saved can be edited by anyone. A saved one can be edited only
+        ' with the Admin role.
+        lBAdmin = lObjDok.Status = CBaseDokument.eStatusType.None Or
              ObjApp.CurrentUser.HaveSecurityRole(
                                         CSecurityRoles.eRoleValue.Admin,
                                         CUserSecurityRole.eRoleType.Any,
