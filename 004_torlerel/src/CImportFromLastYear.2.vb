@@ -504,10 +504,8 @@ Partial Public Class CImportFromLastYear
                 'tbInstalacje
                 If lObjRet.BResult = True Then
                     RaiseEvent Status(0, "Instalacje ...")
-                    ' Installations out of use are filtered out in the query. The enum value is
-                    ' joined into the SQL text, and the & operator turns it into its underlying
-                    ' number, not its name.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje WHERE Status <> " & CInstalacja.eStatus.Nieczynna & " ORDER BY Id")
+                    ' Every installation is carried over, whatever its status.
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbInstalacje ORDER BY Id")
                     lObjRet = ImportInstalacje(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
@@ -523,9 +521,9 @@ Partial Public Class CImportFromLastYear
                 'tbRemontyBudynkow
                 If lObjRet.BResult = True Then
                     RaiseEvent Status(0, "Remonty ...")
-                    ' Finished renovations are left out, in the same way as installations out of use
+                    ' Every renovation is carried over, whatever its status, as the installations
                     ' above.
-                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow WHERE Status <> " & CRemontBudynku.eStatus.Wykonany & " ORDER BY Id")
+                    lTb = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRemontyBudynkow ORDER BY Id")
                     lObjRet = ImportRemonty(lObjDstDb, lTb, lObjOldNewAllItems)
                 End If
 
