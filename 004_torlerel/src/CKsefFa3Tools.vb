@@ -1086,7 +1086,7 @@ Public Class CKsefFa3Tools
                             If Not IsNothing(lDokument.RachunekBankowy) Then
                                 ' Only this single account is written; nothing is taken from the
                                 ' buyer's account list.
-                                Dim lRachunekBankowy As New Ksef.Fa3.CFa3.CFaktura.CFa.CPlatnosc.CRachunekBankowyColl.CRachunekBankowy(Trim(lDokument.NrRachunkuBankowego), lDokument.NazwaBanku, lDokument.RachunekBankowy.Nazwa)
+                                Dim lRachunekBankowy As New Ksef.Fa3.CFa3.CFaktura.CFa.CPlatnosc.CRachunekBankowyColl.CRachunekBankowy(Trim(lDokument.NrRachunkuBankowego), lDokument.NazwaBanku, "")
                                 .RachunekBankowyColl.Add(lRachunekBankowy)
                             Else
                                 Throw New Exception(lDokument.NrDokumentu & ": Brak rachunku bankowego!")
