@@ -636,8 +636,8 @@ Public Class CJpkFA
   End Function
 
   ''' <summary>
-  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes documents whose type is FakturaVat or
-  ''' FakturaVatKorekta, and the Id must likewise stay in column 0.
+  ''' Sales counterpart of GetDataTableFakturyCzynsze. It takes every invoice (FakturaVat, FakturaUpr or
+  ''' FakturaVatKorekta; not Rachunek or Paragon), and the Id must likewise stay in column 0.
   ''' </summary>
   Private Function GetDataTableFakturySprzMag(ByRef lObjDataTable As DataTable, ByVal lDataOd As Date, ByVal lDataDo As Date) As CRet
     Dim mObjRet As New CRet
@@ -649,7 +649,7 @@ Public Class CJpkFA
     mObjSqlComm.From = "FROM  tbDokumentySprzedazy INNER JOIN tbRodzajeDokumentowSprzedazy ON tbDokumentySprzedazy.IdRodzajuDokumentu = tbRodzajeDokumentowSprzedazy.Id"
     mObjSqlComm.OrderBy = "ORDER BY tbRodzajeDokumentowSprzedazy.Id, tbDokumentySprzedazy.IdOkresu, tbDokumentySprzedazy.NrKolejny"
     mObjSqlComm.WhereItems.Add("(tbDokumentySprzedazy.DataDokumentu >= @DataOd AND tbDokumentySprzedazy.DataDokumentu <= @DataDo)")
-    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVat & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVatKorekta & ")")
+    mObjSqlComm.WhereItems.Add("(tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVat & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaUpr & " OR tbRodzajeDokumentowSprzedazy.IdTypu = " & CRodzajDokumentuSprzedazy.eTyp.FakturaVatKorekta & ")")
 
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", PVMinDate(lDataOd)))
     mObjSqlComm.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", PVMaxDate(lDataDo)))
