@@ -243,7 +243,9 @@ Public NotInheritable Class FrmFiltrSrodkiTrwale
                 ' Only one supplier dictionary is open at a time; the field is cleared on its
                 ' close event so the button can open a new one.
                 If IsNothing(FDostawcy) Then
-                    FDostawcy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
+                    FDostawcy = New frmPozycjeSlownikow
+                    FDostawcy.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
+                    FDostawcy.PVFillForm()
                     FDostawcy.Show()
                     FDostawcy.PVSetFocus()
                 End If
