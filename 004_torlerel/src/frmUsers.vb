@@ -254,8 +254,11 @@ Public NotInheritable Class frmUsers
                 lObjItem = e.Item
 
                 ' When the edited user is the logged-in one, CurrentUser is replaced. Later role
-                ' and filter checks then use the saved values.
+                ' and filter checks then use the saved values; the session's period and system
+                ' date, held only in memory, are carried over.
                 If lObjItem.Id = ObjApp.CurrentUser.Id Then
+                    lObjItem.Config.Okres = ObjApp.CurrentUser.Config.Okres
+                    lObjItem.Config.DataSystemowa = ObjApp.CurrentUser.Config.DataSystemowa
                     ObjApp.Db.CurrentUser = lObjItem
                 End If
         End Select
