@@ -18,7 +18,7 @@ Public Class Fa3ExportTests
 
     ' A cash sales invoice of March 2025, net-priced, one line of 2 × 100.00 at 23% (gross 246.00), as
     ' the sales document form fills it.
-    Private Function NewFaktura() As CDokumentSprzedazy
+    Friend Function NewFaktura() As CDokumentSprzedazy
         Dim lDb As CDb = mvarApp.Db
         Dim lDok As New CDokumentSprzedazy(lDb)
         lDok.Okres = New COkres(lDb)

@@ -58,7 +58,7 @@ Public Class JoinsTests
     <Fact>
     Public Sub Fa3TransferInvoiceHasNoAccountDescription()
         Using lFa3 As New Fa3ExportTests
-            Dim lDok As CDokumentSprzedazy = CType(GetType(Fa3ExportTests).GetMethod("NewFaktura", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lFa3, Nothing), CDokumentSprzedazy)
+            Dim lDok As CDokumentSprzedazy = lFa3.NewFaktura()
             lDok.SposobZaplaty.FormaPlatnosci = CSposobZaplaty.EFormaPlatnosci.Przelew
             lDok.RachunekBankowy = New CRachunekBankowy(ObjApp.Db) With {.Nazwa = "Rachunek główny"}
             lDok.NrRachunkuBankowego = " 61109010140000071219812874 "
