@@ -14,7 +14,7 @@ Public Class PVDtPicker
         If m.WParam.ToInt32 = 109 Then
             m.WParam = New System.IntPtr(189)
         End If
-        MyBase.ProcessKeyEventArgs(m)
+        Return MyBase.ProcessKeyEventArgs(m)
 
     End Function
 
