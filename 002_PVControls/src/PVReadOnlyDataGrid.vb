@@ -76,7 +76,7 @@ Public Class PVReadOnlyDataGrid
             ' DO NOT try to place edit control on different place, 
             ' otherwise windows explorer goes crazy when he sees TextBox
             ' out of DataGrid parent
-            EditControl.Bounds = New Rectangle(BR.X, BR.Y, BR.Width, BR.Height + 2)
+            EditControl.Bounds = New Rectangle(BR.X + Me.Left, BR.Y + Me.Top, BR.Width, BR.Height + 2)
             EditControl.Visible = True
             EditControl.BringToFront()
             EditControl.Focus()
