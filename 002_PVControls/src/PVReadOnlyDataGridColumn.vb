@@ -86,6 +86,8 @@ ByVal cellIsVisible As Boolean)
         End If
 
         PVPaintText(g, bounds, Text, B, F, alignToRight)
+        If Not (B Is backBrush) Then B.Dispose()
+        If Not (F Is foreBrush) Then F.Dispose()
     End Sub
 
     Private Function GetText(ByVal value As Object) As String
@@ -109,7 +111,7 @@ ByVal cellIsVisible As Boolean)
             End If
         End If
 
-        If value = Nothing Then
+        If value Is Nothing Then
             Return String.Empty
         End If
         Return value.ToString()
