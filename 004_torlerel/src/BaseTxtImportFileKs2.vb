@@ -99,7 +99,7 @@ Public Class CTxtImportFilePVGalderel
 
         ' Collection is 1-based, so the first row is Rows(1), not Rows(0).
         Dim i As Integer = 1
-        While i < Rows.Count
+        While i <= Rows.Count
             lDok = Nothing
             lRow = Rows(i)
 
@@ -121,7 +121,7 @@ Public Class CTxtImportFilePVGalderel
                 If IsNothing(lDok.RejestrDokumentow) Then lDok.RejestrDokumentow = New CRejestrDokumentow
 
                 i += 1
-                lRow = Rows(i)
+                If i <= Rows.Count Then lRow = Rows(i)
 
                 ' All consecutive ZAP and ZAK lines after a DOK line form a single position of
                 ' that document.
@@ -156,7 +156,7 @@ Public Class CTxtImportFilePVGalderel
                         lPoz.Zapisy.Add(lZap)
 
                         i += 1
-                        lRow = Rows(i)
+                        If i <= Rows.Count Then lRow = Rows(i) Else Exit While
                     End While
                     lPoz.Opis = lNrDokumentuWm
 
@@ -165,7 +165,7 @@ Public Class CTxtImportFilePVGalderel
 
                 ' After the entry loop, i points at the first line that is not ZAP or ZAK. A TRA
                 ' line there replaces the default due date, and i is moved past it.
-                lRow = Rows(i)
+                If i <= Rows.Count Then lRow = Rows(i)
                 If lRow.Fields("TYP").Value = "TRA" Then
                     lDok.TerminPlatnosci = lRow.Fields("TerminPlatnosci").Value
 
@@ -173,6 +173,8 @@ Public Class CTxtImportFilePVGalderel
                 End If
 
                 Me.Dokumenty.Add(lDok)
+            Else
+                i += 1
             End If
         End While
 
