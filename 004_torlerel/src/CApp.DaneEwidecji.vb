@@ -430,7 +430,7 @@ Partial Public Class CApp
                 lObjCmd.Command = "SELECT DISTINCT Stawka, IdKontaVatNaliczony AS IdKonta"
         End Select
         lObjCmd.From = "FROM tbStawkiVat"
-        lObjCmd.WhereItems.Add("NOT IdKontaVatNaliczony IS NULL")
+        lObjCmd.WhereItems.Add(If(lVat = EVatNaleznyNaliczony.Nalezny, "NOT IdKontaVatNalezny IS NULL", "NOT IdKontaVatNaliczony IS NULL"))
         If Not IsNothing(lStawkaVat) Then
             lObjCmd.WhereItems.Add("Id = " & lStawkaVat.Id)
         End If
