@@ -97,8 +97,8 @@ Partial Public Class CApp
     End Function
 
     ''' <summary>
-    ''' Empty or blank names are rejected. Only Path.GetInvalidPathChars is checked, and directory
-    ''' separators such as \ are not in that set, so they pass.
+    ''' Empty or blank names are rejected. Path.GetInvalidFileNameChars is checked, so directory
+    ''' separators such as \ are rejected as well.
     ''' </summary>
     Public Shared Function ValidFileName(ByVal lFileName As String) As Boolean
         Dim lCharArr() As Char
@@ -108,7 +108,7 @@ Partial Public Class CApp
             ValidFileName = False
             Exit Function
         End If
-        lCharArr = Path.GetInvalidPathChars
+        lCharArr = Path.GetInvalidFileNameChars
         For Each lChar In lCharArr
             If InStr(lFileName, lChar) > 0 Then
                 ValidFileName = False
@@ -190,10 +190,11 @@ Partial Public Class CApp
         ' character.
         Dim lAssembly As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
         Dim lStrAssemblyName As String = My.Application.Info.AssemblyName
-        Dim lResStream As Stream = lAssembly.GetManifestResourceStream(lStrAssemblyName & "." & lStrResourceFileName)
-        Dim lByteArr(CType(lResStream.Length - 1, Integer)) As Byte
-        Dim lInt As Integer = lResStream.Read(lByteArr, 0, CType(lResStream.Length, Integer))
-        Return lEncoding.GetString(lByteArr)
+        Using lResStream As Stream = lAssembly.GetManifestResourceStream(lStrAssemblyName & "." & lStrResourceFileName)
+            Dim lByteArr(CType(lResStream.Length - 1, Integer)) As Byte
+            Dim lInt As Integer = lResStream.Read(lByteArr, 0, CType(lResStream.Length, Integer))
+            Return lEncoding.GetString(lByteArr)
+        End Using
     End Function
     Shared Function GetResourceFileAsString(ByVal lStrResourceFileName As String) As String
         Return GetResourceFileAsString(lStrResourceFileName, Encoding.UTF8)
