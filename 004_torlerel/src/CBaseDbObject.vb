@@ -834,6 +834,7 @@ Public MustInherit Class CBaseDbObject
         Save = BeforeUpdate(lEnumCommandType)
 
         If Save.BResult = False Then
+            lObjCmd.Dispose()
             Exit Function
         End If
 
@@ -841,7 +842,7 @@ Public MustInherit Class CBaseDbObject
         PrepareSqlCommand(lObjCmd, lEnumCommandType)
 
         Try
-            If Id = 0 Then
+            If lEnumCommandType = SqlCommandType.SqlCommandTypeInsert Then
                 ' SELECT SCOPE_IDENTITY() in the same batch returns the identity created by this
                 ' INSERT, so the table's Id must be an identity column. The numeric result is
                 ' converted to Integer on assignment.
@@ -918,6 +919,7 @@ Public MustInherit Class CBaseDbObject
             Delete = BeforeUpdate(lEnumCommandType)
 
             If Not Delete.BResult Then
+                lObjCmd.Dispose()
                 Exit Function
             End If
 
