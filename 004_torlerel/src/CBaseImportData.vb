@@ -209,6 +209,7 @@ Public Class CBaseImportData
         lRet = lObjDaoDatabase.OpenDaoDatabase(lStrFileNameAndPath, "", "")
 
         If lRet.BResult Then
+            Try
             For i = tbTabele.GetLowerBound(0) To tbTabele.GetUpperBound(0)
                 If lRet.BResult Then
                     ' The same Where text is appended to the query of every table. It may only
@@ -231,8 +232,10 @@ Public Class CBaseImportData
                 Next
             End If
 
+            Finally
             'Zamykanie bazy
             lObjDaoDatabase.Close()
+            End Try
         End If
 
         Return lRet
