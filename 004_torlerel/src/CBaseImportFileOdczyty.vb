@@ -60,7 +60,7 @@ Public MustInherit Class CBaseImportFileOdczyty
 	Protected MustOverride Function GetFileRow(lOrgFileRow() As String, lIntNrWiersza As Integer) As CImportFileOdczytyRow
 
 	Friend Function LoadFile() As CRet
-		Dim lFile As IO.FileStream
+		Dim lFile As IO.FileStream = Nothing
 		Dim lFileBytes() As Byte
 		Dim lReadBytes As Integer = 0
 		Dim lBytesToRead As Integer = 0
@@ -110,6 +110,7 @@ Public MustInherit Class CBaseImportFileOdczyty
 			End If
 
 		Catch ex As Exception
+			If lFile IsNot Nothing Then lFile.Close()
 			lRet = New CRet(False, ex.Message)
 		End Try
 
@@ -122,6 +123,7 @@ Public MustInherit Class CBaseImportFileOdczyty
 		Dim lFileRow As String = ""
 		Dim lSplitStringRow() As String
 		Dim lIntNrWiersza As Integer
+		Dim lBlnJestPoprawny As Boolean = False
 
 		For lIntNrWiersza = lFileRows.GetLowerBound(0) To lFileRows.GetUpperBound(0)
 
@@ -135,11 +137,16 @@ Public MustInherit Class CBaseImportFileOdczyty
 
 			If lRes.BResult Then
 				FileRows.Add(GetFileRow(lSplitStringRow, lIntNrWiersza + 1))
+				lBlnJestPoprawny = True
 			Else
 				InfoList.Add(New CInfoListItem(CInfoListItem.eInfoType.Uwaga, lRes(0)))
 			End If
 
 		Next
+
+		If lBlnJestPoprawny Then
+			lRes = New CRet
+		End If
 
 		Return lRes
 	End Function
