@@ -386,10 +386,10 @@ Public MustInherit Class CBasePozycjaRaportu
       If Not PVTableContainsValue(lColors, RGB(lPozycjaRaportu.BackColorR, lPozycjaRaportu.BackColorG, lPozycjaRaportu.BackColorB)) Then
          ReDim Preserve lColors(lColors.GetUpperBound(0) + 1)
          lColors(lColors.GetUpperBound(0)) = RGB(lPozycjaRaportu.BackColorR, lPozycjaRaportu.BackColorG, lPozycjaRaportu.BackColorB)
-         For Each lObjPozycjaRaportu In lPozycjaRaportu.Pozycje
-            UsedBackColors(lObjPozycjaRaportu, lColors, lCount)
-         Next
       End If
+      For Each lObjPozycjaRaportu In lPozycjaRaportu.Pozycje
+         UsedBackColors(lObjPozycjaRaportu, lColors, lCount)
+      Next
    End Sub
 
    Public Sub UsedForeColors(lPozycjaRaportu As CBasePozycjaRaportu, ByRef lColors() As Integer, Optional lCount As Integer = 10)
@@ -400,10 +400,10 @@ Public MustInherit Class CBasePozycjaRaportu
       If Not PVTableContainsValue(lColors, RGB(lPozycjaRaportu.ForeColorR, lPozycjaRaportu.ForeColorG, lPozycjaRaportu.ForeColorB)) Then
          ReDim Preserve lColors(lColors.GetUpperBound(0) + 1)
          lColors(lColors.GetUpperBound(0)) = RGB(lPozycjaRaportu.ForeColorR, lPozycjaRaportu.ForeColorG, lPozycjaRaportu.ForeColorB)
-         For Each lObjPozycjaRaportu In lPozycjaRaportu.Pozycje
-            UsedForeColors(lObjPozycjaRaportu, lColors, lCount)
-         Next
       End If
+      For Each lObjPozycjaRaportu In lPozycjaRaportu.Pozycje
+         UsedForeColors(lObjPozycjaRaportu, lColors, lCount)
+      Next
    End Sub
 
    Friend Sub FillCboTypSumowania(lObjCbo As ComboBox, Optional lSelected As eTypSumowania = eTypSumowania.Suma)
@@ -646,7 +646,7 @@ Nxt:
                Exit For
             Else
                lObjWynik = lObjChildPozycjaRaportu.GetKwotaForSymbol(lObjChildPozycjaRaportu, lStrSymbol, lDecWartosc)
-               If lObjWynik.BResult Then
+               If lObjWynik.BResult OrElse SubtreeHasSymbol(lObjChildPozycjaRaportu, lStrSymbol) Then
                   lBKwotaFound = True
                   Exit For
                End If
@@ -672,6 +672,16 @@ Nxt:
       End If
 
       Return lObjWynik
+   End Function
+
+   Private Function SubtreeHasSymbol(lObjPozycjaRaportu As CBasePozycjaRaportu, lStrSymbol As String) As Boolean
+      Dim lObjChild As CBasePozycjaRaportu
+
+      If lObjPozycjaRaportu.Symbol = lStrSymbol Then Return True
+      For Each lObjChild In lObjPozycjaRaportu.Pozycje
+         If SubtreeHasSymbol(lObjChild, lStrSymbol) Then Return True
+      Next
+      Return False
    End Function
 
 
