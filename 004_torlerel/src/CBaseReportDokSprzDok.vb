@@ -86,7 +86,7 @@ Public Class CBaseReportDokSprzDok
   "tbStawkiVat ON tbPozycjeDokumentowSprzedazy.IdStawkiVat = tbStawkiVat.Id RIGHT OUTER JOIN " &
   "tbDokumentySprzedazy ON tbPozycjeDokumentowSprzedazy.IdDokumentuSprzedazy = tbDokumentySprzedazy.Id"
         If Not IsNothing(mvarDokument) Then
-            lObjSqlCommand.WhereItems.Add("IdDokumentuSprzedazy = " & mvarDokument.Id)
+            lObjSqlCommand.WhereItems.Add("tbDokumentySprzedazy.Id = " & mvarDokument.Id)
         Else
             mvarFiltr.UpdateSqlCommand(lObjSqlCommand)
         End If
