@@ -146,10 +146,10 @@ Public Class CBaseReportKartotekaKontaPoza
                 lObjSqlCmd.From = "FROM V_ZAPISY_KONT_POZA"
 
             Case CFiltrKartotekaKontaPoza.eTypGrupowania.Okresy
-                lObjSqlCmd.Command = "SELECT     IdDokumentu, IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu, SUM(Kwota) AS Kwota"
+                lObjSqlCmd.Command = "SELECT     IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu, SUM(Kwota) AS Kwota"
                 lObjSqlCmd.From = "FROM V_ZAPISY_KONT_POZA"
-                lObjSqlCmd.GroupBy = "GROUP BY IdDokumentu, IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu"
-                lObjSqlCmd.OrderBy = "ORDER BY RokMiesiac, IdTypuDokumentu, IdDokumentu"
+                lObjSqlCmd.GroupBy = "GROUP BY IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu"
+                lObjSqlCmd.OrderBy = "ORDER BY RokMiesiac, IdTypuDokumentu"
         End Select
 
         mvarFiltr.UpdateSqlCommand(lObjSqlCmd)
