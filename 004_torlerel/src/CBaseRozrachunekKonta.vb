@@ -172,7 +172,7 @@ Public MustInherit Class CBaseRozrachunekKonta
 			If lRet.BResult Then
 				lObjRozrachunekWn.Pozycje.Add(lObjPozycjaWn)
 				lObjRozrachunekWn.ObliczOdsetki(ObjApp.CurrentUser.Config.DataSystemowa)
-				lObjRozrachunekWn.Save()
+				lRet = lObjRozrachunekWn.Save()
 			End If
 
 		End If
@@ -354,8 +354,8 @@ Public MustInherit Class CBaseRozrachunekKonta
 		Dim lObjRozrachunek As CBaseRozrachunek
 
 		For Each lObjRozrachunek In PozycjeRozliczoneWn
-			' Exit For ends only this inner loop, so processing continues with the next settled
-			' item.
+			' Exit For ends this inner loop, and a failure then also ends the loop over settled
+			' items.
 			For Each lObjPozRozrach As CBasePozycjaRozrachunkuWn In lObjRozrachunek.Pozycje
 				If lObjPozRozrach.KwotaOdsetekPozostala > 0 And lObjPozRozrach.RozrachunekMa.DataDokumentu.Date <= lData.Date Then
 					If lObjPozRozrach.KwotaOdsetekPozostala > lDecKwotaMinimalna Then
@@ -399,6 +399,7 @@ Public MustInherit Class CBaseRozrachunekKonta
 
 				End If
 			Next
+			If Not lRet.BResult Then Exit For
 		Next
 
 		Return lRet
