@@ -140,6 +140,11 @@ Public MustInherit Class CBaseSmsEmailMsg
             lObjSmtp.Send(lObjMailMessage)
         Catch ex As Exception
             lRet = New CRet(False, ex.Message)
+        Finally
+            If lObjMailMessage IsNot Nothing Then
+                lObjMailMessage.Dispose()
+            End If
+            lObjSmtp.Dispose()
         End Try
 
         SendEmail = lRet
