@@ -147,7 +147,7 @@ Public MustInherit Class CBaseTxtImportFile
         '***************************************
         Dim lRet As New CRet(False)
         '***************************************
-        Dim lFileStream As FileStream
+        Dim lFileStream As FileStream = Nothing
         Dim lByteArray() As Byte
         Dim lIntReadLen As Integer = 0
         Dim lIntFileLen As Integer = 0
@@ -175,6 +175,7 @@ Public MustInherit Class CBaseTxtImportFile
 
 
         Catch ex As Exception
+            If lFileStream IsNot Nothing Then lFileStream.Close()
             lRet = New CRet(False, ex.Message)
         End Try
 
