@@ -107,7 +107,7 @@ Public Class CCfgDatabaseVersion
                     lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "UserDate", CSqlDatabaseTools.eFieldType.varchar, 8, 0, False, "''")
                     ' The index, here IX_tbGlobalEvents_UserDate, is created only in the pass that
                     ' adds UserDate.
-                    lRet = mvarSqlDbTools.CreateIndex(lStrTableName, "IX_" & lStrTableName & "_UserDate", "UserDate", False)
+                    If lRet.BResult Then lRet = mvarSqlDbTools.CreateIndex(lStrTableName, "IX_" & lStrTableName & "_UserDate", "UserDate", False)
                 End If
             End If
             If lRet.BResult Then
@@ -200,19 +200,19 @@ Public Class CCfgDatabaseVersion
             If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewn") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewn", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
             End If
-            If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnComputerName") = False Then
+            If lRet.BResult AndAlso mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnComputerName") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewnComputerName", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
             End If
-            If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnInstanceName") = False Then
+            If lRet.BResult AndAlso mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnInstanceName") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewnInstanceName", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
             End If
-            If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnDatabaseName") = False Then
+            If lRet.BResult AndAlso mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnDatabaseName") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewnDatabaseName", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
             End If
-            If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnUserName") = False Then
+            If lRet.BResult AndAlso mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnUserName") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewnUserName", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
             End If
-            If mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnUserPwd") = False Then
+            If lRet.BResult AndAlso mvarSqlDbTools.ExistColumn(lStrTableName, "DokZewnUserPwd") = False Then
                 lRet = mvarSqlDbTools.CreateColumn(lStrTableName, "DokZewnUserPwd", CSqlDatabaseTools.eFieldType.varchar, 200, 0, False, "''")
             End If
         End If
