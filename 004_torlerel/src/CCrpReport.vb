@@ -42,6 +42,10 @@ Public Class CCrpReport
                 lStrFileName = System.Windows.Forms.Application.StartupPath & "\Reports\" & lObjReport.ReportName & ".rpt"
             End If
 
+            If ObjCrReport IsNot Nothing Then
+                ObjCrReport.Close()
+                ObjCrReport.Dispose()
+            End If
             ObjCrReport = New ReportDocument
             ObjCrReport.Load(lStrFileName, OpenReportMethod.OpenReportByDefault)
 
