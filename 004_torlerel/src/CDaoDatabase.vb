@@ -150,7 +150,7 @@ Public Class CDaoDatabase
             Case eDaoFieldType.dbDecimal
                 lStrFieldType = "decimal(18,4)"
             Case eDaoFieldType.dbDouble
-                lStrFieldType = "real"
+                lStrFieldType = "float"
             Case eDaoFieldType.dbFloat
                 lStrFieldType = "float"
             Case eDaoFieldType.dbGUID
@@ -164,13 +164,13 @@ Public Class CDaoDatabase
             Case eDaoFieldType.dbLong
                 lStrFieldType = "int"
             Case eDaoFieldType.dbLongBinary
-                lStrFieldType = "varbinary(" & lIntFieldSize & ")"
+                lStrFieldType = "image"
             Case eDaoFieldType.dbMemo
                 lStrFieldType = "text"
             Case eDaoFieldType.dbNumeric
                 lStrFieldType = "decimal(18,4)"
             Case eDaoFieldType.dbSingle
-                lStrFieldType = "float"
+                lStrFieldType = "real"
             Case eDaoFieldType.dbText
                 lStrFieldType = "varchar(" & lIntFieldSize & ")"
             Case eDaoFieldType.dbTime
