@@ -75,9 +75,9 @@ Friend Class CDatabaseTools
             If lObjRet.BResult Then
                 lObjRet = ExecuteSqlCommand(lObjConnection, "USE " & SqlIdentifier(lStrDatabaseName))
                 If lObjRet.BResult = False Then
-                    ' Switching to master comes before DROP for the same reason. The USE master
-                    ' result replaces the result of the failed USE.
-                    lObjRet = ExecuteSqlCommand(lObjConnection, "USE master")
+                    ' Switching to master comes before DROP for the same reason. The result of
+                    ' the failed USE is kept.
+                    ExecuteSqlCommand(lObjConnection, "USE master")
                     'skasowanie bazy
                     ExecuteSqlCommand(lObjConnection, "DROP DATABASE " & SqlIdentifier(lStrDatabaseName))
                 End If
@@ -122,13 +122,15 @@ Friend Class CDatabaseTools
 
             If lObjRet.BResult Then
                 'add login
+                ' A login left by an earlier install fails here and is reused; a missing login
+                ' makes the role step below fail.
                 ExecuteSqlCommand(lObjConnection, "sp_addlogin '" & SqlLiteral(lObjUserLogonInfo.UserName) & "', '" & SqlLiteral(lObjUserLogonInfo.Password) & "', '" & SqlLiteral(lObjUserLogonInfo.DatabaseName) & "',  'Polish'")
 
             End If
 
             If lObjRet.BResult Then
                 'add user to system administrators role
-                ExecuteSqlCommand(lObjConnection, "sp_addsrvrolemember '" & SqlLiteral(lObjUserLogonInfo.UserName) & "', 'sysadmin'")
+                lObjRet = ExecuteSqlCommand(lObjConnection, "sp_addsrvrolemember '" & SqlLiteral(lObjUserLogonInfo.UserName) & "', 'sysadmin'")
             End If
 
         Catch ex As Exception
@@ -541,7 +543,7 @@ Friend Class CDatabaseTools
                                                                     ", MOVE '" & SqlLiteral(Left(lStrDatabaseName, Len("PVKsiegi_EWIDENCJAXXX_YYYY"))) & _
                                                                     "' TO '" & SqlLiteral(lStrCurrentSqlDataFolder & Left(lStrDatabaseName, Len("PVKsiegi_EWIDENCJAXXX_YYYY")) & ".mdf") & "'" & _
                                                                     ", MOVE '" & SqlLiteral(Left(lStrDatabaseName, Len("PVKsiegi_EWIDENCJAXXX_YYYY")) & "_Log") & "' TO '" & SqlLiteral(lStrCurrentSqlDataFolder & Left(lStrDatabaseName, Len("PVKsiegi_EWIDENCJAXXX_YYYY")) & "_Log.ldf") & "'", False)
-                            Else
+                            ElseIf lObjRetRestore.BResult Then
                                 'Przywrocenie bez przenoszenia - w tej samej lokalizacji
                                 lObjRetRestore = ExecuteSqlCommand(lObjConnection, "RESTORE DATABASE " & SqlIdentifier(Left(lStrDatabaseName, Len("PVKsiegi_EWIDENCJAXXX_YYYY"))) & _
                                                                     " FROM DISK ='" & SqlLiteral(lObjSourceFiles.Item(iIndex)) & _
@@ -560,9 +562,9 @@ Friend Class CDatabaseTools
 
                     Catch ex As Exception
                         lObjRet.BResult = False
-                        ' This replaces the accumulated result, so the items added for earlier
-                        ' files are lost.
-                        lObjRet = New CRet(False, ex.Message)
+                        ' The error is added to the accumulated result, so the items added for
+                        ' earlier files are kept.
+                        lObjRet.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, ex.Message))
                     End Try
                 Next
             End If
