@@ -142,7 +142,7 @@ Partial Public Class CDatabaseVersion
 
 
                     lRet = lDbTools.CreateIndex(lTableName, "IX_" & lTableName & "_UniId", "UniId", True)
-                    lRet = lDbTools.CreateIndex(lTableName, "IX_" & lTableName & "_Typ", "Typ", False)
+                    lRet = lDbTools.CreateIndex(lTableName, "IX_" & lTableName & "_Kontekst", "Kontekst", False)
                     lRet = lDbTools.CreateIndex(lTableName, "IX_" & lTableName & "_Symbol", "Symbol", True)
                 End If
             End If
