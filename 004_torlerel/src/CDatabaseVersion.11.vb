@@ -24,20 +24,20 @@ Partial Public Class CDatabaseVersion
                 lret = lDbTools.CreatePVTableDbItemSort(lTableName)
                 If lret.BResult Then
                     lret = lDbTools.CreateColumn(lTableName, "UniId", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
-                    lret = lDbTools.CreateColumn(lTableName, "IdTypu", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "")
-                    lret = lDbTools.CreateColumn(lTableName, "Symbol", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "")
+                    If lret.BResult Then lret = lDbTools.CreateColumn(lTableName, "IdTypu", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "")
+                    If lret.BResult Then lret = lDbTools.CreateColumn(lTableName, "Symbol", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "")
 
-                    lret = lDbTools.CreateColumn(lTableName, "NrKonta", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "")
-                    lret = lDbTools.CreateColumn(lTableName, "CenaEwidencyjna", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "")
-                    lret = lDbTools.CreateColumn(lTableName, "NrKontaVatNaliczony", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "")
+                    If lret.BResult Then lret = lDbTools.CreateColumn(lTableName, "NrKonta", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "")
+                    If lret.BResult Then lret = lDbTools.CreateColumn(lTableName, "CenaEwidencyjna", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "")
+                    If lret.BResult Then lret = lDbTools.CreateColumn(lTableName, "NrKontaVatNaliczony", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "")
 
 
                     ' Index names follow IX_<table>_<columns>, e.g. IX_tbMagazyny_UniId, so names
                     ' stay distinct as long as table names differ.
-                    lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_UniId", "UniId", True)
-                    lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_IdTypu", "IdTypu", False)
+                    If lret.BResult Then lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_UniId", "UniId", True)
+                    If lret.BResult Then lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_IdTypu", "IdTypu", False)
                     ' Unique, so no two warehouses can share a symbol.
-                    lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_Symbol", "Symbol", True)
+                    If lret.BResult Then lret = lDbTools.CreateIndex(lTableName, "IX_" + lTableName + "_Symbol", "Symbol", True)
                 End If
             End If
         End If
@@ -254,7 +254,6 @@ Partial Public Class CDatabaseVersion
                     ' warehouses.
                     lret = lDbTools.CreateRelation(lTableName, "IdMagazynu2", "tbMagazyny", "Id", "")
                     lret = lDbTools.CreateRelation(lTableName, "IdKontrahenta", "tbPozycjeSlownikow", "Id", "")
-                    lret = lDbTools.CreateRelation(lTableName, "IdMagazynu", "tbMagazyny", "Id", "")
 
                     ' These relations are added here, not in the tbDokMagRefItems block, because
                     ' tbDokumentyMagazynowe exists only from this point. tbGlobalRefItems must
