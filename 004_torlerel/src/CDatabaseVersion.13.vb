@@ -368,11 +368,11 @@ Partial Public Class CDatabaseVersion
                 Chk012ObrotyKontKs = lDbTools.CreateRelation(sTable, "IdKonta", "tbKonta", "Id", "")
                 ' Unique: at most one turnover row per period and account.
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_IdOkresu_IdKonta", "IdOkresu, IdKonta", True)
-                Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrKontaValue_RokMiesiac", "NrKontaValue, RokMiesiac", True)
             End If
             If Not lDbTools.ExistColumn(sTable, "NrKontaValue") Then
                 Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "NrKontaValue", eFieldType.varchar, 50, 0, False, "''")
                 Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrKontaValue", "NrKontaValue", False)
+                Chk012ObrotyKontKs = lDbTools.CreateIndex(sTable, "IX_" & sTable & "_NrKontaValue_RokMiesiac", "NrKontaValue, RokMiesiac", True)
             End If
             If Not lDbTools.ExistColumn(sTable, "KwotaWn") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaWn", eFieldType.money, 0, 0, False, "0")
             If Not lDbTools.ExistColumn(sTable, "KwotaMa") Then Chk012ObrotyKontKs = lDbTools.CreateColumn(sTable, "KwotaMa", eFieldType.money, 0, 0, False, "0")
