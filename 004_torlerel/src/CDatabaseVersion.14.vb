@@ -51,13 +51,13 @@ Partial Public Class CDatabaseVersion
                 lRet = lDbTools.CreateColumn(lTableName, "Mnoznik", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "1")
             End If
 
-            If Not lDbTools.ExistColumn(lTableName, "Symbol") Then
+            If lRet.BResult AndAlso Not lDbTools.ExistColumn(lTableName, "Symbol") Then
                 ' "''" is a SQL empty-string literal passed as the default text. It is not an
                 ' empty argument.
                 lRet = lDbTools.CreateColumn(lTableName, "Symbol", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
             End If
 
-            If Not lDbTools.ExistColumn(lTableName, "Formula") Then
+            If lRet.BResult AndAlso Not lDbTools.ExistColumn(lTableName, "Formula") Then
                 lRet = lDbTools.CreateColumn(lTableName, "Formula", CSqlDatabaseTools.eFieldType.varchar, 200, 0, False, "''")
             End If
 
@@ -111,22 +111,19 @@ Partial Public Class CDatabaseVersion
         If Not lDbTools.ExistTable(lTableName) Then
             lRet = lDbTools.CreatePVTableDbItemSort(lTableName)
         End If
-        If lRet.BResult Then
-        End If
+        If Not lRet.BResult Then Return lRet
 
         lTableName = "tbTypyRemontow"
         If Not lDbTools.ExistTable(lTableName) Then
             lRet = lDbTools.CreatePVTableDbItemSort(lTableName)
         End If
-        If lRet.BResult Then
-        End If
+        If Not lRet.BResult Then Return lRet
 
         lTableName = "tbTypyUsterek"
         If Not lDbTools.ExistTable(lTableName) Then
             lRet = lDbTools.CreatePVTableDbItemSort(lTableName)
         End If
-        If lRet.BResult Then
-        End If
+        If Not lRet.BResult Then Return lRet
 
         lTableName = "tbUsterki"
         If Not lDbTools.ExistTable(lTableName) Then
