@@ -137,10 +137,9 @@ Partial Public Class CDatabaseVersion
       If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KsefServiceName", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
 
 
-      ' This block is keyed on KNazwa alone, so it runs only in the pass that creates that column.
-      ' If KNazwa is added but a later call here fails, the next pass finds KNazwa, then skips
-      ' KUlica, KPoczta and the copy.
-      If lDbTools.ExistColumn(lTableName, "KNazwa") = False Then
+      ' This block runs while any of KNazwa, KUlica or KPoczta is missing, so a pass that stops
+      ' partway is completed by the next one.
+      If lDbTools.ExistColumn(lTableName, "KNazwa") = False OrElse lDbTools.ExistColumn(lTableName, "KUlica") = False OrElse lDbTools.ExistColumn(lTableName, "KPoczta") = False Then
         'Dane historyczne
 
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KNazwa", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
@@ -172,9 +171,8 @@ Partial Public Class CDatabaseVersion
 
       End If
 
-      ' Keyed on KNazwaSrc alone, like the KNazwa block: the copy runs only in the pass that adds
-      ' that column, and a failure after it is added is not retried.
-      If lDbTools.ExistColumn(lTableName, "KNazwaSrc") = False Then
+      ' Like the KNazwa block, this runs while any of the Src columns is missing.
+      If lDbTools.ExistColumn(lTableName, "KNazwaSrc") = False OrElse lDbTools.ExistColumn(lTableName, "KUlicaSrc") = False OrElse lDbTools.ExistColumn(lTableName, "KPocztaSrc") = False Then
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KNazwaSrc", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KUlicaSrc", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KPocztaSrc", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
@@ -237,9 +235,9 @@ Partial Public Class CDatabaseVersion
       If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KsefServiceName", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
 
 
-      ' Same rule as for the rent documents: the block runs only in the pass that creates KNazwa,
-      ' and a failure partway is not retried.
-      If lDbTools.ExistColumn(lTableName, "KNazwa") = False Then
+      ' Same rule as for the rent documents: the block runs while any of KNazwa, KUlica or
+      ' KPoczta is missing.
+      If lDbTools.ExistColumn(lTableName, "KNazwa") = False OrElse lDbTools.ExistColumn(lTableName, "KUlica") = False OrElse lDbTools.ExistColumn(lTableName, "KPoczta") = False Then
         'Dane historyczne
 
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KNazwa", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
@@ -266,7 +264,7 @@ Partial Public Class CDatabaseVersion
 
       End If
 
-      If lDbTools.ExistColumn(lTableName, "KNazwaSrc") = False Then
+      If lDbTools.ExistColumn(lTableName, "KNazwaSrc") = False OrElse lDbTools.ExistColumn(lTableName, "KUlicaSrc") = False OrElse lDbTools.ExistColumn(lTableName, "KPocztaSrc") = False Then
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KNazwaSrc", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KUlicaSrc", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
         If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KPocztaSrc", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
@@ -546,9 +544,8 @@ Partial Public Class CDatabaseVersion
       End If
 
       'KsefNumber
-      If lDbTools.ExistColumn(lTableName, "KsefNumber") = False Then
-        ' This block does not check lRet.BResult, so it runs even if ZnacznikKsef failed, and its
-        ' result replaces that outcome.
+      If lRet.BResult AndAlso lDbTools.ExistColumn(lTableName, "KsefNumber") = False Then
+        ' This block runs only if ZnacznikKsef succeeded, so a failure there is kept in lRet.
         lRet = lDbTools.CreateColumn(lTableName, "KsefNumber", CSqlDatabaseTools.eFieldType.varchar, 100, 0, False, "''")
         ' The index needs the column, so it follows it. It is built only in the pass that adds
         ' KsefNumber: if the column already exists, no index is created here. lRet keeps the
