@@ -186,27 +186,28 @@ Partial Public Class CDatabaseVersion
 
         If oRet.bResult Then
             sTableName = "tbGlobalConfig"
-            ' This one check guards all four columns. If Ksef exists, none of the others are
-            ' added, even if they are missing.
+            ' This one check guards all four columns. Ksef is added last, only when the other three
+            ' are in place, so a pass that stops partway is completed by the next one.
             If Not lDbTools.ExistColumn(sTableName, "Ksef") Then
-                oRet = lDbTools.CreateColumn(sTableName, "Ksef", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-                oRet = lDbTools.CreateColumn(sTableName, "KsefServiceName", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
-                oRet = lDbTools.CreateColumn(sTableName, "KsefServiceUrl", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
-                oRet = lDbTools.CreateColumn(sTableName, "KsefApp", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
+                oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefServiceName", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefServiceUrl", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefApp", CSqlDatabaseTools.eFieldType.varchar, 500, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumn(sTableName, "Ksef", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
             End If
         End If
 
         If oRet.bResult Then
             sTableName = "tbUsers"
-            ' This one check on KsefLoginType guards all five user columns.
+            ' This one check on KsefLoginType guards all five user columns, so KsefLoginType is
+            ' added last, only when the other four are in place.
             If Not lDbTools.ExistColumn(sTableName, "KsefLoginType") Then
-                oRet = lDbTools.CreateColumn(sTableName, "KsefLoginType", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-                oRet = lDbTools.CreateColumn(sTableName, "KsefToken", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
-                oRet = lDbTools.CreateColumn(sTableName, "KsefRefreshToken", CSqlDatabaseTools.eFieldType.varchar, 2000, 0, False, "''")
+                oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefToken", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefRefreshToken", CSqlDatabaseTools.eFieldType.varchar, 2000, 0, False, "''")
                 ' Existing users receive the moment of the upgrade as their refresh-token
                 ' valid-until value.
-                oRet = lDbTools.CreateColumn(sTableName, "KsefRefreshTokenValidUntil", CSqlDatabaseTools.eFieldType.datetime, 0, 0, False, "getdate()")
-                oRet = lDbTools.CreateColumn(sTableName, "XadesPersonalCertName", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumnIfNotExist(sTableName, "KsefRefreshTokenValidUntil", CSqlDatabaseTools.eFieldType.datetime, 0, 0, False, "getdate()")
+                If oRet.bResult Then oRet = lDbTools.CreateColumnIfNotExist(sTableName, "XadesPersonalCertName", CSqlDatabaseTools.eFieldType.varchar, 250, 0, False, "''")
+                If oRet.bResult Then oRet = lDbTools.CreateColumn(sTableName, "KsefLoginType", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
             End If
         End If
 
@@ -462,7 +463,9 @@ Partial Public Class CDatabaseVersion
 
                     oRet = lDbTools.CreateIndex(sTableName, $"IX_{sTableName}_IdSrodkaTrwalego", "IdSrodkaTrwalego", False)
                     oRet = lDbTools.CreateIndex(sTableName, $"IX_{sTableName}_IdMiejscaUzytkowania", "IdMiejscaUzytkowania", False)
-                    oRet = lDbTools.CreateIndex(sTableName, $"IX_{sTableName}_SymbolKST", "SymbolKST", False)
+                    If lDbTools.ExistColumn(sTableName, "SymbolKST") Then
+                        oRet = lDbTools.CreateIndex(sTableName, $"IX_{sTableName}_SymbolKST", "SymbolKST", False)
+                    End If
 
                     ' Every asset document must point to an existing period in tbOkresy.
                     oRet = lDbTools.CreateRelation(sTableName, "IdOkresu", "tbOkresy", "Id", "")
