@@ -428,9 +428,10 @@ Partial Public Class CDatabaseVersion
 
         If lRet.BResult = True Then
             lTableName = "V_UMOWY"
-            ' The view is rebuilt only when it lacks a Status column. Its INNER JOINs drop
-            ' contracts whose register or counterparty row is missing.
-            If lDbTools.ExistColumn(lTableName, "Status") = False Then
+            ' tbUmowy has no Status column, so the view is rebuilt only when it lacks the
+            ' IdKontrahenta column that the new SELECT adds. Its INNER JOINs drop contracts whose
+            ' register or counterparty row is missing.
+            If lDbTools.ExistColumn(lTableName, "IdKontrahenta") = False Then
                 lCom = New CSqlCommand("SELECT tbUmowy.Id," &
                                        "tbUmowy.OwnerId, " &
                                        "tbUmowy.IdRejestruUmow, " &
