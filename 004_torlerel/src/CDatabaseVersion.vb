@@ -57,18 +57,18 @@ Partial Public Class CDatabaseVersion
       If lDbTools.ExistTable(lTable) = False Then
         ' Each parent table must exist before its child table, because CreateRelation points the
         ' child's key at the parent's Id.
-        lDbTools.CreatePVTableDbItemSort(lTable)
-        lDbTools.CreateColumnIfNotExist(lTable, "IdWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
-        lDbTools.CreateRelation(lTable, "IdWzorca", "tbWzorceDokKsef", "Id", "")
+        lObjRet = lDbTools.CreatePVTableDbItemSort(lTable)
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "IdWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateRelation(lTable, "IdWzorca", "tbWzorceDokKsef", "Id", "")
       End If
     End If
 
     If lObjRet.BResult Then
       lTable = "tbZapisyWzorcowDokKsef"
       If lDbTools.ExistTable(lTable) = False Then
-        lDbTools.CreatePVTableDbItemSort(lTable)
-        lDbTools.CreateColumnIfNotExist(lTable, "IdPozycjiWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
-        lDbTools.CreateRelation(lTable, "IdPozycjiWzorca", "tbPozycjeWzorcowDokKsef", "Id", "")
+        lObjRet = lDbTools.CreatePVTableDbItemSort(lTable)
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "IdPozycjiWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateRelation(lTable, "IdPozycjiWzorca", "tbPozycjeWzorcowDokKsef", "Id", "")
       End If
 
       If lObjRet.BResult Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "NrKonta", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
@@ -79,9 +79,9 @@ Partial Public Class CDatabaseVersion
     If lObjRet.BResult Then
       lTable = "tbKwotyZapisowWzorcowDokKsef"
       If lDbTools.ExistTable(lTable) = False Then
-        lDbTools.CreatePVTableDbObject(lTable)
-        lDbTools.CreateColumnIfNotExist(lTable, "IdZapisuWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
-        lDbTools.CreateRelation(lTable, "IdZapisuWzorca", "tbZapisyWzorcowDokKsef", "Id", "")
+        lObjRet = lDbTools.CreatePVTableDbObject(lTable)
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "IdZapisuWzorca", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "")
+        If lObjRet.BResult Then lObjRet = lDbTools.CreateRelation(lTable, "IdZapisuWzorca", "tbZapisyWzorcowDokKsef", "Id", "")
       End If
 
       If lObjRet.BResult Then lObjRet = lDbTools.CreateColumnIfNotExist(lTable, "TypKwoty", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, 3)
@@ -146,7 +146,7 @@ Partial Public Class CDatabaseVersion
         If lObjRet.BResult = True Then
           Dim lSqlCmd As String
           lSqlCmd = "UPDATE " & lTable & " SET DataZdarzenia = DataRozliczenia"
-          lDbTools.ExecuteSqlCommand(lSqlCmd)
+          lObjRet = lDbTools.ExecuteSqlCommand(lSqlCmd)
         End If
       End If
 
@@ -159,12 +159,9 @@ Partial Public Class CDatabaseVersion
 
 #Region "18.0.12.0"
   Friend Function Chk_v18_0_12_Ksef_ZwolnieniePrzepis() As CRet
-    ' The result of the widening is thrown away. This method always returns a new CRet, so a
-    ' failed widening does not stop the upgrade.
-    SprawdzPoleGlobalConfigZwolnieniePrzepis()
+    ' The result of the widening is returned, so a failed widening stops the upgrade.
+    Dim lObjRet As CRet = SprawdzPoleGlobalConfigZwolnieniePrzepis()
 
-
-    Dim lObjRet As New CRet
 
     Return lObjRet
   End Function
