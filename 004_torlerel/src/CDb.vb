@@ -581,6 +581,7 @@ Public Class CDb
       Try
         lObjAdapter = New SqlDataAdapter
         lObjCmd.Connection = mvarCnn
+        If Trans Then lObjCmd.Transaction = DbTran
         If Right(Trim(lObjCmd.CommandText), 1) <> ";" Then
           lObjCmd.CommandText &= ";"
         End If
@@ -638,6 +639,7 @@ Public Class CDb
         lObjReportTable.SqlCommand.PrepareSqlCommand(lObjCmd)
         lSqlAdapter.SelectCommand = lObjCmd
         lSqlAdapter.Fill(lDataSet, lObjReportTable.Name)
+        lObjCmd.Dispose()
       Next
 
     Catch ex As Exception
@@ -648,7 +650,7 @@ Public Class CDb
         mvarCnn.Close()
       End If
       lSqlAdapter.Dispose()
-      lObjCmd.Dispose()
+      If Not IsNothing(lObjCmd) Then lObjCmd.Dispose()
 
 
     End Try
@@ -671,6 +673,7 @@ Public Class CDb
         lSqlAdapter = New SqlDataAdapter
         lSqlCommand = New SqlClient.SqlCommand
         lSqlCommand.Connection = mvarCnn
+        If Trans Then lSqlCommand.Transaction = DbTran
         If Right(Trim(lStrSqlCommand), 1) <> ";" Then
           lSqlCommand.CommandText = lStrSqlCommand & ";"
         Else
@@ -737,9 +740,10 @@ Public Class CDb
       lObjSqlCommand.PrepareSqlCommand(lObjCmd)
       If Trans Then lObjCmd.Transaction = DbTran
 
-      lRetObject = CType(lObjCmd.ExecuteScalar, Byte())
+      Dim lObjScalar As Object = lObjCmd.ExecuteScalar
 
-      If IsDBNull(lRetObject) Then lRetObject = Nothing
+      If IsDBNull(lObjScalar) Then lObjScalar = Nothing
+      lRetObject = CType(lObjScalar, Byte())
     Catch ex As Exception
       lRetObject = Nothing
       lRet = New CRet(False, ex.Message)
@@ -912,10 +916,8 @@ Public Class CDb
 
     Try
       ' wykonaj komendę insert
-      ExecuteInsertSqlCommandAndRetIdentity = lObjCmd.ExecuteNonQuery
-
       ' pobierz wartości identity
-      lObjCmd.CommandText = "SELECT @@IDENTITY"
+      lObjCmd.CommandText &= "; SELECT SCOPE_IDENTITY()"
       ' pobierz wartości identity
       ExecuteInsertSqlCommandAndRetIdentity = CType(lObjCmd.ExecuteScalar(), Integer)
 
@@ -1017,7 +1019,7 @@ Public Class CDb
     Dim lObjDbVersion As New CDatabaseVersion(lObjSqlDatabaseTools)
     lRet = lObjDbVersion.Chk031DbVersion()
    
-    lRet = lObjDbVersion.Chk_v13_008_Formularze_Vat_Users_GlobalConfig()
+    If lRet.BResult Then lRet = lObjDbVersion.Chk_v13_008_Formularze_Vat_Users_GlobalConfig()
     Dim lObjGlobalConfig As CGlobalConfig
 
     If lRet.BResult Then
@@ -1096,7 +1098,7 @@ Public Class CDb
     End If
 
     ' 2016-09-04 Tabela mierników powinna miec ID paraportu za ubiegly rok obrotowy
-    If Not lObjSqlDatabaseTools.ExistColumn("tbMierniki", "LastYearId") Then
+    If lRet.BResult AndAlso Not lObjSqlDatabaseTools.ExistColumn("tbMierniki", "LastYearId") Then
       lRet = lObjSqlDatabaseTools.CreateColumn("tbMierniki", "LastYearId", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "")
     End If
 
@@ -1127,8 +1129,10 @@ Public Class CDb
       If CInt(Left(Application.ProductVersion, 2)) >= "12" Then
         lRet = lObjDbVersion.Chk005Kasa()
         If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Kasa)", MsgBoxStyle.Information)
-        lRet = lObjDbVersion.Chk006DzialTech()
-        If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Dział techniczny)", MsgBoxStyle.Information)
+        If lRet.BResult Then
+          lRet = lObjDbVersion.Chk006DzialTech()
+          If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Dział techniczny)", MsgBoxStyle.Information)
+        End If
       End If
     End If
 
@@ -1413,10 +1417,14 @@ Public Class CDb
       If CInt(Left(Application.ProductVersion, 2)) >= "14" Then
         lRet = lObjDbVersion.Chk_v14_002_Budynki_DodPola()
         If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Chk_v14_002_Budynki_DodPola)", MsgBoxStyle.Information)
-        lRet = lObjDbVersion.Chk_v14_003_Lokale_DodPola()
-        If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Chk_v14_003_Lokale_DodPola)", MsgBoxStyle.Information)
-        lRet = lObjDbVersion.Chk_v14_004_PozSlCzlonk_DodPola()
-        If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Chk_v14_004_PozSlCzlonk_DodPola)", MsgBoxStyle.Information)
+        If lRet.BResult Then
+          lRet = lObjDbVersion.Chk_v14_003_Lokale_DodPola()
+          If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Chk_v14_003_Lokale_DodPola)", MsgBoxStyle.Information)
+        End If
+        If lRet.BResult Then
+          lRet = lObjDbVersion.Chk_v14_004_PozSlCzlonk_DodPola()
+          If Not lRet.BResult Then lRet.MessageBox("Aktualizacja (Chk_v14_004_PozSlCzlonk_DodPola)", MsgBoxStyle.Information)
+        End If
 
         If lRet.BResult Then
           lRet = lObjDbVersion.Chk_v14_005_Sekretariat_MultiDekretacja()
