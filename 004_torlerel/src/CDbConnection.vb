@@ -32,7 +32,7 @@ Public Class CDbConnection
         If IsNothing(mvarCnn) Then
             Return New CRet(False, "BeginTrans: Brak połączenia!")
         End If
-        If Not IsNothing(mvarTransaction) Then
+        If IsNothing(mvarTransaction) OrElse IsNothing(mvarTransaction.Connection) Then
             Try
                 mvarTransaction = mvarCnn.BeginTransaction(iso)
             Catch ex As Exception
