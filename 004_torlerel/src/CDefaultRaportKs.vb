@@ -185,11 +185,11 @@ Public Class CDefaultRaportKs
         lCmd.OrderBy = "ORDER BY tbSkladniki.Sort, tbPozycjeDokumentowCzynszowych.IdSkladnika"
         lDt = lObjDb.GetDataTable(lCmd)
         For Each lDr In lDt.Rows
-            ' Components whose name contains lowercase "remont" are left out of income, because
-            ' the renovation fund section picks up components by name. String.Contains is
-            ' case-sensitive here, while the fund query matches with UPPER and LIKE. A NULL name
+            ' Components whose name contains "remont" in any letter case are left out of income,
+            ' because the renovation fund section picks up components by name. The name is
+            ' upper-cased here, as the fund query matches with UPPER and LIKE. A NULL name
             ' from the outer join makes CStr throw, and the whole automatic report then fails.
-            If (CStr(lDr("Nazwa"))).Contains("remont") = False Then
+            If (CStr(lDr("Nazwa"))).ToUpper().Contains("REMONT") = False Then
                 ' Format pads the component Id to at least three digits. Id 7 gives
                 ' "PRZYCHODY_SKL_007", and Id 1234 gives "PRZYCHODY_SKL_1234".
                 lObjPozycjaRaportu = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "PRZYCHODY_SKL_" & Format(CInt(lDr("IdSkladnika")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
@@ -334,7 +334,7 @@ Public Class CDefaultRaportKs
         lCmd.OrderBy = "ORDER BY tbKonta.NrKontaValue, tbSlowniki.Typ"
         lDt = lObjDb.GetDataTable(lCmd)
         For Each lDr In lDt.Rows
-            lObjPozycjaBO = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "NAL_" & Format(CInt(lDr("Id")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
+            lObjPozycjaBO = CreatePozycjaRaportu(lObjDb, CStr(lDr("Nazwa")), "ZOB_" & Format(CInt(lDr("Id")), "000"), CBasePozycjaRaportu.eTypSumowania.Suma)
             lObjKwotaRaportu = New CKwotaRaportuKs(lObjDb)
             lObjKwotaRaportu.Konto = New CKonto(lObjDb)
             CType(lObjKwotaRaportu.Konto, CKonto).FillNrKonta(CStr(lDr("NrKonta")))
