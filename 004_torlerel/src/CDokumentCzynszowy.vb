@@ -1029,8 +1029,8 @@ Public Class CDokumentCzynszowy
             Return Me.mvarPozycje
         End Get
         Set(ByVal Value As CPozycjeDokumentuCzynszowego)
-            Me.mvarPozycje.Parent = Me
             Me.mvarPozycje = Value
+            Me.mvarPozycje.Parent = Me
         End Set
     End Property
 
@@ -1042,8 +1042,8 @@ Public Class CDokumentCzynszowy
             Return Me.mvarPozycjeSrc
         End Get
         Set(ByVal Value As CPozycjeDokumentuCzynszowegoSrc)
-            Me.mvarPozycjeSrc.Parent = Me
             Me.mvarPozycjeSrc = Value
+            Me.mvarPozycjeSrc.Parent = Me
         End Set
     End Property
 
@@ -1055,8 +1055,8 @@ Public Class CDokumentCzynszowy
             Return Me.mvarPozycjeMaByc
         End Get
         Set(ByVal Value As CPozycjeDokumentuCzynszowegoMaByc)
-            Me.mvarPozycjeMaByc.Parent = Me
             Me.mvarPozycjeMaByc = Value
+            Me.mvarPozycjeMaByc.Parent = Me
         End Set
     End Property
 
@@ -1068,8 +1068,8 @@ Public Class CDokumentCzynszowy
             Return Me.mvarPozycjeKorekty
         End Get
         Set(ByVal Value As CPozycjeDokumentuCzynszowegoKorekty)
-            Me.mvarPozycjeKorekty.Parent = Me
             Me.mvarPozycjeKorekty = Value
+            Me.mvarPozycjeKorekty.Parent = Me
         End Set
     End Property
 
@@ -1503,7 +1503,7 @@ Public Class CDokumentCzynszowy
 
                 lObjDokVat.Okres = Me.Okres
                 lObjDokVat.DataDokumentu = Me.DataDokumentu
-                lObjDokVat.DataZdarzenia = Me.DataDokumentu
+                lObjDokVat.DataZdarzenia = Me.DataZdarzenia
                 lObjDokVat.NrDokumentu = Me.NrDokumentu
                 lObjDokVat.PozycjaSlownika = Me.Lokal.Platnik(Me.DataDokumentu).Platnik
                 lObjDokVat.RejestrVat = Me.TypDokumentu.RejestrVat
@@ -1801,7 +1801,7 @@ Public Class CDokumentCzynszowy
                         Throw New Exception("Brak konta WN dla składnika: " & lObjPoz.Skladnik.Nazwa)
                     End If
 
-                    lWnBr = lObjPoz.WrBrutto
+                    lWnBr = lObjPoz.WrNetto
 
                     lMaNe = 0
 
@@ -2034,7 +2034,7 @@ Public Class CDokumentCzynszowy
             lRet = CKsefFa3Tools.ValidateFa3Xml(lStrXml, lApp.LoadResourceFile("Fa3.xsd"))
 
             If Not lRet.BResult Then
-                Return New CRet(False, "Wystąpił problem podczas sprawdzania poprawności technicznej FA3 " & Me.NrDokumentu & ". " & lRet(10))
+                Return New CRet(False, "Wystąpił problem podczas sprawdzania poprawności technicznej FA3 " & Me.NrDokumentu & ". " & lRet(0) & " " & lRet.InfoItemsAsString(2))
             End If
 
             lStrHtml = ""
