@@ -317,6 +317,7 @@ Public Class CDokumentKasowy
                 End If
             Next
         Catch ex As Exception
+            CreatePozycjeDokumentuKsiegowego = New CRet(False, ex.Message)
 
         End Try
 
