@@ -131,8 +131,8 @@ Public Class CDokumentKsiegowy
                 ' refer to the new Id. A save with no lines and no pending deletions is skipped.
                 If lObjRet.BResult Then
                     If Me.Pozycje.Count > 0 Or Me.Pozycje.DeletedItems.Count > 0 Then
-                        ' Parent is set again before saving because a collection assigned through
-                        ' the Pozycje setter is not re-parented there.
+                        ' Parent is set again before saving so the lines are saved under this
+                        ' document.
                         Pozycje.Parent = Me
                         lObjRet = Pozycje.Save()
                     End If
@@ -202,8 +202,8 @@ Public Class CDokumentKsiegowy
             Return mvarPozycje
         End Get
         Set(ByVal Value As CPozycjeDokumentu)
-            mvarPozycje.Parent = Me
             mvarPozycje = Value
+            mvarPozycje.Parent = Me
         End Set
     End Property
     Friend Property NrKontaBo As String
@@ -347,9 +347,8 @@ Public Class CDokumentKsiegowy
         lObjRet = MyBase.Validate(lValidateType)
 
         If lObjRet.BResult Then
-            ' This loop works on the lines already loaded in mvarPozycje and does not call the
-            ' lazy Pozycje getter.
-            For Each lObjPozycja In mvarPozycje
+            ' This loop goes through the Pozycje getter, so lines not yet loaded are read first.
+            For Each lObjPozycja In Pozycje
                 For Each lObjZapis In lObjPozycja.Zapisy
                     lWnTotal += lObjZapis.KwotaWn
                     lMaTotal += lObjZapis.KwotaMa
