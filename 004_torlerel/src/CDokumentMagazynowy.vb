@@ -769,8 +769,8 @@ Public Class CDokumentMagazynowy
 
         End Get
         Set(ByVal Value As CPozycjeDokumentuMagazynowego)
-            mvarPozycje.Parent = Me
             mvarPozycje = Value
+            mvarPozycje.Parent = Me
         End Set
     End Property
     Friend ReadOnly Property DokumentSprzedazy() As CDokumentSprzedazy
