@@ -252,8 +252,8 @@ Public Class CDokumentPozaksiegowy
             Return mvarZapisy
         End Get
         Set(value As CZapisyPozaksiegoweDokumentu)
-            mvarZapisy.Parent = Me
             mvarZapisy = value
+            mvarZapisy.Parent = Me
         End Set
     End Property
 
