@@ -8,8 +8,7 @@ Imports System.Data.SqlClient
 Public Class CDokumentST
     Inherits CBaseDokument
     ''' <summary>
-    ''' Cached result of the later-documents query. AllowUpdate queries only while this is Nothing,
-    ''' and AllowDelete overwrites it on every call.
+    ''' Cached result of the later-documents query. AllowUpdate queries only while this is Nothing.
     ''' </summary>
     Private mvarAllowUpdate As CRet
     Public RodzajDokumentuST As CRodzajDokumentuST
@@ -369,7 +368,6 @@ Public Class CDokumentST
         lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@IdSrodkaTrwalego", Me.SrodekTrwaly.Id))
         lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@Id", Me.Id))
         lObjDt = Db.GetDataTable(lObjSqlCommand)
-        mvarAllowUpdate = New CRet(lObjDt.Rows.Count = 0)
-        AllowDelete = mvarAllowUpdate.BResult
+        AllowDelete = (lObjDt.Rows.Count = 0)
     End Function
 End Class
