@@ -253,10 +253,10 @@ Public Class CDokumentSprzedazy
         If Not IsDBNull(lObjRow("DataOd")) Then DataOd = lObjRow("DataOd") Else DataOd = DataZdarzenia
         If Not IsDBNull(lObjRow("DataDo")) Then DataDo = lObjRow("DataDo") Else DataDo = DataZdarzenia
         ' A blank stored contractor name, street or post office falls back to the current
-        ' Kontrahent data, which needs IdKontrahenta to be set.
-        If String.IsNullOrWhiteSpace(lObjRow("KNazwa")) Then KNazwa = Kontrahent.Nazwa Else KNazwa = lObjRow("KNazwa")
-        If String.IsNullOrWhiteSpace(lObjRow("KUlica")) Then KUlica = Kontrahent.Ulica Else KUlica = lObjRow("KUlica")
-        If String.IsNullOrWhiteSpace(lObjRow("KPoczta")) Then KPoczta = Kontrahent.Poczta Else KPoczta = lObjRow("KPoczta")
+        ' Kontrahent data when IdKontrahenta is set.
+        If String.IsNullOrWhiteSpace(lObjRow("KNazwa")) AndAlso Not IsNothing(mvarKontrahent) Then KNazwa = Kontrahent.Nazwa Else KNazwa = lObjRow("KNazwa")
+        If String.IsNullOrWhiteSpace(lObjRow("KUlica")) AndAlso Not IsNothing(mvarKontrahent) Then KUlica = Kontrahent.Ulica Else KUlica = lObjRow("KUlica")
+        If String.IsNullOrWhiteSpace(lObjRow("KPoczta")) AndAlso Not IsNothing(mvarKontrahent) Then KPoczta = Kontrahent.Poczta Else KPoczta = lObjRow("KPoczta")
         KNazwaSrc = lObjRow("KNazwaSrc")
         KUlicaSrc = lObjRow("KUlicaSrc")
         KPocztaSrc = lObjRow("KPocztaSrc")
@@ -503,10 +503,11 @@ Public Class CDokumentSprzedazy
                         ' link can refer to a saved document.
                         For Each lDoc In Me.DokumentyMagazynoweDokumentuSprzedazy
                             lLRet = lDoc.DokumentMagazynowy.Save
+                            If Not lLRet.BResult Then Exit For
                         Next
 
                         If lLRet.BResult Then
-                            ' The link rows are saved only when the last warehouse document
+                            ' The link rows are saved only when every warehouse document
                             ' save succeeded.
                             lLRet = Me.DokumentyMagazynoweDokumentuSprzedazy.Save()
                         End If
@@ -887,8 +888,8 @@ Public Class CDokumentSprzedazy
             Pozycje = mvarPozycje
         End Get
         Set(ByVal Value As CPozycjeDokumentuSprzedazy)
-            mvarPozycje.Parent = Me
             mvarPozycje = Value
+            mvarPozycje.Parent = Me
         End Set
     End Property
     Friend Property PozycjeSrc() As CPozycjeDokumentuSprzedazySrc
@@ -897,8 +898,8 @@ Public Class CDokumentSprzedazy
             PozycjeSrc = mvarPozycjeSrc
         End Get
         Set(ByVal Value As CPozycjeDokumentuSprzedazySrc)
-            mvarPozycjeSrc.Parent = Me
             mvarPozycjeSrc = Value
+            mvarPozycjeSrc.Parent = Me
         End Set
     End Property
 
@@ -908,8 +909,8 @@ Public Class CDokumentSprzedazy
             PozycjeMaByc = mvarPozycjeMaByc
         End Get
         Set(ByVal Value As CPozycjeDokumentuSprzedazyMaByc)
-            mvarPozycjeMaByc.Parent = Me
             mvarPozycjeMaByc = Value
+            mvarPozycjeMaByc.Parent = Me
         End Set
     End Property
 
@@ -919,8 +920,8 @@ Public Class CDokumentSprzedazy
             PozycjeKorekty = mvarPozycjeKorekty
         End Get
         Set(ByVal Value As CPozycjeDokumentuSprzedazyKorekty)
-            mvarPozycjeKorekty.Parent = Me
             mvarPozycjeKorekty = Value
+            mvarPozycjeKorekty.Parent = Me
         End Set
     End Property
 
@@ -930,8 +931,8 @@ Public Class CDokumentSprzedazy
             DokumentyMagazynoweDokumentuSprzedazy = mvarDokumentyMagazynoweDokumentuSprzedazy
         End Get
         Set(ByVal Value As CDokumentyMagazynoweDokumentuSprzedazy)
-            mvarDokumentyMagazynoweDokumentuSprzedazy.Parent = Me
             mvarDokumentyMagazynoweDokumentuSprzedazy = Value
+            mvarDokumentyMagazynoweDokumentuSprzedazy.Parent = Me
         End Set
     End Property
 
@@ -977,14 +978,17 @@ Public Class CDokumentSprzedazy
                 Return New CRet(False, "Brak kontrahenta!")
             End If
 
-            ' The source must have an Odbiorca. If it has none, the access throws and ends in
-            ' the catch below.
-            Me.Odbiorca = New CPozycjaSlownika()
-            lLRet = Me.Odbiorca.FillByUniId(lObjSrcDokumentSprzedazy.Odbiorca.UniId)
-            If lLRet.BResult Then
-                If Me.Odbiorca.Nip <> lObjSrcDokumentSprzedazy.Odbiorca.Nip Then Throw New Exception("Niewłaściwy numer nip odbiorcy!")
+            ' The Odbiorca is matched only when the source has one; otherwise it stays empty.
+            If IsNothing(lObjSrcDokumentSprzedazy.Odbiorca) Then
+                Me.Odbiorca = Nothing
             Else
-                Return New CRet(False, "Brak Odbiorcy!")
+                Me.Odbiorca = New CPozycjaSlownika()
+                lLRet = Me.Odbiorca.FillByUniId(lObjSrcDokumentSprzedazy.Odbiorca.UniId)
+                If lLRet.BResult Then
+                    If Me.Odbiorca.Nip <> lObjSrcDokumentSprzedazy.Odbiorca.Nip Then Throw New Exception("Niewłaściwy numer nip odbiorcy!")
+                Else
+                    Return New CRet(False, "Brak Odbiorcy!")
+                End If
             End If
 
             Me.SposobZaplaty = New CSposobZaplaty()
@@ -1125,8 +1129,9 @@ Public Class CDokumentSprzedazy
                     End If
 
                     ' An existing correction is detected by the pair of this document's Id and
-                    ' the year of its document date.
-                    Dim lDT As DataTable = Db.GetDataTableBySql("SELECT Id FROM " & TableName() & " WHERE IdDokumentuSrc = " & Id & " AND RokDokumentuSrc = " & Year(DataDokumentu))
+                    ' the year of its posting period (the year of its document date in rows filled by
+                    ' the version 4 update).
+                    Dim lDT As DataTable = Db.GetDataTableBySql("SELECT Id FROM " & TableName() & " WHERE IdDokumentuSrc = " & Id & " AND RokDokumentuSrc IN (" & Me.Okres.Rok & ", " & Year(DataDokumentu) & ")")
                     If Not IsNothing(lDT) Then
                         If lDT.Rows.Count > 0 Then
                             Return New CRet(False, "Do dokumentu została wystawiona korekta!")
@@ -1372,7 +1377,7 @@ Public Class CDokumentSprzedazy
         Try
             ' Entry descriptions follow the same rule of 150 characters with a fallback to the
             ' document number.
-            lStrOpis = IIf(Me.Tresc = "", Me.NrDokumentu, Left(Me.Tresc, 150))
+            lStrOpis = IIf(Trim(Me.Tresc) = "", Me.NrDokumentu, Left(Me.Tresc, 150))
             ' Each line adds up to three entries: gross on the Wn account, net on a Ma
             ' account, and VAT on a Ma account when the line has VAT. The whole build stops at
             ' the first missing account.
