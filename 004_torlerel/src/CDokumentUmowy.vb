@@ -56,7 +56,7 @@ Public Class CDokumentUmowy
         MyBase.FillObjectFromDb(lObjRow)
         ' The parent is loaded from IdUmowy only when none was passed to the constructor.
         If IsNothing(Parent) Then
-            Parent = New CSprawa(Db)
+            Parent = New CUmowa(Db)
             Parent.Fill(lObjRow("IdUmowy"))
         End If
         mvarNazwaPliku = lObjRow("NazwaPliku")
