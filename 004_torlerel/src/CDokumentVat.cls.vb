@@ -284,8 +284,8 @@ Public Class CDokumentVat
       Pozycje = mvarPozycje
     End Get
     Set(value As CPozycjeDokumentuVat)
-      mvarPozycje.Parent = Me
       mvarPozycje = value
+      mvarPozycje.Parent = Me
     End Set
   End Property
   ''' <summary>
