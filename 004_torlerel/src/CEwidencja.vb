@@ -284,10 +284,10 @@ Public Class CEwidencja
 
         lTbDatabases = mvarDb.GetDataTableBySql("SELECT name FROM sys.databases")
         For Each lObjRow In lTbDatabases.Rows
-            ' The name must start with "PVKsiegi_" plus Symbol, compared case-insensitively.
+            ' The name must start with "PVKsiegi_" plus Symbol plus "_", compared case-insensitively.
             ' The last four characters are read as the year, so "PVKsiegi_ABC_2023" gives
             ' "2023".
-            If Left(UCase(lObjRow.Item("name")), Len("PVKsiegi_" & Symbol)) = UCase("PVKsiegi_" & Symbol) Then
+            If Left(UCase(lObjRow.Item("name")), Len("PVKsiegi_" & Symbol & "_")) = UCase("PVKsiegi_" & Symbol & "_") Then
                 If IsNumeric(Right(lObjRow.Item("name"), 4)) Then
                     ' Only years after 2000 are listed. A name ending in "2000" or a lower
                     ' number is skipped.
@@ -313,13 +313,14 @@ Public Class CEwidencja
         Dim lObjDbRet As New CRet
         Dim lStrDbName As String = ""
         Dim lInt32Cnt As Integer
+        Dim lInt32Skip As Integer = 0
         Dim lObjOkres As COkresEwidencji
 
         For lInt32Cnt = 0 To Okresy.Count - 1
-            ' Each pass reads the first period. A successful drop, or a missing database,
-            ' removes that period and shifts the rest down. The loop count is fixed when the
-            ' loop starts.
-            lObjOkres = Okresy(0)
+            ' Each pass reads the first period whose drop has not failed. A successful drop,
+            ' or a missing database, removes that period and shifts the rest down. The loop
+            ' count is fixed when the loop starts.
+            lObjOkres = Okresy(lInt32Skip)
             If Not IsNothing(lObjOkres) Then
                 lStrDbName = Me(lObjOkres.Rok)
                 lObjDbRet = mvarDb.ExistSqlDatabase(lStrDbName)
@@ -333,6 +334,7 @@ Public Class CEwidencja
                         ' Only the last failing year's message is returned. The returned
                         ' result is a failure if any drop failed.
                         lObjRet = New CRet(False, "Nie można usunąć roku księgowego " & lObjOkres.Rok)
+                        lInt32Skip += 1
                     End If
                 Else
                     ' A period whose database no longer exists is removed from the list
@@ -361,13 +363,13 @@ Public Class CEwidencja
                     lObjDbRet = mvarDb.ExecuteNonQuerySqlCommand("DROP DATABASE [" & Replace(lStrDbName, "]", "]]") & "]")
                     If lObjDbRet.BResult Then
                         Okresy.Remove(lObjOkres)
-                        Okresy.Save()
+                        lObjRet = Okresy.Save()
                     Else
                         lObjRet = New CRet(False, "Nie można usunąć roku księgowego " & lObjOkres.Rok)
                     End If
                 Else
                     Okresy.Remove(lObjOkres)
-                    Okresy.Save()
+                    lObjRet = Okresy.Save()
                 End If
                 Exit For
             End If
