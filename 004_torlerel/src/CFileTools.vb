@@ -12,7 +12,7 @@ Public Class CFileTools
         Dim lRet As New CRet
 
         Try
-            Dim lFs As New FileStream(lStrFileName, FileMode.Open, FileAccess.Read)
+            Using lFs As New FileStream(lStrFileName, FileMode.Open, FileAccess.Read)
             Dim lBr As New BinaryReader(lFs)
             Dim lLength As Integer = lFs.Length
             lBytes = lBr.ReadBytes(lLength)
@@ -23,6 +23,7 @@ Public Class CFileTools
 
             lBr.Close()
             lFs.Close()
+            End Using
 
         Catch ex As Exception
             lRet = New CRet(False, "Nie można odczytać zawartości pliku <" & lStrFileName & ">." & vbCrLf & ex.Message)
@@ -39,7 +40,7 @@ Public Class CFileTools
         Try
             ' OpenOrCreate keeps the old content, so it is truncated below; without this a shorter
             ' write would leave old bytes at the end.
-            Dim lFs As New FileStream(lStrFileName, FileMode.OpenOrCreate, FileAccess.ReadWrite)
+            Using lFs As New FileStream(lStrFileName, FileMode.OpenOrCreate, FileAccess.ReadWrite)
 
             Dim lLength As Integer = lFs.Length
             If lLength > 0 Then
@@ -51,6 +52,7 @@ Public Class CFileTools
 
             lBr.Close()
             lFs.Close()
+            End Using
 
         Catch ex As Exception
             lRet = New CRet(False, "Nie można zapisać pliku <" & lStrFileName & ">." & vbCrLf & ex.Message)
@@ -67,13 +69,14 @@ Public Class CFileTools
         Try
             ' FileMode.Create truncates an existing file. The encoding chosen decides whether a
             ' byte order mark is written.
-            Dim lFs As New FileStream(lStrFileName, FileMode.Create, FileAccess.ReadWrite)
+            Using lFs As New FileStream(lStrFileName, FileMode.Create, FileAccess.ReadWrite)
 
             Dim lSw As New StreamWriter(lFs, lEncoding)
             lSw.Write(lStrText)
             lSw.Close()
 
             lFs.Close()
+            End Using
 
         Catch ex As Exception
 
