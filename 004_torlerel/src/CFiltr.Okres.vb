@@ -26,7 +26,7 @@ Public Class CFiltrOkres
             If InStr(FieldName, "IdOkresu") > 0 Then
                 ' An Id of zero or below means no period. It then matches rows that have no
                 ' period, not an empty result.
-                If Okres.Id > 0 Then
+                If Not IsNothing(Okres) AndAlso Okres.Id > 0 Then
                     ' @IdOkresu and @OkresRokMiesiac are fixed names, so only one such period
                     ' filter can be used per command.
                     lObjSqlCommand.WhereItems.Add(FieldName & " = @IdOkresu")
@@ -37,7 +37,7 @@ Public Class CFiltrOkres
 
             Else
                 ' The Id decides between NULL and a match even when RokMiesiac is compared.
-                If Okres.Id > 0 Then
+                If Not IsNothing(Okres) AndAlso Okres.Id > 0 Then
                     lObjSqlCommand.WhereItems.Add(FieldName & " = @OkresRokMiesiac")
                     lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@OkresRokMiesiac", Okres.RokMiesiac))
                 Else
