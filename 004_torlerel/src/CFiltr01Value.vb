@@ -28,7 +28,7 @@ Public Class CFiltr01Value
   Public Overrides Sub UpdateSqlCommand(ByVal lObjSqlCommand As CSqlCommand)
     If Me.Is Then
       lObjSqlCommand.WhereItems.Add(Me.FieldName & " = @Value01")
-      lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@" & FieldName, Value))
+      lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@Value01", Value))
     End If
   End Sub
 End Class
