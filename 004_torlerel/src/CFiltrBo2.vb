@@ -64,7 +64,7 @@ Public Class CFiltrBo2
             Select Case RodzajKont
                 Case CKonto.eRodzajKonta.Syntetyczne
                     strRet = strRet & vbCrLf & "Konta syntetyczne"
-                Case CKonto.eRodzajKonta.Slownikowe
+                Case CKonto.eRodzajKonta.Analityczne, CKonto.eRodzajKonta.Slownikowe
                     If FiltrKontoSl.Is Then
                         strRet = strRet & vbCrLf & FiltrKontoSl.ToText
                     Else
