@@ -66,10 +66,11 @@ Public Class CFiltrDokumentyKsef
         If Kontekst.Is Then lText = lText & Kontekst.ToText() & vbLf & vbCr
         If DataDokumentu.Is Then lText = lText & DataDokumentu.ToText() & vbLf & vbCr
         If StatusWew.Is Then lText = lText & StatusWew.ToText() & vbLf & vbCr
+        If KsiegiYesNo.Is Then lText = lText & "Dokument księgowy: " & IIf(KsiegiYesNo.YesNo = CApp.YesNo.Yes, "Tak", "Nie") & vbLf & vbCr
         Return lText
     End Function
     ''' <summary>
-    ''' Returns true when context, date or status is active. The setter writes only to the base, so
+    ''' Returns true when context, date, status or KsefNumber condition is active. The setter writes only to the base, so
     ''' it does not change this result.
     ''' </summary>
     Public Overrides Property [Is]() As Boolean
@@ -78,6 +79,7 @@ Public Class CFiltrDokumentyKsef
             If Kontekst.Is Then lRet = True
             If DataDokumentu.Is Then lRet = True
             If StatusWew.Is Then lRet = True
+            If KsiegiYesNo.Is Then lRet = True
             Return lRet        
         End Get
         Set(value As Boolean)
