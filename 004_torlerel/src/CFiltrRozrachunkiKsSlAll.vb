@@ -145,6 +145,9 @@ Public Class CFiltrRozrachunkiKsSlAll
             lStrOpis = lStrOpis & " do: " & Format(Me.FiltrKwotaDo.Value, "### ### ##0.00")
           End If
 
+        Case eTypSalda.ZOdsetkami
+          lStrOpis = lStrOpis & vbCrLf & "Tylko z odsetkami"
+
       End Select
 
       If (Me.FiltrEmailSendOplaty.Is) Then
