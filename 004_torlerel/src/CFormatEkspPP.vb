@@ -222,7 +222,7 @@ Public Class CFormatEkspPP
     End Function
 
     ''' <summary>
-    ''' Builds one line. SeparatorPol is added only once the line already holds text. Numeric and
+    ''' Builds one line. SeparatorPol is added before every field but the first. Numeric and
     ''' date values are written bare. Text and subfield text are wrapped in SeparatorTekstu when it
     ''' is non-empty. With the defaults, a constant numeric "110" followed by a text field "51"
     ''' gives 110,"51" plus CRLF.
@@ -230,9 +230,11 @@ Public Class CFormatEkspPP
     Private Function GetLine(lObjPoleceniePrzelewu As CPoleceniePrzelewu) As String
         Dim strLine As String = ""
         Dim objPoleEkspPP As CPoleEkspPP = Nothing
+        Dim blnPierwszePole As Boolean = True
         For Each objPoleEkspPP In Pola
-            ' The check looks at the text built so far, not at the field position.
-            strLine += IIf(strLine <> "", SeparatorPol, "")
+            ' The check looks at the field position, not at the text built so far.
+            strLine += IIf(blnPierwszePole, "", SeparatorPol)
+            blnPierwszePole = False
             Select Case objPoleEkspPP.TypPola
                 Case CPoleEkspPP.eTypPola.Numeryczne, CPoleEkspPP.eTypPola.Data
                     strLine &= objPoleEkspPP.GetValueFromPrzelew(lObjPoleceniePrzelewu)
@@ -292,9 +294,19 @@ Public Class CFormatEkspPP
                 ' separator each one is written as "".
                 AddPole("Pole puste """"", CPoleEkspPP.eTypPola.Tekst, CPoleEkspPP.eTypWartosci.Stala, 0)
                 AddPole("Pole puste """"", CPoleEkspPP.eTypPola.Tekst, CPoleEkspPP.eTypWartosci.Stala, 0)
-                ' Here the classification is the fixed value 51 for every transfer type, while the
-                ' other layouts switch to 53 for split transfers.
-                AddPole("Klasyfikacja polecenia", CPoleEkspPP.eTypPola.Tekst, CPoleEkspPP.eTypWartosci.Stala, 2, "51")
+                ' Constant chosen by transfer type: 51 for an ordinary transfer, 53 for a split
+                ' transfer, as in the other layouts.
+                objPoleEksp = New CPoleEkspPP(Me)
+                objPoleEksp.Nazwa = "Klasyfikacja polecenia"
+                objPoleEksp.TypPola = CPoleEkspPP.eTypPola.Tekst
+                objPoleEksp.TypWartosci = CPoleEkspPP.eTypWartosci.StalaDlaTypuPrzelewu
+                objPoleEksp.IloscPodpol = 0
+                objPoleEksp.DlugoscPodpola = 0
+                objPoleEksp.MaxDlugosc = 2
+                objPoleEksp.FormatString = ""
+                objPoleEksp.SetStalaDlaTypu(CPoleceniePrzelewu.eTyp.PrzelewZwykly, "51")
+                objPoleEksp.SetStalaDlaTypu(CPoleceniePrzelewu.eTyp.PrzelewZwyklySplit, "53")
+                Pola.Add(objPoleEksp)
                 AddPole("Pole puste", CPoleEkspPP.eTypPola.Tekst, CPoleEkspPP.eTypWartosci.Stala, 0)
             Case eFormatPredefiniowany.PkoBPElixirO
                 Nazwa = "PKO BP - Elixir-O"
