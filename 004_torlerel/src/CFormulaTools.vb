@@ -7,8 +7,8 @@ Public Class CFormulaTools
 
     ''' <summary>
     ''' Evaluates a formula with no brackets. Each loop pass replaces one operation by its
-    ''' result until that operator is gone: all multiplications first, then all divisions, then
-    ''' additions and subtractions together from left to right. The searches for " * " and the
+    ''' result until that operator is gone: multiplications and divisions together from left to
+    ''' right, then additions and subtractions together from left to right. The searches for " * " and the
     ''' others depend on FormulaAddSpaces padding binary operators, while a negative sign stays
     ''' glued to its number.
     ''' </summary>
@@ -21,8 +21,8 @@ Public Class CFormulaTools
         'spacje tylko wokol dzialan
         lStrFormulaToCalc = FormulaAddSpaces(lStrFormulaToCalc)
 
-        While InStr(lStrFormulaToCalc, " * ") > 0 And lObjRet.BResult
-            lObjRet = WykonajProsteDzialanie(lStrFormulaToCalc, "*", lStrWynik)
+        While (InStr(lStrFormulaToCalc, " * ") > 0 Or InStr(lStrFormulaToCalc, " / ") > 0) And lObjRet.BResult
+            lObjRet = WykonajProsteDzialanie(lStrFormulaToCalc, "*/", lStrWynik)
             If lObjRet.BResult Then lStrFormulaToCalc = lStrWynik
         End While
         While InStr(lStrFormulaToCalc, " / ") > 0 And lObjRet.BResult
@@ -62,17 +62,17 @@ Public Class CFormulaTools
             iEnd = UBound(aStr)
 
             'mnozenie, dzielenie
-            If lOperator = "*" Or lOperator = "/" Then
+            If lOperator = "*" Or lOperator = "/" Or lOperator = "*/" Then
                 While iStart < iEnd
                     ' Only the leftmost matching operation is done per call (Exit While
                     ' below), and the caller repeats. A trailing operator such as "3 *" makes
                     ' aStr(iStart + 2) go out of range, which ends in the Catch as a failed
                     ' result.
-                    If IsNumeric(aStr(iStart)) And aStr(iStart + 1) = lOperator Then '/ || * - dzialania iteracyne
+                    If IsNumeric(aStr(iStart)) And (aStr(iStart + 1) = lOperator Or (lOperator = "*/" And (aStr(iStart + 1) = "*" Or aStr(iStart + 1) = "/"))) Then '/ || * - dzialania iteracyne
                         lDec1 = PVToDecimal(aStr(iStart), 4)
                         lDec2 = PVToDecimal(aStr(iStart + 2), 4)
                         lDecWynik = 0
-                        lObjRet = GetWynik(lDec1, lDec2, lOperator, lDecWynik)
+                        lObjRet = GetWynik(lDec1, lDec2, aStr(iStart + 1), lDecWynik)
 
                         'podmiana na spacje, zeby nie powtorzyc zmiany tej samej opercji
                         If lObjRet.BResult Then
