@@ -547,9 +547,9 @@ Public Class CPoleFormularzaDate
         Dim lRet As String = ""
         Select Case lXmlFormat
             Case CBaseFormularz.eXmlFormat.XmlDateTime
-                ' Writes the date and time as yyyy-MM-dd and HH:mm:ss joined by T, with a literal
-                ' Z appended to the time as stored.
-                lRet = Format(Me.Value, "yyyy-MM-dd") & "T" & Format(Me.Value, "HH:mm:ss") & "Z"
+                ' Writes the date and time as yyyy-MM-dd and HH:mm:ss joined by T, converted from
+                ' local time to UTC and marked with Z.
+                lRet = Format(Me.Value.ToUniversalTime(), "yyyy-MM-dd") & "T" & Format(Me.Value.ToUniversalTime(), "HH:mm:ss") & "Z"
             Case CBaseFormularz.eXmlFormat.XmlDateyyyy_MM_dd
                 lRet = Format(Me.Value, "yyyy-MM-dd")
             ' Any other format, including XmlNone, writes the date only.
