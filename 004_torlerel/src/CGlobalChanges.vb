@@ -78,7 +78,7 @@ Public Class CGlobalChanges
                 Case Else
                     GetAnyObject = New CRet(False, "Typ " & TypeName(lObjRetItem) & " nie jest obsługiwany!")
             End Select
-            GetAnyObject = CloseAnyDb(lObjDb)
+            CloseAnyDb(lObjDb)
         End If
     End Function
     ''' <summary>
@@ -527,7 +527,8 @@ Public Class CGlobalChanges
                             lObjRodz = New CRodzajOdsetek
                             ' The count check above ensures this lookup by name finds the single
                             ' matching kind.
-                            If lObjRodz.FillByField("Nazwa", lObjRodzajOdsetek.Nazwa).bResult Then
+                            lObjRet = lObjRodz.FillByField("Nazwa", lObjRodzajOdsetek.Nazwa)
+                            If lObjRet.bResult Then
                                 ' The old rates are cleared and committed before the copies are
                                 ' saved in a second transaction. If the second save fails, the
                                 ' kind is left with no rates.
@@ -876,6 +877,8 @@ Public Class CGlobalChanges
                             lObjDokumentKsiegowy.CommitTrans()
                         Else
                             lObjDokumentKsiegowy.RollbackTrans()
+                            GlobalWbAutoKsiegujDokument.bResult = False
+                            GlobalWbAutoKsiegujDokument.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, "Księgowanie: Nie można zapisać dokumentu księgowego " & lObjWbAutoPozycjaWyciagu.Ewidencja.SymbolEwidencji & "! Wiersz: " & lObjWbAutoPozycjaWyciagu.FileRow.NrWiersza & vbNewLine & lObjRet(0)))
                         End If
                     Else
                         GlobalWbAutoKsiegujDokument.bResult = False
@@ -885,6 +888,9 @@ Public Class CGlobalChanges
                         GlobalWbAutoKsiegujDokument.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, "Księgowanie: Nie można utworzyć dokumentu księgowego " & lObjWbAutoPozycjaWyciagu.Ewidencja.SymbolEwidencji & "! Wiersz: " & lObjWbAutoPozycjaWyciagu.FileRow.NrWiersza & vbNewLine & lObjRet(0)))
                     End If
                     lObjRet = ObjApp.Db.ZamknijEwidencje
+                Else
+                    GlobalWbAutoKsiegujDokument.bResult = False
+                    GlobalWbAutoKsiegujDokument.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, "Księgowanie: Nie można otworzyć ewidencji " & lObjWbAutoPozycjaWyciagu.Ewidencja.SymbolEwidencji & "! Wiersz: " & lObjWbAutoPozycjaWyciagu.FileRow.NrWiersza & vbNewLine & lObjRet(0)))
                 End If
             Else
                 GlobalWbAutoKsiegujDokument.bResult = False
