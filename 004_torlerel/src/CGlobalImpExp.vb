@@ -447,7 +447,7 @@ Public Class CGlobalImpExp
                 Return vObjRet
             End If
             If vArrFields(0) <> "N" Then vObjRet.AddInfoItemBlad("Wiersz: " & lObjRow.Nr & ": Błędne pole: Typ wiersza. Oczekiwano wartości: N")
-            If Not Len(vArrFields(1)) = 10 And Not IsNumeric(vArrFields(1)) Then vObjRet.AddInfoItemBlad("Wiersz: " & lObjRow.Nr & ": Błędne pole " & 2 & ": nip nabywcy.")
+            If Not Len(vArrFields(1)) = 10 Or Not IsNumeric(vArrFields(1)) Then vObjRet.AddInfoItemBlad("Wiersz: " & lObjRow.Nr & ": Błędne pole " & 2 & ": nip nabywcy.")
             ' The register symbol must be 1 to 3 characters.
             If Trim(vArrFields(2)) = "" Or Len(vArrFields(2)) > 3 Then vObjRet.AddInfoItemBlad("Wiersz: " & lObjRow.Nr & ": Błędny symbol rejestru dokumentów.")
             If Trim(vArrFields(3)) = "" Then vObjRet.AddInfoItemBlad("Wiersz: " & lObjRow.Nr & ": Błędny numer dokumentu.")
@@ -667,7 +667,7 @@ Public Class CGlobalImpExp
         vObjRet = ImpLoadFromFile(lStrPathAndFileName)
         If vObjRet.BResult = True Then
             OnProgress(0, "Przetwarzanie pliku", "Wstępne tworzenie dokumentów")
-            vObjRet = ImpCreateDoksFromRows()
+            Dim vObjRetDoks As CRet = ImpCreateDoksFromRows()
             OnProgress(0, "Przetwarzanie pliku", "Wstępna analiza dokumentów")
             vObjRet = ImpFillEKRO()
             OnProgress(0, "Przetwarzanie pliku", "Analiza ewidencji")
@@ -681,7 +681,9 @@ Public Class CGlobalImpExp
             ' Runs last on purpose: IsOk caches its first answer, and it depends on Ewidencja from
             ' ImpFillEKRO and on NazwaKonta from FillNazwyKont. Calling it earlier would freeze a
             ' failed result.
-            ImpCheckDokumenty()
+            Dim vObjRetChk As CRet = ImpCheckDokumenty()
+            If vObjRet.BResult And Not vObjRetDoks.BResult Then vObjRet = vObjRetDoks
+            If vObjRet.BResult And Not vObjRetChk.BResult Then vObjRet = vObjRetChk
         End If
         Return vObjRet
     End Function
