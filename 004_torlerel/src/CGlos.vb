@@ -245,16 +245,16 @@ Public Class CGlos
 				lObjPrzesylkaEmail.TrescHtml &= " ankieta"
 		End Select
 		lObjPrzesylkaEmail.Tresc &= ": " & CType(Me.Parent, CGlosowanie).Nazwa & "." & vbNewLine
-		lObjPrzesylkaEmail.TrescHtml &= ": " & CType(Me.Parent, CGlosowanie).Nazwa & ".</p>" & vbNewLine
+		lObjPrzesylkaEmail.TrescHtml &= ": " & System.Net.WebUtility.HtmlEncode(CType(Me.Parent, CGlosowanie).Nazwa) & ".</p>" & vbNewLine
 		lObjPrzesylkaEmail.Tresc &= vbNewLine
 		lObjPrzesylkaEmail.Tresc &= CType(Me.Parent, CGlosowanie).Tresc & vbNewLine
-		lObjPrzesylkaEmail.TrescHtml &= "<p>" & CType(Me.Parent, CGlosowanie).Tresc & "</p>" & vbNewLine
+		lObjPrzesylkaEmail.TrescHtml &= "<p>" & System.Net.WebUtility.HtmlEncode(CType(Me.Parent, CGlosowanie).Tresc) & "</p>" & vbNewLine
 
 		If CType(Me.Parent, CGlosowanie).IsZalacznik Then
 			lObjPrzesylkaEmail.AddZalacznik(CType(Me.Parent, CGlosowanie).ZalFileName, CType(Me.Parent, CGlosowanie).ZalBinaryData)
 			lObjPrzesylkaEmail.Tresc &= vbNewLine
 			lObjPrzesylkaEmail.Tresc &= "Załącznik: " & CType(Me.Parent, CGlosowanie).ZalFileName
-			lObjPrzesylkaEmail.TrescHtml &= "<p>Załącznik: " & CType(Me.Parent, CGlosowanie).ZalFileName & "</p>" & vbNewLine
+			lObjPrzesylkaEmail.TrescHtml &= "<p>Załącznik: " & System.Net.WebUtility.HtmlEncode(CType(Me.Parent, CGlosowanie).ZalFileName) & "</p>" & vbNewLine
 		End If
 		lObjPrzesylkaEmail.Tresc &= vbNewLine
 		lObjPrzesylkaEmail.Tresc &= vbNewLine
