@@ -213,7 +213,7 @@ Public Class CGlosowaniaTools
                             ' failure. If it reports success but sends no tbGlosyAll, the
                             ' result is 503.
                             If CType(lDTCRet.Rows(0).Item("BResult"), Boolean) = False Then
-                                lRet = New CRet(False, CType(lDTCRet.Rows(0).Item("Description"), String))
+                                lRet = New CRet(False, If(lDTCRet.Columns.Contains("Description"), Convert.ToString(lDTCRet.Rows(0).Item("Description")), ""))
                             Else
                                 lRet = New CRet(False, "Błędne dane (GAGFI 503)")
                             End If
