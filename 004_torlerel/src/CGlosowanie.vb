@@ -94,7 +94,11 @@ Public Class CGlosowanie
             Tresc = lObjRow("Tresc")
             Elvonix = lObjRow("Elvonix")
             ZalFileName = lObjRow("ZalFileName")
-            ZalBinaryData = lObjRow("ZalBinaryData")
+            If IsDBNull(lObjRow("ZalBinaryData")) Then
+                ZalBinaryData = Nothing
+            Else
+                ZalBinaryData = lObjRow("ZalBinaryData")
+            End If
 
             ' Replaced so the votes load lazily for the Id just read, not from a previous record.
             mvarGlosy = New CGlosy(Me)
