@@ -73,9 +73,10 @@ Public Class CHelp
         ' files; article pages are written as UTF-8 instead.
         lObjEncoder = System.Text.Encoding.GetEncoding(1250)
 
-        ' FileMode.Create overwrites an existing file. Nothing here is inside a Try, so a path or
+        ' FileMode.Create overwrites an existing file. Nothing here catches an error, so a path or
         ' IO error propagates to the caller.
         lObjFile = New System.IO.FileStream("\\203.0.113.10\Users\user01\ProjektyVS2022\TorleRel18\Ksiegowosc SMWM .NET Help\torlerel.hhp", IO.FileMode.Create)
+        Try
 
         lStrHelp &= "[OPTIONS]" & vbCrLf
         lStrHelp &= "Compatibility=1.1 or later" & vbCrLf
@@ -98,7 +99,9 @@ Public Class CHelp
 
         lObjFile.Write(lBytHelpString, 0, lBytHelpString.GetLength(0))
 
-        lObjFile.Close()
+        Finally
+            lObjFile.Close()
+        End Try
 
         CreateTocFile()
         CreateIndexFile()
@@ -118,6 +121,7 @@ Public Class CHelp
         lObjEncoder = System.Text.Encoding.GetEncoding(1250)
 
         lObjFile = New System.IO.FileStream("\\203.0.113.10\Users\user01\ProjektyVS2022\TorleRel18\Ksiegowosc SMWM .NET Help\TOC.hhc", IO.FileMode.Create)
+        Try
 
         lStrHelp &= "<!DOCTYPE HTML PUBLIC ""-//IETF//DTD HTML//EN"">" & vbCrLf
         lStrHelp &= "<HTML>" & vbCrLf
@@ -137,7 +141,9 @@ Public Class CHelp
 
         lObjFile.Write(lBytHelpString, 0, lBytHelpString.GetLength(0))
 
-        lObjFile.Close()
+        Finally
+            lObjFile.Close()
+        End Try
 
         CreateTocFile = New CRet
     End Function
@@ -231,6 +237,7 @@ Public Class CHelp
         lObjEncoder = System.Text.Encoding.GetEncoding(1250)
 
         lObjFile = New System.IO.FileStream("\\203.0.113.10\Users\user01\ProjektyVS2022\TorleRel18\Ksiegowosc SMWM .NET Help\Index.hhk", IO.FileMode.Create)
+        Try
 
         lStrHelp &= "<!DOCTYPE HTML PUBLIC ""-//IETF//DTD HTML//EN"">" & vbCrLf
         lStrHelp &= "<HTML>" & vbCrLf
@@ -247,7 +254,9 @@ Public Class CHelp
 
         lObjFile.Write(lBytHelpString, 0, lBytHelpString.GetLength(0))
 
-        lObjFile.Close()
+        Finally
+            lObjFile.Close()
+        End Try
 
         CreateIndexFile = New CRet
     End Function
