@@ -169,7 +169,7 @@ Public Class CHelpArticle
     ''' </summary>
     Friend Function SaveAsHtmlPage() As CRet
 
-        Dim lObjFile As IO.FileStream
+        Dim lObjFile As IO.FileStream = Nothing
         Dim lBytText() As Byte
 
         Dim lObjUnicode As New Text.UnicodeEncoding
@@ -196,6 +196,8 @@ Public Class CHelpArticle
             lObjFile = Nothing
         Catch ex As Exception
             SaveAsHtmlPage = New CRet(False, ex.Message)
+        Finally
+            If lObjFile IsNot Nothing Then lObjFile.Close()
         End Try
 
     End Function
@@ -216,7 +218,7 @@ Public Class CHelpArticle
         lStrText &= vbCrLf & "<head>"
         ' Nazwa goes into the title and header as it is, so any markup it holds is rendered.
         lStrText &= vbCrLf & "<title>" & Application.ProductName & " - " & Nazwa & "</title>"
-        lStrText &= vbCrLf & "<META http-equiv=Content-Type content=""text/html; charset=unicode"">"
+        lStrText &= vbCrLf & "<META http-equiv=Content-Type content=""text/html; charset=utf-8"">"
         lStrText &= vbCrLf & ObjApp.Help.GetStylesAsHtml()
         lStrText &= vbCrLf & "</head>"
 
