@@ -106,7 +106,7 @@ Public Class CHelpImage
     End Property
 
     ''' <summary>
-    ''' The bytes are decoded once and the image is cached, so later reads ignore ImageValue. If
+    ''' The bytes are decoded once and the image is cached until a new image is assigned. If
     ''' there are no bytes or they cannot be decoded, the result is Nothing.
     ''' </summary>
     Public Property Image() As System.Drawing.Image
@@ -136,6 +136,7 @@ Public Class CHelpImage
                     Value.Save(stream, ImageFormat.Jpeg)
                     stream.Position = 0
                     ImageValue = stream.ToArray
+                    mvarImage = Nothing
                     MimeType = objImageCodecInfo.MimeType
                     Ext = "jpg"
                 End If
@@ -156,7 +157,7 @@ Public Class CHelpImage
                 Dim lIntCounter As Integer
                 For lIntCounter = lArrImageCodecInfo.GetLowerBound(0) To lArrImageCodecInfo.GetUpperBound(0)
                     If lArrImageCodecInfo(lIntCounter).FormatDescription = lStrFormatDescription Then
-                        lObjRet = New ImageFormat(lArrImageCodecInfo(lIntCounter).Clsid)
+                        lObjRet = New ImageFormat(lArrImageCodecInfo(lIntCounter).FormatID)
                         Exit For
                     End If
                 Next
