@@ -178,7 +178,7 @@ Public Class CHelpItemArticle
         ' A parent supplied by a constructor is kept. Only a row loaded without one has its parent
         ' read from IdHelpItem.
         If IsNothing(Parent) Then
-            Parent = New CHelpArticle(Db)
+            Parent = New CHelpItem(Db)
             Parent.Fill(CInt(lObjRow("IdHelpItem")))
         End If
         ' A new article object is created and filled on every load, which costs one extra read per
