@@ -8,6 +8,7 @@ Public Class CElvonixSend
     Private mvarCancel As Boolean = False
     Private mvarJobInProgress As Boolean = False
     Private mvarCurrentJob As CElvonixJob
+    Private ReadOnly mvarLock As New Object
     Private WithEvents Timer As System.Timers.Timer
     Private WithEvents PVElvonixClient As pvinetksiegi
 
@@ -116,6 +117,7 @@ Public Class CElvonixSend
     End Sub
 
     Public Sub Start()
+        mvarCancel = False
         Timer.Start()
     End Sub
 
@@ -151,12 +153,18 @@ Public Class CElvonixSend
         ' empty and nothing is running, it is left stopped and polling ends after AllJobsComplete.
         Timer.Stop()
         If Not mvarJobInProgress Then
-            If mvarJobs.Count > 0 Then
-                ' Collection is 1-based. The job leaves the queue before it runs, so the
-                ' percentage counts it only once it is in JobsCompleted.
-                mvarCurrentJob = mvarJobs(1)
-                mvarJobs.Remove(1)
-                RunJob(mvarCurrentJob)
+            Dim lObjNext As CElvonixJob = Nothing
+            SyncLock mvarLock
+                If mvarJobs.Count > 0 Then
+                    ' Collection is 1-based. The job leaves the queue before it runs, so the
+                    ' percentage counts it only once it is in JobsCompleted.
+                    lObjNext = mvarJobs(1)
+                    mvarJobs.Remove(1)
+                    mvarCurrentJob = lObjNext
+                End If
+            End SyncLock
+            If Not IsNothing(lObjNext) Then
+                RunJob(lObjNext)
                 Timer.Start()
             Else
                 RaiseEvent AllJobsComplete()
@@ -173,13 +181,15 @@ Public Class CElvonixSend
         Dim lLngPercent As Integer = 0
         Dim lLngAllJobs As Integer = 0
 
-        Me.mvarJobsCompleted.Add(lObjJob)
-        lLngAllJobs = Me.mvarJobs.Count + Me.mvarJobsCompleted.Count
-        If lLngAllJobs > 0 Then
-            ' Completed jobs as a share of all jobs. For example, 2 completed and 1 queued gives
-            ' 2/3*100 = 66.67, which is stored as 67 when assigned to Integer.
-            lLngPercent = ((lLngAllJobs - Me.mvarJobs.Count) / lLngAllJobs) * 100
-        End If
+        SyncLock mvarLock
+            Me.mvarJobsCompleted.Add(lObjJob)
+            lLngAllJobs = Me.mvarJobs.Count + Me.mvarJobsCompleted.Count
+            If lLngAllJobs > 0 Then
+                ' Completed jobs as a share of all jobs. For example, 2 completed and 1 queued gives
+                ' 2/3*100 = 66.67, which is stored as 67 when assigned to Integer.
+                lLngPercent = ((lLngAllJobs - Me.mvarJobs.Count) / lLngAllJobs) * 100
+            End If
+        End SyncLock
         RaiseEvent JobComplete(lObjJob, lLngPercent)
 
         ' The flag is cleared only after the event is raised, so the next tick can start the next
@@ -197,7 +207,9 @@ Public Class CElvonixSend
             End If
             OnCancel()
         Else
-            Me.mvarJobsCompleted.Add(lObjJob)
+            SyncLock mvarLock
+                Me.mvarJobsCompleted.Add(lObjJob)
+            End SyncLock
             Me.PVElvonixClient.CancelAsync(Nothing)
         End If
 
@@ -207,26 +219,30 @@ Public Class CElvonixSend
     Private Sub OnCancel()
         Dim lLngCount As Integer = 1
         Dim lObjJob As CElvonixJob
+        Dim lObjCancelledJob As CElvonixJob
 
-        mvarCancel = True
-        If Not IsNothing(mvarCurrentJob) Then
-            mvarCurrentJob.Result = "Operacja anulowana przez użytkownika."
-            Me.mvarJobsCompleted.Add(mvarCurrentJob)
-            mvarCurrentJob = Nothing
-        End If
+        SyncLock mvarLock
+            mvarCancel = True
+            lObjCancelledJob = mvarCurrentJob
+            If Not IsNothing(mvarCurrentJob) Then
+                mvarCurrentJob.Result = "Operacja anulowana przez użytkownika."
+                Me.mvarJobsCompleted.Add(mvarCurrentJob)
+                mvarCurrentJob = Nothing
+            End If
 
-        ' The loop reads by index and clears afterwards, so indices stay stable during the loop.
-        For lLngCount = 1 To Me.mvarJobs.Count
-            lObjJob = Me.mvarJobs.Item(lLngCount)
-            lObjJob.Result = "Operacja anulowana przez użytkownika."
-            Me.mvarJobsCompleted.Add(lObjJob)
-        Next
+            ' The loop reads by index and clears afterwards, so indices stay stable during the loop.
+            For lLngCount = 1 To Me.mvarJobs.Count
+                lObjJob = Me.mvarJobs.Item(lLngCount)
+                lObjJob.Result = "Operacja anulowana przez użytkownika."
+                Me.mvarJobsCompleted.Add(lObjJob)
+            Next
 
-        Me.mvarJobs.Clear()
-        mvarJobInProgress = False
+            Me.mvarJobs.Clear()
+            mvarJobInProgress = False
+        End SyncLock
 
 
-        RaiseEvent JobCancel(mvarCurrentJob)
+        RaiseEvent JobCancel(lObjCancelledJob)
     End Sub
 
     Public Sub CancelJob()
