@@ -148,8 +148,8 @@ Public Class CINetClient
 
             Case CINetExportParams.eAkcja.Zarzadzaj
                 lObjDR = lObjDT.NewRow
-                ' Exactly one row is added for Zarzadzaj. If both flags are Yes, suspend wins over
-                ' resume.
+                ' At most one row is added for Zarzadzaj, and none if neither flag is Yes. If both
+                ' flags are Yes, suspend wins over resume.
                 If lObjINetParams.ZarzWstrzymaj = CApp.YesNo.Yes Then
                     lObjDR("Akcja") = CINetClient.eAction.ZarzadzajWstrzymaj
                 ElseIf lObjINetParams.ZarzWznow = CApp.YesNo.Yes Then
@@ -159,7 +159,7 @@ Public Class CINetClient
                 lObjDR("Rok") = lObjINetParams.Rok
                 lObjDR("RokMiesiacOd") = lObjINetParams.RokMiesiacOd
                 lObjDR("RokMiesiacDo") = lObjINetParams.RokMiesiacDo
-                lObjDT.Rows.Add(lObjDR)
+                If Not IsDBNull(lObjDR("Akcja")) Then lObjDT.Rows.Add(lObjDR)
 
         End Select
 
@@ -210,6 +210,7 @@ Public Class CINetClient
 
         ' Each call opens its own database object for the chosen community and period.
         mvarDb = New CDb
+        Try
 
         lObjRet = mvarDb.OtworzEwidencjeForDbAdmin(lObjEwidencja, lObjOkresEwidencji)
 
@@ -717,10 +718,12 @@ Public Class CINetClient
 
         lObjDT = Nothing
 
-        ' This runs whether or not the steps succeeded, provided no exception escaped, so a failed
+        Finally
+        ' This runs whether or not the steps succeeded, even when an exception escapes, so a failed
         ' export still closes the connection.
         mvarDb.CloseSqlConnection()
         mvarDb = Nothing
+        End Try
 
         FillDataSet = lObjRet
     End Function
