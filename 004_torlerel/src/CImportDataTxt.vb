@@ -167,7 +167,7 @@ Public Class CImportDataTxt
 
     Private Function LoadFile(ByVal lStrFileNameAndPath As String, ByRef lFileRowsText() As String) As CRet
         Dim oRet As New CRet
-        Dim oS As System.IO.FileStream
+        Dim oS As System.IO.FileStream = Nothing
         Dim tbRecord() As Byte
         Dim nCnt, lenFile As Integer
         Dim strFile As String = ""
@@ -195,6 +195,7 @@ Public Class CImportDataTxt
             End If
 
         Catch ex As Exception
+            If oS IsNot Nothing Then oS.Close()
             oRet = New CRet(False, ex.Message)
         End Try
 
@@ -220,6 +221,7 @@ Public Class CImportDataTxt
                 ntP = ntP2 + 1
                 If ntP2 > 0 Then
                     ntPozInStr = InStr(ntP, strT, """")
+                    If ntPozInStr = 0 Then Exit Do
                     ntP = ntPozInStr + 1
                     ' This keeps the text before the opening quote, swaps separators only between
                     ' the opening and closing quotes, and appends the rest unchanged. Scanning
