@@ -21,13 +21,14 @@ Public Class CImportFileOdczytyFila
     End Function
 
     ''' <summary>
-    ''' If both checks fail, the reading-column message replaces the field-count one, so only the
-    ''' last failure is reported.
+    ''' If the field-count check fails, its message is returned at once and the reading column is
+    ''' not checked.
     ''' </summary>
     Protected Overrides Function IsValidOrgFileRow(ByVal lOrgFileRow() As String, ByVal lIntNrWiersza As Integer) As OperationResult
         Dim lObjRet As New OperationResult
-        If lOrgFileRow.GetUpperBound(0) < 6 Then
+        If lOrgFileRow.GetUpperBound(0) < 5 Then
             lObjRet = New OperationResult(False, "Niezgodna ilość pól w wierszu nr " & lIntNrWiersza & "! Oczekiwano min. 6 pól w wierszu!")
+            Return lObjRet
         End If
         If Not IsNumeric(lOrgFileRow(5).Replace(".", ",")) Then
             lObjRet = New OperationResult(False, "Wiersz: " & lIntNrWiersza & ". W polu 6 oczekiwano wartości odczytu.")
