@@ -20,12 +20,13 @@ Public Class CImportFileOdczytyHydrolink
     End Function
 
     ''' <summary>
-    ''' If both checks fail, only the message from the reading-column check is returned.
+    ''' If the field-count check fails, its message is returned and the reading column is not checked.
     ''' </summary>
     Protected Overrides Function IsValidOrgFileRow(ByVal lOrgFileRow() As String, ByVal lIntNrWiersza As Integer) As OperationResult
         Dim lObjRet As New OperationResult
         If lOrgFileRow.GetUpperBound(0) < 36 Then
             lObjRet = New OperationResult(False, "Niezgodna ilość pól w wierszu nr " & lIntNrWiersza & "! Oczekiwano min. 37 pól w wierszu!")
+            Return lObjRet
         End If
         If Not IsNumeric(lOrgFileRow(11)) Then
             lObjRet = New OperationResult(False, "Wiersz: " & lIntNrWiersza & ". W polu 12 oczekiwano wartości odczytu.")
