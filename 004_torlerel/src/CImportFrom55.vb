@@ -87,6 +87,7 @@ Public Class CImportFrom55
         ' Each step runs only while lObjRet reports success. After the first failure the
         ' remaining steps are skipped and the result is returned.
         If lObjRet.BResult = True Then
+            Try
             If lObjRet.BResult = True Then
                 RaiseEvent Status(5, "Otwieranie bazy danych (" & lStrMdbFileName & ") ...")
                 lObjRet = lObjDaoDatabase.Open(lStrMdbFileName)
@@ -282,9 +283,11 @@ Public Class CImportFrom55
                 lObjBaseDbObject.CreateDefaultValues(mvarDstDb)
             End If
 
+            Finally
             ' Reached after any step, successful or not, once the checks at the top have
             ' passed.
             lObjDaoDatabase.Close()
+            End Try
         End If
         Return lObjRet
     End Function
@@ -427,11 +430,12 @@ Public Class CImportFrom55
             ' credit entries.
             lObjDataTableDziennik = lObjDaoDatabase.GetDataTableBySql("SELECT * FROM Dziennik WHERE IdDokumentu = " & lObjDataRow("Id") & " ORDER BY Id")
             lObjDekretyDokCzyn = New CDekretyDokumentuCzynszowego
-            CreateDekretyKs(lObjDekretyDokCzyn, lObjDataTableDziennik, CStr(lObjDataRow("Tresc")))
+            lObjRet = CreateDekretyKs(lObjDekretyDokCzyn, lObjDataTableDziennik, CStr(lObjDataRow("Tresc")))
+            If lObjRet.BResult = False Then Exit For
             lObjDokument.AppendPozycjeFromDekretyDokCz(lObjDekretyDokCzyn)
 
-            ' A document that fails validation is skipped and the loop goes on. Only a failed
-            ' save or a failed posting stops the import.
+            ' A document that fails validation is skipped and the loop goes on. Only failed entries,
+            ' a failed save or a failed posting stop the import.
             If lObjDokument.Validate(CBaseDbObject.eValidateType.Save).BResult = True Then
                 lObjDokument.BeginTrans()
                 lObjRet = lObjDokument.Save()
@@ -754,6 +758,7 @@ ExitProcedure:
                     If lObjRet.BResult = False Then Exit For
                 End If
             Next
+            If lObjRet.BResult = False Then Return lObjRet
 
             ' Pass 2 takes unsettled TypTran 1 items whose NrDokZrod begins with the literal
             ' 'NC 2008'. Only their Ma amount is carried.
@@ -801,6 +806,7 @@ ExitProcedure:
                     If lObjRet.BResult = False Then Exit For
                 End If
             Next
+            If lObjRet.BResult = False Then Return lObjRet
 
             ' Pass 3 adds up interest on unsettled TypTran 1 items marked for interest. The
             ' total becomes one interest document for the account.
@@ -1197,12 +1203,12 @@ ExitProcedure:
 
             lObjMiernikLokalu.Wskaznik = CDec(lObjDataRow("Wskaznik"))
 
-            ' A failed save does not stop the loop, so only the last row's result reaches the
-            ' caller.
+            ' A failed save ends the loop, and its result reaches the caller.
             lObjRet = lObjMiernikLokalu.Save()
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjMiernikLokalu.Id, "MIERNIKLOKALU", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1238,6 +1244,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjMiernik.Id, "MIERNIK", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1304,6 +1311,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjTypMiernika.Id, "TYPMIERNIKA", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1357,6 +1365,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjSkladnikDlaLokalu.Id, "SKLADNIKDLALOKALU", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1402,6 +1411,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjSkladnik.Id, "SKLADNIK", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1427,6 +1437,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjJm.Id, "JEDNOSTKAMIARY", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
 
@@ -1524,6 +1535,7 @@ ExitProcedure:
             ' There is no old id, so the type name becomes part of ItemName. ItemName holds
             ' 200 characters, which leaves 191 for the name after "TYPLOKALU".
             If lObjRet.BResult = True Then AddImportItem(0, lObjTypLokalu.Id, "TYPLOKALU" & lObjTypLokalu.Nazwa, "", "")
+            If lObjRet.BResult = False Then Exit For
         Next
         Return lObjRet
     End Function
@@ -1579,6 +1591,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjBudynek.Id, "BUDYNEK", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1607,6 +1620,7 @@ ExitProcedure:
             If lObjRet.BResult = True Then
                 AddImportItem(CInt(lObjDataRow("Id")), lObjOsiedle.Id, "OSIEDLE", "", "")
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1692,6 +1706,7 @@ ExitProcedure:
                     If lObjRet.BResult = False Then Exit For
                 Next
             End If
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1810,6 +1825,7 @@ ExitProcedure:
             lObjRejestrVat.Rodzaj = CType(IIf(lObjDataRow("IdTypu") = 0, CRejestrVat.eRodzajVat.Sprzedaz, CRejestrVat.eRodzajVat.Zakup), CRejestrVat.eRodzajVat)
             lObjRet = lObjRejestrVat.Save()
             If lObjRet.BResult = True Then AddImportItem(CInt(lObjDataRow("Id")), lObjRejestrVat.Id, "REJESTRVAT", "", "")
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1835,6 +1851,7 @@ ExitProcedure:
             lObjRejestrDokumentow.Rola = CRejestrDokumentow.eRole.None
             lObjRet = lObjRejestrDokumentow.Save()
             If lObjRet.BResult = True Then AddImportItem(CInt(lObjDataRow("Id")), lObjRejestrDokumentow.Id, "REJESTRDOKUMENTOW", "", "")
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -1885,6 +1902,7 @@ ExitProcedure:
             lObjStawkaVat.Stawka = CDec(lObjDataRow("Stawka"))
             lObjRet = lObjStawkaVat.Save()
             If lObjRet.BResult = True Then AddImportItem(CInt(lObjDataRow("Id")), lObjStawkaVat.Id, "STAWKAVAT", "", "")
+            If lObjRet.BResult = False Then Exit For
         Next
 
         Return lObjRet
@@ -2043,6 +2061,7 @@ ExitProcedure:
             ' empty are not touched again.
             If lBlnCommit = True Then Exit For
         Next
+        If lBlnCommit = False Then lObjRet = New CRet(False, "Nie można usunąć danych z bazy danych!")
 
         Return lObjRet
     End Function
