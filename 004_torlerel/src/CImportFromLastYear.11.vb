@@ -349,9 +349,9 @@ Partial Public Class CImportFromLastYear
             End If
 
          Catch ex As Exception
-            ' The message uses the contractor's name so the user can find the bank account that
-            ' was not copied.
-            lObjRet.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Nie można przenieść rachunku bankowego dla " & lObjPozycjaSlownika.Nazwa))
+            ' The message uses the contractor's name, or the old position id when none was loaded,
+            ' so the user can find the bank account that was not copied.
+            lObjRet.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Nie można przenieść rachunku bankowego dla " & If(lObjPozycjaSlownika Is Nothing, lObjDataRow("IdPozycjiSlownika").ToString(), lObjPozycjaSlownika.Nazwa)))
          End Try
       Next
       Return lObjRet
@@ -390,7 +390,7 @@ Partial Public Class CImportFromLastYear
             End If
 
          Catch ex As Exception
-            lObjRet.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Nie można przenieść adresu email dla " & lObjPozycjaSlownika.Nazwa))
+            lObjRet.InfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, "Nie można przenieść adresu email dla " & If(lObjPozycjaSlownika Is Nothing, lObjDataRow("IdPozycjiSlownika").ToString(), lObjPozycjaSlownika.Nazwa)))
          End Try
       Next
       Return lObjRet
