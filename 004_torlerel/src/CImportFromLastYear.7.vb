@@ -55,7 +55,7 @@ Partial Public Class CImportFromLastYear
             Else
               lBLiczOdsetki = True
             End If
-            lObjDokumentKsiegowy = CreateDokBoKontaKs(lObjDstDb, lObjKonto, lObjOkresBo, lStrNrDokumentu, lObjDbRow.Item("TerminPlatnosci"), lObjWnMa, lBLiczOdsetki)
+            lObjDokumentKsiegowy = CreateDokBoKontaKs(lObjDstDb, lObjKonto, lObjOkresBo, lStrNrDokumentu, If(IsDBNull(lObjDbRow.Item("TerminPlatnosci")), lObjOkresBo.MinDate, CDate(lObjDbRow.Item("TerminPlatnosci"))), lObjWnMa, lBLiczOdsetki)
             If Not IsNothing(lObjDokumentKsiegowy) Then
               lCol.Add(lObjDokumentKsiegowy)
             End If
@@ -92,7 +92,7 @@ Partial Public Class CImportFromLastYear
             Else
               lBLiczOdsetki = True
             End If
-            lObjDokumentKsiegowy = CreateDokBoKontaKs(lObjDstDb, lObjKonto, lObjOkresBo, lStrNrDokumentu, lObjDbRow.Item("TerminPlatnosci"), lObjWnMa, lBLiczOdsetki)
+            lObjDokumentKsiegowy = CreateDokBoKontaKs(lObjDstDb, lObjKonto, lObjOkresBo, lStrNrDokumentu, If(IsDBNull(lObjDbRow.Item("TerminPlatnosci")), lObjOkresBo.MinDate, CDate(lObjDbRow.Item("TerminPlatnosci"))), lObjWnMa, lBLiczOdsetki)
             If Not IsNothing(lObjDokumentKsiegowy) Then
               lCol.Add(lObjDokumentKsiegowy)
             End If
