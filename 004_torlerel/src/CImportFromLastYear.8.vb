@@ -98,9 +98,11 @@ Partial Public Class CImportFromLastYear
         Dim lObjDataRowPoz As DataRow
 
         For Each lObjDataRowPoz In lObjDataTable.Rows
-            ' Every top-level row is imported even if an earlier one fails. The result returned is
-            ' the one from the last row only.
+            ' This stops at the first top-level row that fails, and its failing result is returned.
             lRet = ImportPozycjaRaportuKs(lObjDstDb, lObjSrcDb, lObjDataRowPoz, lObjOldNewItems)
+            If lRet.BResult = False Then
+                Exit For
+            End If
         Next
 
         Return lRet
@@ -178,12 +180,15 @@ Partial Public Class CImportFromLastYear
         If lRet.BResult = True Then
             lObjOldNewItems.AddItem("CPozycjaRaportuKs", lObjDataRowPoz("Id"), lObjPozycjaRaportuKs.Id)
             ' Sub-items are read from the source database and ordered by PozValue and then Sort,
-            ' so siblings are saved in that order. Each one's result overwrites lRet, so the last
-            ' sibling's result is the one returned.
+            ' so siblings are saved in that order. This stops at the first sibling that fails,
+            ' and its failing result is returned.
             lObjPozycjaDataTable = lObjSrcDb.GetDataTableBySql("SELECT * FROM tbRaportyKs WHERE IdParent = " & lObjDataRowPoz("Id") & " ORDER BY PozValue, Sort")
             For Each lObjSubPozDataRow In lObjPozycjaDataTable.Rows
                 ' This recursion follows the tree to any depth, with one query per saved item.
                 lRet = ImportPozycjaRaportuKs(lObjDstDb, lObjSrcDb, lObjSubPozDataRow, lObjOldNewItems)
+                If lRet.BResult = False Then
+                    Exit For
+                End If
             Next
         End If
 
