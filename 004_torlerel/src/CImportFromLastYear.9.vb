@@ -13,8 +13,7 @@ Partial Public Class CImportFromLastYear
 
     For Each lObjRow In lObjDataTable.Rows
       ' Only this import catches exceptions, one row at a time. The message goes into lObjRet and
-      ' the loop goes on with the next row, so the returned result is that of the last row
-      ' handled.
+      ' the loop stops, as it does after a failed Save, so the returned result is that failure.
       Try
         lObjPozycjaWzorcaKs = Nothing
         lObjPozycjaWzorcaKs = New CPozycjaWzorcaKs(lObjDstDb)
@@ -33,6 +32,7 @@ Partial Public Class CImportFromLastYear
         End If
       Catch ex As Exception
         lObjRet = New CRet(False, ex.Message)
+        Exit For
       End Try
     Next
     Return lObjRet
