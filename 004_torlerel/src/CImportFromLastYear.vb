@@ -32,7 +32,7 @@ Partial Public Class CImportFromLastYear
             If lObjRetVal.BResult = True Then lObjRetVal = lObjDb.ZamknijEwidencjeForDbAdmin()
             '-------------------------------------------------------------------------------
             '------------ Polaczenie do bazy ----------------------
-            lObjRetVal = lObjDb.OpenSqlConnection(lObjSrcLogOnInfo)
+            If lObjRetVal.BResult = True Then lObjRetVal = lObjDb.OpenSqlConnection(lObjSrcLogOnInfo)
             '-------------------------------------------------------------------------------
             If lObjRetVal.BResult = True Then
                 '------------ Otwarcie ewidencji nowego roku ------------
@@ -41,14 +41,18 @@ Partial Public Class CImportFromLastYear
 
 
 
-                '------------ Import -----------------------------------
-                If lObjRetVal.BResult = True Then lObjRetVal = Me.Import(lObjDb, lObjDbTrg)
-                '------------ Blad ewentualny -------------------------
-                If lObjRetVal.BResult = False Then lObjRetVal.MessageBox("Otwieranie nowego roku.", MsgBoxStyle.Information)
-                '-------------------------------------------------------------------------------
-                '------------ Zamkniecie ewidencji dla nowego roku ------------
-                lObjRetVal = lObjDbTrg.ZamknijEwidencjeForDbAdmin
-                '-------------------------------------------------------------------------------
+                Try
+                    '------------ Import -----------------------------------
+                    If lObjRetVal.BResult = True Then lObjRetVal = Me.Import(lObjDb, lObjDbTrg)
+                    '------------ Blad ewentualny -------------------------
+                    If lObjRetVal.BResult = False Then lObjRetVal.MessageBox("Otwieranie nowego roku.", MsgBoxStyle.Information)
+                    '-------------------------------------------------------------------------------
+                Finally
+                    '------------ Zamkniecie ewidencji dla nowego roku ------------
+                    Dim lObjCloseRet As CRet = lObjDbTrg.ZamknijEwidencjeForDbAdmin
+                    If lObjRetVal.BResult = True Then lObjRetVal = lObjCloseRet
+                    '-------------------------------------------------------------------------------
+                End Try
             End If
 
         Catch ex As Exception
