@@ -82,7 +82,7 @@ Public MustInherit Class CImportWbFile
 
     Friend Function LoadFile() As CRet
         Dim lObjResult As New CRet(False)
-        Dim lObjFS As FileStream
+        Dim lObjFS As FileStream = Nothing
         Dim lArrByte() As Byte
         Dim lLngReaded As Integer
         Dim lLngLoad As Integer
@@ -119,6 +119,7 @@ Public MustInherit Class CImportWbFile
                 lObjResult = New CRet(False, "Nie można przeczytać zawartości pliku.")
             End If
         Catch ex As Exception
+            If lObjFS IsNot Nothing Then lObjFS.Close()
             lObjResult = New CRet(False, ex.Message)
         End Try
 
@@ -529,9 +530,9 @@ Public Class CImportWbFileMillenium01 : Inherits CImportWbFile
             For lIntRow = lFileRows.GetLowerBound(0) To lFileRows.GetUpperBound(0)
 
                 lStrRow = lFileRows(lIntRow)
-                ' The first row shorter than 2 characters, such as the empty piece after a
-                ' trailing line break, ends the whole loop. No rows after it are read.
-                If Len(lStrRow) < 2 Then Exit For
+                ' The first row shorter than 2 characters once trimmed, such as the empty piece
+                ' after a trailing line break, ends the whole loop. No rows after it are read.
+                If Len(Trim(lStrRow)) < 2 Then Exit For
 
                 ' Drops the first and last character of the trimmed row, then every remaining
                 ' double quote, before splitting on "|". A row shorter than 2 characters was
