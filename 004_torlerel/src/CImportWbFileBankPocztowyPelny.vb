@@ -58,6 +58,7 @@ Public Class CImportWbFileBankPocztowyPelny
                     lIntCursorPosition = lIntStartQuoteMark + 1
                     If lIntStartQuoteMark > 0 Then
                         lIntEndQuoteMark = InStr(lIntCursorPosition, lStr, """")
+                        If lIntEndQuoteMark = 0 Then Exit Do
                         lIntCursorPosition = lIntEndQuoteMark + 1
 
                         lStr = Mid(lStr, 1, lIntStartQuoteMark - 1) & Mid(lStr, lIntStartQuoteMark, lIntEndQuoteMark - lIntStartQuoteMark + 1).Replace(",", " ") & Mid(lStr, lIntEndQuoteMark + 1)
@@ -89,7 +90,7 @@ Public Class CImportWbFileBankPocztowyPelny
 
                     lObjImportWbFileDow.DataDokumentu = mvarData
 
-                    lObjImportWbFileDow.NrRachunkuGlownego = Right(lArrayDataOfLineItems(15).Replace("""", ""), 26)
+                    If lArrayDataOfLineItems.GetLength(0) > 15 Then lObjImportWbFileDow.NrRachunkuGlownego = Right(lArrayDataOfLineItems(15).Replace("""", ""), 26)
 
                     ' Field 1 is the operation code. For 110 and 123 the payer account is field 6
                     ' and the identifier field 7; for 220 the account is field 7 and no identifier
