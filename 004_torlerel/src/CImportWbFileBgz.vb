@@ -40,6 +40,7 @@ Public Class CImportWbFileBgz
                     lIntCursorPosition = lIntStartQuoteMark + 1
                     If lIntStartQuoteMark > 0 Then
                         lIntEndQuoteMark = InStr(lIntCursorPosition, lStr, """")
+                        If lIntEndQuoteMark = 0 Then Exit Do
                         lIntCursorPosition = lIntEndQuoteMark + 1
 
                         lStr = Mid(lStr, 1, lIntStartQuoteMark - 1) & Mid(lStr, lIntStartQuoteMark, lIntEndQuoteMark - lIntStartQuoteMark + 1).Replace(",", " ") & Mid(lStr, lIntEndQuoteMark + 1)
@@ -61,10 +62,10 @@ Public Class CImportWbFileBgz
                 ' Every row with at least 11 fields is read, the last one included.
                 If lArrayDataOfLineItems.GetLength(0) >= 11 Then
 
-                    ' Field 2 is read as YYYYMMDD: "yyyymmdd" becomes "yyyy-mm-dd". CDate throws
-                    ' on an invalid date, ending the whole import; mvarData keeps the date of the
-                    ' last row read.
-                    If IsDate(CDate(Mid(lArrayDataOfLineItems(1), 1, 4) & "-" & Mid(lArrayDataOfLineItems(1), 5, 2) & "-" & Mid(lArrayDataOfLineItems(1), 7, 2))) Then mvarData = Mid(lArrayDataOfLineItems(1), 1, 4) & "-" & Mid(lArrayDataOfLineItems(1), 5, 2) & "-" & Mid(lArrayDataOfLineItems(1), 7, 2)
+                    ' Field 2 is read as YYYYMMDD: "yyyymmdd" becomes "yyyy-mm-dd". A row whose
+                    ' field 2 is not a date is skipped; mvarData keeps the date of the last row
+                    ' read.
+                    If IsDate(Mid(lArrayDataOfLineItems(1), 1, 4) & "-" & Mid(lArrayDataOfLineItems(1), 5, 2) & "-" & Mid(lArrayDataOfLineItems(1), 7, 2)) Then mvarData = Mid(lArrayDataOfLineItems(1), 1, 4) & "-" & Mid(lArrayDataOfLineItems(1), 5, 2) & "-" & Mid(lArrayDataOfLineItems(1), 7, 2) Else Continue For
 
                     lObjImportWbFileDow = New CImportWbFileRow
 
@@ -73,7 +74,7 @@ Public Class CImportWbFileBgz
                     lObjImportWbFileDow.Identyfikator = Trim(lArrayDataOfLineItems(6))
                     ' Field 3 holds hundredths: 12345 gives 123.45.
                     lObjImportWbFileDow.Kwota = PVToDecimal(lArrayDataOfLineItems(2), 2) / 100
-                    lObjImportWbFileDow.Opis = Trim(lArrayDataOfLineItems(11))
+                    lObjImportWbFileDow.Opis = If(lArrayDataOfLineItems.GetLength(0) > 11, Trim(lArrayDataOfLineItems(11)), "")
                     lObjImportWbFileDow.Wplacajacy = Trim(lArrayDataOfLineItems(7))
 
                     lObjFileRowsInfo = IsValidFileRow(lObjImportWbFileDow)
