@@ -39,6 +39,7 @@ Public Class CImportWbFileNordea01
 
                     If lintPoz2 > 0 Then
                         lintPoz3 = InStr(lintFromIdx, strLineIn, """")
+                        If lintPoz3 = 0 Then Exit Do
                         lintFromIdx = lintPoz3 + 1
                         strLineIn = Mid(strLineIn, 1, lintPoz2 - 1) & Mid(strLineIn, lintPoz2, lintPoz3 - lintPoz2 + 1).Replace(",", " ") & Mid(strLineIn, lintPoz3 + 1)
                     End If
