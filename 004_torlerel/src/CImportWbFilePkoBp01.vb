@@ -38,6 +38,7 @@ Public Class CImportWbFilePkoBp01
 
                     If lintPoz2 > 0 Then
                         lintPoz3 = InStr(lintFromIdx, strLineIn, """")
+                        If lintPoz3 = 0 Then Exit Do
                         lintFromIdx = lintPoz3 + 1
                         strLineIn = Mid(strLineIn, 1, lintPoz2 - 1) & Mid(strLineIn, lintPoz2, lintPoz3 - lintPoz2 + 1).Replace(",", " ") & Mid(strLineIn, lintPoz3 + 1)
                     End If
@@ -117,6 +118,8 @@ Public Class CImportWbFilePkoBp01
     ''' </summary>
     Private Function GetNrRachunku(ByVal lStrID As String, ByVal lStrNrRachunkuGlownego As String) As String
         Dim strRetVal As String = ""
+
+        If lStrID = "" Then Return strRetVal
 
         Try
             strRetVal = Convert.ToString(ObjApp.Db.ExecuteScalar("SELECT tbRachunkiBankowePozycjiSlownika.NrRachunku " & _
