@@ -42,6 +42,7 @@ Public Class CImportWbFileRaiffeisenPtk
 
                     If lIntEnd > 0 Then
                         lIntTemp = InStr(lIntStart, lStrLine, """")
+                        If lIntTemp = 0 Then Exit Do
                         lIntStart = lIntTemp + 1
 
                         lStrLine = Mid(lStrLine, 1, lIntEnd - 1) & Mid(lStrLine, lIntEnd, lIntTemp - lIntEnd + 1).Replace(",", " ") & Mid(lStrLine, lIntTemp + 1)
@@ -70,9 +71,8 @@ Public Class CImportWbFileRaiffeisenPtk
 
 
                     ' mvarData ends up as the date of the last row read.
-                    If IsDate(CDate(Mid(lStrColl(1), 1, 4) + "-" + Mid(lStrColl(1), 5, 2) + "-" + Mid(lStrColl(1), 7, 2))) Then
+                    If IsDate(Mid(lStrColl(1), 1, 4) & "-" & Mid(lStrColl(1), 5, 2) & "-" & Mid(lStrColl(1), 7, 2)) Then
                         mvarData = CDate(Mid(lStrColl(1), 1, 4) & "-" & Mid(lStrColl(1), 5, 2) & "-" & Mid(lStrColl(1), 7, 2))
-                    End If
                     lFileRow = New CImportWbFileRow
                     lFileRow.DataDokumentu = CDate(Mid(lStrColl(1), 1, 4) & "-" & Mid(lStrColl(1), 5, 2) & "-" & Mid(lStrColl(1), 7, 2))
 
@@ -87,6 +87,7 @@ Public Class CImportWbFileRaiffeisenPtk
                     ' Invalid rows are dropped without any warning in InfoList.
                     If lRetIsValidRow.BResult Then
                         mvarFileRows.Add(lFileRow)
+                    End If
                     End If
                 End If
 
