@@ -44,13 +44,13 @@ Public Class CImportWbFileSGBHistoriaOperacji
 
                 lStrLine = lFileRows(lIntI)
 
-                ' Empty lines are skipped. Any other line with fewer than 14 fields aborts the
+                ' Empty lines are skipped. Any other line with fewer than 15 fields aborts the
                 ' whole file.
                 If lStrLine <> "" Then
 
                     lStrColl = Split(lStrLine, ";")
 
-                    If lStrColl.GetLength(0) < 14 Then
+                    If lStrColl.GetLength(0) < 15 Then
                         Throw New Exception("Błędna ilość pól w wierszu! Oczekiwano 15.")
                     End If
 
