@@ -58,6 +58,7 @@ Public Class CImportWbFileWBSChelmExpTrans
                     lIntStartFindCharPos = lIntCharPos + 1
                     If lIntCharPos > 0 Then
                         lIntCharPos2 = InStr(lIntStartFindCharPos, lStrRow, """")
+                        If lIntCharPos2 = 0 Then Exit Do
                         lIntStartFindCharPos = lIntCharPos2 + 1
                         lStrRow = Mid(lStrRow, 1, lIntCharPos - 1) & Mid(lStrRow, lIntCharPos, lIntCharPos2 - lIntCharPos + 1).Replace(mvarSeparator, " ") & Mid(lStrRow, lIntCharPos2 + 1)
                     End If
