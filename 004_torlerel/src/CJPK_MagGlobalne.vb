@@ -308,6 +308,9 @@ Public Class CPozycjaRaportuRozliczenia
                 lObjSql.WhereItems.Add("tbDokumenty.DataDokumentu <= @DataDo")
                 lObjSql.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", PVMinDate(Me.RaportRozliczenia.DataOd)))
                 lObjSql.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", PVMaxDate(Me.RaportRozliczenia.DataDo)))
+                'bez BO
+                lObjSql.WhereItems.Add("tbZapisy.RokMiesiac <> @RokMiesiacBo")
+                lObjSql.Parameters.Add(New CSqlCommand.CSqlParameter("@RokMiesiacBo", ObjApp.Okresy.ItemBo.RokMiesiac))
             Case eTypOkresu.Wszystkie
                 ' There is no lower bound, so BO and every earlier entry up to the end of DataDo
                 ' are included.
