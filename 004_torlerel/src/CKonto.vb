@@ -404,6 +404,7 @@ Public Class CKonto
 		lObjCbo.Items.Add(New CListItem(201, TypAPPKAsString(CKonto.eTypAPPK.Przychody)))
 		lObjCbo.Items.Add(New CListItem(202, TypAPPKAsString(CKonto.eTypAPPK.Koszty)))
 		lObjCbo.Items.Add(New CListItem(203, TypAPPKAsString(CKonto.eTypAPPK.PrzychodyKoszty)))
+		lObjCbo.Items.Add(New CListItem(0, TypAPPKAsString(CKonto.eTypAPPK.Pozabilansowe)))
 
 		Select Case lSelected
 			Case CKonto.eTypAPPK.Aktywa
