@@ -75,6 +75,7 @@ Public Class CKontoZestawieniaKs
         MyBase.SetSqlFields(lTbFields)
         lTbFields.Add("NrKontaValue")
         lTbFields.Add("Mnoznik")
+        lTbFields.Add("Kwota")
         lTbFields.Add("IdPozycji")
         lTbFields.Add("TypKwoty")
     End Sub
