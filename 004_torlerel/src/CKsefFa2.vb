@@ -116,7 +116,7 @@ Public Class CKsefFa2
             End Class
 
             Public Class CKsefFa2FakturaZaliczkowaColl
-                Inherits List(Of CKsefFa2DodatkowyOpis)
+                Inherits List(Of CKsefFa2FakturaZaliczkowa)
             End Class
 
             Public Class CKsefFa2DodatkowyOpis
@@ -424,8 +424,8 @@ Public Class CKsefFa2
             Public NIP As CKsefFa2ElementValue = New CKsefFa2ElementValue("NIP")
 
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 NIP.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -434,9 +434,9 @@ Public Class CKsefFa2
             Public KodUE As CKsefFa2ElementValue = New CKsefFa2ElementValue("KodUE")
             Public NrVatUE As CKsefFa2ElementValue = New CKsefFa2ElementValue("NrVatUE")
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 KodUE.WriteAsXml(writer)
                 NrVatUE.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -446,9 +446,9 @@ Public Class CKsefFa2
             Public NrID As CKsefFa2ElementValue = New CKsefFa2ElementValue("NrID")
 
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 KodKraju.WriteAsXml(writer)
                 NrID.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -457,8 +457,8 @@ Public Class CKsefFa2
             Public BrakID As CKsefFa2ElementWybor1 = New CKsefFa2ElementWybor1("BrakID")
 
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 BrakID.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -469,8 +469,8 @@ Public Class CKsefFa2
                 MyBase.New("DaneIdentyfikacyjne")
             End Sub
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                ' The base call writes nothing, so every variant writes Nazwa before its own
-                ' identifier: Nazwa then NIP, or Nazwa then KodUE and NrVatUE.
+                ' The base call writes nothing. Every variant writes its own identifier first and
+                ' then calls this, so Nazwa follows: NIP then Nazwa, or KodUE and NrVatUE then Nazwa.
                 MyBase.WriteValueAsXml(writer)
                 Nazwa.WriteAsXml(writer)
             End Sub
@@ -558,8 +558,8 @@ Public Class CKsefFa2
             Public NIP As CKsefFa2ElementValue = New CKsefFa2ElementValue("NIP")
 
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 NIP.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -573,9 +573,9 @@ Public Class CKsefFa2
             Public KodUE As CKsefFa2ElementValue = New CKsefFa2ElementValue("KodUE")
             Public NrVatUE As CKsefFa2ElementValue = New CKsefFa2ElementValue("NrVatUE")
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 KodUE.WriteAsXml(writer)
                 NrVatUE.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -584,10 +584,10 @@ Public Class CKsefFa2
             Public KodKraju As CKsefFa2ElementValue = New CKsefFa2ElementValue("KodKraju")
             Public NrID As CKsefFa2ElementValue = New CKsefFa2ElementValue("NrID")
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 ' KodKraju is optional in this variant, but NrID is always written.
                 If Not IsNothing(KodKraju.Value) Then KodKraju.WriteAsXml(writer)
                 NrID.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
 
             End Sub
         End Class
@@ -596,16 +596,16 @@ Public Class CKsefFa2
             Inherits CKsefFa2Podmiot3DaneIdentyfikacyjneBase
             Public BrakID As CKsefFa2ElementWybor1 = New CKsefFa2ElementWybor1("BrakID")
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 BrakID.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
         Public Class CKsefFa2Podmiot3DaneIdentyfikacyjneIDWew
             Inherits CKsefFa2Podmiot3DaneIdentyfikacyjneBase
             Public IDWew As CKsefFa2ElementValue = New CKsefFa2ElementValue("IDWew")
             Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-                MyBase.WriteValueAsXml(writer)
                 IDWew.WriteAsXml(writer)
+                MyBase.WriteValueAsXml(writer)
             End Sub
         End Class
 
@@ -703,6 +703,12 @@ Public Class CKsefFa2
         End Sub
         Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
             MyBase.WriteValueAsXml(writer)
+            If Not IsNothing(IDNabywcy) Then IDNabywcy.WriteAsXml(writer)
+            If Not IsNothing(NrEORI) Then NrEORI.WriteAsXml(writer)
+            If Not IsNothing(DaneIdentyfikacyjne) Then DaneIdentyfikacyjne.WriteAsXml(writer)
+            Adres.WriteAsXml(writer)
+            If Not IsNothing(AdresKoresp) Then AdresKoresp.WriteAsXml(writer)
+            DaneKontaktowe.WriteAsXml(writer)
             ' Only one role form is written. Rola is written when set. Otherwise RolaInna and
             ' OpisRoli are written, and both must then be assigned or the write throws.
             If Not IsNothing(Rola) Then
@@ -711,6 +717,12 @@ Public Class CKsefFa2
                 RolaInna.WriteAsXml(writer)
                 OpisRoli.WriteAsXml(writer)
             End If
+            If Udzial <> 0 Then
+                Dim lUdzial As CKsefFa2Podmiot3Udzial = New CKsefFa2Podmiot3Udzial
+                lUdzial.Value = Udzial
+                lUdzial.WriteAsXml(writer)
+            End If
+            If Not IsNothing(NrKlienta) Then NrKlienta.WriteAsXml(writer)
         End Sub
     End Class
 
@@ -798,12 +810,12 @@ Public Class CKsefFa2
         End Sub
 
         Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
-            ' All four address parts are always written, even when empty. Adres and AdresKoresp
-            ' differ only in the element name.
+            ' KodKraju and AdresL1 are always written; AdresL2 and GLN only when they hold text.
+            ' Adres and AdresKoresp differ only in the element name.
             KodKraju.WriteAsXml(writer)
             AdresL1.WriteAsXml(writer)
-            AdresL2.WriteAsXml(writer)
-            GLN.WriteAsXml(writer)
+            If Not String.IsNullOrEmpty(CStr(AdresL2.Value)) Then AdresL2.WriteAsXml(writer)
+            If Not String.IsNullOrEmpty(CStr(GLN.Value)) Then GLN.WriteAsXml(writer)
         End Sub
 
     End Class
@@ -927,9 +939,9 @@ Public Class CKsefFa2
         End Sub
         Protected Overrides Sub WriteValueAsXml(writer As Xml.XmlWriter)
             ' The T is copied literally and no offset or fraction is written: 5 March 2024
-            ' 14:07:09 becomes 2024-03-05T14:07:09. The colon is the current culture's time
-            ' separator, so the output follows the thread culture.
-            writer.WriteString(Value.ToString("yyyy-MM-ddTHH:mm:ss"))
+            ' 14:07:09 becomes 2024-03-05T14:07:09. The invariant culture is used, so the output
+            ' does not depend on the thread culture.
+            writer.WriteString(Value.ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture))
         End Sub
 
         Public Property Value As Date
