@@ -590,7 +590,7 @@ Public Class CKsefFa3Tools
                                         Throw New Exception("Na dokumencie występuje pozycja zwolniona bez podania podstawy zwolnienia (" & lPoz.Skladnik.Nazwa & ")")
                                     Else
                                         Dim lDodatkowyOpisItem As Ksef.Fa3.CFa3.CFaktura.CFa.CDodatkowyOpisColl.CDodatkowyOpis
-                                        lDodatkowyOpisItem = New Ksef.Fa3.CFa3.CFaktura.CFa.CDodatkowyOpisColl.CDodatkowyOpis("Podstawa zwolnienia", lPoz.Skladnik.ZwolnieniePrzepis)
+                                        lDodatkowyOpisItem = New Ksef.Fa3.CFa3.CFaktura.CFa.CDodatkowyOpisColl.CDodatkowyOpis("Podstawa zwolnienia", lPoz.Skladnik.ZwolnieniePrzepis, lNrWiersza)
                                         lFa3.Faktura.Fa.DodatkowyOpisColl.Add(lDodatkowyOpisItem)
                                     End If
                                 End If
