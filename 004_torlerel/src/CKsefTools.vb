@@ -139,7 +139,7 @@ Public Class CKsefTools
         frm.Show(lParentForm)
 
         Try
-            Dim ps As Process = Process.Start(p)
+            Using ps As Process = Process.Start(p)
             ' This polls once a second until the module exits and blocks the calling thread
             ' meanwhile. The wait window is shown before the start and closed on both paths.
             Do While ps.WaitForExit(1000) = False
@@ -154,6 +154,7 @@ Public Class CKsefTools
             End If
 
             Return New CRet()
+            End Using
         Catch ex As Exception
             frm.Close()
             frm.Dispose()
@@ -629,7 +630,7 @@ Public Class CKsefTools
                 ' equal.
                 If lStawkaVat Is Nothing And sv.StawkaVat Is Nothing Then
                     Return sv
-                ElseIf sv.StawkaVat IsNot Nothing AndAlso lStawkaVat IsNot Nothing AndAlso sv.StawkaVat.Id = lStawkaVat.Id And sv.StawkaVat.TypPtu = lStawkaVat.TypPtu Then
+                ElseIf sv.StawkaVat IsNot Nothing AndAlso lStawkaVat IsNot Nothing AndAlso sv.StawkaVat.Id = lStawkaVat.Id AndAlso sv.StawkaVat.TypPtu = lStawkaVat.TypPtu Then
                     Return sv
                 End If
             Next
