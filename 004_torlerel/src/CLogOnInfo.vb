@@ -8,7 +8,7 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Class CLogOnInfo
     Private mvarUserName As String = "admin"
-    Private mvarPassword As String = "admin"
+    Private mvarPassword As String = EncryptString("admin")
     Private mvarServerName As String = "PV"
     Private mvarDatabaseName As String = ""
     Private mvarComputerName As String = System.Windows.Forms.SystemInformation.ComputerName
