@@ -317,11 +317,11 @@ Public Class CLokal
     ''' Unknown property names return the name itself, so a template placeholder stays visible.
     ''' </summary>
     Public Overrides Function GetPropertyValue(lStrPropertyName As String, Optional lData As Date? = Nothing) As String
-        Dim lDataTmp As Date = Now
+        Dim lDataTmp As Date = Now.Date
         If Not IsNothing(lData) Then
             lDataTmp = lData.Value
         End If
-        ' Owner fields come from the payer entry on the given date, or on Now if none is given.
+        ' Owner fields come from the payer entry on the given date, or on today if none is given.
         ' With no payer the placeholder name comes back unchanged.
         If Left(lStrPropertyName, Len("CLokal.Wlasciciel")) = "CLokal.Wlasciciel" Then
             Dim lObjPlatnikLokalu As CPlatnikLokalu = Platnik(lDataTmp)
