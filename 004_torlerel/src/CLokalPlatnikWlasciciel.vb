@@ -47,14 +47,14 @@ Public Class CLokalPlatnikWlasciciel
   End Property
 
   ''' <summary>
-  ''' Builds a one-line description from whichever parts are set. The owner is added only when its
-  ''' Id differs from the payer's, so a payer who also owns the apartment is not listed twice.
+  ''' Builds a one-line description from whichever parts are set. The owner is added unless the payer
+  ''' has the same Id, so a payer who also owns the apartment is not listed twice.
   ''' </summary>
   Friend Function ToText() As String
     Dim Tmp As String = ""
     If Not IsNothing(mvarLokal) Then Tmp &= "Lokal: " & mvarLokal.ToText
     If Not IsNothing(mvarPlatnik) Then Tmp &= ", Płatnik: " & mvarPlatnik.Nazwa & ", " & mvarPlatnik.Adres
-    If Not IsNothing(mvarWlasciciel) AndAlso mvarPlatnik.Id <> mvarWlasciciel.Id Then Tmp &= ", Właściciel: " & mvarWlasciciel.Nazwa
+    If Not IsNothing(mvarWlasciciel) AndAlso (IsNothing(mvarPlatnik) OrElse mvarPlatnik.Id <> mvarWlasciciel.Id) Then Tmp &= ", Właściciel: " & mvarWlasciciel.Nazwa
     Return Tmp
   End Function
 
