@@ -120,7 +120,7 @@ Public Class CMiernikLokalu
     Select Case e
       Case SqlCommandType.SqlCommandTypeDelete
         ' The meter is removed after the link row is gone.
-        If lObjRet.BResult Then Miernik.Delete()
+        If lObjRet.BResult Then lObjRet = Miernik.Delete()
     End Select
     Return lObjRet
   End Function
