@@ -130,7 +130,7 @@ Public Class CNaliczanieOplat
                 lStr &= "Możliwy powód: (" & lObjRet(0) & ")" & vbNewLine
                 lStr &= "Kontynuować generowanie dokumentów ?" & vbNewLine
                 ' No is the default button.
-                If MsgBox(lStr, vbCritical + vbQuestion + vbYesNo + vbDefaultButton2, "Generowanie dokumentów czynszowych") = vbNo Then
+                If MsgBox(lStr, vbCritical + vbYesNo + vbDefaultButton2, "Generowanie dokumentów czynszowych") = vbNo Then
                   bCancel = True
                   lObjRet = New CRet(False, lObjRet(0))
                   ' This leaves only the loop over document types. The outer loop sees bCancel at
