@@ -62,6 +62,7 @@ Public Class COdbcDatabase
             lAdp.Fill(lDt)
         Catch ex As Exception
             lErr = True
+            Throw
         Finally
             lAdp.Dispose()
         End Try
