@@ -460,7 +460,7 @@ Public Class CPoleEkspPP
          End If
      End Select
 
-     ChkLenght(lStrValue)
+     lStrValue = ChkLenght(lStrValue)
      Return lStrValue
    End Function
 
@@ -636,7 +636,7 @@ Public Class CPoleEkspPP
    End Function
 
    Private Function ChkLenght(ByRef lStrValue As String) As String
-     If Not Me.TypPola = eTypPola.Tekst Or Not Me.TypPola = eTypPola.PodpolaTekst Then
+     If Not Me.TypPola = eTypPola.Tekst And Not Me.TypPola = eTypPola.PodpolaTekst Then
        Return lStrValue
      ElseIf Me.MinDlugosc = 0 And Me.MaxDlugosc = 0 Then
        Return lStrValue
