@@ -112,8 +112,8 @@ Public Class CPoleFormularzaYesNoRb
             ' Only fields with a non-empty group equal to this one, and a different symbol, are
             ' considered. The type test and the cast below must agree on the field class.
             If lObjField.ChkGroup <> "" And lObjField.ChkGroup = ChkGroup _
-            And lObjField.Symbol <> Symbol And lObjField.Typ = eTyp.YesNo Then
-                CType(lObjField, CPoleFormularzaYesNo).Value = CApp.YesNo.No
+            And lObjField.Symbol <> Symbol And lObjField.Typ = eTyp.YesNoRb Then
+                CType(lObjField, CPoleFormularzaYesNoRb).Value = CApp.YesNo.No
             End If
         Next
 
