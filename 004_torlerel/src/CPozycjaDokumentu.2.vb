@@ -138,9 +138,9 @@ Public Class CPozycjaDokumentu
         Get
             Dim lRet As Decimal = 0
             Dim lObjZapis As CZapisKsiegowy = Nothing
-            ' This reads the field, not the Zapisy property, so it never triggers loading. It sums
-            ' only entries already in memory and gives 0 if none were loaded.
-            For Each lObjZapis In mvarZapisy
+            ' This reads the Zapisy property, so the entries are loaded on first use before they
+            ' are summed.
+            For Each lObjZapis In Zapisy
                 lRet = lRet + lObjZapis.KwotaWn
             Next
             Return lRet
@@ -150,7 +150,7 @@ Public Class CPozycjaDokumentu
         Get
             Dim lRet As Decimal = 0
             Dim lObjZapis As CZapisKsiegowy = Nothing
-            For Each lObjZapis In mvarZapisy
+            For Each lObjZapis In Zapisy
                 lRet = lRet + lObjZapis.KwotaMa
             Next
             Return lRet
