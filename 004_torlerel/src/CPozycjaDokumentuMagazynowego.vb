@@ -151,6 +151,7 @@ Public Class CPozycjaDokumentuMagazynowego
         Dim lRet As CRet = MyBase.BeforeUpdate(e)
         Dim lDecIlosc As Decimal = 0
         Dim lDecIloscPobrana As Decimal = 0
+        mvarIloscRollBack = mvarIloscOryg
         Select Case e
             Case SqlCommandType.SqlCommandTypeInsert, SqlCommandType.SqlCommandTypeUpdate
                 If lRet.BResult Then
@@ -161,9 +162,10 @@ Public Class CPozycjaDokumentuMagazynowego
                                 ' is the ceiling.
                                 lDecIloscPobrana = ObjApp.Db.ExecuteScalar("SELECT ISNULL(Ilosc, 0) AS Ilosc FROM " & Me.TableName & " WHERE Id = " & Me.IdPozycjiRef)
                                 lDecIlosc = ObjApp.Db.ExecuteScalar("SELECT ISNULL(SUM(Ilosc), 0) AS Ilosc FROM " & Me.TableName & " WHERE IdPozycjiRef = " & Me.IdPozycjiRef & " AND IdDokumentuMagazynowego <> " & CType(Me.Parent, CDokumentMagazynowy).Id)
-                                If Me.Id > 0 Then
-                                    lDecIlosc = lDecIlosc - mvarIloscOryg
-                                End If
+                                ' Lines of this document count as they are now in memory, not as stored.
+                                For Each lObjPoz As CPozycjaDokumentuMagazynowego In CType(Me.Parent, CDokumentMagazynowy).Pozycje
+                                    If lObjPoz IsNot Me AndAlso lObjPoz.IdPozycjiRef = Me.IdPozycjiRef Then lDecIlosc += lObjPoz.Ilosc
+                                Next
                                 If lDecIloscPobrana < lDecIlosc + Me.Ilosc Then
                                     lRet = New CRet(False, "Towaru " & Me.Towar.Nazwa & " możesz wydać najwyżej " & Format(lDecIloscPobrana - lDecIlosc, "0.####") & " " & Me.Jm.Nazwa & ".")
                                 End If
