@@ -344,7 +344,7 @@ Public Class CPozycjaDokumentuRozliczenia
                         ObInfEnCieplnaPopOkrDane = YesNo.Yes
 
                     Else
-                        If lObjSkladnikRozliczenia.Typ <> CSkladnikRozliczenia.ETyp.Skladnik Then
+                        If Not IsNothing(lObjSkladnikRozliczenia) AndAlso lObjSkladnikRozliczenia.Typ <> CSkladnikRozliczenia.ETyp.Skladnik Then
                             If Not IsDBNull(ldtTable.Rows(0).Item("Ilosc")) AndAlso ldtTable.Rows(0).Item("Ilosc") > 0 Then
                                 ObInfEnCieplnaPopOkrIlosc += ldtTable.Rows(0).Item("Ilosc")
                                 ObInfEnCieplnaPopOkrDane = YesNo.Yes
