@@ -165,7 +165,9 @@ Public Class CPozycjaDokumentuSprzedazy
                 Return New CRet(False, "Nie można usuwać towaru / materiału ze zbiorczego dokumentu sprzedaży!")
             End If
             ' Only the first message of the stock document's result is passed on.
-            lRet1 = DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy.AllowDeleteTowar(Towar) : If Not lRet1.BResult Then Return New CRet(False, lRet1(0))
+            If Not IsNothing(DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy) Then
+                lRet1 = DirectCast(Parent, CDokumentSprzedazy).DokumentMagazynowy.AllowDeleteTowar(Towar) : If Not lRet1.BResult Then Return New CRet(False, lRet1(0))
+            End If
         End If
         Return lRet
     End Function
