@@ -142,7 +142,7 @@ Public Class CPozycjaDokumentuVat
     Public Overrides Sub FillObjectFromXml(ByVal lObjXmlElement As System.Xml.XmlElement)
         MyBase.FillObjectFromXml(lObjXmlElement)
         If IsNothing(Parent) Then
-            Parent = New CDokumentVat(CLng(lObjXmlElement("IdDokumentu").InnerText))
+            Parent = New CDokumentVat(CLng(lObjXmlElement("IdDokumentuVat").InnerText))
         End If
         ' Only the ids and the net, VAT and gross amounts come from XML. ProcentOdliczenia, both
         ' deductible amounts and DataTpDz keep whatever values the object already had.
