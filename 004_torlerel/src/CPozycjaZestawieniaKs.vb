@@ -344,7 +344,7 @@ Public Class CPozycjaZestawieniaKs
             Dim lRet As New CRet
             Dim lDblKwotaPop As Decimal = 0
             If Me.TypKwotyPop = CPozycjaZestawieniaKs.eTypKwotyPop.Auto Then
-                lDblKwotaPop = lObjSrcDb.ExecuteScalar("SELECT KwotaPop FROM " & TableName() & " WHERE Lp = '" & Replace(Me.Lp, "'", "''") & "' AND IdZestawienia = " & lIdZestawieniaLastYear)
+                lDblKwotaPop = lObjSrcDb.ExecuteScalar("SELECT Kwota FROM " & TableName() & " WHERE Lp = '" & Replace(Me.Lp, "'", "''") & "' AND IdZestawienia = " & lIdZestawieniaLastYear)
                 If Not IsDBNull(lDblKwotaPop) Then
                     Me.KwotaPop = lDblKwotaPop
                 End If
@@ -404,7 +404,7 @@ Public Class CPozycjaZestawieniaKs
 
     ''' <summary>
     ''' With AutoLp, the number is the parent's Lp plus this item's 1-based Index and a dot. For
-    ''' example, parent "1." and Index 2 give "1.3.". A top-level item returns "1.". The value
+    ''' example, parent "1." and Index 2 give "1.3.". A top-level item returns its 1-based Index and a dot. The value
     ''' depends on the item's current position in its collection.
     ''' </summary>
     Friend Property Lp As String
@@ -416,7 +416,7 @@ Public Class CPozycjaZestawieniaKs
 
                         Return DirectCast(Me.Parent, CPozycjaZestawieniaKs).Lp & (Me.Index + 1).ToString & "."
                     Case "CZestawienieKs"
-                        Return "1."
+                        Return (Me.Index + 1).ToString & "."
                 End Select
             Else
                 'jeśli ręczny to pobierz wprowadzony numer lp
