@@ -401,6 +401,9 @@ Public NotInheritable Class CPrzesylkaEmail : Inherits CBaseDbObject
                         lObjAttachment.ContentStream.Dispose()
                     End If
                 Next
+                If Not IsNothing(lObjSmtpClient) Then
+                    lObjSmtpClient.Dispose()
+                End If
             End Try
         End If
 
@@ -494,8 +497,8 @@ Public NotInheritable Class CPrzesylkaEmail : Inherits CBaseDbObject
             Return mvarAdresaci
         End Get
         Set(ByVal Value As CAdresaciPrzesylkiEmail)
-            mvarAdresaci.Parent = Me
             mvarAdresaci = Value
+            mvarAdresaci.Parent = Me
         End Set
     End Property
 
@@ -508,8 +511,8 @@ Public NotInheritable Class CPrzesylkaEmail : Inherits CBaseDbObject
             Return mvarZalaczniki
         End Get
         Set(ByVal Value As CZalacznikiPrzesylkiEmail)
-            mvarZalaczniki.Parent = Me
             mvarZalaczniki = Value
+            mvarZalaczniki.Parent = Me
         End Set
     End Property
 
