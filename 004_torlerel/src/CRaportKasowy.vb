@@ -314,7 +314,7 @@ Public Class CRaportKasowy
 
     Friend Function GetLastDataKpw() As Date
         Dim lObjMax As Object = MdlMain.ObjApp.Db.ExecuteScalar("SELECT MAX(DataDokumentu) FROM tbDokumentyKasowe" & _
-                                                                 " WHERE IdRaportu = " & Me.Id)
+                                                                 " WHERE IdRaportuKasowego = " & Me.Id)
         Dim lDate As Date
         If IsNothing(lObjMax) Then
             lDate = Me.DataOd.Date
