@@ -197,6 +197,7 @@ Partial Public Class CRaportKs
                     Next
                     ' The OR terms are wrapped in parentheses so they stay apart from the period
                     ' and register conditions.
+                    If lSqlKonta = "" Then lSqlKonta = "1 = 0 "
                     lObjCmd.WhereItems.Add("(" & lSqlKonta & ")")
                     lObjCmd.GroupBy = "GROUP BY D.Id, D.DataDokumentu, D.NrDokumentu, D.Tresc"
                     lObjCmd.OrderBy = "ORDER BY IdZalacznika, D.DataDokumentu, D.Id"
