@@ -159,7 +159,7 @@ Public Class CReportCrossDokCzSklInd
 
                 ' A year that fails shows its message with the year and is left out, while the
                 ' remaining years are still merged.
-                If lObjRet.BResult Or lObjRet(0) = "Brak wyników kwerendy." Then
+                If lObjRet.BResult Or lObjRet(0) = "Brak rekordów." Then
                     lObjDataTableMain.Merge(lObjDataTableAux)
                 Else
                     lObjRet.MessageBox("Rok: " & lRok, vbInformation)
@@ -167,6 +167,7 @@ Public Class CReportCrossDokCzSklInd
             Next
         Else
             lObjRet.MessageBox("Błąd tworzenia tabeli podstawowej", vbInformation)
+            lObjDataTableMain = New DataTable
         End If
 
         lObjDataSet = New DataSet
