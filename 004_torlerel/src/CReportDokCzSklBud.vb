@@ -20,13 +20,13 @@ Public Class CReportDokCzSklBud
 
         lObjTable = New CReportTable("tbMainTable")
 
-        lObjSqlCommand.Command = "SELECT BUD.IdOsiedla, OS.Sort AS SortOsiedla, OS.Nazwa AS NazwaOsiedla, LOK.IdBudynku, BUD.Sort AS SortBudynku, BUD.Nazwa AS NazwaBudynku, PD.IdSkladnika, SKL.IdZestawuSkladnikow, SKL.Sort AS SortSkladnika, SKL.Nazwa, SUM(PD.Ilosc) AS Ilosc, SKL.IdJm, JM.Nazwa AS NazwaJm, SUM(PD.WrNetto) AS WrNetto, SUM(PD.WrVat) AS WrVat, SUM(PD.WrBrutto) AS WrBrutto"
+        lObjSqlCommand.Command = "SELECT BUD.IdOsiedla, OS.Sort AS SortOsiedla, OS.Nazwa AS NazwaOsiedla, LOK.IdBudynku, BUD.Sort AS SortBudynku, BUD.Nazwa AS NazwaBudynku, PD.IdSkladnika, SKL.IdZestawuSkladnikow, SKL.Sort AS SortSkladnika, SKL.Nazwa, SUM(PD.Ilosc) AS Ilosc, PD.IdJm, JM.Nazwa AS NazwaJm, SUM(PD.WrNetto) AS WrNetto, SUM(PD.WrVat) AS WrVat, SUM(PD.WrBrutto) AS WrBrutto"
 
         ' Positions are inner joined here, so documents without positions are left out, unlike in
         ' the per-document and summary reports.
         lObjSqlCommand.From = "FROM  tbDokumentyCzynszowe AS DC INNER JOIN tbTypyDokumentowCzynszowych TDC ON DC.IdTypuDokumentu = TDC.Id INNER JOIN tbLokale AS LOK ON DC.IdLokalu = LOK.Id INNER JOIN tbPozycjeSlownikow AS PLAT ON PLAT.Id = DC.IdPlatnika INNER JOIN tbPozycjeSlownikow AS WL ON WL.Id = DC.IdWlasciciela INNER JOIN tbBudynki AS BUD ON LOK.IdBudynku = BUD.Id INNER JOIN tbOsiedla AS OS ON BUD.IdOsiedla = OS.Id INNER JOIN tbNieruchomosci AS NIER ON BUD.IdNieruchomosci = NIER.Id INNER JOIN tbPozycjeDokumentowCzynszowych AS PD ON DC.Id = PD.IdDokumentuCzynszowego INNER JOIN tbSkladniki AS SKL ON PD.IdSkladnika = SKL.Id INNER JOIN tbJm AS JM ON PD.IdJm = JM.Id INNER JOIN tbOkresy AS OKR ON DC.IdOkresu = OKR.Id"
 
-        lObjSqlCommand.GroupBy = "GROUP BY BUD.IdOsiedla, OS.Sort, OS.Nazwa, LOK.IdBudynku, BUD.Sort, BUD.Nazwa, PD.IdSkladnika, SKL.IdZestawuSkladnikow, SKL.Sort, SKL.Nazwa, SKL.IdJm, JM.Nazwa"
+        lObjSqlCommand.GroupBy = "GROUP BY BUD.IdOsiedla, OS.Sort, OS.Nazwa, LOK.IdBudynku, BUD.Sort, BUD.Nazwa, PD.IdSkladnika, SKL.IdZestawuSkladnikow, SKL.Sort, SKL.Nazwa, PD.IdJm, JM.Nazwa"
         ' Sort values come first and Ids follow them. This keeps estates or buildings with equal
         ' sort values apart and in a stable order.
         lObjSqlCommand.OrderBy = "ORDER BY SortOsiedla, BUD.IdOsiedla, SortBudynku, LOK.IdBudynku, SKL.IdZestawuSkladnikow, SortSkladnika, PD.IdSkladnika"
