@@ -58,7 +58,7 @@ Public Class CReportRozrachunkiKontaPoza
         lObjSqlCommand = New CSqlCommand()
         ' In this query the entry table appears only under the alias tbZapisyPozaksiegoweWn, so
         ' the account and dictionary id columns point at that alias.
-        lObjFiltrKonto = New CFiltrKontoPoza(mvarKonto, "tbZapisyPozaksiegoweWn.IdKonta", "tbZapisyPozaksiegoweWn.IdPozycjiSlownika", "tbZapisyPozaksiegowe.NrKontaValue")
+        lObjFiltrKonto = New CFiltrKontoPoza(mvarKonto, "tbZapisyPozaksiegoweWn.IdKonta", "tbZapisyPozaksiegoweWn.IdPozycjiSlownika", "tbZapisyPozaksiegoweWn.NrKontaValue")
 
         lObjTable = New CReportTable("tbOdsetki")
         lObjSqlCommand.Command = _
