@@ -491,7 +491,7 @@ Public Class CReportZasobyLicznikiExport
     ' One @Data parameter serves both bounds. A payer record is exported only when DataOd <=
     ' @Data <= DataDo, both ends inclusive.
     lObjSqlCommand.WhereItems.Add("tbPlatnicyLokali.DataOd <= @Data AND tbPlatnicyLokali.DataDo >= @Data ")
-    lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@Data", ObjApp.CurrentUser.Config.DataSystemowa))
+    lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@Data", ObjApp.CurrentUser.Config.DataSystemowa.Date))
     lObjReportTable.SqlCommand = lObjSqlCommand
     Tables.Add(lObjReportTable)
     '-----------------------------------------------------------------------------------------------
