@@ -225,11 +225,11 @@ Public Class CRozliczenie
     ''' </summary>
     Public Function SaveWskazaniaToFilePV2(lStrFileNameAndPath As String) As CRet
         Dim lRet As New CRet
+        Dim lObjStreamWriter As IO.StreamWriter = Nothing
         Try
             Dim lObjFileStream As IO.FileStream
             lObjFileStream = IO.File.Create(lStrFileNameAndPath)
             lObjFileStream.Close()
-            Dim lObjStreamWriter As IO.StreamWriter
             lObjStreamWriter = IO.File.AppendText(lStrFileNameAndPath)
             For Each lObjDokument As CDokumentRozliczenia In Dokumenty
                 For Each lObjWskazanie As CWskazanieMiernika In lObjDokument.WskazaniaMiernikow
@@ -246,6 +246,7 @@ Public Class CRozliczenie
             lObjStreamWriter.Flush()
             lObjStreamWriter.Close()
         Catch ex As Exception
+            If lObjStreamWriter IsNot Nothing Then lObjStreamWriter.Close()
             lRet = New CRet(False, ex.Message)
         End Try
         Return lRet
@@ -443,7 +444,7 @@ Public Class CRozliczenie
                                 If lObjPozycjaDokumentuRozliczenia.LiczAuto = CApp.YesNo.No Then
                                 Else
                                     If lObjSkladnikRozliczenia.RozliczBezMiernikow = CApp.YesNo.Yes _
-                                    OrElse lObjDokumentRozliczenia.WskazaniaMiernikow.Count > 0 Then
+                                    OrElse lObjDokumentRozliczenia.WskazaniaMiernikow.Exist(lObjSkladnikRozliczenia.Skladnik) Then
                                         ' With NiedoboryBezMiernikow Yes, only premises without a
                                         ' reading for this component share the difference. With
                                         ' No, every eligible premises shares it.
@@ -1145,6 +1146,7 @@ Public Class CRozliczenie
                     End If
                 End If
             Next
+            If Not lRet.BResult Then Exit For
         Next
         Return lRet
     End Function
