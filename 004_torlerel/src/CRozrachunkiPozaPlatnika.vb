@@ -33,7 +33,7 @@ Public Class CRozrachunkiPozaPlatnika
             Dim lObjPlatnik As CPozycjaSlownika
 
             lObjPlatnik = mvarPlatnik
-            lStrPlatnik = " (tbDokumentyPozaksiegowe.IdPlatnika = 12) "
+            lStrPlatnik = " (tbDokumentyPozaksiegowe.IdPlatnika = " & lObjPlatnik.Id & ") "
             ' The period filter is inclusive: every document from the given RokMiesiac and all
             ' earlier ones is listed.
             lStrOkres = " (tbOkresy.RokMiesiac <= " & mvarOkres.RokMiesiac & ") "
