@@ -21,10 +21,10 @@ Public Class CRtfText
     Public Shared Function RtfToString(ByVal lRtfText As String) As String
         ' Setting Rtf throws ArgumentException when the text is not valid RTF. Text then returns
         ' the parsed content without formatting.
-        Dim lObjRichtextBox As New Windows.Forms.RichTextBox
-        lObjRichtextBox.Rtf = lRtfText
-        RtfToString = lObjRichtextBox.Text
-        lObjRichtextBox.Dispose()
+        Using lObjRichtextBox As New Windows.Forms.RichTextBox
+            lObjRichtextBox.Rtf = lRtfText
+            RtfToString = lObjRichtextBox.Text
+        End Using
     End Function
 
     Public Function ToText() As String
