@@ -12,8 +12,9 @@ Public Class CSearch
         Dim req As New CSqlCommand : Dim tb As DataTable : Dim row As DataRow
         Dim pozycja As CPozycjaSlownika
         ' Both sides are upper-cased so the match ignores case, and doubled single quotes keep the
-        ' typed text inside the quoted SQL literal.
+        ' typed text inside the quoted SQL literal. LIKE wildcards are escaped with '!' so they match literally.
         Dim lStrSzukany As String = Replace(UCase(mvarSearchedText), "'", "''")
+        lStrSzukany = Replace(Replace(Replace(lStrSzukany, "!", "!!"), "%", "!%"), "_", "!_")
         ' Each search replaces the previous results.
         mvarSearchResults = New Collection
         req.Command = "SELECT Id"
@@ -21,11 +22,11 @@ Public Class CSearch
         req.OrderBy = "ORDER BY Nazwa"
         ' Empty text yields LIKE '%%', which matches every row with a non-null value in any of
         ' these columns.
-        req.WhereItems.Add("UPPER(Nazwa) LIKE '%" & lStrSzukany & "%' OR " & _
-            "UPPER(Ulica) LIKE '%" & lStrSzukany & "%' OR " & _
-            "UPPER(Poczta) LIKE '%" & lStrSzukany & "%' OR " & _
-            "UPPER(Nip) LIKE '%" & lStrSzukany & "%' OR " & _
-            "UPPER(Email) LIKE '%" & lStrSzukany & "%'")
+        req.WhereItems.Add("UPPER(Nazwa) LIKE '%" & lStrSzukany & "%' ESCAPE '!' OR " & _
+            "UPPER(Ulica) LIKE '%" & lStrSzukany & "%' ESCAPE '!' OR " & _
+            "UPPER(Poczta) LIKE '%" & lStrSzukany & "%' ESCAPE '!' OR " & _
+            "UPPER(Nip) LIKE '%" & lStrSzukany & "%' ESCAPE '!' OR " & _
+            "UPPER(Email) LIKE '%" & lStrSzukany & "%' ESCAPE '!'")
         tb = ObjApp.Db.GetDataTable(req)
         For Each row In tb.Rows
             pozycja = New CPozycjaSlownika(CInt(row("Id")))
