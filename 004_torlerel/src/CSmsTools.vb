@@ -40,6 +40,9 @@ Public Class CSmsTools
             lObjSmtp.Send(lObjMailMessage)
         Catch ex As Exception
             lRet = New CRet(False, ex.Message)
+        Finally
+            If lObjMailMessage IsNot Nothing Then lObjMailMessage.Dispose()
+            lObjSmtp.Dispose()
         End Try
 
         SendEmail = lRet
