@@ -36,8 +36,8 @@ Public Class CSmtpTools
     Friend Function Send(ByVal lObjEmailMessage As CEmailMessage, Optional ByVal lSendToBCCRecipient As CApp.YesNo = CApp.YesNo.Yes) As CRet
         Dim lObjRet As New CRet
         Dim lCrpAttachment As Attachment
-        Dim lObjSmtpClient As New SmtpClient
-        Dim lObjMailMessage As MailMessage
+        Dim lObjSmtpClient As SmtpClient = Nothing
+        Dim lObjMailMessage As MailMessage = Nothing
 
         Try
             lObjMailMessage = New MailMessage(lObjEmailMessage.From, lObjEmailMessage.To)
@@ -86,6 +86,15 @@ Public Class CSmtpTools
                 lStrMsg = lStrMsg & vbCrLf & ex.InnerException.Message
             End If
             lObjRet = New CRet(False, lStrMsg)
+        Finally
+            If Not IsNothing(lObjMailMessage) Then
+                ' The caller's attachments are left open for the caller.
+                lObjMailMessage.Attachments.Clear()
+                lObjMailMessage.Dispose()
+            End If
+            If Not IsNothing(lObjSmtpClient) Then
+                lObjSmtpClient.Dispose()
+            End If
         End Try
 
         Return lObjRet
@@ -164,7 +173,7 @@ Public Class CSmtpTools
         ' One client is reused for all recipients, and its host, port and security settings are
         ' assigned again on every pass.
         Dim lObjSmtpClient As New SmtpClient
-        Dim lObjMailMessage As MailMessage
+        Dim lObjMailMessage As MailMessage = Nothing
         Dim lObjEmailRecipient As CEmailRecipient = Nothing
         Dim lObjAsyncState As New CAsyncState
         Dim lIntSentEmailsCount As Integer = 0
@@ -231,9 +240,15 @@ Public Class CSmtpTools
                     End If
                     lObjRet = New CRet(False, lStrMsg)
                     Exit For
+                Finally
+                    If Not IsNothing(lObjMailMessage) Then
+                        lObjMailMessage.Dispose()
+                        lObjMailMessage = Nothing
+                    End If
                 End Try
             End If
         Next
+        lObjSmtpClient.Dispose()
 
         SendEmailTemplate = lObjRet
     End Function
