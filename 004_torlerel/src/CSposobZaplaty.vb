@@ -91,7 +91,7 @@ Public Class CSposobZaplaty
 
     ''' <summary>
     ''' Seeds only when the table is empty. The item id becomes Sort, so transfer sorts before cash.
-    ''' Both rows keep the default FormaPlatnosci, Przelew.
+    ''' The cash row gets FormaPlatnosci Gotowka; the transfer row keeps the default, Przelew.
     ''' </summary>
     Public Overrides Function CreateDefaultValues(ByVal lObjDb As CDb) As CRet
         CreateDefaultValues = New CRet
@@ -107,6 +107,7 @@ Public Class CSposobZaplaty
                 lObj = New CSposobZaplaty(lObjDb)
                 lObj.Nazwa = lCboItem.Text
                 lObj.Sort = lCboItem.Id
+                If lCboItem.Id = 1 Then lObj.FormaPlatnosci = EFormaPlatnosci.Gotowka
                 lObj.Save()
             Next
         End If
