@@ -458,7 +458,7 @@ Public Class CSprawa
             Return Me.mvarDokumenty
         End Get
         Set(ByVal Value As CDokumentySprawy)
-            Me.mvarDokumenty.Parent = Me
+            Value.Parent = Me
             Me.mvarDokumenty = Value
         End Set
     End Property
@@ -468,7 +468,7 @@ Public Class CSprawa
             Return Me.mvarOsoby
         End Get
         Set(ByVal Value As COsobySprawy)
-            Me.mvarOsoby.Parent = Me
+            Value.Parent = Me
             Me.mvarOsoby = Value
         End Set
     End Property
