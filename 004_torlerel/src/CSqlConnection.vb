@@ -71,7 +71,7 @@ Public Class CSqlConnection
 
     Friend ReadOnly Property Connected() As Boolean
         Get
-            Connected = mvarCnn.State = ConnectionState.Open
+            Connected = Not IsNothing(mvarCnn) AndAlso mvarCnn.State = ConnectionState.Open
         End Get
     End Property
 
@@ -90,6 +90,7 @@ Public Class CSqlConnection
                 Dim lObjDa As SqlDataAdapter = New SqlDataAdapter
 
                 lObjCmd.Connection = mvarCnn
+                If Trans = True Then lObjCmd.Transaction = DbTran
                 ' Adds a trailing semicolon only when missing; "SELECT 1" becomes "SELECT 1;".
                 If Right(Trim(lObjCmd.CommandText), 1) <> ";" Then lObjCmd.CommandText = lObjCmd.CommandText & ";"
                 lObjDa.SelectCommand = lObjCmd
@@ -163,6 +164,7 @@ Public Class CSqlConnection
                 Dim lObjCmd As SqlCommand = New SqlCommand
 
                 lObjCmd.Connection = mvarCnn
+                If Trans = True Then lObjCmd.Transaction = DbTran
                 If Right(Trim(lStrSqlCommand), 1) <> ";" Then lObjCmd.CommandText = lStrSqlCommand & ";" Else lObjCmd.CommandText = lStrSqlCommand
                 lObjDa.SelectCommand = lObjCmd
 
