@@ -150,13 +150,13 @@ Public Class CSqlDatabaseTools
             lRetVal = CreateRelation(lStrTableName, "OwnerId", "tbUsers", "Id")
             ' NOT NULL columns can be added here because each one has a default, which SQL Server
             ' writes into any existing rows.
-            If Not ExistColumn(lStrTableName, "Nazwa") Then
+            If lRetVal.BResult AndAlso Not ExistColumn(lStrTableName, "Nazwa") Then
                 lRetVal = CreateColumn(lStrTableName, "Nazwa", eFieldType.varchar, 200, 0, False, "''")
             End If
-            If Not ExistColumn(lStrTableName, "Opis") Then
+            If lRetVal.BResult AndAlso Not ExistColumn(lStrTableName, "Opis") Then
                 lRetVal = CreateColumn(lStrTableName, "Opis", eFieldType.varchar, 255, 0, False, "''")
             End If
-            If Not ExistColumn(lStrTableName, "Sort") Then
+            If lRetVal.BResult AndAlso Not ExistColumn(lStrTableName, "Sort") Then
                 lRetVal = CreateColumn(lStrTableName, "Sort", eFieldType.int, 0, 0, False, "0")
             End If
         End If
@@ -172,10 +172,10 @@ Public Class CSqlDatabaseTools
         lRetVal = CreatePVTable(lStrTableName)
         If lRetVal.BResult Then
             lRetVal = CreateRelation(lStrTableName, "OwnerId", "tbUsers", "Id")
-            If Not ExistColumn(lStrTableName, "Nazwa") Then
+            If lRetVal.BResult AndAlso Not ExistColumn(lStrTableName, "Nazwa") Then
                 lRetVal = CreateColumn(lStrTableName, "Nazwa", eFieldType.varchar, 200, 0, False, "''")
             End If
-            If Not ExistColumn(lStrTableName, "Opis") Then
+            If lRetVal.BResult AndAlso Not ExistColumn(lStrTableName, "Opis") Then
                 lRetVal = CreateColumn(lStrTableName, "Opis", eFieldType.varchar, 255, 0, False, "''")
             End If
         End If
