@@ -192,16 +192,14 @@ Public Class CStawkaVat
     Public Shared ReadOnly SymbolKsef_np_II As String = "np II"
     Public Sub FillCboSymbolKsef(ByVal lObjCbo As ComboBox, lSelected As eTypPtu)
         lObjCbo.Items.Clear()
-        lObjCbo.Items.Add(New CListItem(eTypPtu.Opodatkowane, "Opodatkowane"))
-        lObjCbo.Items.Add(New CListItem(eTypPtu.Zwolnione, "Zwolnione"))
-        lObjCbo.Items.Add(New CListItem(eTypPtu.NiePodlega, "Nie podlega"))
+        lObjCbo.Items.AddRange(New Object() {SymbolKsef_23, SymbolKsef_22, SymbolKsef_8, SymbolKsef_7, SymbolKsef_5, SymbolKsef_4, SymbolKsef_3, SymbolKsef_0_KR, SymbolKsef_0_WDT, SymbolKsef_0_EX, SymbolKsef_zw, SymbolKsef_oo, SymbolKsef_np_I, SymbolKsef_np_II})
         Select Case lSelected
             Case eTypPtu.Opodatkowane
                 lObjCbo.SelectedIndex = 0
             Case eTypPtu.Zwolnione
-                lObjCbo.SelectedIndex = 1
+                lObjCbo.SelectedIndex = lObjCbo.Items.IndexOf(SymbolKsef_zw)
             Case eTypPtu.NiePodlega
-                lObjCbo.SelectedIndex = 2
+                lObjCbo.SelectedIndex = lObjCbo.Items.IndexOf(SymbolKsef_np_I)
         End Select
     End Sub
 
