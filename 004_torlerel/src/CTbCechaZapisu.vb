@@ -54,7 +54,7 @@ Public Class CCechaZapisu
                 ' Turnover rows of this attribute are removed before the attribute itself, and
                 ' only when the base check passed. This way none are left pointing at a deleted
                 ' Id.
-                If lRet.BResult Then lRet = ObjApp.Db.ExecuteNonQuerySqlCommand("DELETE FROM " & _
+                If lRet.BResult Then lRet = Db.ExecuteNonQuerySqlCommand("DELETE FROM " & _
                             "tbObrotyCechZapisow" & " WHERE IdCechyZapisu = " & Id)
             Case SqlCommandType.SqlCommandTypeInsert
             Case SqlCommandType.SqlCommandTypeUpdate
@@ -294,8 +294,8 @@ Public Class CCechaZapisu
                 Cechy = mvarCechy
             End Get
             Set(ByVal Value As CCechyZapisow)
-                mvarCechy.Parent = Me
                 mvarCechy = Value
+                mvarCechy.Parent = Me
             End Set
         End Property
 
@@ -465,8 +465,8 @@ Public Class CCechaZapisu
                 Podgrupy = mvarPodgrupy
             End Get
             Set(ByVal Value As CPodgrupyCechZapisow)
-                mvarPodgrupy.Parent = Me
                 mvarPodgrupy = Value
+                mvarPodgrupy.Parent = Me
             End Set
         End Property
 
