@@ -159,10 +159,10 @@ Public Class CTekst
     Public Function TrescAsString() As String
         ' Tresc must hold RTF. The RichTextBox.Rtf setter throws ArgumentException on text that is
         ' not valid RTF. The control is used only to strip formatting into plain text.
-        Dim lRtf As New RichTextBox
-        lRtf.Rtf = Tresc
-        TrescAsString = lRtf.Text
-        lRtf.Dispose()
+        Using lRtf As New RichTextBox
+            lRtf.Rtf = Tresc
+            TrescAsString = lRtf.Text
+        End Using
     End Function
 
 #Region "Properties"
