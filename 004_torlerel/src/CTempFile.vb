@@ -19,7 +19,9 @@ Public Class CTempFile
     Public Sub New(ByVal lBytes() As Byte, ByVal lStrFileExt As String)
         Me.New()
         mvarFileExt = lStrFileExt
-        CreateFromBinaryData(lBytes)
+        If Not CreateFromBinaryData(lBytes).BResult Then
+            Throw New IOException("Nie można zapisać pliku <" & TempPathAndFileName & ">.")
+        End If
     End Sub
 
     Public Sub New(ByVal lStrSrcPathAndFileName As String)
@@ -34,7 +36,10 @@ Public Class CTempFile
             mvarFileExt = Right(lStrSrcPathAndFileName, intPos - 1)
         End If
 
-        CreateFromFile(lStrSrcPathAndFileName)
+        Dim lRet As CRet = CreateFromFile(lStrSrcPathAndFileName)
+        If Not lRet.BResult Then
+            Throw New IOException(lRet.Description)
+        End If
 
     End Sub
 
@@ -82,7 +87,7 @@ Public Class CTempFile
     Friend Function SaveBytes(ByVal lBytes() As Byte) As CRet
         SaveBytes = New CRet
         Try
-            Dim fStream As New System.IO.FileStream(TempPathAndFileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.ReadWrite)
+            Using fStream As New System.IO.FileStream(TempPathAndFileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.ReadWrite)
             Dim fileLength As Integer = fStream.Length
             ' Existing content is truncated so a shorter payload leaves no old bytes at the end.
             If fileLength > 0 Then
@@ -94,6 +99,7 @@ Public Class CTempFile
 
             writer.Close()
             fStream.Close()
+            End Using
         Catch ex As Exception
             SaveBytes = New CRet(False, "Nie można zapisać pliku <" & TempPathAndFileName & ">." & vbNewLine & ex.Message)
         End Try
@@ -123,7 +129,7 @@ Public Class CTempFile
     Private Function SaveToFile(ByVal lStrFileName As String, ByVal lBytes() As Byte) As CRet
         SaveToFile = New CRet
         Try
-            Dim fStream As New System.IO.FileStream(lStrFileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.ReadWrite)
+            Using fStream As New System.IO.FileStream(lStrFileName, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.ReadWrite)
             Dim fileLength As Integer = fStream.Length
             ' Truncation keeps a shorter payload from leaving old bytes at the end.
             If fileLength > 0 Then
@@ -135,6 +141,7 @@ Public Class CTempFile
 
             writer.Close()
             fStream.Close()
+            End Using
         Catch ex As Exception
             SaveToFile = New CRet(False, "Nie można zapisać pliku <" & lStrFileName & ">." & vbNewLine & ex.Message)
         End Try
@@ -174,7 +181,7 @@ Public Class CTempFile
 
 
     Private Function GetUniqueString() As String
-        GetUniqueString = Format(Now, "yyyyMMddhhmmss")
+        GetUniqueString = Format(Now, "yyyyMMddHHmmss") & Guid.NewGuid().ToString("N")
     End Function
 
     ''' <summary>
