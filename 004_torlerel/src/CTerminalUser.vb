@@ -165,7 +165,7 @@ Public Class CTerminalUsers
   End Function
 
   Protected Overrides Function GetDbObjectItem(lObjXmlElement As Xml.XmlElement, lObjParent As CBaseDbObject) As CBaseDbObject
-    GetDbObjectItem = New CTerminalUser
+    GetDbObjectItem = New CTerminalUser(lObjParent)
     CType(GetDbObjectItem, CTerminalUser).FillObjectFromXml(lObjXmlElement)
   End Function
 
