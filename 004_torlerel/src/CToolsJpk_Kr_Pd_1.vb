@@ -17,12 +17,11 @@ Public Class CToolsJpk_Kr_Pd_1
             sT = MdlMain.ObjApp.GetResourceString("JPK_KR_PD_1", "TMapKontaPOZ")
             sTs = Split(sT, vbCrLf)
             For Each s As String In sTs
-                ' A line without ";" makes sTstr(1) throw, so every line must contain the
-                ' separator, including a trailing empty line after a final CRLF.
+                ' A line without ";", such as a trailing empty line after a final CRLF, is skipped.
                 sTstr = s.Split(";")
                 ' NameValueCollection.Add keeps duplicate keys; Get then returns their values
                 ' joined with commas.
-                mvarTMapKontaPOZ.Add(sTstr(0), sTstr(1))
+                If UBound(sTstr) > 0 Then mvarTMapKontaPOZ.Add(sTstr(0), sTstr(1))
             Next
         End If
         Return mvarTMapKontaPOZ
@@ -55,7 +54,7 @@ Public Class CToolsJpk_Kr_Pd_1
             sTs = Split(sT, vbCrLf)
             For Each s As String In sTs
                 sTstr = s.Split(";")
-                mvarTMapKontaPD.Add(sTstr(0), sTstr(1))
+                If UBound(sTstr) > 0 Then mvarTMapKontaPD.Add(sTstr(0), sTstr(1))
             Next
         End If
         Return mvarTMapKontaPD
