@@ -710,6 +710,7 @@ Public Class CToolsSrodkiTrwale
 
                         For Each Zap As CZapisPozycjiSchematuKsST In Pok.Zapisy
 
+                            WartPod = 0
                             Select Case Zap.RodzajKwoty
 
                                 ' Only the WrDokumentu amount kind sets WartPod here.
@@ -866,7 +867,8 @@ Public Class CToolsSrodkiTrwale
                 mvarZapis = New CToolsSTZapisKs
                 mvarZapis.Tag = lTag
                 mvarZapis.Konto = lKonto
-                ' The first amount is added to the initial 0 and later ones accumulate at 766. For
+                mvarZapis.Strona = lStrona
+                ' The first amount is added to the initial 0 and later ones accumulate in the Else branch below. For
                 ' example, 120 and 80 on the same key give 200.
                 mvarZapis.Kwota += lKwota
                 mvarItems.Add(mvarZapis)
