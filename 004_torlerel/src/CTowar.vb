@@ -423,12 +423,13 @@ Public Class CTowar
                             "INNER JOIN tbStawkiVat ON tbPozycjeDokumentowMagazynowych.IdStawkiVat = tbStawkiVat.Id " & _
                             "LEFT OUTER JOIN tbPozycjeDokumentowMagazynowych AS tbPozycjeDokumentowMagazynowych_1 ON  tbPozycjeDokumentowMagazynowych.Id = tbPozycjeDokumentowMagazynowych_1.IdPozycjiRef LEFT OUTER JOIN " & _
                             "tbRodzajeDokumentowMagazynowych AS tbRodzajeDokumentowMagazynowych_1 RIGHT OUTER JOIN tbDokumentyMagazynowe AS tbDokumentyMagazynowe_1 ON tbRodzajeDokumentowMagazynowych_1.Id = tbDokumentyMagazynowe_1.IdRodzajuDokumentu " & _
-                            "ON tbPozycjeDokumentowMagazynowych_1.IdDokumentuMagazynowego = tbDokumentyMagazynowe_1.Id RIGHT OUTER JOIN tbTowary ON tbPozycjeDokumentowMagazynowych.IdTowaru = tbTowary.Id"
+                            "ON tbPozycjeDokumentowMagazynowych_1.IdDokumentuMagazynowego = tbDokumentyMagazynowe_1.Id RIGHT OUTER JOIN tbTowary ON tbPozycjeDokumentowMagazynowych.IdTowaru = tbTowary.Id " & _
+                            "INNER JOIN tbMagazyny ON tbDokumentyMagazynowe.IdMagazynu = tbMagazyny.Id"
 
                 lCmd.WhereItems.Add("(tbRodzajeDokumentowMagazynowych.IdTypu = 1)")
                 lCmd.WhereItems.Add("(tbRodzajeDokumentowMagazynowych_1.IdTypu = - 1 OR tbRodzajeDokumentowMagazynowych_1.IdTypu IS NULL)")
                 lCmd.WhereItems.Add("(tbTowary.ObslugaMagazynu = 1)")
-                lCmd.WhereItems.Add("(tbTowary.Id = " & CStr(Me.UniId) & ")")
+                lCmd.WhereItems.Add("(tbTowary.UniId = " & CStr(Me.UniId) & ")")
                 lCmd.WhereItems.Add("(tbDokumentyMagazynowe.DataDokumentu <= @DataNaDzien)")
                 ' The cutoff is 31 December of lObjOkresEwidencji.Rok, built as a "Rok-12-31"
                 ' string for CDate.
@@ -437,6 +438,7 @@ Public Class CTowar
                 lCmd.GroupBy = "GROUP BY tbDokumentyMagazynowe.IdMagazynu, tbTowary.Id, tbPozycjeDokumentowMagazynowych.IdJm, tbPozycjeDokumentowMagazynowych.CenaNetto, tbPozycjeDokumentowMagazynowych.CenaBrutto, tbPozycjeDokumentowMagazynowych.IdStawkiVat, ISNULL(tbPozycjeDokumentowMagazynowych.Ilosc, 0), tbDokumentyMagazynowe.Id, tbJm.Nazwa, tbJm.Typ, tbStawkiVat.Nazwa, tbStawkiVat.Stawka"
                 lCmd.OrderBy = "ORDER BY tbDokumentyMagazynowe.Id"
 
+                Try
                 lTb = lDbLocal.GetDataTable(lCmd)
 
                 For Each lRow In lTb.Rows
@@ -453,8 +455,10 @@ Public Class CTowar
                     End If
                 Next
 
+                Finally
                 ' The period is closed only when it was opened above.
                 lDbLocal.ZamknijEwidencjeForGlobalChanges()
+                End Try
             End If
 
             lDbLocal = Nothing
