@@ -208,7 +208,8 @@ Public Class CTypDokumentuCzynszowego
         KsiegiOkres = lObjRow("KsiegiOkres")
     End Sub
     ''' <summary>
-    ''' Every element read here must be present. XmlElement's indexer returns Nothing for a missing
+    ''' Every element read here up to IdTypuDokumentuPozaksiegowego must be present; the later
+    ''' settings are read only when present. XmlElement's indexer returns Nothing for a missing
     ''' child, and .InnerText then throws. The elements read here are the ones SetXmlNode writes.
     ''' </summary>
     Public Overrides Sub FillObjectFromXml(ByVal lObjXmlElement As System.Xml.XmlElement)
@@ -242,6 +243,14 @@ Public Class CTypDokumentuCzynszowego
         Else
             mvarTypDokumentuPozaksiegowego = Nothing
         End If
+        If Not IsNothing(lObjXmlElement("VatTerminPlatnosci")) Then mvarVatTerminPlatnosci = lObjXmlElement("VatTerminPlatnosci").InnerText
+        If Not IsNothing(lObjXmlElement("VatOkres")) Then mvarVatOkres = lObjXmlElement("VatOkres").InnerText
+        If Not IsNothing(lObjXmlElement("SymbolRejestruEksport")) Then SymbolRejestruEksport = lObjXmlElement("SymbolRejestruEksport").InnerText
+        If Not IsNothing(lObjXmlElement("Dopisek")) Then Dopisek = lObjXmlElement("Dopisek").InnerText
+        If Not IsNothing(lObjXmlElement("JPK_TypDokumentu")) Then JPK_TypDokumentu = lObjXmlElement("JPK_TypDokumentu").InnerText
+        If Not IsNothing(lObjXmlElement("ZnacznikKsef")) Then ZnacznikKsef = lObjXmlElement("ZnacznikKsef").InnerText
+        If Not IsNothing(lObjXmlElement("Ksef")) Then Ksef = lObjXmlElement("Ksef").InnerText
+        If Not IsNothing(lObjXmlElement("KsiegiOkres")) Then KsiegiOkres = lObjXmlElement("KsiegiOkres").InnerText
     End Sub
     ''' <summary>
     ''' Element names must match those read in FillObjectFromXml. Enums are written as their integer
@@ -277,6 +286,14 @@ Public Class CTypDokumentuCzynszowego
         Else
             lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("IdTypuDokumentuPozaksiegowego"), ""))
         End If
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("VatTerminPlatnosci"), CStr(CInt(mvarVatTerminPlatnosci))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("VatOkres"), CStr(CInt(mvarVatOkres))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("SymbolRejestruEksport"), SymbolRejestruEksport))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("Dopisek"), Dopisek))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("JPK_TypDokumentu"), JPK_TypDokumentu))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("ZnacznikKsef"), CStr(CInt(ZnacznikKsef))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("Ksef"), CStr(CInt(Ksef))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, ("KsiegiOkres"), CStr(CInt(KsiegiOkres))))
     End Sub
     Public Overrides Function CreateDefaultValues(ByVal lObjDb As CDb) As CRet
         Dim lItem As CTypDokumentuCzynszowego
