@@ -94,6 +94,9 @@ Public Class CTypMiernika
         mvarStanPoprzedni = lObjXmlElement.Item("StanPoprzedni").InnerText
         mvarJm = New CJm(CInt(lObjXmlElement.Item("IdJm").InnerText))
         mvarRodzajPomiaru = lObjXmlElement.Item("RodzajPomiaru").InnerText
+        If lObjXmlElement.Item("CenaDodOplaty") IsNot Nothing Then
+            CenaDodOplaty = System.Xml.XmlConvert.ToDecimal(lObjXmlElement.Item("CenaDodOplaty").InnerText)
+        End If
     End Sub
     Protected Overrides Sub SetXmlNode(ByVal lObjXmlDoc As System.Xml.XmlDocument, ByRef lObjXmlElement As System.Xml.XmlElement)
         MyBase.SetXmlNode(lObjXmlDoc, lObjXmlElement)
@@ -101,6 +104,7 @@ Public Class CTypMiernika
         lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "StanPoprzedni", CStr(CInt(mvarStanPoprzedni))))
         lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "IdJm", CStr(mvarJm.Id)))
         lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "RodzajPomiaru", CStr(CInt(mvarRodzajPomiaru))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "CenaDodOplaty", System.Xml.XmlConvert.ToString(CenaDodOplaty)))
     End Sub
     Protected Overrides Function BeforeUpdate(ByVal e As SqlCommandType) As CRet
         Dim lclsRet As New CRet
