@@ -40,7 +40,7 @@ Public Class CTypyKontPoza
             If lObjTyp.Typ = lTyp Then Return lObjTyp
         Next
 
-        Return lObjTyp
+        Return Nothing
 
     End Function
 
