@@ -209,8 +209,8 @@ Public Class CUmowa
             Return mvarDokumenty
         End Get
         Set(Value As CDokumentyUmowy)
-            mvarDokumenty.Parent = Me
             mvarDokumenty = Value
+            mvarDokumenty.Parent = Me
         End Set
     End Property
 End Class
