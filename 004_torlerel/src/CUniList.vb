@@ -113,6 +113,7 @@ Public Class CUniList
 
         ' Without data, only a single error column with one blank item is shown.
         If IsNothing(Me.mvarDataTable) OrElse Me.mvarDataTable.Columns.Count < 1 Then 'tablica danych pusta
+            lListV.Items.Clear()
             lListV.Columns.Clear()
             lListV.Columns.Add("Błąd", 400, HorizontalAlignment.Left)
             lListV.Items.Add("")
@@ -129,7 +130,7 @@ Public Class CUniList
             Else
                 lBool = False
                 For lInt32 = 0 To Me.mvarDataTable.Columns.Count - 1
-                    If InStr(UCase(CStr(oRow(lInt32))), UCase(lStrFindText)) > 0 Then
+                    If InStr(UCase(oRow(lInt32).ToString()), UCase(lStrFindText)) > 0 Then
                         lBool = True
                         Exit For
                     End If
