@@ -89,8 +89,8 @@ Public Class CUniListAllEw
                 If IsNothing(lObjEwidencja.Okresy.ItemByRok(RokEwidencji)) = False Then
                     ' One database per ledger and year, named "PVKsiegi_<symbol>_<year>".
                     lObjLogOnInfo.DatabaseName = "PVKsiegi_" & lObjEwidencja.Symbol & "_" & CStr(RokEwidencji)
-                    lObjRet = lObjDb.OpenSqlConnection(lObjLogOnInfo)
-                    If lObjRet.BResult = True Then
+                    Dim lObjConnRet As CRet = lObjDb.OpenSqlConnection(lObjLogOnInfo)
+                    If lObjConnRet.BResult = True Then
                         If lObjDb.CheckUserSecurity(lObjSimpleCr, ObjApp.CurrentUserName, ObjApp.CurrentUserPwd, SecurityRole) = True Then
                             lObjTmpDT = lObjDb.GetDataTable(SqlCommand)
                             ' A result with fewer columns than the defined list columns cannot
@@ -194,7 +194,7 @@ Public Class CUniListAllEw
                         ' DateTimeOffset values are compared in local time, formatted with the
                         ' column's FormatString, so the search matches what the list displays.
                         If ot Is GetType(DateTimeOffset) Then
-                            If IsDBNull(lObjRow.Item(lLIndexColumn)) = False Then
+                            If IsDBNull(lObjRow.Item(CType(Columns.Item(lLIndexColumn), CUniListAllEwColumn).DataFieldName)) = False Then
                                 Dim lDateTimeOffset As DateTimeOffset = lObjRow.Item(CType(Columns.Item(lLIndexColumn), CUniListAllEwColumn).DataFieldName)
                                 Dim lStrValue As String
 
@@ -251,6 +251,7 @@ Public Class CUniListAllEw
                 End If
             Next
         Else
+            lListV.Items.Clear()
             lListV.Columns.Clear()
             lListV.Columns.Add("Błąd", 400, HorizontalAlignment.Left)
             lListV.Items.Add("")
