@@ -44,7 +44,7 @@ Public Class CVat7K_11
     End Function
 
     ''' <summary>
-    ''' Recomputes P_40, P_41, P_51, P_54 and P_56 from the values currently in the fields,
+    ''' Recomputes P_40, P_41, P_51, P_54, P_56, P_57 and P_61 from the values currently in the fields,
     ''' including values typed by the user. Every field named here must exist as a
     ''' CPoleFormularzaDec, because CType to a different field class throws
     ''' InvalidCastException. It always returns a new, unchanged CRet.
@@ -128,6 +128,15 @@ Public Class CVat7K_11
             SetPoleValue("P_56", CType(GetPole("P_51"), CPoleFormularzaDec).Value - CType(GetPole("P_41"), CPoleFormularzaDec).Value + CType(GetPole("P_55"), CPoleFormularzaDec).Value)
         Else
             SetPoleValue("P_56", 0)
+        End If
+
+        'poz. 57 i 61
+        If CType(GetPole("P_56"), CPoleFormularzaDec).Value > 0 Then
+            SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value)
+            SetPoleValue("P_61", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
+        Else
+            SetPoleValue("P_57", 0)
+            SetPoleValue("P_61", 0)
         End If
 
         Return lRet
@@ -257,7 +266,7 @@ Public Class CVat7K_11
         'Poz. 38 - Wewnatrz wsp. nabycie trans pod
         GetWrSprzDokumentyVat(lDecSumaNetto, lDecSumaVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
         SetPoleValue("P_38", Format(lDecSumaVat, "0"))
-        SetPoleValue("P_39", Format(lDecSumaVat, "0"))
+        SetPoleValue("P_39", Format(0, "0"))
 
 
         'D. ROZLICZENIE PODATKU NALICZONEGO
