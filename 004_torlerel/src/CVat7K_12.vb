@@ -145,18 +145,18 @@ Public Class CVat7K_12
             SetPoleValue("P_56", 0)
         End If
 
-        ' The refund split is computed only when there is a surplus. Otherwise both derived refund
-        ' fields are forced to 0, whatever was typed into 58 to 60.
+        ' The refund split is computed only when there is a surplus. Otherwise both derived fields
+        ' (57 and 62) are forced to 0, whatever was typed into 58 to 61.
         If CType(GetPole("P_56"), CPoleFormularzaDec).Value > 0 Then
-            ' P_57 is the sum of the three refund fields the user fills in (58, 59 and 60). That
-            ' is why PreparePola creates P_57 disabled.
-            SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value)
+            ' P_57 is the sum of the four refund fields the user fills in (58, 59, 60 and 61).
+            ' That is why PreparePola creates P_57 disabled.
+            SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value + CType(GetPole("P_61"), CPoleFormularzaDec).Value)
             ' This must run after P_57 is set, because it reads P_57 back from the field. For
             ' example, 56=250 and 57=100 give 150.
-            SetPoleValue("P_61", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
+            SetPoleValue("P_62", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
         Else
             SetPoleValue("P_57", 0)
-            SetPoleValue("P_61", 0)
+            SetPoleValue("P_62", 0)
         End If
 
         ' Always returns a fresh CRet. No branch here reports a failure.
@@ -309,7 +309,7 @@ Public Class CVat7K_12
         SetPoleValue("P_38", Format(lDeczPodatekNalezny, "0"))
 
         'Kwota podatku od wewnątrzwspólnotowego nabycia paliw silnikowych, podlegająca wpłacie w terminach, o których mowa w art. 103 ust. 5a i 5b ustawy
-        SetPoleValue("P_39", Format(lDeczPodatekNalezny, "0"))
+        SetPoleValue("P_39", Format(0, "0"))
 
         'Kwota nadwyżki z poprzedniej deklaracji
         SetPoleValue("P_42", Format(0, "0"))
@@ -1265,7 +1265,7 @@ Public Class CVat7K_12
         lClsPole.SpaceLeft = lShtColumnData - lShtPolaLiczby
         lClsSekcja.Pola.Add(lClsPole)
         lClsPole = New CPoleFormularzaDec("P_57", 0.0, "### ### ##0")
-        ' Position 57 is disabled because Przelicz sets it to the sum of 58, 59 and 60.
+        ' Position 57 is disabled because Przelicz sets it to the sum of 58, 59, 60 and 61.
         lClsPole.Enabled = False
         lClsPole.NewRow = False
         lClsPole.SpaceLeft = lShtColumnData
@@ -1307,7 +1307,7 @@ Public Class CVat7K_12
         lClsPole.NewRow = False
         lClsPole.SpaceLeft = 700
         lClsSekcja.Pola.Add(lClsPole)
-        ' P_61 is written by Przelicz as P_56 minus P_57 and is 0 when there is no surplus.
+        ' P_61 is the 180-day refund entered by the user, and Przelicz counts it in P_57.
         lClsPole = New CPoleFormularzaDec("P_61", 0.0, "### ### ##0")
         lClsPole.NewRow = False
         lClsPole.SpaceLeft = 900
@@ -1327,7 +1327,8 @@ Public Class CVat7K_12
         lClsPole.SpaceLeft = lShtColumnData - lShtPolaLiczby
         lClsSekcja.Pola.Add(lClsPole)
         lClsPole = New CPoleFormularzaDec("P_62", 0.0, "### ### ##0")
-        ' P_62 is created disabled, and neither Przelicz nor Oblicz writes to it.
+        ' P_62 is created disabled. Przelicz writes it as P_56 minus P_57, and 0 when there is no
+        ' surplus.
         lClsPole.Enabled = False
         lClsPole.NewRow = False
         lClsPole.SpaceLeft = lShtColumnData
