@@ -231,7 +231,7 @@ Public Class CVat7K_13
         SetPoleValue("P_37", Format(lVat, "0"))
         GetWrSprzDokumentyVat(lNetto, lVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
         SetPoleValue("P_38", Format(lVat, "0"))
-        SetPoleValue("P_39", Format(lVat, "0"))
+        SetPoleValue("P_39", Format(0, "0"))
         ' P_42 is written as 0 on every run of Oblicz. An amount carried over from the previous
         ' return has to be entered after filling, and Przelicz then picks it up into P_51.
         SetPoleValue("P_42", Format(0, "0"))
