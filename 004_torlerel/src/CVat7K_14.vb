@@ -56,7 +56,7 @@ Public Class CVat7K_14
   End Function
 
   ''' <summary>
-  ''' Derives the totals P_40, P_41, P_51, P_54, P_56, P_57 and P_61 from the values already stored
+  ''' Derives the totals P_40, P_41, P_51, P_54, P_56, P_57 and P_62 from the values already stored
   ''' in the fields. Each GetPole result is cast to CPoleFormularzaDec, so every name read here must
   ''' be built as a CPoleFormularzaDec in PreparePola, or CType throws. The three sums come first
   ''' because the branches below read P_41 and P_51 back from the fields. Within the branches, P_56
@@ -131,17 +131,17 @@ Public Class CVat7K_14
       Call SetPoleValue("P_56", 0)
     End If
 
-    ' The refund split applies only to a positive surplus. Otherwise P_57 and P_61 are both forced
-    ' to 0, whatever P_58 to P_60 hold.
+    ' The refund split applies only to a positive surplus. Otherwise P_57 and P_62 are both forced
+    ' to 0, whatever P_58 to P_61 hold.
     If CType(GetPole("P_56"), CPoleFormularzaDec).Value > 0 Then
-      Call SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value)
-      ' P_61 takes the remainder of the surplus, not an entered value. Example: P_56 = 1000, P_58
-      ' = 200, P_59 = 300, P_60 = 0 gives P_57 = 500 and P_61 = 500. If P_58 to P_60 add up to
-      ' more than P_56, P_61 comes out negative, because nothing clamps it.
-      Call SetPoleValue("P_61", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
+      Call SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value + CType(GetPole("P_61"), CPoleFormularzaDec).Value)
+      ' P_62 takes the remainder of the surplus, not an entered value. Example: P_56 = 1000, P_58
+      ' = 200, P_59 = 300, P_60 = 0, P_61 = 0 gives P_57 = 500 and P_62 = 500. If P_58 to P_61 add
+      ' up to more than P_56, P_62 comes out negative, because nothing clamps it.
+      Call SetPoleValue("P_62", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
     Else
       Call SetPoleValue("P_57", 0)
-      Call SetPoleValue("P_61", 0)
+      Call SetPoleValue("P_62", 0)
     End If
 
     Return lRet
@@ -293,10 +293,10 @@ Public Class CVat7K_14
     'Kwota podatku od wewnątrzwspólnotowego nabycia paliw silnikowych, podlegająca wpłacie w terminach, októrych mowa w art. 103 ust. 5a i 5b ustawy
     Call GetWrSprzDokumentyVat(lDecNetto, lDecPodatek, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
 
-    ' Both positions take the tax from the one query above, and Przelicz subtracts each of them
-    ' from P_41. A value here lowers P_41 by twice the amount.
+    ' P_38 takes the tax from the query above. P_39 is reset to 0 and can only be typed into the
+    ' field. Przelicz subtracts each of them from P_41.
     Call SetPoleValue("P_38", Format(lDecPodatek, "0")) 'sxm
-    Call SetPoleValue("P_39", Format(lDecPodatek, "0")) 'sxm
+    Call SetPoleValue("P_39", Format(0, "0")) 'sxm
 
     ' Always reset to 0 here. A surplus carried over from the previous return can only come from
     ' typing it into the field, which stays editable. Przelicz then includes it in P_51.
@@ -1348,8 +1348,7 @@ Public Class CVat7K_14
     lPoleFormularza.SpaceLeft = 700
     lSekcja.Pola.Add(lPoleFormularza)
 
-    ' Przelicz overwrites P_61 with the remainder of P_56, so a value typed here does not survive
-    ' a recalculation.
+    ' P_61 is entered by hand, and Przelicz counts it in P_57.
     lPoleFormularza = New CPoleFormularzaDec("P_61", 0, "### ### ##0") 'sxm
     lPoleFormularza.NewRow = False
     lPoleFormularza.SpaceLeft = 900
@@ -1726,8 +1725,7 @@ Public Class CVat7K_14
       End If
     End If
 
-    ' Written even when zero. The value is the one stored in the field, because Przelicz does not
-    ' set P_62.
+    ' Written even when zero. The value is the one Przelicz last stored in the field.
     lXmlEl = CType(lXmlElPozycje.AppendChild(lXmlDoc.CreateElement("P_62")), Xml.XmlElement)
     lXmlEl.InnerText = GetPoleXmlValue("P_62", eXmlFormat.XmlNone)
     ' The flags P_63 to P_67 and P_69 are left out entirely unless they read "1". A "0" is never
