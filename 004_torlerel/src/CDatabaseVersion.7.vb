@@ -297,8 +297,8 @@ Partial Public Class CDatabaseVersion
 #Region "SprFinKrs"
 
   ''' <summary>
-  ''' Only KwotaRBD1 is checked. The other eight columns are taken to exist whenever it does, so the
-  ''' nine must be added together. Needs tbSFKrsPozycjeBRZR, which Chk_v15_SprFinKrs creates.
+  ''' Only KwotaRBD1 is checked, so it is added last, once the other eight are in place. Needs
+  ''' tbSFKrsPozycjeBRZR, which Chk_v15_SprFinKrs creates.
   ''' </summary>
   Friend Function Chk_v15_SprFinKrs_IDPD() As CRet
     Dim lRet As New CRet()
@@ -307,16 +307,16 @@ Partial Public Class CDatabaseVersion
     lTableName = "tbSFKrsPozycjeBRZR"
     If lRet.BResult Then
       If Not lDbTools.ExistColumn(lTableName, "KwotaRBD1") Then
-        lRet = lDbTools.CreateColumn(lTableName, "KwotaRBD1", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTableName, "KwotaRBD2", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTableName, "KwotaRPD1", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTableName, "KwotaRPD2", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
+        lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KwotaRBD2", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KwotaRPD1", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "KwotaRPD2", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
 
-        lRet = lDbTools.CreateColumn(lTableName, "TypIDPD", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTableName, "Art", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
-        lRet = lDbTools.CreateColumn(lTableName, "Ust", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
-        lRet = lDbTools.CreateColumn(lTableName, "Pkt", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
-        lRet = lDbTools.CreateColumn(lTableName, "Lit", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "TypIDPD", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "Art", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "Ust", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "Pkt", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTableName, "Lit", CSqlDatabaseTools.eFieldType.varchar, 5, 0, False, "''")
+        If lRet.BResult Then lRet = lDbTools.CreateColumn(lTableName, "KwotaRBD1", CSqlDatabaseTools.eFieldType.money, 0, 0, False, "0")
       End If
     End If
 
