@@ -122,18 +122,18 @@ Partial Public Class CDatabaseVersion
       If Not lDbTools.ExistColumn(lTable, "IdTekstuStopki") Then lRet = lDbTools.CreateColumn(lTable, "IdTekstuStopki", CSqlDatabaseTools.eFieldType.int, 0, 0, True, "")
 
       If Not lDbTools.ExistColumn(lTable, "NewSection") Then lRet = lDbTools.CreateColumn(lTable, "NewSection", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
-      ' The three ForeColor columns are handled as one unit. Only R is checked, so a database that
-      ' has R but lacks G or B is left unchanged.
+      ' The three ForeColor columns are handled as one unit. Only R is checked, so R is added last,
+      ' only when G and B are in place.
       If Not lDbTools.ExistColumn(lTable, "ForeColorR") Then
-        lRet = lDbTools.CreateColumn(lTable, "ForeColorR", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTable, "ForeColorG", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
-        lRet = lDbTools.CreateColumn(lTable, "ForeColorB", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+        lRet = lDbTools.CreateColumnIfNotExist(lTable, "ForeColorG", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTable, "ForeColorB", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
+        If lRet.BResult Then lRet = lDbTools.CreateColumn(lTable, "ForeColorR", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "0")
       End If
       If Not lDbTools.ExistColumn(lTable, "BackColorR") Then
         ' A default of 255 in each channel gives white, while 0 in each channel above gives black.
-        lRet = lDbTools.CreateColumn(lTable, "BackColorR", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
-        lRet = lDbTools.CreateColumn(lTable, "BackColorG", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
-        lRet = lDbTools.CreateColumn(lTable, "BackColorB", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
+        lRet = lDbTools.CreateColumnIfNotExist(lTable, "BackColorG", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
+        If lRet.BResult Then lRet = lDbTools.CreateColumnIfNotExist(lTable, "BackColorB", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
+        If lRet.BResult Then lRet = lDbTools.CreateColumn(lTable, "BackColorR", CSqlDatabaseTools.eFieldType.int, 0, 0, False, "255")
       End If
       If Not lDbTools.ExistColumn(lTable, "UkryjDataWydruku") Then lRet = lDbTools.CreateColumn(lTable, "UkryjDataWydruku", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
       If Not lDbTools.ExistColumn(lTable, "UkryjNrStrony") Then lRet = lDbTools.CreateColumn(lTable, "UkryjNrStrony", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, "0")
