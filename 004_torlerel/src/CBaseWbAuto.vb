@@ -184,7 +184,7 @@ Public MustInherit Class CBaseWbAuto
 
     Private Function LoadFile(ByVal lStrFileName As String) As CRet
         Dim lRet As New CRet(False)
-        Dim lObjFS As FileStream
+        Dim lObjFS As FileStream = Nothing
         Dim lByteArray() As Byte
         Dim lIntReadBytes As Integer = 0
         Dim lIntFileLen As Integer = 0
@@ -229,6 +229,7 @@ Public MustInherit Class CBaseWbAuto
                 mvarInfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, "Nie można przeczytać zawartości pliku."))
             End If
         Catch ex As Exception
+            If lObjFS IsNot Nothing Then lObjFS.Close()
             lRet = New CRet(False, ex.Message)
             mvarInfoItems.Add(New CInfoListItem(CInfoListItem.eInfoType.Blad, ex.Message))
         End Try
