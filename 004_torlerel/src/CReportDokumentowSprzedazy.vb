@@ -86,11 +86,10 @@ Public Class CReportDokSprzDokFvKor
         ' Header fields are repeated on every position row next to the goods, unit and VAT rate
         ' data.
         lObjCmd.Command = "SELECT tbDokumentySprzedazy.IdMagazynu, tbDokumentySprzedazy.IdRodzajuDokumentu, tbDokumentySprzedazy.IdSposobuZaplaty, tbDokumentySprzedazy.IdKontrahenta, tbDokumentySprzedazy.IdOdbiorcy, tbDokumentySprzedazy.IdOkresu, tbDokumentySprzedazy.RokMiesiac, tbDokumentySprzedazy.DataDokumentu, tbDokumentySprzedazy.Ksiegi, tbPozycjeDokumentowSprzedazy.Id AS IdPozycjiDokumentu, tbPozycjeDokumentowSprzedazy.IdDokumentuSprzedazy, tbPozycjeDokumentowSprzedazy.IdTowaru, tbTowary.Nazwa AS NazwaTowaru, tbTowary.Opis AS OpisTowaru, tbTowary.Sort AS SortTowaru, tbTowary.ObslugaMagazynu, tbTowary.IdGrupyTowarow, tbTowary.Pkwiu, tbTowary.OpisDod AS OpisDodTowaru, tbTowary.Waga AS WagaTowaru, tbTowary.Precyzja, tbPozycjeDokumentowSprzedazy.Ilosc, tbPozycjeDokumentowSprzedazy.IdJm, tbJm.Nazwa AS NazwaJm, tbPozycjeDokumentowSprzedazy.CenaNetto, tbPozycjeDokumentowSprzedazy.CenaBrutto, tbPozycjeDokumentowSprzedazy.IdStawkiVat, tbStawkiVat.Nazwa AS NazwaStawkiVat, tbStawkiVat.Stawka AS StawkaStawkiVat, tbPozycjeDokumentowSprzedazy.WrNetto, tbPozycjeDokumentowSprzedazy.WrVat, tbPozycjeDokumentowSprzedazy.WrBrutto, tbPozycjeDokumentowSprzedazy.TypPozycji"
-        ' The filter is on the position column IdDokumentuSprzedazy. The RIGHT OUTER JOIN
-        ' therefore does not keep a document that has no positions: its null key never equals the
-        ' Id, and no rows are returned.
+        ' The filter is on the document Id, so the RIGHT OUTER JOIN keeps a document that has no
+        ' positions, with the position columns null.
         lObjCmd.From = "FROM  tbPozycjeDokumentowSprzedazy INNER JOIN tbTowary ON tbPozycjeDokumentowSprzedazy.IdTowaru = tbTowary.Id INNER JOIN tbJm ON tbPozycjeDokumentowSprzedazy.IdJm = tbJm.Id INNER JOIN tbStawkiVat ON tbPozycjeDokumentowSprzedazy.IdStawkiVat = tbStawkiVat.Id RIGHT OUTER JOIN tbDokumentySprzedazy ON tbPozycjeDokumentowSprzedazy.IdDokumentuSprzedazy = tbDokumentySprzedazy.Id"
-        lObjCmd.WhereItems.Add("IdDokumentuSprzedazy = " & mvarDokument.Id)
+        lObjCmd.WhereItems.Add("tbDokumentySprzedazy.Id = " & mvarDokument.Id)
         lObjTable.SqlCommand = lObjCmd
         Tables.Add(lObjTable)
 
