@@ -53,12 +53,10 @@ Public Class frmKartotekaKontaPoza
                     lObjSqlCommand.Command = "SELECT * "
                     lObjSqlCommand.From = "FROM V_ZAPISY_KONT_POZA"
                 Case CFiltrKartotekaKontaPoza.eTypGrupowania.Okresy
-                    ' IdDokumentu is in the grouping, so Kwota is summed per document within each
-                    ' period and type, not per period as a whole.
-                    lObjSqlCommand.Command = "SELECT     IdDokumentu, IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu, SUM(Kwota) AS Kwota"
+                    lObjSqlCommand.Command = "SELECT     IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu, SUM(Kwota) AS Kwota"
                     lObjSqlCommand.From = "FROM V_ZAPISY_KONT_POZA"
-                    lObjSqlCommand.GroupBy = "GROUP BY IdDokumentu, IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu"
-                    lObjSqlCommand.OrderBy = "ORDER BY RokMiesiac, IdTypuDokumentu, IdDokumentu"
+                    lObjSqlCommand.GroupBy = "GROUP BY IdOkresu, RokMiesiac, NazwaOkresu, IdTypuDokumentu, SymbolTypuDokumentu, NazwaTypuDokumentu"
+                    lObjSqlCommand.OrderBy = "ORDER BY RokMiesiac, IdTypuDokumentu"
             End Select
 
             ' Reading this property also changes the caption. The filter must hold an account, or
