@@ -116,6 +116,18 @@ Public Class RulesTests
                  End Sub)
     End Sub
 
+    ' Księgi > Dokumenty > Import (frmTxtImportFile, PVGalderel layout): a line outside a DOK header's
+    ' document, here entry lines before the first header, is stepped over and the reading ends.
+    <Fact>
+    Public Sub GalderelImportStepsOverLinesOutsideADocument()
+        Dim lObjFile As New CTxtImportFilePVGalderel
+        InPolish(Sub() Assert.True(lObjFile.CreateRowsCollection({"ZAP;WN;10.00;201-01;;1;Czynsz", "ZAK;MA;10.00;700-01;;2;Czynsz"}).BResult))
+        Dim lTask As Tasks.Task(Of CRet) = Tasks.Task.Run(Function() lObjFile.CreateDokumentyKsImport())
+        Assert.True(lTask.Wait(TimeSpan.FromSeconds(10)), "CreateDokumentyKsImport does not end")
+        Assert.True(lTask.Result.BResult)
+        Assert.Empty(lObjFile.Dokumenty)
+    End Sub
+
     ' Month bounds: days of a rent item's period (frmDokumentCzynszowy), the transfer-order filter
     ' (CFiltrPaczkiPolecenPrzelewu) and the monthly average of settlements (CDokumentRozliczenia).
     <Fact>
