@@ -139,4 +139,56 @@ Public Class RulesTests
         Assert.Equal(30, CApp.SredniaIloscDniNaMiesiac(New Date(2024, 1, 15), New Date(2024, 3, 2)))
     End Sub
 
+    ' Lokale.csv and the other files of Import danych (CImportDataTxt): a field holding a lone double
+    ' quote loses the quote and keeps the row's other fields.
+    <Fact>
+    Public Sub ImportDataRowWithUnmatchedQuote()
+        Dim lObjImport As New CImportDataTxt(New CBaseImportData.CImportDataParams)
+        Dim lObjMethod As Reflection.MethodInfo = GetType(CImportDataTxt).GetMethod("PrepareFileRowsText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim lRows() As String = CType(lObjMethod.Invoke(lObjImport, New Object() {New String() {"EW;12;Lokal 5 ""narożny;Długa 5"}}), String())
+        Assert.Equal("EW;12;Lokal 5 narożny;Długa 5", lRows(0))
+    End Sub
+
+    ' Meter readings (Rozliczenia > Import odczytów), FILA and Hydrolink files: a row with too few
+    ' fields is listed for the user, and the file is not refused with an index error.
+    <Fact>
+    Public Sub MeterReadingRowsWithTooFewFields()
+        Dim lStrFile As String = Path.GetTempFileName()
+        Try
+            File.WriteAllText(lStrFile, "A;B;C" & vbCrLf & "1;2;3;4", Text.Encoding.GetEncoding(1250))
+            For Each lObjImport As CBaseImportFileOdczyty In New CBaseImportFileOdczyty() {New CImportFileOdczytyFila(lStrFile), New CImportFileOdczytyHydrolink(lStrFile)}
+                Dim lRet As CRet = lObjImport.LoadFile()
+                Assert.False(lRet.BResult)
+                Assert.Equal(2, lObjImport.InfoList.Count)
+                Assert.StartsWith("Niezgodna ilość pól w wierszu nr 1!", CType(lObjImport.InfoList(1), CInfoListItem).Opis)
+                Assert.StartsWith("Niezgodna ilość pól w wierszu nr 2!", CType(lObjImport.InfoList(2), CInfoListItem).Opis)
+            Next
+        Finally
+            File.Delete(lStrFile)
+        End Try
+    End Sub
+
+    ' A vote or poll (tbGlosowania) saved without an attachment holds NULL in ZalBinaryData and
+    ' loads as a record without one.
+    <Fact>
+    Public Sub VotingWithoutAttachmentLoads()
+        Dim lObjTable As New DataTable("tbGlosowania")
+        For Each lStrCol As String In {"CrDateTime", "UpDateTime", "Data", "DataOd", "DataDo"}
+            lObjTable.Columns.Add(lStrCol, GetType(Date))
+        Next
+        For Each lStrCol As String In {"OwnerId", "Rodzaj", "Sposob", "Elvonix"}
+            lObjTable.Columns.Add(lStrCol, GetType(Integer))
+        Next
+        For Each lStrCol As String In {"Nazwa", "Opis", "Tresc", "ZalFileName"}
+            lObjTable.Columns.Add(lStrCol, GetType(String))
+        Next
+        lObjTable.Columns.Add("ZalBinaryData", GetType(Byte()))
+        lObjTable.Rows.Add(#3/1/2024#, #3/1/2024#, #3/1/2024#, #3/1/2024#, #3/31/2024#, 1, 0, 0, 0, "Uchwała nr 1/2024", "", "Treść uchwały", "", DBNull.Value)
+
+        Dim lObjGlosowanie As New CGlosowanie(New CDb)
+        GetType(CGlosowanie).GetMethod("FillObjectFromDb", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lObjGlosowanie, New Object() {lObjTable.Rows(0)})
+        Assert.Equal("Treść uchwały", lObjGlosowanie.Tresc)
+        Assert.False(lObjGlosowanie.IsZalacznik)
+    End Sub
+
 End Class
