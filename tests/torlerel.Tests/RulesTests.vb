@@ -191,4 +191,42 @@ Public Class RulesTests
         Assert.False(lObjGlosowanie.IsZalacznik)
     End Sub
 
+    ' Formulas of financial statement items (CBasePozycjaRaportu, CSFKrsBasePozycjaBRZR): * and / left to right.
+    <Fact>
+    Public Sub FormulaDivisionAndMultiplicationLeftToRight()
+        InPolish(Sub()
+                     Dim lObjTools As New CFormulaTools
+                     Dim lDecWynik As Decimal
+                     Assert.True(lObjTools.Calculate("8/2*2", lDecWynik).BResult)
+                     Assert.Equal(8D, lDecWynik)
+                 End Sub)
+    End Sub
+
+    ' A period filter switched on with no period (CFiltrRozliczenia, CFiltrFormularze) selects rows with no period.
+    <Fact>
+    Public Sub PeriodFilterWithoutPeriodSelectsRowsWithNoPeriod()
+        Dim lObjFiltr As New CFiltrOkres("IdOkresu", Nothing)
+        lObjFiltr.Is = True
+        Dim lObjCmd As New CSqlCommand
+        lObjFiltr.UpdateSqlCommand(lObjCmd)
+        Assert.Equal("IdOkresu IS NULL", lObjCmd.WhereItems(0))
+    End Sub
+
+    ' A transfer-order export file (CFormatEkspPP.GetLines): an empty first field keeps its column.
+    <Fact>
+    Public Sub TransferExportKeepsColumnAfterEmptyFirstField()
+        Dim lObjFormat As New CFormatEkspPP
+        lObjFormat.SeparatorTekstu = ""
+        ' The bank number of an ordering account not yet typed in is empty.
+        For Each lTyp As CPoleEkspPP.eTypWartosci In {CPoleEkspPP.eTypWartosci.NrRozliczZlec, CPoleEkspPP.eTypWartosci.KwotaWGroszach}
+            Dim lObjPole As New CPoleEkspPP(lObjFormat)
+            lObjPole.TypPola = CPoleEkspPP.eTypPola.Numeryczne
+            lObjPole.TypWartosci = lTyp
+            lObjFormat.Pola.Add(lObjPole)
+        Next
+        Dim lObjPaczka As New CPaczkaPolecenPrzelewu
+        lObjPaczka.PoleceniaPrzelewu.Add(New CPoleceniePrzelewu(lObjPaczka))
+        Assert.Equal(",0" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
+    End Sub
+
 End Class
