@@ -123,11 +123,15 @@ Public Class CTypVat
         ' example "102" for ZakupZwZeSprzOp.
         mvarRodzaj = lObjXmlElement.Item("Rodzaj").InnerText
         mvarTypPod = lObjXmlElement.Item("TypPod").InnerText
+        If lObjXmlElement.Item("ProcentOdliczenia") IsNot Nothing Then
+            mvarProcentOdliczenia = System.Xml.XmlConvert.ToDecimal(lObjXmlElement.Item("ProcentOdliczenia").InnerText)
+        End If
     End Sub
     Protected Overrides Sub SetXmlNode(ByVal lObjXmlDoc As System.Xml.XmlDocument, ByRef lObjXmlElement As System.Xml.XmlElement)
         MyBase.SetXmlNode(lObjXmlDoc, lObjXmlElement)
         lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "Rodzaj", CStr(CInt(mvarRodzaj))))
         lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "TypPod", CStr(CInt(mvarTypPod))))
+        lObjXmlElement.AppendChild(GetNewXmlElement(lObjXmlDoc, "ProcentOdliczenia", System.Xml.XmlConvert.ToString(mvarProcentOdliczenia)))
     End Sub
 #End Region
 
