@@ -272,10 +272,10 @@ Public Class CVat7_17
     Call GetWrSprzDokumentyVat(lWartNetto, lPodatekVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazZwrotOdlZwrKwotyKasRejArt111Ust6, -1D, -1D, Nothing)
     Call SetPoleValue("P_37", Format(lPodatekVat, "0"))
 
-    'Wartosc netto i podatek VAT z dowodow WNT sredkow transportu na potrzeby z wierszy 38 i 39
+    'Wartosc netto i podatek VAT z dowodow WNT sredkow transportu na potrzeby wiersza 38
     Call GetWrSprzDokumentyVat(lWartNetto, lPodatekVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1D, -1D, Nothing)
     Call SetPoleValue("P_38", Format(lPodatekVat, "0"))
-    Call SetPoleValue("P_39", Format(lPodatekVat, "0"))
+    Call SetPoleValue("P_39", Format(0, "0"))
 
     '#####################   D.ROZLICZENIE PODATKU NALICZONEGO   ################################
 
