@@ -42,7 +42,7 @@ Public Class CVat7_18
 
     ''' <summary>
     ''' Recalculates every derived field from the values now on the form: P_40, P_41, P_51, P_54,
-    ''' P_56, P_57 and P_61. The order is required. Section E reads P_41 and P_51 back from the
+    ''' P_56, P_57 and P_62. The order is required. Section E reads P_41 and P_51 back from the
     ''' fields, so the totals must be stored first. Every id read here must exist as a
     ''' CPoleFormularzaDec in PreparePola, or the CType cast throws.
     ''' </summary>
@@ -114,18 +114,18 @@ Public Class CVat7_18
         ' P_41=500 and P_55=50 give P_56=350. P_41=500 with P_51=500 and P_55=50 gives P_56=50.
         If ((CType(GetPole("P_51"), CPoleFormularzaDec).Value - CType(GetPole("P_41"), CPoleFormularzaDec).Value) >= 0) Then SetPoleValue("P_56", CType(GetPole("P_51"), CPoleFormularzaDec).Value - CType(GetPole("P_41"), CPoleFormularzaDec).Value + CType(GetPole("P_55"), CPoleFormularzaDec).Value) Else SetPoleValue("P_56", 0)
 
-        ' The refund fields are filled only when there is a surplus. P_57 is the sum of P_58, P_59
-        ' and P_60, and P_61 is what is left of P_56. For example, P_56=350, P_58=0, P_59=100 and
-        ' P_60=0 give P_57=100 and P_61=250. P_57 must be written before P_61, because P_61 reads
-        ' it back through GetPole.
+        ' The refund fields are filled only when there is a surplus. P_57 is the sum of P_58, P_59,
+        ' P_60 and P_61, and P_62 is what is left of P_56. For example, P_56=350, P_58=0, P_59=100,
+        ' P_60=0 and P_61=0 give P_57=100 and P_62=250. P_57 must be written before P_62, because
+        ' P_62 reads it back through GetPole.
         If (CType(GetPole("P_56"), CPoleFormularzaDec).Value > 0) Then
-            SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value)
-            SetPoleValue("P_61", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
+            SetPoleValue("P_57", CType(GetPole("P_58"), CPoleFormularzaDec).Value + CType(GetPole("P_59"), CPoleFormularzaDec).Value + CType(GetPole("P_60"), CPoleFormularzaDec).Value + CType(GetPole("P_61"), CPoleFormularzaDec).Value)
+            SetPoleValue("P_62", CType(GetPole("P_56"), CPoleFormularzaDec).Value - CType(GetPole("P_57"), CPoleFormularzaDec).Value)
         Else
             ' With no surplus both fields are zeroed, so values from an earlier recalculation do
             ' not remain on the form.
             SetPoleValue("P_57", 0)
-            SetPoleValue("P_61", 0)
+            SetPoleValue("P_62", 0)
         End If
 
         Return lRet
@@ -242,10 +242,10 @@ Public Class CVat7_18
         GetWrSprzDokumentyVat(lDecRazemNetto, lDecRazemVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazZwrotOdlZwrKwotyKasRejArt111Ust6, -1, -1, Nothing)
         SetPoleValue("P_37", Format(lDecRazemVat, "0"))
 
-        '38, 39
+        '38
         GetWrSprzDokumentyVat(lDecRazemNetto, lDecRazemVat, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
         SetPoleValue("P_38", Format(lDecRazemVat, "0"))
-        SetPoleValue("P_39", Format(lDecRazemVat, "0"))
+        SetPoleValue("P_39", Format(0, "0"))
 
         ' dane zakupowe
         '42
@@ -988,7 +988,7 @@ Public Class CVat7_18
         lPole.NewRow = False : lPole.SpaceLeft = 900 - lIntCellWidthNumberMarginLeft
         lSekcja.Pola.Add(lPole)
 
-        ' P_58 starts a new row, so the four refund amounts sit under their labels. P_58 to P_60
+        ' P_58 starts a new row, so the four refund amounts sit under their labels. P_58 to P_61
         ' are editable and are summed into P_57.
         lPole = New CPoleFormularzaDec("P_58", 0, "### ### ##0")
         lPole.NewRow = True : lPole.SpaceLeft = 250
