@@ -262,11 +262,11 @@ Public Class CVat7_19
         GetWrSprzDokumentyVat(lPrzychody, lRozchody, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazZwrotOdlZwrKwotyKasRejArt111Ust6, -1, -1, Nothing)
         SetPoleValue("P_37", Format(lRozchody, "0"))
 
-        ' Both P_38 and P_39 receive the tax amount from this one call. Przelicz subtracts both
+        ' P_38 receives the tax amount from this call. P_39 is reset to 0; Przelicz subtracts both
         ' from P_41.
         GetWrSprzDokumentyVat(lPrzychody, lRozchody, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
         SetPoleValue("P_38", Format(lRozchody, "0"))
-        SetPoleValue("P_39", Format(lRozchody, "0"))
+        SetPoleValue("P_39", Format(0, "0"))
 
         ' The surplus carried from the previous return is not looked up here. The field starts at
         ' 0, stays editable, and Przelicz includes whatever the user types into P_51.
