@@ -256,7 +256,7 @@ Public Class CVat7_20
 		Call GetWrSprzDokumentyVat(CurBaseDec, CurVatDec, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewnWspNabSrTranspArt103Ust3_Ust4, -1, -1, Nothing)
 
 		SetPoleValue("P_38", Format(CurVatDec, "0"))
-		SetPoleValue("P_39", Format(CurVatDec, "0"))
+		SetPoleValue("P_39", Format(0, "0"))
 
 		'43,44,46,47,48,49,50
 
