@@ -120,4 +120,19 @@ Public Class CoreTests
         Assert.Equal(2, lColl(1))
     End Sub
 
+    ' Attachments opened for viewing (frmPrzesylkaEmail, frmGlosowanie and others) go to temp files
+    ' named by CTempFile; two opened in the same second keep their own contents.
+    <Fact>
+    Public Sub TempFilesMadeTogetherKeepTheirOwnBytes()
+        Dim lFirst As New CTempFile(New Byte() {1, 2, 3}, ".bin")
+        Dim lSecond As New CTempFile(New Byte() {9}, ".bin")
+        Try
+            Assert.Equal(New Byte() {1, 2, 3}, lFirst.Bytes)
+            Assert.Equal(New Byte() {9}, lSecond.Bytes)
+        Finally
+            IO.File.Delete(lFirst.TempPathAndFileName)
+            IO.File.Delete(lSecond.TempPathAndFileName)
+        End Try
+    End Sub
+
 End Class

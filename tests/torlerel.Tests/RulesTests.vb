@@ -229,4 +229,27 @@ Public Class RulesTests
         Assert.Equal(",0" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
     End Sub
 
+    ' Totals of the VAT-7 returns (Przelicz): a surplus brought forward in P_42 is split into the
+    ' refund P_57, the sum of the refund terms typed in, and the rest carried forward. Where P_61 is
+    ' the 180-day term, the rest goes to P_62; VAT-7K(11) has three terms and carries in P_61.
+    <Fact>
+    Public Sub VatReturnSplitsTheSurplusIntoRefundAndCarryForward()
+        For Each lForm As CBaseFormularz In New CBaseFormularz() {New CVat7K_14, New CVat7K_12, New CVat7_18}
+            lForm.PreparePola()
+            lForm.SetPoleValue("P_42", "1000")
+            lForm.SetPoleValue("P_61", "300")
+            lForm.Przelicz()
+            Assert.Equal(300D, CType(lForm.GetPole("P_61"), CPoleFormularzaDec).Value)
+            Assert.Equal(300D, CType(lForm.GetPole("P_57"), CPoleFormularzaDec).Value)
+            Assert.Equal(700D, CType(lForm.GetPole("P_62"), CPoleFormularzaDec).Value)
+        Next
+        Dim lK11 As New CVat7K_11
+        lK11.PreparePola()
+        lK11.SetPoleValue("P_42", "1000")
+        lK11.SetPoleValue("P_59", "300")
+        lK11.Przelicz()
+        Assert.Equal(300D, CType(lK11.GetPole("P_57"), CPoleFormularzaDec).Value)
+        Assert.Equal(700D, CType(lK11.GetPole("P_61"), CPoleFormularzaDec).Value)
+    End Sub
+
 End Class
