@@ -482,11 +482,11 @@ Public NotInheritable Class frmDokumentSprzedazy
                     lObjRet = lObjPozDokSprz.AllowDelete
 
                     If lObjRet.BResult Then
-                        ' For warehouse-tracked products the whole line on the warehouse document
+                        ' For warehouse-tracked products with a warehouse document, the whole line on the warehouse document
                         ' (eTypDelete.Wszystko) is removed before the sales line. Each step runs
                         ' only when the previous one succeeded, so a refused warehouse delete
                         ' leaves the sales line in place.
-                        If lObjPozDokSprz.Towar.ObslugaMagazynu = CApp.YesNo.Yes Then
+                        If lObjPozDokSprz.Towar.ObslugaMagazynu = CApp.YesNo.Yes AndAlso Not IsNothing(lObjDokSprz.DokumentMagazynowy) Then
                             lObjRet = lObjDokSprz.DokumentMagazynowy.AllowDeleteTowar(lObjPozDokSprz.Towar)
                             If lObjRet.BResult Then
                                 lObjRet = lObjDokSprz.DokumentMagazynowy.DeleteTowar(lObjPozDokSprz.Towar, CDokumentMagazynowy.eTypDelete.Wszystko)
