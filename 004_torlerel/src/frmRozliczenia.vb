@@ -322,7 +322,7 @@ Public Class frmRozliczenia
                                     ' When a document cannot be deleted, the user chooses. Yes
                                     ' goes on to the next document with the wait cursor restored;
                                     ' No leaves the loop.
-                                    Select Case MsgBox("Nie można usunąć dokumentu " & lObjDokumentRozliczenia.NrDokumentu & "! Kontynuować ?", vbQuestion + vbCritical + vbYesNo, "Usuwanie")
+                                    Select Case MsgBox("Nie można usunąć dokumentu " & lObjDokumentRozliczenia.NrDokumentu & "! Kontynuować ?", vbCritical + vbYesNo, "Usuwanie")
                                         Case MsgBoxResult.Yes
                                             Cursor.Current = Cursors.WaitCursor
 
@@ -464,7 +464,7 @@ Public Class frmRozliczenia
                 lObjRozliczenie = Me.GetDbItemAtRow(DtGrid.CurrentRowIndex)
                 If Not IsNothing(lObjRozliczenie) Then
                     If MsgBox("Uwaga! Funkcja serwisowa. Upewnij się, że masz aktualną kopię ewidencji. Przed uruchomieniem skontaktuj się producentem oprogramowania! Uruchomić?",
-                              vbQuestion + vbCritical + vbYesNo + vbDefaultButton2, "Aktualizacja dat odczytów") = vbYes Then
+                              vbCritical + vbYesNo + vbDefaultButton2, "Aktualizacja dat odczytów") = vbYes Then
 
                         ' For the selected settlement only, this copies each settlement document's
                         ' DataDo onto every meter reading linked to that document.
