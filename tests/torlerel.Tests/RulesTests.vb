@@ -252,4 +252,52 @@ Public Class RulesTests
         Assert.Equal(700D, CType(lK11.GetPole("P_61"), CPoleFormularzaDec).Value)
     End Sub
 
+    ' A text field of a transfer export format (CFormatEkspPP) with equal minimum and maximum length is
+    ' written at exactly that length: padded with spaces, or cut.
+    <Fact>
+    Public Sub TransferExportFixedLengthTextField()
+        Dim lObjPole As New CPoleEkspPP(New CFormatEkspPP)
+        lObjPole.TypPola = CPoleEkspPP.eTypPola.Tekst
+        lObjPole.TypWartosci = CPoleEkspPP.eTypWartosci.NazwaBenef
+        lObjPole.MinDlugosc = 8
+        lObjPole.MaxDlugosc = 8
+        Dim lObjPrzelew As New CPoleceniePrzelewu
+        lObjPrzelew.NazwaBenef = "Jan"
+        Assert.Equal("Jan     ", lObjPole.GetValueFromPrzelew(lObjPrzelew))
+        lObjPrzelew.NazwaBenef = "Spółdzielnia Mieszkaniowa"
+        Assert.Equal("Spółdzie", lObjPole.GetValueFromPrzelew(lObjPrzelew))
+    End Sub
+
+    ' Automatic numbering of a ledger statement (CZestawienieKs): top-level items are numbered by their
+    ' position, and sub-items carry their parent's number.
+    <Fact>
+    Public Sub StatementAutoNumbering()
+        Dim lObjZest As New CZestawienieKs
+        Dim lObjPozycje As New CPozycjeZestawieniaKs(lObjZest)
+        Dim lObjPierwsza As New CPozycjaZestawieniaKs(lObjZest)
+        lObjPozycje.Add(lObjPierwsza)
+        Dim lObjDruga As New CPozycjaZestawieniaKs(lObjZest)
+        lObjPozycje.Add(lObjDruga)
+        Dim lObjPodpozycje As New CPozycjeZestawieniaKs(lObjDruga)
+        Dim lObjPodpozycja As New CPozycjaZestawieniaKs(lObjDruga)
+        lObjPodpozycje.Add(lObjPodpozycja)
+        Assert.Equal("1.", lObjPierwsza.Lp)
+        Assert.Equal("2.", lObjDruga.Lp)
+        Assert.Equal("2.1.", lObjPodpozycja.Lp)
+    End Sub
+
+    ' Radio fields of one group in a form section (CSekcjaFormularza): choosing one clears the others, so
+    ' the exported form carries a single choice.
+    <Fact>
+    Public Sub FormRadioGroupKeepsOneChoice()
+        Dim lObjSekcja As New CSekcjaFormularza
+        Dim lObjA As New CPoleFormularzaYesNoRb("A", CApp.YesNo.Yes, "a", "G")
+        Dim lObjB As New CPoleFormularzaYesNoRb("B", CApp.YesNo.No, "b", "G")
+        lObjSekcja.Pola.Add(lObjA)
+        lObjSekcja.Pola.Add(lObjB)
+        lObjB.Value = CApp.YesNo.Yes
+        Assert.Equal(CApp.YesNo.No, lObjA.Value)
+        Assert.Equal("false", lObjA.XmlValue())
+    End Sub
+
 End Class
