@@ -60,6 +60,7 @@ Public Class CImportWbFileBankPocztowyZb
                     lIntCursorPosition = lIntStartQuoteMark + 1
                     If lIntStartQuoteMark > 0 Then
                         lIntEndQuoteMark = InStr(lIntCursorPosition, lStr, """")
+                        If lIntEndQuoteMark = 0 Then Exit Do
                         lIntCursorPosition = lIntEndQuoteMark + 1
 
                         lStr = Mid(lStr, 1, lIntStartQuoteMark - 1) & Mid(lStr, lIntStartQuoteMark, lIntEndQuoteMark - lIntStartQuoteMark + 1).Replace(",", " ") & Mid(lStr, lIntEndQuoteMark + 1)
