@@ -106,10 +106,11 @@ Public Class CImportWbFileBph01
     ''' <summary>
     ''' Returns the 26-character dictionary account number ending in lStrID under a bank account
     ''' with the given main number, e.g. ID "4567" matches one ending in "4567". Returns an empty
-    ''' string when nothing is found or the query fails.
+    ''' string when lStrID is empty, nothing is found or the query fails.
     ''' </summary>
     Private Function GetNrRachunku(ByVal lStrID As String, lStrNrRachunkuGlownego As String) As String
         Dim lstrTmp As String = ""
+        If lStrID = "" Then Return lstrTmp
         Try
             lstrTmp = Convert.ToString(ObjApp.Db.ExecuteScalar("SELECT tbRachunkiBankowePozycjiSlownika.NrRachunku FROM  tbRachunkiBankowePozycjiSlownika INNER JOIN tbRachunkiBankowe ON tbRachunkiBankowePozycjiSlownika.IdRachunkuBankowego = tbRachunkiBankowe.Id WHERE (RIGHT(tbRachunkiBankowePozycjiSlownika.NrRachunku, " & Len(lStrID) & ") = '" & Replace(lStrID, "'", "''") & "') AND (LEN(tbRachunkiBankowePozycjiSlownika.NrRachunku) = 26) AND (tbRachunkiBankowe.NrRachunkuGl = '" & Replace(lStrNrRachunkuGlownego, "'", "''") & "')"))
         Catch ex As Exception
