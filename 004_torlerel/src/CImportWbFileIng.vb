@@ -39,6 +39,7 @@ Public Class CImportWbFileIng
                     lIntSearch = lIntStart + 1
                     If lIntStart > 0 Then
                         lIntEnd = InStr(lIntSearch, lStrRow, """")
+                        If lIntEnd = 0 Then Exit Do
                         lIntSearch = lIntEnd + 1
                         lStrRow = Mid(lStrRow, 1, lIntStart - 1) & Mid(lStrRow, lIntStart, lIntEnd - lIntStart + 1).Replace(mvarSeparator, " ") & Mid(lStrRow, lIntEnd + 1)
                     End If
