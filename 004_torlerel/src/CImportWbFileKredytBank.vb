@@ -36,6 +36,7 @@ Public Class CImportWbFileKredytBank
                     lIntSearch = lIntStart + 1
                     If lIntStart > 0 Then
                         lIntEnd = InStr(lIntSearch, lStrRow, """")
+                        If lIntEnd = 0 Then Exit Do
                         lIntSearch = lIntEnd + 1
                         lStrRow = Mid(lStrRow, 1, lIntStart - 1) & Mid(lStrRow, lIntStart, lIntEnd - lIntStart + 1).Replace(",", " ") & Mid(lStrRow, lIntEnd + 1)
                     End If
