@@ -26,9 +26,9 @@ Public Class CImportWbFileMilleniumSch04
             For lintPoz = lFileRows.GetLowerBound(0) To lFileRows.GetUpperBound(0)
                 strLineIn = lFileRows(lintPoz)
 
-                ' A line shorter than two characters ends the whole parse, so any lines after it
-                ' are ignored.
-                If Len(strLineIn) < 2 Then Exit For
+                ' A line shorter than two characters once trimmed ends the whole parse, so any
+                ' lines after it are ignored.
+                If Len(Trim(strLineIn)) < 2 Then Exit For
 
                 ' Drops the outer quotes of the trimmed line so that splitting on
                 ' quote-comma-quote gives bare fields, e.g. "a","b" becomes a","b and splits into
