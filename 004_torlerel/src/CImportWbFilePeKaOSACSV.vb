@@ -39,6 +39,8 @@ Public Class CImportWbFilePeKaOSACSV
 
                     If lintIdxIn > 0 And lintIdxOut > 0 Then
                         strLineIn = Left(strLineIn, lintIdxIn - 1) & Mid(strLineIn, lintIdxIn + 1, lintIdxOut - 1).Replace(";", "") & Mid(strLineIn, lintIdxIn + lintIdxOut + 1)
+                    Else
+                        Exit While
                     End If
                 End While
 
