@@ -94,11 +94,13 @@ Public NotInheritable Class CImportWbFilePekaoCollect
     End Function
     ''' <summary>
     ''' Finds a 26-character virtual account under the given main account whose ending equals
-    ''' lStrID. Returns an empty string when nothing matches or when the query fails, because the
-    ''' error is swallowed. Quotes are doubled before being put into the SQL text.
+    ''' lStrID. Returns an empty string when lStrID is empty, nothing matches or the query fails,
+    ''' because the error is swallowed. Quotes are doubled before being put into the SQL text.
     ''' </summary>
     Private Function GetNrRachunku(ByVal lStrID As String, ByVal lStrNrRachunkuGlownego As String) As String
         Dim lStrNrRachunkuWirtualnego As String = ""
+
+        If lStrID = "" Then Return lStrNrRachunkuWirtualnego
 
         Try
             lStrNrRachunkuWirtualnego = Convert.ToString(ObjApp.Db.ExecuteScalar("SELECT tbRachunkiBankowePozycjiSlownika.NrRachunku FROM  tbRachunkiBankowePozycjiSlownika INNER JOIN tbRachunkiBankowe ON tbRachunkiBankowePozycjiSlownika.IdRachunkuBankowego = tbRachunkiBankowe.Id WHERE (RIGHT(tbRachunkiBankowePozycjiSlownika.NrRachunku, " & Len(lStrID) & ") = '" & Replace(lStrID, "'", "''") & "') AND (LEN(tbRachunkiBankowePozycjiSlownika.NrRachunku) = 26) AND (tbRachunkiBankowe.NrRachunkuGl = '" & Replace(lStrNrRachunkuGlownego, "'", "''") & "')"))
