@@ -40,6 +40,7 @@ Public Class CImportWbFilePkoBpPelny
                     lStartPos = lLngPos1 + 1
                     If lLngPos1 > 0 Then
                         lLngPos2 = InStr(lStartPos, lRowString, """")
+                        If lLngPos2 = 0 Then Exit Do
                         lStartPos = lLngPos2 + 1
 
                         lRowString = Mid(lRowString, 1, lLngPos1 - 1) & Mid(lRowString, lLngPos1, lLngPos2 - lLngPos1 + 1).Replace(",", " ") & Mid(lRowString, lLngPos2 + 1)
