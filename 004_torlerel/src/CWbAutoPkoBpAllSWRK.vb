@@ -42,6 +42,7 @@ Public Class CWbAutoPkoBpAllSWRK
             lIntIndex = lIntStartPos + 1
             If lIntStartPos > 0 Then
                 lIntEndPos = InStr(lIntIndex, lStrRowText, Chr(34))
+                If lIntEndPos = 0 Then Exit Do
                 lIntIndex = lIntEndPos + 1
                 lStrRowText = Mid(lStrRowText, 1, lIntStartPos - 1) + Mid(lStrRowText, lIntStartPos, lIntEndPos - lIntStartPos + 1).Replace(",", " ") + Mid(lStrRowText, lIntEndPos + 1)
             End If
