@@ -42,8 +42,8 @@ Public MustInherit Class CXmlDoc
 
         ''' <summary>
         ''' In a custom format T and Z are literals and no time zone conversion happens, so Value
-        ''' must already be UTC. For example, 14:05:09 is written as ...T14:05:09Z. The colons
-        ''' follow the current culture's time separator.
+        ''' must already be UTC. For example, 14:05:09 is written as ...T14:05:09Z. The invariant
+        ''' culture is used, so the colons do not depend on the thread culture.
         ''' </summary>
         Protected Format As String = "yyyy-MM-ddTHH:mm:ssZ"
         Public Sub New(ByVal lName As String, Optional ByVal lFormat As String = "yyyy-MM-ddTHH:mm:ssZ")
@@ -59,7 +59,7 @@ Public MustInherit Class CXmlDoc
 
         'protected
         Protected Overrides Sub WriteValueAsXml(writer As XmlWriter)
-            writer.WriteString(Value.ToString(Format))
+            writer.WriteString(Value.ToString(Format, Globalization.CultureInfo.InvariantCulture))
         End Sub
 
 
@@ -91,7 +91,7 @@ Public MustInherit Class CXmlDoc
 
         'protected
         Protected Overrides Sub WriteValueAsXml(writer As XmlWriter)
-            writer.WriteString(Value.ToString(Format))
+            writer.WriteString(Value.ToString(Format, Globalization.CultureInfo.InvariantCulture))
         End Sub
 
         Public Shared Function Create(lXmlParentNode As XmlNode, lXmlDocElement As CXmlDocElementValueDateTime) As CXmlDocElementValueDateTime
