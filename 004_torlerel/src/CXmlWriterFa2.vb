@@ -222,7 +222,7 @@ Public Class CXmlWriterFa2
         writer.WriteStartElement("DataWytworzeniaFa")
         ' This is local time with no zone offset and whole seconds only. The unquoted T is not a
         ' format specifier, so it is written literally between date and time.
-        writer.WriteString(Now.ToString("yyyy-MM-ddTHH:mm:ss"))
+        writer.WriteString(Now.ToString("yyyy-MM-ddTHH:mm:ss", Globalization.CultureInfo.InvariantCulture))
         writer.WriteEndElement()
 
         writer.WriteEndElement() '' koniec Naglowek
