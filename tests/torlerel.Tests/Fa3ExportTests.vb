@@ -93,6 +93,17 @@ Public Class Fa3ExportTests
         Assert.Equal("", lDok.HtmlPreview)
     End Sub
 
+    ' The VAT summary of an invoice with a reverse-charge line (no rate) and a 23% line: the 23% line
+    ' finds its own position.
+    <Fact>
+    Public Sub VatSummaryMixesReverseChargeAndRatedLines()
+        Dim lObjStawka As New CStawkaVat(mvarApp.Db)
+        Dim lCol As New CKsefTools.CPozycjeVatFa3(Nothing)
+        lCol.Add(New CKsefTools.CPozycjaVatFa3(Nothing, 100D, 0D))
+        lCol.Add(New CKsefTools.CPozycjaVatFa3(lObjStawka, 200D, 46D))
+        Assert.Same(lCol(1), lCol.GetPozycja(lObjStawka))
+    End Sub
+
     ' The invoice number (P_2) of a document in a yearly period (Miesiac 0) is the one it holds, not one
     ' generated; a sales or warehouse document not yet numbered reads an empty number.
     <Fact>

@@ -22,6 +22,7 @@ Public Class ImportWbTests
     Private Const NAME As String = "Zofia Gąsior-Śliwa"
 
     Private ReadOnly mvarObjApp As CApp = MdlMain.ObjApp
+    Private ReadOnly mvarTempFiles As New List(Of String)
 
     Public Sub New()
         ' CImportWb's period and register read ObjApp.Db, as after Main.
@@ -30,10 +31,28 @@ Public Class ImportWbTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MdlMain.ObjApp = mvarObjApp
+        For Each lStrFile As String In mvarTempFiles
+            File.Delete(lStrFile)
+        Next
     End Sub
 
     Private Shared Function Wb(ByVal lFormat As F, ByVal lStrFile As String) As CImportWb
         Return New CImportWb With {.FormatPliku = lFormat, .File = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "ImportWb", lStrFile)}
+    End Function
+
+    ''' <summary>
+    ''' The format's file with one piece of text replaced, written to a temporary file. Latin-1
+    ''' maps every byte to one character, so the rest of the file keeps its bytes.
+    ''' </summary>
+    Private Function WbChanged(ByVal lFormat As F, ByVal lStrFile As String, ByVal lStrFind As String, ByVal lStrReplace As String) As CImportWb
+        Dim lObjLatin1 As Text.Encoding = Text.Encoding.GetEncoding(28591)
+        Dim lObjWb As CImportWb = Wb(lFormat, lStrFile)
+        Dim lStrText As String = lObjLatin1.GetString(File.ReadAllBytes(lObjWb.File))
+        Assert.Contains(lStrFind, lStrText)
+        lObjWb.File = Path.GetTempFileName()
+        mvarTempFiles.Add(lObjWb.File)
+        File.WriteAllBytes(lObjWb.File, lObjLatin1.GetBytes(lStrText.Replace(lStrFind, lStrReplace)))
+        Return lObjWb
     End Function
 
     ''' <summary>
@@ -235,6 +254,30 @@ Public Class ImportWbTests
         Dim lObj As New CImportWbFileWBSChelmExpTrans(Wb(F.WBS_CHELM_EXP_TRANS, "WBSChelmExpTrans.txt"))
         AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, NAME & " Czynsz 03/2024 za: 33 1090 0003 3333 3333 3333 0005", VIRT, PAYER, MAIN)
         AssertRejected(lObj, "Wiersz=2; ZERO; ")
+    End Sub
+
+    ' --- Rows that once aborted the whole file ---
+
+    <Fact>
+    Public Sub BlankPaddedRow_EndsTheRowsRead()
+        Dim lObj As CImportWbFile = New CImportWbFileMillenium01(WbChanged(F.MILLENNIUM01, "Millenium01.txt", vbCrLf & """KONIEC", vbCrLf & "  " & vbCrLf & """KONIEC"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, "Czynsz 03/2024;" & NAME, VIRT, PAYER, MAIN)
+        lObj = New CImportWbFileMilleniumSch04(WbChanged(F.MILLENIUM_SCH_04, "MilleniumSch04.txt", vbCrLf & """1"",""2"",""3"",""4"",""5"",""20,00""", vbCrLf & "  " & vbCrLf & """1"",""2"",""3"",""4"",""5"",""20,00"""))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, NAME & ";Czynsz 03/2024", VIRT, PAYER, MAIN)
+    End Sub
+
+    <Fact>
+    Public Sub UnclosedQuote_IsReadAsText()
+        Dim lObj As CImportWbFile = New CImportWbFileNordea01(WbChanged(F.Nordea, "Nordea.txt", "Czynsz 03/2024", "Czynsz ""03/2024"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, "Czynsz 03/2024", VIRT, VIRT, MAIN)
+        lObj = New CImportWbFileBgz(WbChanged(F.BGZ, "Bgz.txt", "Czynsz 03/2024", "Czynsz ""03/2024"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, "Czynsz 03/2024", VIRT, PAYER, "")
+    End Sub
+
+    <Fact>
+    Public Sub Bgz_ReadsRowWithoutDescriptionField()
+        Dim lObj As New CImportWbFileBgz(WbChanged(F.BGZ, "Bgz.txt", ",Czynsz 03/2024", ""))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, "", VIRT, PAYER, "")
     End Sub
 
 End Class
