@@ -116,6 +116,18 @@ Public Class RulesTests
                  End Sub)
     End Sub
 
+    ' Księgi > Dokumenty > Import (frmTxtImportFile, PVGalderel layout): a line outside a DOK header's
+    ' document, here entry lines before the first header, is stepped over and the reading ends.
+    <Fact>
+    Public Sub GalderelImportStepsOverLinesOutsideADocument()
+        Dim lObjFile As New CTxtImportFilePVGalderel
+        InPolish(Sub() Assert.True(lObjFile.CreateRowsCollection({"ZAP;WN;10.00;201-01;;1;Czynsz", "ZAK;MA;10.00;700-01;;2;Czynsz"}).BResult))
+        Dim lTask As Tasks.Task(Of CRet) = Tasks.Task.Run(Function() lObjFile.CreateDokumentyKsImport())
+        Assert.True(lTask.Wait(TimeSpan.FromSeconds(10)), "CreateDokumentyKsImport does not end")
+        Assert.True(lTask.Result.BResult)
+        Assert.Empty(lObjFile.Dokumenty)
+    End Sub
+
     ' Month bounds: days of a rent item's period (frmDokumentCzynszowy), the transfer-order filter
     ' (CFiltrPaczkiPolecenPrzelewu) and the monthly average of settlements (CDokumentRozliczenia).
     <Fact>
@@ -125,6 +137,167 @@ Public Class RulesTests
         Assert.Equal(New Date(2023, 12, 31, 23, 59, 59), PVLastDateOfMonth(New Date(2023, 12, 31, 23, 59, 59)))
         Assert.Equal(29L, DateDiff(DateInterval.Day, PVFirstDateOfMonth(New Date(2024, 2, 10)), PVLastDateOfMonth(New Date(2024, 2, 20))) + 1)
         Assert.Equal(30, CApp.SredniaIloscDniNaMiesiac(New Date(2024, 1, 15), New Date(2024, 3, 2)))
+    End Sub
+
+    ' Lokale.csv and the other files of Import danych (CImportDataTxt): a field holding a lone double
+    ' quote loses the quote and keeps the row's other fields.
+    <Fact>
+    Public Sub ImportDataRowWithUnmatchedQuote()
+        Dim lObjImport As New CImportDataTxt(New CBaseImportData.CImportDataParams)
+        Dim lObjMethod As Reflection.MethodInfo = GetType(CImportDataTxt).GetMethod("PrepareFileRowsText", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim lRows() As String = CType(lObjMethod.Invoke(lObjImport, New Object() {New String() {"EW;12;Lokal 5 ""narożny;Długa 5"}}), String())
+        Assert.Equal("EW;12;Lokal 5 narożny;Długa 5", lRows(0))
+    End Sub
+
+    ' Meter readings (Rozliczenia > Import odczytów), FILA and Hydrolink files: a row with too few
+    ' fields is listed for the user, and the file is not refused with an index error.
+    <Fact>
+    Public Sub MeterReadingRowsWithTooFewFields()
+        Dim lStrFile As String = Path.GetTempFileName()
+        Try
+            File.WriteAllText(lStrFile, "A;B;C" & vbCrLf & "1;2;3;4", Text.Encoding.GetEncoding(1250))
+            For Each lObjImport As CBaseImportFileOdczyty In New CBaseImportFileOdczyty() {New CImportFileOdczytyFila(lStrFile), New CImportFileOdczytyHydrolink(lStrFile)}
+                Dim lRet As CRet = lObjImport.LoadFile()
+                Assert.False(lRet.BResult)
+                Assert.Equal(2, lObjImport.InfoList.Count)
+                Assert.StartsWith("Niezgodna ilość pól w wierszu nr 1!", CType(lObjImport.InfoList(1), CInfoListItem).Opis)
+                Assert.StartsWith("Niezgodna ilość pól w wierszu nr 2!", CType(lObjImport.InfoList(2), CInfoListItem).Opis)
+            Next
+        Finally
+            File.Delete(lStrFile)
+        End Try
+    End Sub
+
+    ' A vote or poll (tbGlosowania) saved without an attachment holds NULL in ZalBinaryData and
+    ' loads as a record without one.
+    <Fact>
+    Public Sub VotingWithoutAttachmentLoads()
+        Dim lObjTable As New DataTable("tbGlosowania")
+        For Each lStrCol As String In {"CrDateTime", "UpDateTime", "Data", "DataOd", "DataDo"}
+            lObjTable.Columns.Add(lStrCol, GetType(Date))
+        Next
+        For Each lStrCol As String In {"OwnerId", "Rodzaj", "Sposob", "Elvonix"}
+            lObjTable.Columns.Add(lStrCol, GetType(Integer))
+        Next
+        For Each lStrCol As String In {"Nazwa", "Opis", "Tresc", "ZalFileName"}
+            lObjTable.Columns.Add(lStrCol, GetType(String))
+        Next
+        lObjTable.Columns.Add("ZalBinaryData", GetType(Byte()))
+        lObjTable.Rows.Add(#3/1/2024#, #3/1/2024#, #3/1/2024#, #3/1/2024#, #3/31/2024#, 1, 0, 0, 0, "Uchwała nr 1/2024", "", "Treść uchwały", "", DBNull.Value)
+
+        Dim lObjGlosowanie As New CGlosowanie(New CDb)
+        GetType(CGlosowanie).GetMethod("FillObjectFromDb", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lObjGlosowanie, New Object() {lObjTable.Rows(0)})
+        Assert.Equal("Treść uchwały", lObjGlosowanie.Tresc)
+        Assert.False(lObjGlosowanie.IsZalacznik)
+    End Sub
+
+    ' Formulas of financial statement items (CBasePozycjaRaportu, CSFKrsBasePozycjaBRZR): * and / left to right.
+    <Fact>
+    Public Sub FormulaDivisionAndMultiplicationLeftToRight()
+        InPolish(Sub()
+                     Dim lObjTools As New CFormulaTools
+                     Dim lDecWynik As Decimal
+                     Assert.True(lObjTools.Calculate("8/2*2", lDecWynik).BResult)
+                     Assert.Equal(8D, lDecWynik)
+                 End Sub)
+    End Sub
+
+    ' A period filter switched on with no period (CFiltrRozliczenia, CFiltrFormularze) selects rows with no period.
+    <Fact>
+    Public Sub PeriodFilterWithoutPeriodSelectsRowsWithNoPeriod()
+        Dim lObjFiltr As New CFiltrOkres("IdOkresu", Nothing)
+        lObjFiltr.Is = True
+        Dim lObjCmd As New CSqlCommand
+        lObjFiltr.UpdateSqlCommand(lObjCmd)
+        Assert.Equal("IdOkresu IS NULL", lObjCmd.WhereItems(0))
+    End Sub
+
+    ' A transfer-order export file (CFormatEkspPP.GetLines): an empty first field keeps its column.
+    <Fact>
+    Public Sub TransferExportKeepsColumnAfterEmptyFirstField()
+        Dim lObjFormat As New CFormatEkspPP
+        lObjFormat.SeparatorTekstu = ""
+        ' The bank number of an ordering account not yet typed in is empty.
+        For Each lTyp As CPoleEkspPP.eTypWartosci In {CPoleEkspPP.eTypWartosci.NrRozliczZlec, CPoleEkspPP.eTypWartosci.KwotaWGroszach}
+            Dim lObjPole As New CPoleEkspPP(lObjFormat)
+            lObjPole.TypPola = CPoleEkspPP.eTypPola.Numeryczne
+            lObjPole.TypWartosci = lTyp
+            lObjFormat.Pola.Add(lObjPole)
+        Next
+        Dim lObjPaczka As New CPaczkaPolecenPrzelewu
+        lObjPaczka.PoleceniaPrzelewu.Add(New CPoleceniePrzelewu(lObjPaczka))
+        Assert.Equal(",0" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
+    End Sub
+
+    ' Totals of the VAT-7 returns (Przelicz): a surplus brought forward in P_42 is split into the
+    ' refund P_57, the sum of the refund terms typed in, and the rest carried forward. Where P_61 is
+    ' the 180-day term, the rest goes to P_62; VAT-7K(11) has three terms and carries in P_61.
+    <Fact>
+    Public Sub VatReturnSplitsTheSurplusIntoRefundAndCarryForward()
+        For Each lForm As CBaseFormularz In New CBaseFormularz() {New CVat7K_14, New CVat7K_12, New CVat7_18}
+            lForm.PreparePola()
+            lForm.SetPoleValue("P_42", "1000")
+            lForm.SetPoleValue("P_61", "300")
+            lForm.Przelicz()
+            Assert.Equal(300D, CType(lForm.GetPole("P_61"), CPoleFormularzaDec).Value)
+            Assert.Equal(300D, CType(lForm.GetPole("P_57"), CPoleFormularzaDec).Value)
+            Assert.Equal(700D, CType(lForm.GetPole("P_62"), CPoleFormularzaDec).Value)
+        Next
+        Dim lK11 As New CVat7K_11
+        lK11.PreparePola()
+        lK11.SetPoleValue("P_42", "1000")
+        lK11.SetPoleValue("P_59", "300")
+        lK11.Przelicz()
+        Assert.Equal(300D, CType(lK11.GetPole("P_57"), CPoleFormularzaDec).Value)
+        Assert.Equal(700D, CType(lK11.GetPole("P_61"), CPoleFormularzaDec).Value)
+    End Sub
+
+    ' A text field of a transfer export format (CFormatEkspPP) with equal minimum and maximum length is
+    ' written at exactly that length: padded with spaces, or cut.
+    <Fact>
+    Public Sub TransferExportFixedLengthTextField()
+        Dim lObjPole As New CPoleEkspPP(New CFormatEkspPP)
+        lObjPole.TypPola = CPoleEkspPP.eTypPola.Tekst
+        lObjPole.TypWartosci = CPoleEkspPP.eTypWartosci.NazwaBenef
+        lObjPole.MinDlugosc = 8
+        lObjPole.MaxDlugosc = 8
+        Dim lObjPrzelew As New CPoleceniePrzelewu
+        lObjPrzelew.NazwaBenef = "Jan"
+        Assert.Equal("Jan     ", lObjPole.GetValueFromPrzelew(lObjPrzelew))
+        lObjPrzelew.NazwaBenef = "Spółdzielnia Mieszkaniowa"
+        Assert.Equal("Spółdzie", lObjPole.GetValueFromPrzelew(lObjPrzelew))
+    End Sub
+
+    ' Automatic numbering of a ledger statement (CZestawienieKs): top-level items are numbered by their
+    ' position, and sub-items carry their parent's number.
+    <Fact>
+    Public Sub StatementAutoNumbering()
+        Dim lObjZest As New CZestawienieKs
+        Dim lObjPozycje As New CPozycjeZestawieniaKs(lObjZest)
+        Dim lObjPierwsza As New CPozycjaZestawieniaKs(lObjZest)
+        lObjPozycje.Add(lObjPierwsza)
+        Dim lObjDruga As New CPozycjaZestawieniaKs(lObjZest)
+        lObjPozycje.Add(lObjDruga)
+        Dim lObjPodpozycje As New CPozycjeZestawieniaKs(lObjDruga)
+        Dim lObjPodpozycja As New CPozycjaZestawieniaKs(lObjDruga)
+        lObjPodpozycje.Add(lObjPodpozycja)
+        Assert.Equal("1.", lObjPierwsza.Lp)
+        Assert.Equal("2.", lObjDruga.Lp)
+        Assert.Equal("2.1.", lObjPodpozycja.Lp)
+    End Sub
+
+    ' Radio fields of one group in a form section (CSekcjaFormularza): choosing one clears the others, so
+    ' the exported form carries a single choice.
+    <Fact>
+    Public Sub FormRadioGroupKeepsOneChoice()
+        Dim lObjSekcja As New CSekcjaFormularza
+        Dim lObjA As New CPoleFormularzaYesNoRb("A", CApp.YesNo.Yes, "a", "G")
+        Dim lObjB As New CPoleFormularzaYesNoRb("B", CApp.YesNo.No, "b", "G")
+        lObjSekcja.Pola.Add(lObjA)
+        lObjSekcja.Pola.Add(lObjB)
+        lObjB.Value = CApp.YesNo.Yes
+        Assert.Equal(CApp.YesNo.No, lObjA.Value)
+        Assert.Equal("false", lObjA.XmlValue())
     End Sub
 
 End Class
