@@ -915,10 +915,8 @@ Public Class CDb
   Friend Function ExecuteInsertSqlCommandAndRetIdentity(ByVal lObjCmd As SqlClient.SqlCommand) As Integer
 
     Try
-      ' wykonaj komendę insert
-      ' pobierz wartości identity
+      ' wykonaj komendę insert i pobierz wartość identity w jednym wsadzie
       lObjCmd.CommandText &= "; SELECT SCOPE_IDENTITY()"
-      ' pobierz wartości identity
       ExecuteInsertSqlCommandAndRetIdentity = CType(lObjCmd.ExecuteScalar(), Integer)
 
     Catch ex As Exception
