@@ -306,7 +306,7 @@ Public Class CVat7K_15
     lIntOperPodstOpodatkZagr = lIntOperPodstOpodatk
     Me.GetWrSprzDokumentyVat(lIntOperPodstOpodatk, lIntOperKwotaPodatku, CStawkaVat.eTypPtu.Any, CTypVat.eTypPod.SprzedazWewWspolnotDostTowWTymArt100Ust1Pkt4, -1, -1, lCollFaktor)
     Me.SetPoleValue("P_11", Format(lIntOperPodstOpodatk + lIntOperPodstOpodatkZagr, "0"))
-    Me.SetPoleValue("P_12", CStr(lIntOperPodstOpodatk))
+    Me.SetPoleValue("P_12", Format(lIntOperPodstOpodatk, "0"))
 
 
     '13 i 14 Pola
@@ -2075,7 +2075,7 @@ Public Class CVat7K_15
 
     retXmlDocument.AppendChild(lElDeklaracja)
 
-    lElNaglowek = lElDeklaracja.AppendChild(retXmlDocument.CreateElement("Naglowek", lNspace2))
+    lElNaglowek = lElDeklaracja.AppendChild(retXmlDocument.CreateElement("Naglowek", lNspace1))
 
     'Nagłowek
     lElement = lElNaglowek.AppendChild(retXmlDocument.CreateElement("KodFormularzaDekl", lNspace1))
