@@ -308,7 +308,7 @@ Public Class CVat7_21
         ' 300.
         SetPoleValue("P_11", Format(lDec1 + lDec11, "0"))
         '12
-        SetPoleValue("P_12", lDec1)
+        SetPoleValue("P_12", Format(lDec1, "0"))
         '13
         GetWrSprzDokumentyVat(lDec1, lDec9, CStawkaVat.eTypPtu.Opodatkowane, CTypVat.eTypPod.SprzedazTowUslKraj, 0, 0, lObjColl)
         ' lDec12 holds the domestic 0% base and lDec13 the art. 129 amount. P_13 is their sum
@@ -1989,7 +1989,7 @@ Public Class CVat7_21
         lElemDeklaracja.SetAttribute("xmlns:xsi", lStrNamespaceXsi)
         lDocRet.AppendChild(lElemDeklaracja)
 
-        lElemNaglowek = lElemDeklaracja.AppendChild(lDocRet.CreateElement("Naglowek", lStrNamespaceEtd))
+        lElemNaglowek = lElemDeklaracja.AppendChild(lDocRet.CreateElement("Naglowek", lStrNamespace))
 
         ' These literals must match those shown in PreparePola and those written by
         ' GetAsPVXmlElement.
