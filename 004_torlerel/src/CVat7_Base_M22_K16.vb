@@ -1672,7 +1672,7 @@ Public MustInherit Class CVat7_Base_M22_K16
         ' P_11 is sales abroad plus the art. 100 ust. 1 pkt 4 services, and that second part also
         ' goes alone to P_12. This is why Przelicz leaves P_12 out of P_37.
         SetPoleValue("P_11", Format(lTmpVal + lRet11, "0"))
-        SetPoleValue("P_12", lTmpVal)
+        SetPoleValue("P_12", Format(lTmpVal, "0"))
 
         '---------------- p13 - p14%------------------------
         Dim lRet13, lRet14 As Decimal
