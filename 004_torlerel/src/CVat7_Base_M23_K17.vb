@@ -1283,7 +1283,7 @@ Public MustInherit Class CVat7_Base_M23_K17
         ' alone, so P_12 is part of P_11. For example, with an abroad base of 1000 and an art. 100
         ' base of 400, P_11 is 1400 and P_12 is 400.
         SetPoleValue("P_11", Format(lKwota_20 + lTemp11, "0"))
-        SetPoleValue("P_12", lKwota_20)
+        SetPoleValue("P_12", Format(lKwota_20, "0"))
 
         GetWrSprzDokumentyVat(lKwota_20, lKwota_21, CStawkaVat.eTypPtu.Opodatkowane, CTypVat.eTypPod.SprzedazTowUslKraj, 0, 0, lCollFakultatywnePowody)
         Dim lTemp13 As Decimal = lKwota_20
