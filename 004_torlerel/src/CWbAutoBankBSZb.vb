@@ -39,6 +39,7 @@ Public Class CWbAutoBankBSZb
             lInt = lIntA + 1
             If lIntA > 0 Then
                 lIntB = InStr(lInt, lStr, """")
+                If lIntB = 0 Then Exit Do
                 lInt = lIntB + 1
                 ' One character is replaced by one, so the length is unchanged and lInt still
                 ' points just past the closing quote.
