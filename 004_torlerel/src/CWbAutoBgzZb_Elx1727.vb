@@ -150,7 +150,9 @@ Public Class CWbAutoBgzZb_Elx1727
             Select Case lObjWbAutoFileRow.Typ
 
                 Case CWbAutoFileRow.eWbAutoFileRowTyp.Wyplata
-                ' For deposits the source is index 5 and the target is index 15, each cut to its
+                    lObjWbAutoFileRow.NrRachunkuZrodlowego = Right(lStrArrRowFields(5), 26)
+                    lObjWbAutoFileRow.NrRachunkuDocelowego = Right(lStrArrRowFields(15), 26)
+                ' For both types the source is index 5 and the target is index 15, each cut to its
                 ' last 26 characters.
                 Case CWbAutoFileRow.eWbAutoFileRowTyp.Wplata
                     lObjWbAutoFileRow.NrRachunkuZrodlowego = Right(lStrArrRowFields(5), 26)
