@@ -125,6 +125,7 @@ Public Class CWbAutoIngOwi2Zb
             I = P + 1
             If P > 0 Then
                 K = InStr(I, L, """")
+                If K = 0 Then Exit Do
                 I = K + 1
                 L = Mid(L, 1, P - 1) & Mid(L, P, K - P + 1).Replace(",", " ") & Mid(L, K + 1)
             End If
@@ -134,12 +135,12 @@ Public Class CWbAutoIngOwi2Zb
         L = L.Replace("""", "")
 
         '-------------------------------------------------------------------------------
-        AStrElements = Split(lStrOrygFileRow, ",")
+        AStrElements = Split(L, ",")
 
         'sprawdzamy czy wystąpiła możliwość podstawienia właściwego rachunku głównego w miejsce rachunku wirtualnego
         If AStrElements.GetUpperBound(0) > eFields.Field_NrRachunkuWirtualnego Then
 
-            ' The lookup uses the raw row split on commas and needs at least two fields.
+            ' The lookup uses the prepared row split on commas and needs at least two fields.
             If Len(Right(AStrElements(0), 26)) = 26 Then
 
                 ' The 20 characters are taken from position 3 of the field, counted from its start
