@@ -78,6 +78,7 @@ Public Class CWbAutoIngRapZbAll
             lInt32 = lInt32A + 1
             If lInt32A > 0 Then
                 lInt32B = InStr(lInt32, lStrTemp, """")
+                If lInt32B < 1 Then Exit Do
                 ' Comma-to-space keeps the length, so the position after the closing quote stays
                 ' valid for the next search.
                 lInt32 = lInt32B + 1
@@ -96,7 +97,7 @@ Public Class CWbAutoIngRapZbAll
         ' still passes the main-account length check in ValidateOrygFileRow.
         Dim lStrNrRachunkuGlownego As String = "00000000000000000000000000"
 
-        lArstr01 = Split(lStrOrygFileRow, ",")
+        lArstr01 = Split(lStrTemp, ",")
         If lArstr01.GetUpperBound(0) > 0 Then
             If Len(Right$(lArstr01(0), 26)) = 26 Then
                 ' Characters 3 to 22 form the 20-character key that ItemBy20Cyfr compares with
