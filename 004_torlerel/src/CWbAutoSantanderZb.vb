@@ -65,6 +65,7 @@ Public Class CWbAutoSantanderZb
             lInt32 = lInt32A + 1
             If lInt32A > 0 Then
                 lInt32B = InStr(lInt32, lStrTemp, """")
+                If lInt32B < 1 Then Exit Do
                 lInt32 = lInt32B + 1
                 lStrTemp = Mid$(lStrTemp, 1, lInt32A - 1) & _
                             Mid$(lStrTemp, lInt32A, lInt32B - lInt32A + 1).Replace(",", " ") & _
