@@ -56,10 +56,10 @@ Public Class CWbCsv
                     If lRet.BResult Then
                         mvarPozycje.Add(lObjPozycja)
                     Else
-                        lRet = New CRet(False, "Wiersz: " & lNrWiersza & ". " & lRet.GetValue(0))
+                        Return New CRet(False, "Wiersz: " & lNrWiersza & ". " & lRet.GetValue(0))
                     End If
                 Else
-                    lRet = New CRet(False, "Wiersz: " & lNrWiersza & ". " & lRet.GetValue(0))
+                    Return New CRet(False, "Wiersz: " & lNrWiersza & ". " & lRet.GetValue(0))
                 End If
             End If
             lNrWiersza += 1
@@ -254,6 +254,7 @@ Public Class CWbCsv
                     Return CImportWbFilePozycja.ERodzajOperacji.Wyplata
                 End If
             Catch ex As Exception
+                Throw
             End Try
             Return CImportWbFilePozycja.ERodzajOperacji.Wplata
         End Get
@@ -476,7 +477,7 @@ Public Class CWbCsv
 
     Friend Function LoadFile(lStrFileName As String) As CRet
         Dim lRet As New CRet(False)
-        Dim lFileStream As IO.FileStream
+        Dim lFileStream As IO.FileStream = Nothing
         Dim lFileRecords As List(Of String()) = Nothing
 
         Try
@@ -504,6 +505,7 @@ Public Class CWbCsv
         Catch ex As Exception
             lRet = New CRet(False, ex.Message)
         Finally
+            If lFileStream IsNot Nothing Then lFileStream.Dispose()
         End Try
         Return lRet
     End Function
