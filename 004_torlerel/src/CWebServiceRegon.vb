@@ -110,7 +110,11 @@ Public Class CWebServiceRegon
         Catch ex As Exception
             lObjRet = New CRet(False, ex.Message)
         Finally
-            uslugaClient.Close()
+            If uslugaClient.State = CommunicationState.Faulted Then
+                uslugaClient.Abort()
+            Else
+                uslugaClient.Close()
+            End If
         End Try
 
         Return lObjRet
