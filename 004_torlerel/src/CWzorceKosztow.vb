@@ -486,10 +486,10 @@ Public Class CWzorzecKosztow
         lObjCbo.Items.Add(New CListItem(eKlucz.PowierzchniaDod, "Powierzchnia dod."))
         lObjCbo.Items.Add(New CListItem(eKlucz.PowierzchniaDod2, "Powierzchnia dod. 2"))
         lObjCbo.Items.Add(New CListItem(eKlucz.IloscOsob, "Ilość osób"))
-        lObjCbo.Items.Add(New CListItem(eKlucz.UdzialWNieruchomosci, "Udział w nieruchomości"))
         lObjCbo.Items.Add(New CListItem(eKlucz.IloscLokali, "Ilość lokali"))
-        lObjCbo.Items.Add(New CListItem(eKlucz.IloscGodzKonserwatorowUsterki, "Ilość godzin pracy konserwatorów"))
+        lObjCbo.Items.Add(New CListItem(eKlucz.UdzialWNieruchomosci, "Udział w nieruchomości"))
         lObjCbo.Items.Add(New CListItem(eKlucz.WrNettoNaliczeniaSkladnika, "Wartość naliczenia składnika"))
+        lObjCbo.Items.Add(New CListItem(eKlucz.IloscGodzKonserwatorowUsterki, "Ilość godzin pracy konserwatorów"))
         lObjCbo.Items.Add(New CListItem(eKlucz.WrKluczaPodzialowegoKosztow, "Wartość klucza podziałowego kosztów"))
         lObjCbo.Items.Add(New CListItem(eKlucz.WrKluczaKosztowBudynku, "Wartość klucza kosztów budynku"))
         If Not Microsoft.VisualBasic.IsNothing(lObjSelectedItem) Then
@@ -578,9 +578,8 @@ Public Class CWzorzecKosztow
         Dim lRet As New CRet
         Dim lObjPozycjaWzorcaKosztow As CPozycjaWzorcaKosztow
 
-        ' This iterates the field, not Pozycje, so no lazy load happens here. If the positions
-        ' were never loaded, nothing is refreshed.
-        For Each lObjPozycjaWzorcaKosztow In Me.mvarPozycje
+        ' This iterates Pozycje, so positions that were never loaded are loaded first.
+        For Each lObjPozycjaWzorcaKosztow In Me.Pozycje
             lRet = lObjPozycjaWzorcaKosztow.RefreshWrKlucza(Me.Klucz)
             ' The loop stops at the first failing position. Later positions keep their previous
             ' key values, and the returned CRet carries that failure's message.
