@@ -152,7 +152,7 @@ Public Class CXmlWriterFa2
     End Sub
 
     Private Sub AddPodmiot3(ByVal writer As XmlWriter, ByVal lObjPozycjaSlownika As CPozycjaSlownika)
-        writer.WriteStartElement("Podmiot2")
+        writer.WriteStartElement("Podmiot3")
 
         If Trim(lObjPozycjaSlownika.NrEORI) <> "" Then
             writer.WriteStartElement("NrEORI")
