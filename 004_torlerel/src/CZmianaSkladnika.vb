@@ -147,6 +147,7 @@ Public Class CZmianaSkladnika
         Dim lStrWhere As String = ""
         Dim bDeleted As Boolean = False
         Dim lDecPowierzchniaKonwersji As Decimal = 1
+        Dim bPrzerwano As Boolean = False
 
         ' Clears a Cancel left over from a previous run, so a new run is not stopped at its
         ' first flat.
@@ -219,10 +220,12 @@ Public Class CZmianaSkladnika
                 For Each lRowLokal In lDtLokale.Rows
 
                     lDecPowierzchniaKonwersji = 1
+                    lRet = New CRet(True, "")
 
                     ' Przerwanie z zewnatrz
                     If Me.bCancel = True Then
                         lRet = New CRet(True, "Operacja przerwana przez użytkownika.")
+                        bPrzerwano = True
                         Exit For
                     End If
 
@@ -712,7 +715,7 @@ Public Class CZmianaSkladnika
 
                 ' Only the lRet left by the last processed flat decides the outcome. Errors on
                 ' earlier flats that were answered with Yes do not appear here.
-                If lRet.BResult = True Then
+                If lRet.BResult = True And bPrzerwano = False Then
                     ' Powodzenie
                     lRet(0) = "Zmiana parametrów naliczeń zakończona powodzeniem."
                 End If
