@@ -318,7 +318,7 @@ Public Class CRachunkiBankowePozycjiSlownika
         Return lObjRachunekBankowy
     End Function
     Protected Overrides Function GetDbObjectItem(lObjXmlElement As XmlElement, lObjParent As CBaseDbObject) As CBaseDbObject
-        Dim lRachunekBankowy As New CRachunekBankowyPozycjiSlownika
+        Dim lRachunekBankowy As New CRachunekBankowyPozycjiSlownika(lObjParent)
         lRachunekBankowy.FillObjectFromXml(lObjXmlElement)
         Return lRachunekBankowy
     End Function
