@@ -124,9 +124,9 @@ Public Class Form1
             End If
             Dim Cb As PVDataGridComboBoxColumn
             Cb = Grd.TableStyles(0).GridColumnStyles(0)
-            ' Writes the picked account's NrKonta into whichever cell is current.
-            Grd(Grd.CurrentCell) = CType(e.Item, CKonto).NrKonta
-            Grd.CurrentCell = New DataGridCell(Grd.CurrentCell.RowNumber, Grd.CurrentCell.ColumnNumber)
+            ' Writes the picked account's NrKonta into the account column of the current row.
+            Grd(Grd.CurrentCell.RowNumber, Cb.DataGridTableStyle.GridColumnStyles.IndexOf(Cb)) = CType(e.Item, CKonto).NrKonta
+            Grd.CurrentCell = New DataGridCell(Grd.CurrentCell.RowNumber, Cb.DataGridTableStyle.GridColumnStyles.IndexOf(Cb))
 
             Call Cb.DataGridTableStyle.BeginEdit(Cb, Grd.CurrentRowIndex)
         ElseIf e.Event = CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE Then
@@ -141,6 +141,9 @@ Public Class Form1
     ''' fPlanKont_PVFormEvent.
     ''' </summary>
     Private Sub lObjColumnStyleKonto_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles lObjColumnStyleKonto.DropDown
+        If IsNothing(ObjApp) Then
+            Exit Sub
+        End If
         fPlanKont = ObjApp.FrmPlanKont
         fPlanKont.Show()
         fPlanKont.PVSetFocus()
