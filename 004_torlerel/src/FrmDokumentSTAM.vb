@@ -139,7 +139,7 @@ Public NotInheritable Class FrmDokumentSTAM
         CboSposobNabycia.Enabled = False
         TxtNrDokNabycia.Enabled = False
         DtDataPrzDoUzytk.Enabled = False
-        TxtNazwa.Enabled = False
+        TxtDostawca.Enabled = False
         TxtNrInwentarzowy.Enabled = False
         TxtSymbolKST.Enabled = False
         TxtNrFabryczny.Enabled = False
