@@ -318,7 +318,9 @@ Public NotInheritable Class FrmDokumentSTBO
 
     ' The document date must fall within the period's MinDate to MaxDate range. Dates must keep
     ' this order: acquisition, then event, then document.
-    If Not (DtDataDokumentu.Value.Date >= DokumentST.Okres.MinDate() And DtDataDokumentu.Value.Date <= DokumentST.Okres.MaxDate()) Then
+    Dim lOkres As New COkres(ObjApp.Db)
+    lOkres.Fill(CType(CboOkres.SelectedItem, CListItem).Id)
+    If Not (DtDataDokumentu.Value.Date >= lOkres.MinDate() And DtDataDokumentu.Value.Date <= lOkres.MaxDate()) Then
       Return New CRet(False)
     End If
 
@@ -431,10 +433,14 @@ Public NotInheritable Class FrmDokumentSTBO
       Case "DOSTAWCA"
         ' The picker is modeless. Its result arrives through FPozycjeSlownikow_PVFormEvent rather
         ' than as a return value.
-        FPozycjeSlownikow = New frmPozycjeSlownikow
-        FPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
-        FPozycjeSlownikow.PVFillForm()
-        FPozycjeSlownikow.Show()
+        If Not IsNothing(FPozycjeSlownikow) AndAlso Not FPozycjeSlownikow.IsDisposed Then
+          FPozycjeSlownikow.Activate()
+        Else
+          FPozycjeSlownikow = New frmPozycjeSlownikow
+          FPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
+          FPozycjeSlownikow.PVFillForm()
+          FPozycjeSlownikow.Show()
+        End If
       Case "SYMBOLKST"
         Dim List As NameValueCollection = ToolsSrodkiTrwale.SymboleKST()
 
