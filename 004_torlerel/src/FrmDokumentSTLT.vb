@@ -93,8 +93,12 @@ Public NotInheritable Class FrmDokumentSTLT
         Dk.Okres.Fill(CType(CboOkres.SelectedItem, CListItem).Id)
         Dk.DataDokumentu = DtDataDokumentu.Value
         Dk.DataZdarzenia = DtDataZdarzenia.Value
-        Dk.PrzyczynaLikwidacji = New CPrzyczynaLikwidacjiST(ObjApp.Db)
-        Dk.PrzyczynaLikwidacji.Fill(CType(CboPrzyczynaLikwidacji.SelectedItem, CListItem).Id)
+        If IsNothing(CboPrzyczynaLikwidacji.SelectedItem) Then
+            Dk.PrzyczynaLikwidacji = Nothing
+        Else
+            Dk.PrzyczynaLikwidacji = New CPrzyczynaLikwidacjiST(ObjApp.Db)
+            Dk.PrzyczynaLikwidacji.Fill(CType(CboPrzyczynaLikwidacji.SelectedItem, CListItem).Id)
+        End If
         Dk.Tresc = TxtTresc.Text
     End Sub
 
@@ -117,7 +121,7 @@ Public NotInheritable Class FrmDokumentSTLT
         CboSposobNabycia.Enabled = False
         TxtNrDokNabycia.Enabled = False
         DtDataPrzDoUzytk.Enabled = False
-        TxtNazwa.Enabled = False
+        TxtDostawca.Enabled = False
         TxtNrInwentarzowy.Enabled = False
         TxtSymbolKST.Enabled = False
         TxtNrFabryczny.Enabled = False
