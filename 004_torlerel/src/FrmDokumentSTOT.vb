@@ -336,6 +336,7 @@ Public NotInheritable Class FrmDokumentSTOT
                 Case "DOSTAWCA"
                     ' The dictionary form is modeless, so the chosen supplier arrives later
                     ' through FPozycjeSlownikow_PVFormEvent, not here.
+                    If Not IsNothing(FPozycjeSlownikow) Then FPozycjeSlownikow.Dispose()
                     FPozycjeSlownikow = New frmPozycjeSlownikow
                     FPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
                     FPozycjeSlownikow.PVFillForm()
