@@ -111,7 +111,7 @@ Public NotInheritable Class FrmDokumentSTPT
         Me.CboSposobNabycia.Enabled = False
         Me.TxtNrDokNabycia.Enabled = False
         Me.DtDataPrzDoUzytk.Enabled = False
-        Me.TxtNazwa.Enabled = False
+        Me.TxtDostawca.Enabled = False
         Me.TxtNrInwentarzowy.Enabled = False
         Me.TxtSymbolKST.Enabled = False
         Me.TxtNrFabryczny.Enabled = False
