@@ -216,6 +216,7 @@ Public NotInheritable Class FrmDokumentyKsef
                                 lFrmPozycja.DaneKontrahentaKsef = CKsefTools.GetDanePodmiot(lObjDokumentKsef)
                                 lFrmPozycja.PVSetItem(lObjPozycja)
                                 lFrmPozycja.ShowDialog(Me)
+                                lFrmPozycja.Dispose()
                             End If
                         End If
                         Dim lObjDok As CDokumentKsiegowy = Nothing
@@ -270,6 +271,7 @@ Public NotInheritable Class FrmDokumentyKsef
                         lObjDok.CommitTrans()
                     Else
                         lObjDok.RollbackTrans()
+                        MsgBox("Wystąpił problem podczas usuwania dokumentu księgowego. " & lRet(0), MsgBoxStyle.Exclamation, "Usuwanie")
                     End If
                     Dim lIntRow As Integer = DtGrid.CurrentRowIndex
                     FillDataGrid()
@@ -394,7 +396,9 @@ Public NotInheritable Class FrmDokumentyKsef
                 lObjItem.DataOd = Now.AddDays(-1)
                 lObjItem.DataDo = Now.AddDays(-1)
                 lFrm.PVSetItem(lObjItem)
-                If lFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                Dim lDlgResult As Windows.Forms.DialogResult = lFrm.ShowDialog(Me)
+                lFrm.Dispose()
+                If lDlgResult = Windows.Forms.DialogResult.OK Then
 
                     If File.Exists(ObjApp.Config.KsefApp) Then
                         Dim lVersionInfo As FileVersionInfo = FileVersionInfo.GetVersionInfo(ObjApp.Config.KsefApp)
@@ -457,6 +461,7 @@ Public NotInheritable Class FrmDokumentyKsef
                                     lObjZadanie.Fill(lObjZadanie.Id)
                                     MsgBox(lObjZadanie.ResultMessage, vbInformation, "Pobieranie")
                                 End If
+                                lProcess.Dispose()
                                 FillDataGrid()
                             Catch ex As Exception
                                 ' If the module cannot be started, the wait window is closed, but
@@ -467,6 +472,7 @@ Public NotInheritable Class FrmDokumentyKsef
                             End Try
                         Else
                             lObjZadanie.RollbackTrans()
+                            MsgBox("Wystąpił problem podczas zapisu zadania Ksef. " & lRet(0), vbExclamation, "Uruchamianie modułu Ksef")
                         End If
                     Else
                         MsgBox("Niepoprawna ścieżka dostępu do modułu Ksef. Sprawdź: Ustawienia->Konfiguracja programu", vbExclamation, "Uruchamianie modułu Ksef")
