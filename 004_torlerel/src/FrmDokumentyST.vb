@@ -76,7 +76,7 @@ Public NotInheritable Class FrmDokumentyST
         Dim lObjFD As CFiltrDokumentyST = Filtr
         ' Delete is offered only when the filter is restricted to buffer-status documents and a
         ' row is selected. Plain And evaluates every operand.
-        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, lObjFD.StatusDokumentu.Is And lObjFD.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, Not IsNothing(lObjFD) AndAlso (lObjFD.StatusDokumentu.Is And lObjFD.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
         Me.PVSetEnabledToolStripItem(Me.BaseToolStripPrint, "PRINTDOKUMENT", (DtGrid.CurrentRowIndex >= 0))
         ' The list report prints by filter, yet it is still enabled only when a row is selected.
         Me.PVSetEnabledToolStripItem(Me.BaseToolStripPrint, "PRINTDOKUMENTY", (DtGrid.CurrentRowIndex >= 0))
@@ -193,7 +193,7 @@ Public NotInheritable Class FrmDokumentyST
                 End If
                 ' The filter must cover exactly one accounting period, because the voucher takes
                 ' that period and is dated on its last day.
-                If lObjFiltr.OkresKsiegowy.Is = False OrElse lObjFiltr.OkresKsiegowy.OkresOd.RokMiesiac <> lObjFiltr.OkresKsiegowy.OkresDo.RokMiesiac Then
+                If IsNothing(lObjFiltr) OrElse lObjFiltr.OkresKsiegowy.Is = False OrElse lObjFiltr.OkresKsiegowy.OkresOd.RokMiesiac <> lObjFiltr.OkresKsiegowy.OkresDo.RokMiesiac Then
                     MsgBox("Ustaw w kryteriach jeden okres księgowy.", vbExclamation, "Polecenie księgowania")
                     Exit Sub
                 End If
