@@ -44,12 +44,12 @@ Public NotInheritable Class FrmFiltrDokumentyST
     RbStatusKsiegi.Checked = Item.StatusDokumentu.Value = CBaseDokument.eStatusType.Ksiegi
 
     ChkOwner.Checked = Item.Owner.Is
-    ' The owner list always preselects the current user, not the owner stored on the filter.
+    ' The owner list preselects the owner stored on the filter, or the current user when the owner criterion is off.
     MdlMain.ObjApp.FillAnyCbo(CboOwner, _
                               "SELECT Id, Nazwa " _
                             & "FROM tbUsers " _
                             & "ORDER BY Nazwa" _
-                            , New CListItem(MdlMain.ObjApp.Db.CurrentUser.Id), Nothing)
+                            , New CListItem(If(Item.Owner.Is, Item.Owner.Owner.Id, MdlMain.ObjApp.Db.CurrentUser.Id)), Nothing)
 
     ChkDostawca.Checked = Item.Dostawca.Is
     TxtDostawca.Text = Item.Dostawca.Item.ToText
