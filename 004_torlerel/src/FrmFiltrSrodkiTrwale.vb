@@ -73,7 +73,7 @@ Public NotInheritable Class FrmFiltrSrodkiTrwale
         End If
 
         ChkDostawca.Checked = lOKriteria.Dostawca.Is
-        TxtDostawca.Text = lOKriteria.Dostawca.Item.ToText
+        If Not IsNothing(lOKriteria.Dostawca.Item) Then TxtDostawca.Text = lOKriteria.Dostawca.Item.ToText
 
         ChkDataNabycia.Checked = lOKriteria.DataNabycia.Is
         DtDataNabyciaOd.Value = lOKriteria.DataNabycia.DataOd
@@ -86,9 +86,9 @@ Public NotInheritable Class FrmFiltrSrodkiTrwale
         RbLikwidacjaNie.Checked = (lOKriteria.Likwidacja.Value = CApp.YesNo.No)
 
         ChkOwner.Checked = lOKriteria.Owner.Is
-        ' The owner list always preselects the current user, whatever Owner held before, so the
-        ' saved owner is not shown again.
-        Call ObjApp.FillAnyCbo(CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(ObjApp.Db.CurrentUser.Id), Nothing)
+        ' The owner list preselects the saved owner, or the current user when the owner criterion
+        ' is off.
+        Call ObjApp.FillAnyCbo(CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(If(lOKriteria.Owner.Is, lOKriteria.Owner.Owner.Id, ObjApp.Db.CurrentUser.Id)), Nothing)
 
         Me.Text = "Kryteria przeglądania - środki trwałe"
     End Sub
@@ -188,7 +188,7 @@ Public NotInheritable Class FrmFiltrSrodkiTrwale
         CboGrupaST.Enabled = ChkGrupaST.Checked
         ' The subgroup tick depends on the group combo being enabled, which follows ChkGrupaST,
         ' and on a group being selected, because subgroups are only listed for one group.
-        ChkPodgrupaST.Enabled = ChkGrupaST.Enabled And Not IsNothing(CboGrupaST.SelectedItem)
+        ChkPodgrupaST.Enabled = CboGrupaST.Enabled And Not IsNothing(CboGrupaST.SelectedItem)
         CboPodgrupaST.Enabled = ChkPodgrupaST.Checked
         CboSposobNabyciaST.Enabled = ChkSposobNabyciaST.Checked
         CboMetodaAmortyzacjiST.Enabled = ChkMetodaAmortyzacjiST.Checked
