@@ -266,7 +266,7 @@ Public NotInheritable Class FrmFormatWbCsv
 
         NUpDnNrPolaRachunekWirt.Enabled = RbRachunekWirtPole.Checked
         ChkRachunekWirtPoprzFraza.Enabled = RbRachunekWirtPole.Checked
-        TxtRachunekWirtFraza.Enabled = ChkRachunekWirtPoprzFraza.Checked
+        TxtRachunekWirtFraza.Enabled = RbRachunekWirtPole.Checked And ChkRachunekWirtPoprzFraza.Checked
         NUpDnRachunekWirtIloscZnakow.Enabled = RbRachunekWirtPole.Checked
 
         NUpDnNrPolaKosztyPrzychody.Enabled = RbKosztyPrzychodyPole.Checked
