@@ -11,6 +11,8 @@ Public NotInheritable Class frmKorektaPlusMinusDokCz
         ' MinDate and MaxDate are set before Value, so a saved correction date inside the document
         ' period can be assigned. A DataKorektyOd or DataKorektyDo outside that period makes the
         ' assignment below throw.
+        Dim lDataKorektyOd As Date = Obj.DataKorektyOd
+        Dim lDataKorektyDo As Date = Obj.DataKorektyDo
         DtDataKorektyOd.MinDate = Obj.DataOkresuOd
         DtDataKorektyOd.MaxDate = Obj.DataOkresuDo
         DtDataKorektyDo.MinDate = Obj.DataOkresuOd
@@ -18,8 +20,8 @@ Public NotInheritable Class frmKorektaPlusMinusDokCz
 
         ' Setting Value raises ValueChanged, which writes the date back to Obj and refreshes the
         ' indicator while the form is filling.
-        DtDataKorektyOd.Value = Obj.DataKorektyOd
-        DtDataKorektyDo.Value = Obj.DataKorektyDo
+        DtDataKorektyOd.Value = lDataKorektyOd
+        DtDataKorektyDo.Value = lDataKorektyDo
 
         ' If Znak or Korekta matches none of these values, no button in that group is checked, and
         ' PVFillObject then leaves that field unchanged.
