@@ -72,7 +72,7 @@ Public NotInheritable Class FrmKsefReadParams
             TxtDataOstatniego.Text = Format(LItem.DataOstatniego, "yyyy-MM-dd HH:mm:ss:fffffff")
             ' A stored last document makes that the default mode. Without one, only the date range
             ' can work, so that mode is forced.
-            If Not RbZakresOdOstatniego.Checked Then RbZakresOdOstatniego.Checked = True
+            If Not RbZakresOdOstatniego.Checked AndAlso Not RbZakresWskazany.Checked Then RbZakresOdOstatniego.Checked = True
         Else
             TxtDataOstatniego.Text = "Brak ostatniego dokumentu"
             If Not RbZakresWskazany.Checked Then RbZakresWskazany.Checked = True
