@@ -31,8 +31,8 @@ Public NotInheritable Class FrmKwotaZapisuWzorcaDokKsef
 
         ' OrElse skips the conversion when the text is not numeric; each multiplier must lie
         ' between 0 and 2 inclusive.
-        If IsNumeric(TxtMnoznik1.Text) = False OrElse (PVToDecimal(TxtMnoznik1.Text, 2) < 0 Or PVToDecimal(TxtMnoznik1.Text, 2) > 2) Then Bool = False
-        If IsNumeric(TxtMnoznik2.Text) = False OrElse (PVToDecimal(TxtMnoznik2.Text, 2) < 0 Or PVToDecimal(TxtMnoznik2.Text, 2) > 2) Then Bool = False
+        If IsNumeric(TxtMnoznik1.Text) = False OrElse (PVToDecimal(TxtMnoznik1.Text, 6) < 0 Or PVToDecimal(TxtMnoznik1.Text, 6) > 2) Then Bool = False
+        If IsNumeric(TxtMnoznik2.Text) = False OrElse (PVToDecimal(TxtMnoznik2.Text, 6) < 0 Or PVToDecimal(TxtMnoznik2.Text, 6) > 2) Then Bool = False
 
         If IsNothing(CboTypKwoty.SelectedItem) Then Bool = False
 
