@@ -1649,6 +1649,7 @@ Partial Public Class FrmMain
                                     ' The list itself was filtered by role before the switch.
                                     If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.KsefDokumentyKsef, CUserSecurityRole.eRoleType.Any) Then
                                         MsgBox("Brak wystarczających uprawnień.")
+                                        FrmUniList.Dispose()
                                         Exit Sub
                                     End If
                                     Cursor.Current = Cursors.WaitCursor
@@ -1715,6 +1716,7 @@ Partial Public Class FrmMain
                                 If vRet.BResult Then
                                     If Not ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.KsefDokumentyKsef, CUserSecurityRole.eRoleType.Any) Then
                                         MsgBox("Brak wystarczających uprawnień.")
+                                        FrmUniList.Dispose()
                                         Exit Sub
                                     End If
                                     Cursor.Current = Cursors.WaitCursor
