@@ -32,12 +32,13 @@ Partial Public Class FrmMain
             If ObjSmtpTools.InProgressAsync Then
                 If MsgBox("Uwaga! W tle trwa wysyłanie wiadomości e-mail. Zamknięcie programu spowoduje przerwanie wysyłania wiadomości! " & vbNewLine & vbNewLine & "Czy na pewno chcesz zamknąć program?",
                 MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Wyjście") = MsgBoxResult.No Then
+                    e.Cancel = True
+                Else
                     If Not IsNothing(ObjSmtpTools) Then
                         If ObjSmtpTools.InProgressAsync Then
                             ObjSmtpTools.StopAsync()
                         End If
                     End If
-                    e.Cancel = True
                 End If
             Else
                 ' The default button is No, so pressing Enter keeps the program open.
