@@ -343,6 +343,9 @@ Partial Public Class FrmMain
                 lGr.ReleaseHdc(ldhc)
                 lGra.ReleaseHdc(lhdc)
                 lBm.Save("\\203.0.113.10\Projekty\Pomoc\images\" & lObjChildForm.Name & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                lGra.Dispose()
+                lGr.Dispose()
+                lBm.Dispose()
                 MessageBox.Show("Zapisany")
             End If
         End If
