@@ -85,7 +85,8 @@ Public NotInheritable Class FrmPrintTarczaEnergetyczna
             If IsNothing(CboTekst.SelectedItem) = True Then
                 lBResult = False
             End If
-            If IsNumeric(TxtIloscMiesiecyRok.Text) = False Then
+            Dim lIIloscMiesiecy As Integer
+            If Integer.TryParse(TxtIloscMiesiecyRok.Text, lIIloscMiesiecy) = False Then
                 lBResult = False
             End If
             ' A notice with no components cannot be confirmed or saved.
