@@ -108,7 +108,8 @@ Public NotInheritable Class FrmRtfText
         lFntCzcionka = New System.Drawing.Font(FontFamily.GenericSansSerif, 7)
 
         For lIntGen = 0 To lIntRozmiar
-            e.Graphics.DrawString(lIntGen, lFntCzcionka, New SolidBrush(Color.Black), lIntSzerokoscCm * lIntGen + 8, 5)
+            e.Graphics.DrawString(lIntGen, lFntCzcionka, Brushes.Black, lIntSzerokoscCm * lIntGen + 8, 5)
         Next
+        lFntCzcionka.Dispose()
     End Sub
 End Class
