@@ -97,7 +97,7 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgMier
         Else
             objSkladnikRozliczeniaWgMier.WrNettoKosztow = 0
         End If
-        objSkladnikRozliczeniaWgMier.KluczRoznic = CType(CboKluczRoznic.SelectedItem, CListItem).Id
+        If Not IsNothing(CboKluczRoznic.SelectedItem) Then objSkladnikRozliczeniaWgMier.KluczRoznic = CType(CboKluczRoznic.SelectedItem, CListItem).Id
         objSkladnikRozliczeniaWgMier.RozliczBezMiernikow = IIf(ChkRozliczBezMiernikow.Checked, CApp.YesNo.Yes, CApp.YesNo.No)
         objSkladnikRozliczeniaWgMier.NiedoboryBezMiernikow = IIf(ChkNiedoboryBezMiernikow.Checked, CApp.YesNo.Yes, CApp.YesNo.No)
 
