@@ -85,8 +85,13 @@ Public NotInheritable Class FrmSrodekTrwaly
         Me.TxtStawkaPodProc.Text = Format(lrecSrodekTrwaly.StawkaPodProc, "0.00")
         ' Both write-offs are derived from the initial value as of the system date, the rate, the
         ' coefficient and the method's role.
-        Me.TxtOdpisMiesieczny.Text = Format(CSrodekTrwaly.WrOdpisMiesieczny(lrecSrodekTrwaly.WrPoczatkowaPod(ObjApp.DataSystemowa), lrecSrodekTrwaly.StawkaPodProc, lrecSrodekTrwaly.StawkaWsp, lrecSrodekTrwaly.MetodaAmortyzacji.Rola), "### ### ##0.00")
-        Me.TxtOdpisRoczny.Text = Format(CSrodekTrwaly.WrOdpisRoczny(lrecSrodekTrwaly.WrPoczatkowaPod(ObjApp.DataSystemowa), lrecSrodekTrwaly.StawkaPodProc, lrecSrodekTrwaly.StawkaWsp, lrecSrodekTrwaly.MetodaAmortyzacji.Rola), "### ### ##0.00")
+        If Not IsNothing(lrecSrodekTrwaly.MetodaAmortyzacji) Then
+            Me.TxtOdpisMiesieczny.Text = Format(CSrodekTrwaly.WrOdpisMiesieczny(lrecSrodekTrwaly.WrPoczatkowaPod(ObjApp.DataSystemowa), lrecSrodekTrwaly.StawkaPodProc, lrecSrodekTrwaly.StawkaWsp, lrecSrodekTrwaly.MetodaAmortyzacji.Rola), "### ### ##0.00")
+            Me.TxtOdpisRoczny.Text = Format(CSrodekTrwaly.WrOdpisRoczny(lrecSrodekTrwaly.WrPoczatkowaPod(ObjApp.DataSystemowa), lrecSrodekTrwaly.StawkaPodProc, lrecSrodekTrwaly.StawkaWsp, lrecSrodekTrwaly.MetodaAmortyzacji.Rola), "### ### ##0.00")
+        Else
+            Me.TxtOdpisMiesieczny.Text = ""
+            Me.TxtOdpisRoczny.Text = ""
+        End If
         Me.TxtWrPoczPod.Text = Format(lrecSrodekTrwaly.WrPoczatkowaPod(ObjApp.DataSystemowa), "### ### ##0.00")
 
         Me.TxtWrAmorPod.Text = Format(lrecSrodekTrwaly.WrAmortyzacjiPod(ObjApp.DataSystemowa), "### ### ##0.00")
@@ -281,10 +286,14 @@ Public NotInheritable Class FrmSrodekTrwaly
 
                 ' The dictionary window is modeless. Its result arrives later through PVFormEvent,
                 ' which is why the field is declared WithEvents.
-                Me.FPozycjeSlownikow = New frmPozycjeSlownikow
-                Me.FPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
-                FPozycjeSlownikow.PVFillForm()
-                FPozycjeSlownikow.Show()
+                If IsNothing(Me.FPozycjeSlownikow) Then
+                    Me.FPozycjeSlownikow = New frmPozycjeSlownikow
+                    Me.FPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Kontrahenci
+                    FPozycjeSlownikow.PVFillForm()
+                    FPozycjeSlownikow.Show()
+                Else
+                    Me.FPozycjeSlownikow.Activate()
+                End If
 
             Case "SYMBOLKST"
 
