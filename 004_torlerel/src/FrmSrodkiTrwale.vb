@@ -120,7 +120,7 @@ Public NotInheritable Class FrmSrodkiTrwale
         PVSetEnabledToolStripItem(eToolStripItemType.Open, DtGrid.CurrentRowIndex >= 0)
         PVSetEnabledToolStripItem(eToolStripItemType.Delete, DtGrid.CurrentRowIndex >= 0)
 
-        PVSetEnabledToolStripItem(BaseCtxMnuStrip, "SCHEMATKS", DtGrid.CurrentRowIndex >= 0)
+        PVSetEnabledToolStripItem(BaseToolStripExt, "SCHEMATKS", DtGrid.CurrentRowIndex >= 0)
         PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTLISTA", DtGrid.CurrentRowIndex >= 0)
     End Sub
 #End Region
