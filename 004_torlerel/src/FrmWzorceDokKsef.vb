@@ -94,7 +94,10 @@ Public NotInheritable Class FrmWzorceDokKsef
                         Dim lObjWzorzecDokKsef As New CWzorzecDokKsef(ObjApp.Db)
                         Call lObjWzorzecDokKsef.Fill(lObjTag.Id)
 
-                        If MsgBox("Czy na pewno chcesz utworzyć wzorzec " & Chr(34) & lObjWzorzecDokKsef.Nazwa & Chr(34) & " w wybranych ewidencjach?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Atomatyczne tworzenie wzorca") = MsgBoxResult.No Then Exit Sub
+                        If MsgBox("Czy na pewno chcesz utworzyć wzorzec " & Chr(34) & lObjWzorzecDokKsef.Nazwa & Chr(34) & " w wybranych ewidencjach?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, "Atomatyczne tworzenie wzorca") = MsgBoxResult.No Then
+                            Call lFrm.Dispose()
+                            Exit Sub
+                        End If
                         Dim lColl As New Collection
                         For Each lObj As CEwidencja In lObjLst.RetItems
                             Call lColl.Add(lObj)
