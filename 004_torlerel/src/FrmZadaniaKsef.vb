@@ -74,7 +74,7 @@ Public NotInheritable Class FrmZadaniaKsef
             Case CBaseDataGridFormEventArgs.eDataGridFormEventType.FiltrChange
                 lObjFiltr = e.Item
             Case CBaseDataGridFormEventArgs.eDataGridFormEventType.AfterDbItemAdd, CBaseDataGridFormEventArgs.eDataGridFormEventType.AfterDbItemUpdate
-                Dim lObjDokKsef As CDokumentKsef = e.Item
+                Dim lObjDokKsef As CZadanieKsef = e.Item
                 Me.SetFocusRow(Me.FindRowInDataView("Id", lObjDokKsef.Id))
             Case CBaseDataGridFormEventArgs.eDataGridFormEventType.CurrentRowChange
         End Select
