@@ -146,7 +146,7 @@ Public NotInheritable Class FrmZalacznikRaportuKs
                 w.PVSetItem(lTekst)
                 If w.ShowDialog(Me) = DialogResult.OK Then
                     mvarTekstRtf = lTekst.RtfValue
-                    TxtTekst.Text = Microsoft.VisualBasic.Left(Trim(lTekst.ToText()), 50).Replace(vbLf, " ")
+                    TxtTekst.Text = Microsoft.VisualBasic.Left(Trim(lTekst.ToText()), 80).Replace(vbLf, " ")
                 End If
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' here.
@@ -162,7 +162,7 @@ Public NotInheritable Class FrmZalacznikRaportuKs
                 w.PVSetItem(lTekst)
                 If w.ShowDialog(Me) = DialogResult.OK Then
                     mvarTekstStopkiRtf = lTekst.RtfValue
-                    TxtTekstStopki.Text = Microsoft.VisualBasic.Left(Trim(lTekst.ToText()), 50).Replace(vbLf, " ")
+                    TxtTekstStopki.Text = Microsoft.VisualBasic.Left(Trim(lTekst.ToText()), 80).Replace(vbLf, " ")
                 End If
                 w.Close()
                 w.Dispose()
@@ -273,6 +273,7 @@ Public NotInheritable Class FrmZalacznikRaportuKs
                 lItem.EnsureVisible()
             End If
         Next
+        ListVKonta.ResumeLayout()
         ' Rebuilding changes the row count and selection, so buttons and validity are refreshed.
         PVKlawisze()
     End Sub
@@ -291,6 +292,7 @@ Public NotInheritable Class FrmZalacznikRaportuKs
                 lItem.EnsureVisible()
             End If
         Next
+        ListVRejestry.ResumeLayout()
         PVKlawisze()
     End Sub
 
