@@ -77,7 +77,7 @@ Public NotInheritable Class FrmZapisPozycjiSchematuKsST
 
         If IsNumeric(TxtWskaznik.Text) Then
             ' Enforces 0 < factor <= 1, as the label shows.
-            If PVToDecimal(TxtWskaznik.Text, 2) > 1 Or PVToDecimal(TxtWskaznik.Text, 2) <= 0 Then
+            If PVToDecimal(TxtWskaznik.Text, 8) > 1 Or PVToDecimal(TxtWskaznik.Text, 8) <= 0 Then
                 lBRet = False
             End If
         Else
