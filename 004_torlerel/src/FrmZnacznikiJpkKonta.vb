@@ -95,10 +95,13 @@ Partial Public NotInheritable Class FrmZnacznikiJpkKonta
             ' Sets the code to an empty string, which PVFillObject then stores.
             Case "S_12_1_DELETE"
                 TxtJpk_Kr_Pd_S_12_1.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_1.Text = ""
             Case "S_12_2_DELETE"
                 TxtJpk_Kr_Pd_S_12_2.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_2.Text = ""
             Case "S_12_3_DELETE"
                 TxtJpk_Kr_Pd_S_12_3.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_3.Text = ""
             ' Tags not matched here go to the base class.
             Case Else
                 MyBase.PVButtonClick(lStrTag)
