@@ -153,7 +153,7 @@ Namespace JPK
             ' unchanged.
             If InStr(mvarValue, "&") > 0 Then lBlCData = True
             If lBlCData Then
-                XMLValue = "<![CDATA[" & mvarValue.ToString & "]]>"
+                XMLValue = "<![CDATA[" & mvarValue.ToString.Replace("]]>", "]]]]><![CDATA[>") & "]]>"
             Else
                 XMLValue = mvarValue.ToString
             End If
@@ -309,7 +309,7 @@ Namespace JPK
         Private Sub ReindexItems(Optional ByVal lIntStartIndex As Integer = 0)
             Dim iItem As Integer
             For iItem = lIntStartIndex To Me.List.Count - 1
-                DirectCast(Me.List(iItem), CObject).Index = iItem
+                DirectCast(Me.List(iItem), CBaseJpkElement).Index = iItem
             Next
         End Sub
 
@@ -422,12 +422,16 @@ Namespace JPK
         End Sub
 
         ''' <summary>
-        ''' The 256 limit is applied to the text returned by the base, so the CDATA markers count
-        ''' toward it when they are present.
+        ''' The 256 limit is applied to the text itself; the CDATA markers, when present, are added
+        ''' after the cut and do not count toward it.
         ''' </summary>
         Public Overrides Function XMLValue() As String
             'Obcięcie znaków do wartości 256
-            XMLValue = Left(MyBase.XMLValue(), 256)
+            If InStr(mvarValue, "&") > 0 Then
+                XMLValue = "<![CDATA[" & Left(mvarValue.ToString, 256).Replace("]]>", "]]]]><![CDATA[>") & "]]>"
+            Else
+                XMLValue = Left(MyBase.XMLValue(), 256)
+            End If
         End Function
     End Class
 
