@@ -178,11 +178,20 @@ Public Class TZnakowyJPK
     End Sub
 
     ''' <summary>
-    ''' Caps the output at 256 characters. The cap applies to the base class output, so a CDATA
-    ''' wrapper counts toward the limit.
+    ''' Caps the value at 256 characters. The cap applies to the value before the base class
+    ''' escapes it, so escaping and a CDATA wrapper do not count toward the limit.
     ''' </summary>
     Public Overrides Function XMLValue() As String
-        Return Left(MyBase.XMLValue(), 256)
+        Dim lStrValue As String = CStr(Value)
+        If lStrValue IsNot Nothing AndAlso Len(lStrValue) > 256 Then
+            Value = Left(lStrValue, 256)
+            Try
+                Return MyBase.XMLValue()
+            Finally
+                Value = lStrValue
+            End Try
+        End If
+        Return MyBase.XMLValue()
     End Function
 End Class
 
