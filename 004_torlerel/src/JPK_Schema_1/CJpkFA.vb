@@ -763,8 +763,8 @@ Public Class CJpkFA
 
       Me.Item("Stawka1").Value = 0.23
       Me.Item("Stawka2").Value = 0.08
-      Me.Item("Stawka3").Value = 0.04
-      Me.Item("Stawka4").Value = 0.05
+      Me.Item("Stawka3").Value = 0.05
+      Me.Item("Stawka4").Value = 0.04
       Me.Item("Stawka5").Value = 0.0
 
 
