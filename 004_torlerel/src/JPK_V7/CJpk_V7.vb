@@ -395,8 +395,9 @@ Public NotInheritable Class CJpk_V7
         ' A fresh table keeps the sales rows from being read again in the purchase loop.
         dt = New DataTable
         ' The second kind is Inne rather than Zakup; K_44 to K_47 below read InneKorPodNal types
-        ' from these documents. bRet is overwritten here, so the returned result reflects only
-        ' this second fetch.
+        ' from these documents. The sales fetch result is kept, so a failed sales fetch is
+        ' returned even when this second fetch succeeds.
+        Dim bRetSprzedaz As CRet = bRet
         bRet = CRejestrVat.FillDTDokumentyVat(MdlMain.ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, dt)
         If bRet.BResult AndAlso dt.Rows.Count > 0 Then
             For Each dr In dt.Rows
@@ -505,6 +506,7 @@ Public NotInheritable Class CJpk_V7
         lObjEwidencja("ZakupCtrl")("LiczbaWierszyZakupow").Value = i
         lObjEwidencja("ZakupCtrl")("PodatekNaliczony").Value = Pole_80_00
 
+        If Not bRetSprzedaz.BResult Then Return bRetSprzedaz
         Return bRet
     End Function
 
