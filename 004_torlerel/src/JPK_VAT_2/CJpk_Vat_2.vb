@@ -228,6 +228,7 @@ Public Class CJpk_Vat_2
         ' being reset.
         SprzedazCtrl.LiczbaWierszySprzedazy.Value = l_lp_
         SprzedazCtrl.PodatekNalezny.Value = lTotalPodatekNalezny
+        If Not ret_val.BResult Then Return ret_val
 
         l_lp_ = 0
         lTotalPodatekNaliczony = Nothing
