@@ -366,16 +366,15 @@ Partial Public Class CFa3
                             OpisRoli.WriteAsXml(writer)
                         End Sub
                         Shared Shadows Function Create(lXmlParentNode As Xml.XmlNode) As CRolaInnaP3
-                            ' This looks up the DaneIdentyfikacyjne node, not the Rola node as
-                            ' CRolaP3 does, so both the role marker and OpisRoli are read from
-                            ' inside that node when it exists; if it is absent, Nothing is
-                            ' returned even when RolaInna is present.
-                            Dim xnode = CXmlDocElement.GetNode(lXmlParentNode, "DaneIdentyfikacyjne")
+                            ' This looks up the RolaInna node, as CRolaP3 looks up Rola, and both
+                            ' the role marker and OpisRoli are read from the Podmiot3 node; if
+                            ' RolaInna is absent, Nothing is returned.
+                            Dim xnode = CXmlDocElement.GetNode(lXmlParentNode, "RolaInna")
                             If Not IsNothing(xnode) Then
                                 Dim val As New CRolaInnaP3
                                 With val
-                                    .RolaInna = CRolaInna.Create(xnode)
-                                    .OpisRoli = COpisRoli.Create(xnode)
+                                    .RolaInna = CRolaInna.Create(lXmlParentNode)
+                                    .OpisRoli = COpisRoli.Create(lXmlParentNode)
                                 End With
                                 Return val
                             End If
