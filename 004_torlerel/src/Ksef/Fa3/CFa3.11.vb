@@ -573,11 +573,11 @@ Partial Public Class CFa3
                     End Sub
                     ''' <summary>
                     ''' KodKraju is written before NrID, then the base part adds Nazwa. After
-                    ''' Create, either field is Nothing if its element was absent, and writing then
-                    ''' throws.
+                    ''' Create, either field is Nothing if its element was absent; a Nothing
+                    ''' KodKraju is skipped, while a Nothing NrID makes writing throw.
                     ''' </summary>
                     Protected Overrides Sub WriteValueAsXml(ByVal writer As XmlWriter)
-                        Me.KodKraju.WriteAsXml(writer)
+                        Me.KodKraju?.WriteAsXml(writer)
                         Me.NrID.WriteAsXml(writer)
                         MyBase.WriteValueAsXml(writer)
                     End Sub
