@@ -562,7 +562,7 @@ Partial Public Class CFa3
                 Partial Public MustInherit Class CDoZaplatyDoRozliczenia
                     Inherits CXmlDocElementValueDec
                     Sub New(lName As String, lValue As Decimal)
-                        MyBase.New(lName)
+                        MyBase.New(lName, lValue)
                     End Sub
 
                     ''' <summary>
