@@ -650,7 +650,7 @@ Partial Public Class CFa3
         ''' These two defaults only hold for instances built with New. Create overwrites both with
         ''' whatever was parsed, including Nothing when the element is absent.
         ''' </summary>
-        Public NoweSrodkiTransportu As CNoweSrodkiTransportu.CNoweSrodkiTransportuP_22N = New CNoweSrodkiTransportu.CNoweSrodkiTransportuP_22N
+        Public NoweSrodkiTransportu As CNoweSrodkiTransportu = New CNoweSrodkiTransportu.CNoweSrodkiTransportuP_22N
         ''' <summary>
         ''' Wybor_2 is the default choice for new instances. Create replaces it.
         ''' </summary>
@@ -694,10 +694,9 @@ Partial Public Class CFa3
               .P_18 = CP_18.Create(lNode)
               .P_18A = CP_18A.Create(lNode)
               .Zwolnienie = CZwolnienie.Create(lNode)
-              ' DirectCast only accepts the P_22N variant here, so if CNoweSrodkiTransportu.Create
-              ' returns any other subclass, it throws InvalidCastException. A Nothing result
+              ' Either the P_22 or the P_22N variant is kept as returned. A Nothing result
               ' passes through and replaces the default set on the field.
-              .NoweSrodkiTransportu = DirectCast(CNoweSrodkiTransportu.Create(lNode), CAdnotacje.CNoweSrodkiTransportu.CNoweSrodkiTransportuP_22N)
+              .NoweSrodkiTransportu = CNoweSrodkiTransportu.Create(lNode)
               .P_23 = CP_23.Create(lNode)
               .PMarzy = CPMarzy.Create(lNode)
             End With    'result

@@ -1,4 +1,5 @@
 Imports System.Xml
+Imports System.Globalization
 Namespace Ksef.Fa3
 Partial Public Class CFa3
   Inherits CXmlDoc
@@ -318,7 +319,7 @@ Partial Public Class CFa3
               ' Without either child the result is Nothing.
               For Each lChildNode As XmlNode In lXmlNode.ChildNodes
                 Select Case lChildNode.Name
-                  Case "P_22" : Return CNoweSrodkiTransportuP_22N.Create(lXmlNode)
+                  Case "P_22" : Return CNoweSrodkiTransportuP_22.Create(lXmlNode)
                   Case "P_22N" : Return CNoweSrodkiTransportuP_22N.Create(lXmlNode)
                 End Select
               Next
@@ -386,6 +387,38 @@ Partial Public Class CFa3
               Me.P_42_5.WriteAsXml(writer)
               Me.NowySrodekTransportuColl.WriteAsXml(writer)
             End Sub
+            Public Shared Overloads Function Create(ByVal lXmlParentNode As XmlNode) As CNoweSrodkiTransportuP_22
+              Dim lXmlNode As Xml.XmlNode = CXmlDoc.CXmlDocElement.GetNode(lXmlParentNode, "NoweSrodkiTransportu")
+              If IsNothing(lXmlNode) = False Then
+                Dim lLocalObject As New CNoweSrodkiTransportuP_22
+                Dim fValue As String = ""
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_42_5"), fValue) Then
+                  lLocalObject.P_42_5 = New CP_42_5(CType(CInt(fValue), CWybor_1_2.EWybor))
+                End If
+                For Each lChildNode As XmlNode In lXmlNode.ChildNodes
+                  If lChildNode.Name = "NowySrodekTransportu" Then
+                    lLocalObject.NowySrodekTransportuColl.Add(CreateNowySrodekTransportu(lChildNode))
+                  End If
+                Next
+                Return lLocalObject
+              Else
+                Return Nothing
+              End If
+            End Function
+            Private Shared Function CreateNowySrodekTransportu(ByVal lXmlNode As XmlNode) As CNowySrodekTransportu
+              Dim lLocalObject As New CNowySrodekTransportu
+              Dim fValue As String = ""
+              With lLocalObject
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22A"), fValue) Then .P_22A = New CNowySrodekTransportu.CP_22A(Date.ParseExact(fValue, "yyyy-MM-dd", CultureInfo.InvariantCulture))
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_NrWierszaNST"), fValue) Then .P_NrWierszaNST = New CNowySrodekTransportu.CP_NrWierszaNST(Integer.Parse(fValue, CultureInfo.InvariantCulture))
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22BMK"), fValue) Then .P_22BMK = New CNowySrodekTransportu.CP_22BMK(fValue)
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22BMD"), fValue) Then .P_22BMD = New CNowySrodekTransportu.CP_22BMD(fValue)
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22BK"), fValue) Then .P_22BK = New CNowySrodekTransportu.CP_22BK(fValue)
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22BNR"), fValue) Then .P_22BNR = New CNowySrodekTransportu.CP_22BNR(fValue)
+                If CXmlDoc.CXmlDocElement.GetValue(CXmlDoc.CXmlDocElement.GetNode(lXmlNode, "P_22BRP"), fValue) Then .P_22BRP = New CNowySrodekTransportu.CP_22BRP(fValue)
+              End With
+              Return lLocalObject
+            End Function
             Public Class CNowySrodekTransportuColl
               Inherits CXmlDoc.CXmlDocElementColl
               Public Sub New()
