@@ -790,7 +790,7 @@ Partial Public Class CFa3
             .KodFormularza = CKodFormularza.Create(lXmlNode)
             .WariantFormularza = CWariantFormularza.Create(lXmlNode)
             .DataWytworzeniaFa = CDataWytworzeniaFa.Create(lXmlNode)
-
+            .SystemInfo = CSystemInfo.Create(lXmlNode)
           End With
           Return lResult
 
