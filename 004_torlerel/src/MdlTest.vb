@@ -5,7 +5,7 @@ Option Explicit On
 Module MdlTest
 
     ''' <summary>
-    ''' Saves 9999 test documents. Each has two items of ten entries: one debit of 100 and nine
+    ''' Saves 9999 test documents. Each has two items of ten entries: one debit of 90 and nine
     ''' credits of 10, so every item balances.
     ''' </summary>
     Public Sub TestDokKsiegowy()
@@ -39,7 +39,7 @@ Module MdlTest
                         ' accounts use 28 to 36 as their first argument.
                         lObjZap.Konto = New  _
                             CKonto(23, lIntDok + 12)
-                        lObjZap.KwotaWn = 100
+                        lObjZap.KwotaWn = 90
                         lObjZap.KwotaMa = 0
                     Else
                         lObjZap.Konto = New  _
