@@ -138,14 +138,15 @@ Inherits ContextMenu
         <System.ComponentModel.Browsable(False)> _
         ReadOnly Property Image() As Image
             Get
-                Dim il As ImageList
+                Dim il As ImageList = Nothing
                 Dim img As Image = Nothing
 
                 ' Returns Nothing when no index is set or the menu has no list.
                 If mvarImageIndex >= 0 Then
-                    ' This assumes the item belongs to a PVContextMenu, because the cast goes
-                    ' through its ImageList.
-                    il = CType(Me.GetContextMenu(), PVContextMenu).ImageList
+                    ' Only a PVContextMenu supplies an ImageList; under any other menu there is
+                    ' no image.
+                    Dim cm As PVContextMenu = TryCast(Me.GetContextMenu(), PVContextMenu)
+                    If Not (cm Is Nothing) Then il = cm.ImageList
                     If Not (il Is Nothing) Then
                         img = il.Images.Item(mvarImageIndex)
                     End If
@@ -170,18 +171,22 @@ Inherits ContextMenu
                      DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.Selected, _
                      DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator, _
                      DrawItemState.Disabled Or DrawItemState.Grayed Or DrawItemState.NoAccelerator Or DrawItemState.Selected
+                    backBrush.Dispose()
                     backBrush = New SolidBrush(System.Drawing.SystemColors.Menu)
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     c = Color.FromKnownColor(KnownColor.White)
+                    foreBrush.Dispose()
                     foreBrush = New SolidBrush(c)
                     ' White text offset by one pixel, with InactiveCaption drawn over it, gives
                     ' disabled items an embossed look.
                     e.Graphics.DrawString(mi.Text, e.Font, foreBrush, e.Bounds.X + Me.mvarTextSpaceLeft + 1, e.Bounds.Y + Me.mvarTextSpaceTop + 1)
                     c = Color.FromKnownColor(KnownColor.InactiveCaption)
+                    foreBrush.Dispose()
                     foreBrush = New SolidBrush(c)
                     e.Graphics.DrawString(mi.Text, e.Font, foreBrush, e.Bounds.X + Me.mvarTextSpaceLeft, e.Bounds.Y + Me.mvarTextSpaceTop)
 
                 Case DrawItemState.None, DrawItemState.NoAccelerator
+                    backBrush.Dispose()
                     backBrush = New SolidBrush(System.Drawing.SystemColors.Menu)
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     e.Graphics.DrawString(mi.Text, e.Font, foreBrush, e.Bounds.X + Me.mvarTextSpaceLeft, e.Bounds.Y + Me.mvarTextSpaceTop)
@@ -194,12 +199,14 @@ Inherits ContextMenu
 
                 Case Else
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                    e.Graphics.DrawString(mi.Text & CStr(CType(e.State, Int32)), e.Font, foreBrush, e.Bounds.X + Me.mvarTextSpaceLeft, e.Bounds.Y + Me.mvarTextSpaceTop)
+                    e.Graphics.DrawString(mi.Text, e.Font, foreBrush, e.Bounds.X + Me.mvarTextSpaceLeft, e.Bounds.Y + Me.mvarTextSpaceTop)
             End Select
+            foreBrush.Dispose()
+            backBrush.Dispose()
 
             ' The icon sits at (1,1) inside the left gutter that mvarTextSpaceLeft keeps free of
             ' text.
-            If mi.ImageIndex >= 0 Then
+            If mi.ImageIndex >= 0 AndAlso Not (mi.Image Is Nothing) Then
                 If mi.Enabled Then
                     e.Graphics.DrawImage(mi.Image, e.Bounds.X + 1, e.Bounds.Y + 1)
                 Else
