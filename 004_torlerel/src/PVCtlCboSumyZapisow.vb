@@ -261,6 +261,8 @@ Friend Class PVCtlCboSumyZapisow
     End Sub
 
     Private Sub ListV_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListV.Leave
+        Me.BtDropDown.Visible = True
+        Me.BtHideListV.Visible = False
         Me.HideListV()
     End Sub
 
