@@ -34,6 +34,7 @@ Public Class PVCtlKwota
 
         Dim i As Decimal = Item
         i = PVToDecimal(Txt.Text, 2)
+        Item = i
 
     End Sub
     ''' <summary>
@@ -69,7 +70,7 @@ Public Class PVCtlKwota
     End Sub
 
     ''' <summary>
-    ''' Valid when the text parses as a decimal and Item lies within MinValue and MaxValue
+    ''' Valid when the text parses as a decimal and the parsed value lies within MinValue and MaxValue
     ''' inclusive.
     ''' </summary>
     Private Function ValidateControl() As Boolean
@@ -79,6 +80,7 @@ Public Class PVCtlKwota
         tmpValue = Item
         If Not PVIsDecimal(Txt.Text) Then valid = False
         If valid Then
+            tmpValue = PVToDecimal(Txt.Text, 2)
             If tmpValue < mvarMinValue Or tmpValue > mvarMaxValue Then
                 valid = False
             End If
