@@ -537,9 +537,11 @@ Public Class PVDataGridComboBoxColumn
         ColumnComboBox.Location = New Point(bounds.X, bounds.Y)
         ' Only the width follows the cell; the height stays the combo's own.
         ColumnComboBox.Size = New Size(bounds.Width, ColumnComboBox.Size.Height)
-        ' This raises TextChanged when the text differs, which marks the column as editing.
-        ' Commit then writes the combo text back even without user changes.
+        ' The TextChanged handler is detached while the cell text is loaded, so loading alone
+        ' does not mark the column as editing.
+        RemoveHandler ColumnComboBox.TextChanged, AddressOf TextChangedComboBox
         ColumnComboBox.Text = TextBox.Text
+        AddHandler ColumnComboBox.TextChanged, AddressOf TextChangedComboBox
         TextBox.Select()
         ColumnComboBox.Visible = True
         ColumnComboBox.BringToFront()
