@@ -19,6 +19,6 @@ Public Class PVDtPicker
 
         End If
 
-        MyBase.ProcessKeyEventArgs(m)
+        Return MyBase.ProcessKeyEventArgs(m)
     End Function
 End Class
