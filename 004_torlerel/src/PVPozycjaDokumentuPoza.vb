@@ -43,7 +43,7 @@ Public Class PVPozycjaDokumentuPoza
     Public Sub FillForm()
         Dim pozycja As torlerel.CZapisPozaksiegowy = Item
 
-        MdlMain.ObjApp.FillAnyCbo(CboKonto, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe ORDER BY Nr", New CListItem(pozycja.Id), Nothing)
+        MdlMain.ObjApp.FillAnyCbo(CboKonto, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe ORDER BY Nr", New CListItem(pozycja.Konto.Id), Nothing)
         ' Trim removes the literal spaces left in front when the high "#" groups get no digits.
         ' For example, 1234.5 becomes "1 234" followed by the culture's decimal separator and
         ' "50".
