@@ -79,6 +79,10 @@ Public Class PVReadOnlyDataGridColumn
             End If
         End If
         PVPaintText(g, bounds, pvtext, backBrushT, foreBrushT, alignToRight)
+        If Not backBrushT Is backBrush Then
+            backBrushT.Dispose()
+            foreBrushT.Dispose()
+        End If
 
     End Sub
 
@@ -102,7 +106,7 @@ Public Class PVReadOnlyDataGridColumn
             End If
         End If
 
-        If value = Nothing Then
+        If value Is Nothing Then
             Return ""
         End If
 
