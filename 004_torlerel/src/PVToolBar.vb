@@ -43,7 +43,7 @@ Public Class PVToolBar
             mRef = mEnum.Current
             ' A button shows when its Tag occurs anywhere in Buttons, e.g. "OK NEW SAVE"; listing
             ' SEPCLOSE also shows CLOSE.
-            mRef.Visible = InStr(mvarButtons, mRef.Tag) > 0
+            mRef.Visible = CStr(mRef.Tag) <> "" AndAlso InStr(mvarButtons, mRef.Tag) > 0
         End While
     End Sub
     <System.ComponentModel.Browsable(True)> _
