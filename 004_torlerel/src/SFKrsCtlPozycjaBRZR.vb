@@ -64,6 +64,9 @@ Public Class SFKrsCtlPozycjaBRZR
             Me.TxtNazwa.Enabled = False
             Me.TxtKwotaRP.Enabled = False
             Me.TxtKwotaRB.Enabled = False
+        Else
+            Me.TxtKwotaRP.Enabled = True
+            Me.TxtKwotaRB.Enabled = True
         End If
 
         ' A hidden control cannot take focus, so it must be shown before the Focus calls.
