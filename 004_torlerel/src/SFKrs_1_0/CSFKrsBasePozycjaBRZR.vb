@@ -338,14 +338,17 @@ Namespace SFKrs_1_0
 
         Private Function GetKwotaFormula(lStrKwota As String) As Decimal
 
-            ' The counter belongs to this instance and is reset on every entry here.
-            ' ObliczKwoteFormuly refuses to run after more than 100 calls since the last reset.
-            lCount = 0
+            ' The counter belongs to this instance and counts the calls still in progress here.
+            ' ObliczKwoteFormuly refuses to run when more than 100 calls are nested.
             Dim lDecWynik As Decimal
 
             lDecWynik = 0
             Dim lObjRet As CRet
-            lObjRet = ObliczKwoteFormuly(lStrKwota, lDecWynik)
+            Try
+                lObjRet = ObliczKwoteFormuly(lStrKwota, lDecWynik)
+            Finally
+                lCount -= 1
+            End Try
             If lObjRet.BResult = True Then
                 GetKwotaFormula = lDecWynik
             Else
