@@ -139,6 +139,8 @@ Public Class CSFKrsDodatkowaInformacja
 			lObjStream.Close()
 		Catch ex As Exception
 			Return New CRet(False, ex.Message)
+		Finally
+			If Not IsNothing(lObjStream) Then lObjStream.Close()
 		End Try
 		Return lObjRet
 	End Function
@@ -165,6 +167,8 @@ Public Class CSFKrsDodatkowaInformacja
 			BinaryData = Nothing
 			Plik_Nazwa = ""
 			Return New CRet(False, "Nie można otworzyć pliku!" & vbCrLf & ex.Message)
+		Finally
+			If Not IsNothing(lObjStream) Then lObjStream.Close()
 		End Try
 		Return lObjRet
 	End Function
