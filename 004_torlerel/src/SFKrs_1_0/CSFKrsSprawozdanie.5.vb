@@ -88,7 +88,7 @@ Partial Public Class CSFKrsSprawozdanie
         AddPozycjaZZW("IA_3_1_B", "PozycjaUszczegolawiajaca_2", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
         AddPozycjaZZW("IA_3_1_B", "PozycjaUszczegolawiajaca_2", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
         AddPozycjaZZW("IA_3_1_B", "PozycjaUszczegolawiajaca_2", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
-        AddPozycjaZZW("IA_3", "IA_3_2", "3.2. Stan kapitału (funduszu) zapasowego na koniec okresu", CSFKrsBasePozycjaBRZR.eTypKwoty.Formula, "IA_3+IA_3_1", CSFKrsBasePozycjaBRZR.eTypPozycji.Stala)
+        AddPozycjaZZW("IA_3", "IA_3_2", "3.2. Kapitał (fundusz) z aktualizacji wyceny na koniec okresu", CSFKrsBasePozycjaBRZR.eTypKwoty.Formula, "IA_3+IA_3_1", CSFKrsBasePozycjaBRZR.eTypPozycji.Stala)
 
         AddPozycjaZZW("IA", "IA_4", "4. Pozostałe kapitały (fundusze) rezerwowe na początek okresu", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Stala)
         ' Both groups of this capital consist only of optional detail rows.
@@ -101,7 +101,7 @@ Partial Public Class CSFKrsSprawozdanie
         AddPozycjaZZW("IA_4_1_B", "PozycjaUszczegolawiajaca", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
         AddPozycjaZZW("IA_4_1_B", "PozycjaUszczegolawiajaca", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
         AddPozycjaZZW("IA_4_1_B", "PozycjaUszczegolawiajaca", "", CSFKrsBasePozycjaBRZR.eTypKwoty.Kwota, "", CSFKrsBasePozycjaBRZR.eTypPozycji.Opcjonalna)
-        AddPozycjaZZW("IA_4", "IA_4_2", "4.2. Stan kapitału (funduszu) zapasowego na koniec okresu", CSFKrsBasePozycjaBRZR.eTypKwoty.Formula, "IA_4+IA_4_1", CSFKrsBasePozycjaBRZR.eTypPozycji.Stala)
+        AddPozycjaZZW("IA_4", "IA_4_2", "4.2. Pozostałe kapitały (fundusze) rezerwowe na koniec okresu", CSFKrsBasePozycjaBRZR.eTypKwoty.Formula, "IA_4+IA_4_1", CSFKrsBasePozycjaBRZR.eTypPozycji.Stala)
 
         ' This is the parent of both the profit part (IA_5_1 to IA_5_3) and the loss part (IA_5_4
         ' to IA_5_6). The two parts are combined only in IA_5_7.
