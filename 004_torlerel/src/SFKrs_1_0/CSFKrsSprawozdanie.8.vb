@@ -257,8 +257,8 @@ Partial Public Class CSFKrsSprawozdanie
 
     ''' <summary>
     ''' Builds the embedded schema file name from the statement type and the currency unit. For
-    ''' example, JednostkaInna with Zlote gives "JednostkaInnaWZlotych(1)_v1-2.xsd". The "_v1-2"
-    ''' suffix is fixed and does not follow KodSprWersjaSchemy. An unmatched type or unit leaves its
+    ''' example, JednostkaInna with Zlote gives "JednostkaInnaWZlotych(1)_v1-2.xsd". The suffix is
+    ''' "_v1-3" when KodSprWersjaSchemy is "1-3" and "_v1-2" otherwise. An unmatched type or unit leaves its
     ''' part out of the name.
     ''' </summary>
     Public Function GetResourceXsdFileName() As String
@@ -274,7 +274,7 @@ Partial Public Class CSFKrsSprawozdanie
             Case eWaluta.Tysiace : lStr = lStr & "WTysiacach"
         End Select
 
-        lStr = lStr & "(1)_v1-2.xsd"
+        lStr = lStr & If(Me.KodSprWersjaSchemy = "1-3", "(1)_v1-3.xsd", "(1)_v1-2.xsd")
         Return lStr
     End Function
 
