@@ -338,7 +338,7 @@ Partial Public Class CSFKrsSprawozdanie
         End If
 
         If Me.TypIDPD = CSFKrsSprawozdanie.eTypIDPD.Brak And Me.TypSprawozdania = CSFKrsSprawozdanie.eTypSprawozdania.SprFinJednostkaInna Then
-            Exit Sub
+            lObjRet.AddInfoItemBlad("Brak informacji dodatkowej dotyczącej podatku dochodowego!")
         End If
 
     End Sub
