@@ -124,8 +124,8 @@ Public Class TNazwaSiedziba
       Dim lObjElement As XmlElement
 
       lObjElement = lObjXmlDocument.CreateElement("dtsf:NazwaFirmy", Sprawozdanie.XmlGetNameSpaceURI("dtsf"))
-      ' This writes the configuration value directly. The NazwaFirmy field is not read here.
-      lObjElement.InnerText = ObjApp.Config.FirmaNazwa
+      ' This writes the NazwaFirmy field, which starts as the configuration value.
+      lObjElement.InnerText = NazwaFirmy
       lObjXmlParentElement.AppendChild(lObjElement)
 
       ' Siedziba is appended to the same parent as NazwaFirmy, as the next sibling rather than a
@@ -216,8 +216,8 @@ Public Class TAdresZOpcZagranicznym
          End If
 
          lObjElement = lObjXmlDocument.CreateElement("dtsf:Miejscowosc", Sprawozdanie.XmlGetNameSpaceURI("dtsf"))
-         ' This writes the configuration value directly. The Miejscowosc field is not read here.
-         lObjElement.InnerText = CXmlTools.ToXmlString(ObjApp.Config.FirmaMiejscowosc)
+         ' This writes the Miejscowosc field, which starts as the configuration value.
+         lObjElement.InnerText = CXmlTools.ToXmlString(Miejscowosc)
          lObjXmlParentElement.AppendChild(lObjElement)
 
          lObjElement = lObjXmlDocument.CreateElement("dtsf:KodPocztowy", Sprawozdanie.XmlGetNameSpaceURI("dtsf"))
