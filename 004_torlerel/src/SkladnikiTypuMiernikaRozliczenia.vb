@@ -118,7 +118,7 @@ Public Class CSkladnikTypuMiernikaRozliczenia
     Protected Overrides Sub FillObjectFromDb(ByVal lObjRow As System.Data.DataRow)
         MyBase.FillObjectFromDb(lObjRow)
         If IsNothing(Me.Parent) Then
-            Me.Parent = New CTypRozliczenia(Me.Db)
+            Me.Parent = New CTypMiernikaRozliczenia(Me.Db)
             Me.Parent.Fill(CInt(lObjRow("IdTypuMiernikaRozliczenia")))
         End If
         Me.Skladnik = New CSkladnik(Me.Db)
