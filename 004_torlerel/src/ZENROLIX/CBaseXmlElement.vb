@@ -82,7 +82,7 @@ Public Class CBaseXmlElement
             Next
             Return lStrBuilder.ToString
         Else
-            If Not IsNothing(mvarValue) Then Return mvarValue.ToString
+            If Not IsNothing(mvarValue) Then Return System.Security.SecurityElement.Escape(mvarValue.ToString)
         End If
         Return ""
     End Function
@@ -146,6 +146,8 @@ Public Class CBaseXmlElement
             objStreamWriter = Nothing
         Catch ex As Exception
             Return New CRet(False, ex.Message)
+        Finally
+            If objStreamWriter IsNot Nothing Then objStreamWriter.Close()
         End Try
     End Function
 
