@@ -38,7 +38,7 @@ Public Class CXmlElementString
         If InStr(CStr(mvarValue), """") > 0 Then mybflgCDATA = True
 
         If mybflgCDATA Then
-            Return "<![CDATA[" & mvarValue.ToString & "]]>"
+            Return "<![CDATA[" & mvarValue.ToString.Replace("]]>", "]]]]><![CDATA[>") & "]]>"
         Else
             Return mvarValue.ToString
         End If
