@@ -140,7 +140,7 @@ Public NotInheritable Class CZalacznikPrzesylkiEmail
             Static BinDataLoaded As Boolean = False
             ' A new object (Id 0) never loads. A load that fails leaves the flag unset, so the
             ' next read tries again.
-            If Not BinDataLoaded And Me.Id > 0 Then
+            If Not BinDataLoaded And Not mvarBinaryDataChanged And Me.Id > 0 Then
                 Dim lObjRet As CRet = Me.LoadBinaryData("BinaryData", mvarBinaryData)
                 If lObjRet.BResult Then
                     BinDataLoaded = True
