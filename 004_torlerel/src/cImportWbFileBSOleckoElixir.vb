@@ -44,6 +44,7 @@ Public Class CImportWbFileBSOleckoElixir
 
                     If liStartCudzy > 0 Then
                         liEndCudzy = InStr(lLongSearchLen, lStrRow, """")
+                        If liEndCudzy = 0 Then Exit Do
                         lLongSearchLen = liEndCudzy + 1
                         ' Commas inside quotes become spaces, so a quoted field stays one field
                         ' when the row is split on commas.
