@@ -87,6 +87,11 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
             Case "BTWYKONAJ"
 
+                If CboOkres.SelectedItem Is Nothing OrElse CboRejestrDokumentow.SelectedItem Is Nothing Then
+                    MsgBox("Wybierz okres i rejestr dokumentów", MsgBoxStyle.Information, "Automatyczne przeksięgowania")
+                    Exit Sub
+                End If
+
                 ' Disabled before posting because DoEvents during the run would otherwise let the
                 ' user start it again or close the form.
                 BtWykonaj.Enabled = False
@@ -117,7 +122,12 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
                         LObjRet = ObjAutoPrzeksięgowanie.Ksieguj(ObjApp.Db)
 
-                        LblStatus.Text = "Zakończono"
+                        If LObjRet.BResult Then
+                            LblStatus.Text = "Zakończono"
+                        Else
+                            LblStatus.Text = ""
+                            LObjRet.MessageBox("Automatyczne przeksięgowania", MsgBoxStyle.Exclamation)
+                        End If
 
                         Me.Cursor = Cursors.Default
                     End If
