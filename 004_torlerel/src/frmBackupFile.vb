@@ -133,6 +133,7 @@ Public NotInheritable Class frmBackupFile
                         End If
                     End If
                 Catch ex As Exception
+                    MsgBox("Nie można odczytać pliku kopii! " & vbCrLf & "Dodatkowe informacje: " & ex.Message, MsgBoxStyle.Exclamation, "Odtwarzanie danych z kopii")
                 End Try
 
             Case "BTPARAMETRYPOLACZENIA"
@@ -167,10 +168,10 @@ Public NotInheritable Class frmBackupFile
                     ' recorded in the backup. Otherwise they are relocated to the target server's
                     ' data folder.
                     If lStrTargetFolder = "" OrElse lStrTargetFolder = i.BackupSqlDataFolder Then
-                        lRet = lCDatabase.RestoreDatabase(i, ObjApp.MainConfig.LogOnInfo, False, "")
+                        lRet = lCDatabase.RestoreDatabase(i, i.LogOnInfo, False, "")
                     Else
                         'Zmiana foldera docelowego.
-                        lRet = lCDatabase.RestoreDatabase(i, ObjApp.MainConfig.LogOnInfo, True, lStrTargetFolder)
+                        lRet = lCDatabase.RestoreDatabase(i, i.LogOnInfo, True, lStrTargetFolder)
                     End If
 
 
