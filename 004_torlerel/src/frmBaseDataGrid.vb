@@ -89,6 +89,7 @@ Public Class frmBaseDataGrid
         Dim lMenuItem As ToolStripItem
         Dim lGraph As Graphics = Me.CreateGraphics
         Dim lSize As SizeF = lGraph.MeasureString(lText, SystemInformation.MenuFont)
+        lGraph.Dispose()
 
         If lText = "-" Then
             lMenuItem = New ToolStripSeparator
@@ -118,6 +119,7 @@ Public Class frmBaseDataGrid
         Dim lObjToolStripItem As ToolStripItem
         Dim lGraph As Graphics = Me.CreateGraphics
         Dim lSize As SizeF = lGraph.MeasureString(lStrText, SystemInformation.MenuFont)
+        lGraph.Dispose()
 
         If lStrText = "-" Then
             lObjToolStripItem = New ToolStripSeparator
@@ -938,7 +940,9 @@ Public Class frmBaseDataGrid
         Dim lDr As DataRow
 
         For Each lDr In BaseDataView.Table.Rows
-            lDecSumOfValues = CDec(lDecSumOfValues + lDr(lStrFieldName))
+            If Not IsDBNull(lDr(lStrFieldName)) Then
+                lDecSumOfValues = CDec(lDecSumOfValues + lDr(lStrFieldName))
+            End If
         Next
 
         SumDataField = lDecSumOfValues
@@ -974,11 +978,11 @@ Public Class frmBaseDataGrid
                         RaiseEvent PVBaseDataGridFormEvent(sender, New CBaseDataGridFormEventArgs(CBaseDataGridFormEventArgs.eDataGridFormEventType.AfterDbItemAdd, lObjDbItem))
                     Case CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                         RaiseEvent PVBaseDataGridFormEvent(sender, New CBaseDataGridFormEventArgs(CBaseDataGridFormEventArgs.eDataGridFormEventType.AfterDbItemUpdate, lObjDbItem))
-                    Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
-                        If Not fDbItem Is Nothing Then
-                            fDbItem = Nothing
-                        End If
                 End Select
+            Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
+                If Not fDbItem Is Nothing Then
+                    fDbItem = Nothing
+                End If
         End Select
     End Sub
     Private Sub fFiltr_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fFiltr.PVFormEvent
