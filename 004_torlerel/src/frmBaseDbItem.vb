@@ -327,6 +327,7 @@ Handles MyBase.FormClosing
 
         lObjLocal = CreateGraphics()
         lsizTmp = lObjLocal.MeasureString(lStrText, System.Windows.Forms.SystemInformation.MenuFont)
+        lObjLocal.Dispose()
 
         ' A text of "-" makes a separator instead of a menu item, but it still receives the Tag,
         ' Name and click handler.
