@@ -730,7 +730,7 @@ Public MustInherit Class frmBaseExplorer
                 PVOnCommandClick(sender, "CLOSE")
                 e.Handled = True
             Case Else
-                If e.KeyData = Keys.A And e.Modifiers = Keys.ControlKey Then
+                If e.KeyData = (Keys.Control Or Keys.A) Then
                     e.SuppressKeyPress = True
                 ElseIf (e.KeyData >= Keys.A And e.KeyData <= Keys.Z) Or (e.KeyData >= Keys.D0 And e.KeyData <= Keys.D9) Or (e.KeyData >= Keys.NumPad0 And e.KeyData <= Keys.NumPad9) Then
                     PanelLstVAddIn.Visible = True
@@ -788,7 +788,7 @@ Public MustInherit Class frmBaseExplorer
     '***************************************************************************
     Private Sub frmBaseExplorer_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         Select Case e.KeyChar
-            Case vbCrLf
+            Case vbCr
                 e.Handled = True
         End Select
 
@@ -797,7 +797,7 @@ Public MustInherit Class frmBaseExplorer
     '***************************************************************************
     Private Sub TreeV_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TreeV.KeyPress
         Select Case e.KeyChar
-            Case vbCrLf
+            Case vbCr
                 PVOnCommandClick(sender, "OK")
                 e.Handled = True
             ' Escape on the tree minimizes the form, the same as the CLOSE button.
