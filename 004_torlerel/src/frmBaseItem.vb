@@ -249,8 +249,8 @@ Public Class frmBaseItem
                                    Optional ByVal lStrItemName As String = "", _
                                    Optional ByVal lObjImage As Image = Nothing) As ToolStripItem
         Dim lOBj As ToolStripItem
-        With Me.CreateGraphics()
-            Dim lObjSize As SizeF = .MeasureString(lStrText, SystemInformation.MenuFont)
+        Using lObjGraphics As Graphics = Me.CreateGraphics()
+            Dim lObjSize As SizeF = lObjGraphics.MeasureString(lStrText, SystemInformation.MenuFont)
             ' The text "-" yields a separator instead of a menu item.
             If lStrText = "-" Then
                 lOBj = New ToolStripSeparator
@@ -268,7 +268,7 @@ Public Class frmBaseItem
             ' Width is measured in the system menu font and converted to an integer.
             lOBj.Width = lObjSize.Width
             PVCreateToolStripItem = lOBj
-        End With
+        End Using
     End Function
 
     Protected Sub PVAddToolStripDropDownItem(ByVal lObjToolStripDropDown As ToolStripDropDown, _
@@ -569,6 +569,7 @@ Public Class frmBaseItem
                     End Select
                 Else
                     Beep()
+                    Me.DialogResult = Windows.Forms.DialogResult.None
                 End If
             Case "SAVE"
                 PVOnBeforeOkSaveCloseButtonClick(BtSave, mbCancel)
@@ -582,9 +583,11 @@ Public Class frmBaseItem
                     Beep()
                 End If
             Case "CLOSE"
-                PVOnBeforeOkSaveCloseButtonClick(BtSave, mbCancel)
+                PVOnBeforeOkSaveCloseButtonClick(BtClose, mbCancel)
                 If Not mbCancel Then
                     Me.Close()
+                Else
+                    Me.DialogResult = Windows.Forms.DialogResult.None
                 End If
         End Select
     End Sub
