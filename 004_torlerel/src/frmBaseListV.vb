@@ -258,10 +258,12 @@ Public Class frmBaseListV
                         ' Every selected row is mapped back to a database object through its CTag.
                         ' The dialog then closes through BtOk's DialogResult after this handler
                         ' returns.
+                        Me.SelectedDbObject = Nothing
+                        Me.SelectedDbObjects.Clear()
                         For Each objItemX As ListViewItem In ListV.SelectedItems
                             Dim objBaseDbItem As CBaseDbObject
                             objBaseDbItem = PVGetDbItem(objItemX.Tag)
-                            If objItemX.Index = 0 Then Me.SelectedDbObject = objBaseDbItem
+                            If Me.SelectedDbObjects.Count = 0 Then Me.SelectedDbObject = objBaseDbItem
                             Me.SelectedDbObjects.Add(objBaseDbItem)
                         Next
                 End Select
@@ -447,7 +449,7 @@ Public Class frmBaseListV
         For Each objItem As ToolStripItem In lObjCtxMnuStrip.Items
             If Not IsNothing(objItem.Tag) Then
                 If UCase(objItem.Tag) = UCase(lStrToolStripItemTag) Then
-                    objItem.Enabled = lBVisible
+                    objItem.Visible = lBVisible
                     Exit For
                 End If
             End If
@@ -640,17 +642,19 @@ Public Class frmBaseListV
             dtbDbView = ObjApp.db.GetDataTable(objSqlCommand)
 
             ListV.SuspendLayout()
-            ListV.Items.Clear()
+            Try
+                ListV.Items.Clear()
 
-            For Each objRow In dtbDbView.Rows
-                objListViewItem = New ListViewItem
-                Call PVFillListVItem(objListViewItem, objRow)
-                ListV.Items.Add(objListViewItem)
-                ' Every row gets the same state image, given by lIntImageIndex.
-                objListViewItem.StateImageIndex = lIntImageIndex
-            Next
-
-            ListV.ResumeLayout()
+                For Each objRow In dtbDbView.Rows
+                    objListViewItem = New ListViewItem
+                    Call PVFillListVItem(objListViewItem, objRow)
+                    ListV.Items.Add(objListViewItem)
+                    ' Every row gets the same state image, given by lIntImageIndex.
+                    objListViewItem.StateImageIndex = lIntImageIndex
+                Next
+            Finally
+                ListV.ResumeLayout()
+            End Try
             ListV.Focus()
 
             ' Raised only after a successful fill.
