@@ -141,7 +141,7 @@ Public Class frmBaseReport
 							Case CReportFormulaField.FieldType.Formula
 								ObjCrReport.DataDefinition.FormulaFields.Item(ObjCrReportFF.Name).Text = "formula = " & CStr(ObjCrReportFF.Value)
 							Case CReportFormulaField.FieldType.Other
-								ObjCrReport.DataDefinition.FormulaFields.Item(ObjCrReportFF.Name).Text = "formula = """ & ObjCrReportFF.Value & """"
+								ObjCrReport.DataDefinition.FormulaFields.Item(ObjCrReportFF.Name).Text = "formula = """ & Replace(CStr(ObjCrReportFF.Value), """", """""") & """"
 						End Select
 					Catch ex As Exception
 					End Try
