@@ -403,6 +403,7 @@ Public NotInheritable Class frmBo
                                 ' This reuses the period's existing document for the account,
                                 ' otherwise it builds an unsaved one.
                                 If IsNothing(lDokument) Then lDokument = CreateNewDokumentBo(lKonto)
+                                If IsNothing(lDokument) Then Exit Select
 
                                 fDokumentKsiegowy = New frmDokumentKsiegowy
                                 fDokumentKsiegowy.Item = lDokument
@@ -615,6 +616,7 @@ Public NotInheritable Class frmBo
                                 ' both limited to this account. Problems from both calls collect
                                 ' in the shared lColEdit.
                                 lRet = ObjImportFromLastYear.AktBoKontKs(ObjApp.Db, lObjSourceLogOn, lColEdit, False, False, lKonto.NrKontaValue)
+                                If lRet.BResult = False Then lColEdit.Add(New CInfoListItem(CInfoListItem.eInfoType.Info, lRet(0)))
                                 lRet = ObjImportFromLastYear.AktBoKontKs(ObjApp.Db, lObjSourceLogOn, lColEdit, True, lBoAkt, lKonto.NrKontaValue)
 
                                 ObjImportFromLastYear = Nothing
