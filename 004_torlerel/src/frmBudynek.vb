@@ -434,8 +434,8 @@ Public NotInheritable Class frmBudynek
 
     Private Sub CboSposobKsiegowania_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CboSposobKsiegowania.SelectedIndexChanged
         PVKlawisze()
-        FillListVSkladniki()
         FillStateTb()
+        FillListVSkladniki()
     End Sub
 
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent
