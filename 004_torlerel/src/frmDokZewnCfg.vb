@@ -51,6 +51,7 @@ Public Class frmDokZewnCfg
 
             ' An empty instance name does not disable creation here, though PVValidateForm
             ' requires it.
+            BtCreateDatabase.Enabled = True
             If Trim(TxtDokZewnComputerName.Text) = "" Then BtCreateDatabase.Enabled = False
             If Trim(TxtDokZewnDatabaseName.Text) = "" Then BtCreateDatabase.Enabled = False
             If Trim(TxtDokZewnUserName.Text) = "" Then BtCreateDatabase.Enabled = False
