@@ -123,7 +123,7 @@ Public NotInheritable Class frmDokumentCzynszowy
             ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", New CListItem(lItem.SposobZaplaty.Id), Nothing)
             DtTerminPlatnosci.Value = lItem.TerminPlatnosci
         Else
-            ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", New CListItem(lItem.SposobZaplaty.Id), Nothing)
+            ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", New CListItem(0), Nothing)
             ' With no stored payment method, the due date is the document date plus the type's
             ' default days. For example, 14 days after the document date.
             DtTerminPlatnosci.Value = lItem.DataDokumentu.AddDays(lItem.TypDokumentu.DniTerminuPlatnosci)
@@ -437,7 +437,7 @@ Public NotInheritable Class frmDokumentCzynszowy
                 lSkladnik = CType(e.Item, CSkladnik)
                 ' A component already on the document is ignored silently and no line window
                 ' opens.
-                If Not lItem.Pozycje.ExistSkladnik(lSkladnik) Then
+                If Not lItem.Pozycje.ExistSkladnik(lSkladnik) AndAlso IsNothing(fPozycjaDokumentuCzynszowego) Then
                     lPozycja = New CPozycjaDokumentuCzynszowego(lItem)
 
                     ' A per-unit setting, when present, supplies the component, unit, VAT rate and
@@ -454,7 +454,7 @@ Public NotInheritable Class frmDokumentCzynszowy
                     End If
 
                     'Ilosc
-                    Select Case lSkladnik.Jm.Typ
+                    Select Case lPozycja.Jm.Typ
                         Case CJm.eJmTyp.Lokal
                             lPozycja.Ilosc = 1
                         Case CJm.eJmTyp.M2
@@ -491,7 +491,11 @@ Public NotInheritable Class frmDokumentCzynszowy
                     End If
 
                     'Przelicz cene
-                    If DtDataOd.Value > lItem.Okres.MinDate().Date Or DtDataDo.Value < lItem.Okres.MaxDate().Date Then
+                    Dim lOkres As COkres = lItem.Okres
+                    If Not IsNothing(CboOkres.SelectedItem) Then
+                        lOkres = New COkres(CType(CboOkres.SelectedItem, CListItem).Id)
+                    End If
+                    If DtDataOd.Value > lOkres.MinDate().Date Or DtDataDo.Value < lOkres.MaxDate().Date Then
                         lPozycja.BPrzeliczCene = True
                         lPozycja.DDataOd = DtDataOd.Value
                         lPozycja.DDataDo = DtDataDo.Value
