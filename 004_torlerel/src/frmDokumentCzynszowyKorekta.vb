@@ -39,7 +39,7 @@ Public Class frmDokumentCzynszowyKorekta
                 ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", New CListItem(.SposobZaplaty.Id), Nothing)
                 DtTerminPlatnosci.Value = .TerminPlatnosci
             Else
-                ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", New CListItem(.SposobZaplaty.Id), Nothing)
+                ObjApp.FillAnyCbo(CboSposobZaplaty, "SELECT * FROM tbSposobyZaplaty ORDER BY Sort, Nazwa", Nothing, Nothing)
                 ' With no payment method, the due date is the document date plus the type's
                 ' payment days, for example 14 days after the document date.
                 DtTerminPlatnosci.Value = .DataDokumentu.AddDays(.TypDokumentu.DniTerminuPlatnosci)
@@ -277,7 +277,7 @@ Public Class frmDokumentCzynszowyKorekta
 
                 ' A component already present among the corrected lines is ignored without any
                 ' message, so each component appears at most once.
-                If Not Naglowek.PozycjeMaByc.ExistSkladnik(RTItem) Then
+                If Not Naglowek.PozycjeMaByc.ExistSkladnik(RTItem) AndAlso IsNothing(fPozycjaDokumentuCzynszowego) Then
                     Pozycja = New CPozycjaDokumentuCzynszowego(Naglowek)
                     Pozycja.Skladnik = New CSkladnik(RTItem.Id)
                     Pozycja.Jm = New CJm(RTItem.Jm.Id)
@@ -374,8 +374,9 @@ Public Class frmDokumentCzynszowyKorekta
     Private Sub ListVPozycje_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListVPozycjeMaByc.KeyDown
         Select Case e.KeyCode
             Case Keys.F2
-                ' F2 opens the editor only when exactly one line is selected.
-                If ListVPozycjeMaByc.SelectedItems.Count() = 1 Then
+                ' F2 opens the editor only when exactly one line is selected and the Open button
+                ' is enabled.
+                If ListVPozycjeMaByc.SelectedItems.Count() = 1 AndAlso TBarSkladnikiOpen.Enabled Then
                     PVButtonClick("OPENSKLADNIK")
                     e.Handled = True
                 End If
