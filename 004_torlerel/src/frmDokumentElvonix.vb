@@ -65,7 +65,7 @@ Public Class frmDokumentElvonix
                 Try
                     System.Diagnostics.Process.Start(obj.TempPathAndFileName)
                 Catch ex As Exception
-
+                    MsgBox(ex.Message, MsgBoxStyle.Exclamation)
                 End Try
             End If
             PVKlawisze()
