@@ -133,7 +133,7 @@ Public NotInheritable Class frmDokumentKsiegowy
 
 
             'Wypełniam nr ksef tylko jeżeli zaznaczona opcja ksef.
-            If ChkKsef.Checked Then .KsefNumber = TxtNrKsef.Text
+            .KsefNumber = If(ChkKsef.Checked, TxtNrKsef.Text, "")
 
 
             .DataDokumentu = DtDataDokumentu.Value
@@ -714,6 +714,8 @@ Public NotInheritable Class frmDokumentKsiegowy
                             End If
 
                             FillListVItem(ListVPozycje.SelectedItems(0), lObjZapisKsiegowy)
+                        Else
+                            fCechaZapisu.Dispose()
                         End If
                     End If
                 End If
@@ -1217,7 +1219,7 @@ Public NotInheritable Class frmDokumentKsiegowy
 
                 If lRet.BResult Then
 
-                    If ListVPozycje.SelectedItems.Count = 1 Then
+                    If ListVPozycje.SelectedItems.Count = 1 AndAlso Not IsNothing(ListVPozycje.SelectedItems(0).Tag) Then
 
                         ' The selected row's Tag still points to the object from before the
                         ' reload, so only its indexes are used to restore the selection.
