@@ -608,7 +608,7 @@ Public NotInheritable Class frmDokumentMagazynowy
                     Me.BtAutoDokument.ContextMenuStrip.Left = Control.MousePosition.X
                     Me.BtAutoDokument.ContextMenuStrip.Top = Control.MousePosition.Y
                 Else
-                    If IsNothing(fDokumentSprzedazy) Then fDokumentSprzedazy = New frmDokumentSprzedazy()
+                    If IsNothing(fDokumentSprzedazy) OrElse fDokumentSprzedazy.IsDisposed Then fDokumentSprzedazy = New frmDokumentSprzedazy()
                     fDokumentSprzedazy.Item = lObjDokument.DokumentSprzedazy
                     fDokumentSprzedazy.Show()
                     fDokumentSprzedazy.PVSetFocus("")
@@ -668,10 +668,14 @@ Public NotInheritable Class frmDokumentMagazynowy
                                 lObjRodzajDokumentuSprzedazy = New CRodzajDokumentuSprzedazy(CInt(Mid(lStrTag, 5)))
                                 If MsgBox("Wystawić dokument " & lObjRodzajDokumentuSprzedazy.Nazwa & " na podstawie tego dokumentu " & lObjDokument.RodzajDokumentu.Symbol & " ?", MsgBoxStyle.YesNo, "Wystawianie automatycznego dokumentu sprzedaży") = MsgBoxResult.Yes Then
                                     ' The sales form is opened with the new document, and this
-                                    ' form closes, whatever CreateDokumentSprzedazy returned in
-                                    ' lRet.
+                                    ' form closes, only when CreateDokumentSprzedazy succeeded in
+                                    ' lRet. Otherwise its message is shown.
                                     lObjDokumentSprzedazy = New CDokumentSprzedazy(MdlMain.ObjApp.Db)
                                     lRet = lObjDokument.CreateDokumentSprzedazy(lObjDokumentSprzedazy, lObjRodzajDokumentuSprzedazy)
+                                    If Not lRet.BResult Then
+                                        lRet.MessageBox("Wystawianie automatycznego dokumentu sprzedaży", MsgBoxStyle.Information)
+                                        Return lRet
+                                    End If
                                     lwFrmDokumentSprzedazy = New frmDokumentSprzedazy
                                     lwFrmDokumentSprzedazy.Item = lObjDokumentSprzedazy
                                     lwFrmDokumentSprzedazy.Show()
