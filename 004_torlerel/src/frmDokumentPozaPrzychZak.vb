@@ -297,6 +297,7 @@ Public Class frmDokumentPozaPrzychZak
 				lObjDokument.DokumentVat = Nothing
 			End If
 			FillTxtVat()
+			PVKlawisze()
 		End If
 	End Sub
 
