@@ -294,7 +294,7 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
                             End If
                             ' SaveBeforeRozrachunki is also True for a never-saved document (Id =
                             ' 0). When no save is needed, the fresh lObjRet decides.
-                            If SaveBeforeRozrachunki Then lObjRet = PVButtonClick(lObjCtx.Tag)
+                            If SaveBeforeRozrachunki Then lObjRet = PVButtonClick("SAVE")
                             If lObjRet.BResult Then
                                 Me.fRozrachunkiKonta = New frmRozrachunkiKonta
                                 ' The settlement view is built for the entry's account and the
@@ -704,6 +704,7 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
                     .DokumentVat = Nothing
                 End If
                 Call FillTxtVat()
+                Call PVKlawisze()
             End If
 
         End With
