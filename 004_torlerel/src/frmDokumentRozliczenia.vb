@@ -218,7 +218,7 @@ Public NotInheritable Class frmDokumentRozliczenia
                             If (Me.ListVPozycje.SelectedItems.Count = 1) And (lObjD.Status = CBaseDokument.eStatusType.Bufor) Then
                                 lCPozycjaDokumentuRozliczenia = lObjD.Pozycje(Me.ListVPozycje.SelectedItems(0).Index)
 
-                                If (lCPozycjaDokumentuRozliczenia.PozDod = CApp.YesNo.Yes) Then
+                                If (lCPozycjaDokumentuRozliczenia.PozDod = CApp.YesNo.Yes) And IsNothing(Me.fPozycjaDokumentuRozliczenia) Then
 
                                     fPozycjaDokumentuRozliczenia = New frmPozycjaDokumentuRozliczenia
 
@@ -274,6 +274,7 @@ Public NotInheritable Class frmDokumentRozliczenia
 
             Me.TxtIloscDni.Text = lObjD.IloscDni
 
+            Me.FillListVWskazania(0)
             Me.FillListVPozycje()
         End If
     End Sub
