@@ -144,6 +144,7 @@ Public NotInheritable Class frmDokumentSprzedazy
                                 " FROM  tbPozycjeSlownikow INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id INNER JOIN tbKonta ON tbSlowniki.Id = tbKonta.IdSlownika " & _
                                 " WHERE tbSlowniki.Typ = " & 3 & " AND tbKonta.NrKonta = '" & Replace(lObjDokSprz.RodzajDokumentu.NrKontaBrutto, "'", "''") & "'" & _
                                 " ORDER BY tbPozycjeSlownikow.Nazwa "
+        lObjTxtCbo.Columns.Clear()
         lObjTxtCbo.Columns.Add(New PVTextBoxCombo.CTextBoxComboColumn("Nazwa", "Nazwa", 200, HorizontalAlignment.Left, ""))
         lObjTxtCbo.Columns.Add(New PVTextBoxCombo.CTextBoxComboColumn("Adres", "Adres", 150, HorizontalAlignment.Left, ""))
         lObjTxtCbo.Columns.Add(New PVTextBoxCombo.CTextBoxComboColumn("NIP", "Nip", 100, HorizontalAlignment.Left, ""))
@@ -542,9 +543,11 @@ Public NotInheritable Class frmDokumentSprzedazy
 
                         End Select
 
-                        Dim lFrmBaseReport As New frmBaseReport()
-                        lFrmBaseReport.Show()
-                        lFrmBaseReport.SetReport(lObjReport)
+                        If Not IsNothing(lObjReport) Then
+                            Dim lFrmBaseReport As New frmBaseReport()
+                            lFrmBaseReport.Show()
+                            lFrmBaseReport.SetReport(lObjReport)
+                        End If
 
                     Else
                         lObjRet.MessageBox("Zapis dokumentu", MsgBoxStyle.Exclamation)
@@ -771,6 +774,7 @@ Public NotInheritable Class frmDokumentSprzedazy
                     End If
                 Else
                     lObjRet = lObjDokSprz.AddOrUpdateTowar(lObjPozDokumentuSprzedazy.Towar, lObjPozDokumentuSprzedazy.Ilosc, lObjPozDokumentuSprzedazy.Cena, lObjPozDokumentuSprzedazy.Jm, lObjPozDokumentuSprzedazy.StawkaVat)
+                    If Not lObjRet.BResult Then lObjRet.MessageBox("Zmiana pozycji dokumentu", MsgBoxStyle.Information)
                     ' Non-warehouse lines are reselected by position. Warehouse lines are
                     ' reselected by product, because AddOrUpdateTowar works per product.
                     FillListV(lObjPozDokumentuSprzedazy.Index)
