@@ -71,6 +71,11 @@ Public Class frmDokumentZewnetrzny
                 BtPreview.Enabled = False
                 BtSaveAs.Enabled = False
 
+            Else
+
+                BtPreview.Enabled = True
+                BtSaveAs.Enabled = True
+
             End If
 
 
