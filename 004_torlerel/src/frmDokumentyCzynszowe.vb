@@ -151,7 +151,7 @@ Public NotInheritable Class frmDokumentyCzynszowe
         Dim lObjFiltr As CFiltrDokumentyCzynszowe = Filtr
         ' Deleting and posting are offered only when the filter is limited to the Bufor status and
         ' a row is current.
-        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
 
         If DtGrid.CurrentRowIndex >= 0 Then
             Dim lObjDokumentCzynszowy As CDokumentCzynszowy = Me.GetDbItemAtRow(DtGrid.CurrentRowIndex)
@@ -181,13 +181,13 @@ Public NotInheritable Class frmDokumentyCzynszowe
         Me.PVSetEnabledToolStripItem(Me.BaseToolStripPrint, "PRINTDOKUMENTY", DtGrid.CurrentRowIndex >= 0)
         ' AndAlso keeps lObjFiltr.Typ.Typ from being read when no type is set in the filter. The
         ' types allowed here match the two cases handled for PRINTFAKTURY_RACHUNKI.
-        Me.PVSetEnabledToolStripItem(Me.BaseToolStripPrint, "PRINTFAKTURY_RACHUNKI", (DtGrid.CurrentRowIndex >= 0) And (lObjFiltr.Typ.Is AndAlso (lObjFiltr.Typ.Typ.Typ = CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat Or lObjFiltr.Typ.Typ.Typ = CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Rachunek)))
+        Me.PVSetEnabledToolStripItem(Me.BaseToolStripPrint, "PRINTFAKTURY_RACHUNKI", (DtGrid.CurrentRowIndex >= 0) And (Not IsNothing(lObjFiltr) AndAlso lObjFiltr.Typ.Is AndAlso (lObjFiltr.Typ.Typ.Typ = CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat Or lObjFiltr.Typ.Typ.Typ = CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Rachunek)))
 
         ' Visible only when the year of the system date is one of the two years tested.
         Me.PVSetVisibleToolStripItem(Me.BaseToolStripPrint, "PRINTTARCZAENERGETYCZNA", Year(ObjApp.DataSystemowa) = 2022 Or Year(ObjApp.DataSystemowa) = 2023)
 
         'Operacje
-        Me.PVSetEnabledToolStripItem(Me.BaseToolStripExt, "KSIEGUJ", lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        Me.PVSetEnabledToolStripItem(Me.BaseToolStripExt, "KSIEGUJ", Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
         ' Direct sending needs a current row, a non-empty sender address for the user, and the
         ' e-mail role.
         Me.PVSetEnabledToolStripItem(Me.BaseToolStripExt, "SENDDOKUMENT", (DtGrid.CurrentRowIndex >= 0 And ObjApp.CurrentUser.SmtpUserEmail <> "") And ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.WysylanieWiadomosciEMail, CUserSecurityRole.eRoleType.Any, CUserSecurityRole.eRoleApply.Any))
@@ -214,7 +214,7 @@ Public NotInheritable Class frmDokumentyCzynszowe
         End If
 
         'Kasowanie
-        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        Me.PVSetEnabledToolStripItem(eToolStripItemType.Delete, Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
     End Sub
 #End Region
 
@@ -581,6 +581,7 @@ Public NotInheritable Class frmDokumentyCzynszowe
                     Case "DELETEKSIEGI"
                         If MsgBox("Usuwanie dokumentów czynszowych przeniesionych do księgowości jest wskazane tylko w szczególnych przypadkach i może powodować nieprawidłowe działanie programu. Czy chcesz podjąć próbę usunięcia zaksięgowanego dokumentu?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2, "Usuwanie zaksięgowanego dokumentu") = MsgBoxResult.Yes Then
                             Dim lObjDokumentCzynszowy As CDokumentCzynszowy = Nothing
+                            lIntId = DtGrid.CurrentRowIndex
                             lObjDokumentCzynszowy = Me.GetDbItemAtRow(lIntId)
                             If Not IsNothing(lObjDokumentCzynszowy) Then
                                 If lObjDokumentCzynszowy.Ksiegi = CApp.YesNo.Yes Then
