@@ -63,7 +63,7 @@ Public NotInheritable Class frmDokumentyElvonix
 
             Case "NEW"
 
-                Dim OpenFileDialog As New OpenFileDialog
+                Using OpenFileDialog As New OpenFileDialog
 
                 If OpenFileDialog.ShowDialog(Me) = DialogResult.OK Then
 
@@ -122,6 +122,8 @@ Public NotInheritable Class frmDokumentyElvonix
 
                 End If
 
+                End Using
+
             Case "DELETE"
 
                 lObjDbItem = PVGetDbItem(ListV.SelectedItems(0).Tag)
@@ -152,7 +154,7 @@ Public NotInheritable Class frmDokumentyElvonix
                 End If
 
 
-                Dim lFrmPwd As New frmPwd
+                Using lFrmPwd As New frmPwd
 
                 lFrmPwd.MdiParent = Nothing
 
@@ -211,6 +213,8 @@ Public NotInheritable Class frmDokumentyElvonix
 
                 End If
 
+                End Using
+
             Case "DELETEFROMIKM"
 
                 lObjDbItem = PVGetDbItem(ListV.SelectedItems(0).Tag)
@@ -219,7 +223,7 @@ Public NotInheritable Class frmDokumentyElvonix
                 ' case does nothing and shows no message.
                 If lObjDbItem.Elvonix = CApp.YesNo.Yes Then
 
-                    Dim lFrmPwd As New frmPwd
+                    Using lFrmPwd As New frmPwd
 
                     lFrmPwd.MdiParent = Nothing
 
@@ -268,6 +272,8 @@ Public NotInheritable Class frmDokumentyElvonix
                         End If
 
                     End If
+
+                    End Using
 
                 End If
 
