@@ -112,7 +112,7 @@ Public NotInheritable Class frmDokumentyKsiegowe
         PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTZAPISY", (DtGrid.CurrentRowIndex >= 0))
 
         'toolBar ext
-        PVSetEnabledToolStripItem(BaseToolStripExt, "KSIEGUJ", lobjFiltr.StatusDokumentu.Is And lobjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        PVSetEnabledToolStripItem(BaseToolStripExt, "KSIEGUJ", Not IsNothing(lobjFiltr) AndAlso (lobjFiltr.StatusDokumentu.Is And lobjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
     End Sub
 
     Protected Overrides Sub PVKlawisze()
