@@ -122,7 +122,7 @@ Public NotInheritable Class frmDokumentyMagazynowe
         lObjFiltr = Me.Filtr
 
         ' Deleting is allowed only when the filter shows buffer documents and a row is current.
-        PVSetEnabledToolStripItem(frmBaseDataGrid.eToolStripItemType.Delete, lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        PVSetEnabledToolStripItem(frmBaseDataGrid.eToolStripItemType.Delete, Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
 
         PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTDOKUMENT", (DtGrid.CurrentRowIndex >= 0))
         PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTDOKUMENTY", (DtGrid.CurrentRowIndex >= 0))
@@ -130,7 +130,7 @@ Public NotInheritable Class frmDokumentyMagazynowe
 
         ' Posting follows the same rule as deleting: buffer documents in the filter and a current
         ' row.
-        PVSetEnabledToolStripItem(BaseToolStripExt, "KSIEGUJ", (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
+        PVSetEnabledToolStripItem(BaseToolStripExt, "KSIEGUJ", Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0))
         ' The automatic opening balance is offered only in month 1 of an open period.
         PVSetEnabledToolStripItem(BaseToolStripExt, "CREATEBO", (ObjApp.CurrentUser.Config.Okres.Miesiac = 1 And ObjApp.CurrentUser.Config.Okres.Status = COkres.StatusOkresu.Otwarty))
 
@@ -149,8 +149,8 @@ Public NotInheritable Class frmDokumentyMagazynowe
         End If
 
         ' These keep the toolbar and menu Delete items under the same rule as the context menu.
-        BaseToolStripBtDelete.Enabled = lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0
-        BaseToolStripMnuItemDelete.Enabled = lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0
+        BaseToolStripBtDelete.Enabled = Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
+        BaseToolStripMnuItemDelete.Enabled = Not IsNothing(lObjFiltr) AndAlso (lObjFiltr.StatusDokumentu.Is And lObjFiltr.StatusDokumentu.Value = CBaseDokument.eStatusType.Bufor And DtGrid.CurrentRowIndex >= 0)
     End Sub
 
     Private Sub frmDokumentyMagazynowe_PVBaseDataGridFormEvent(ByVal sender As Object, ByVal e As CBaseDataGridFormEventArgs) Handles Me.PVBaseDataGridFormEvent
