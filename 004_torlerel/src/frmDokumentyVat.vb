@@ -306,7 +306,7 @@ Public NotInheritable Class frmDokumentyVat
                         End If
                     End If
                 Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
-                    fJpkParams = Nothing
+                    fJpk3Params = Nothing
             End Select
         End With
     End Sub
