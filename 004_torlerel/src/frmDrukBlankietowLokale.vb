@@ -51,6 +51,7 @@ Public NotInheritable Class frmDrukBlankietowLokale
       Case CDrukBlankietowLokale.eTypRachunku.Wskazany
         RbRachunekWskazany.Checked = True
     End Select
+    TxtNazwaPlatnika.Text = MyItem.NazwaPlatnika
     TxtNrRachunku.Text = MyItem.NrRachunku
     TxtTytulem01.Text = MyItem.Tytulem01
     TxtTytulem02.Text = MyItem.Tytulem02
