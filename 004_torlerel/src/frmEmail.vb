@@ -105,6 +105,9 @@ Public NotInheritable Class frmEmail
                 ' The button toggles: with any attachment, a click removes all of them; with none,
                 ' it opens the file dialog.
                 If LItem.Attachments.Count > 0 Then
+                    For Each Iatt In LItem.Attachments
+                        Iatt.Dispose()
+                    Next
                     LItem.Attachments.Clear()
                 Else
                     LOpenFileDialog.CheckFileExists = True
@@ -113,7 +116,7 @@ Public NotInheritable Class frmEmail
                             LStream = LOpenFileDialog.OpenFile
                             LRet = LItem.AddAttachment(My.Computer.FileSystem.GetName(LOpenFileDialog.FileName), LStream)
                         Catch ex As Exception
-                            LRet.MessageBox("Dodawanie załącznika", MsgBoxStyle.Information)
+                            MsgBox(ex.Message, MsgBoxStyle.Information, "Dodawanie załącznika")
                         End Try
                     End If
                 End If
