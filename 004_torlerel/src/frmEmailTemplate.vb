@@ -134,9 +134,13 @@ Public NotInheritable Class frmEmailTemplate
                 If lFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     Try
                         lCRet = lCItem.AddAttachment(lFileDialog.FileName)
-                        FillListVAttachments()
+                        If lCRet.BResult Then
+                            FillListVAttachments()
+                        Else
+                            lCRet.MessageBox("Dodawanie załącznika", MsgBoxStyle.Information)
+                        End If
                     Catch ex As Exception
-                        lCRet.MessageBox("Dodawanie załącznika", MsgBoxStyle.Information)
+                        MsgBox(ex.Message, MsgBoxStyle.Information, "Dodawanie załącznika")
                     End Try
                 End If
             Case "ATTACHMENTDELETE"
@@ -156,6 +160,7 @@ Public NotInheritable Class frmEmailTemplate
                     Cursor.Current = Cursors.WaitCursor
                     ' The dictionary form is shown modelessly. Its choice arrives through the
                     ' WithEvents handler fPozycjeSlownikow_PVFormEvent.
+                    If Not IsNothing(fPozycjeSlownikow) Then fPozycjeSlownikow.Dispose()
                     fPozycjeSlownikow = New frmPozycjeSlownikow
                     fPozycjeSlownikow.TypSlownika = CSlownik.eTypSlownika.Wlasciciele
                     fPozycjeSlownikow.PVFillForm()
