@@ -129,7 +129,7 @@ Public NotInheritable Class frmEwidencja
 
         Me.BtAttachOkres.Visible = (Me.mvarRegistered)
 
-        Me.CboDatabaseName.Enabled = (Me.mvarRegistered)
+        Me.CboDatabaseName.Enabled = (Me.CboDatabaseName.Enabled And Me.mvarRegistered)
         Me.RbEwidencjaNew.Visible = (lObjEwidencja.Id = 0)
         Me.RbEwidencjaAttach.Visible = (lObjEwidencja.Id = 0 And Me.mvarRegistered)
         Me.LblSymbol.Visible = True
@@ -252,6 +252,11 @@ Public NotInheritable Class frmEwidencja
                     lRetBln = lObjEwidencja.Save
                     Me.FillListVOkresy()
 
+                    If Not lRetBln.BResult Then
+                        lRetBln.MessageBox("Nowy okres ewidencji", MsgBoxStyle.Information)
+                        Return
+                    End If
+
                     ' Przenoszenie danych pomiedzy latami
 
                     Dim lOldDbLogonInfo As CLogOnInfo
@@ -340,6 +345,7 @@ Public NotInheritable Class frmEwidencja
                         lObjEwidencja.Okresy.Add(lObjOkresEwidengji)
                         lRetBln = lObjEwidencja.Save
                         Me.FillListVOkresy()
+                        If Not lRetBln.BResult Then lRetBln.MessageBox("Nowy okres ewidencji", MsgBoxStyle.Information)
                     Else
                         lRetBln.MessageBox("Nowy okres ewidencji", MsgBoxStyle.Information)
                     End If
