@@ -339,6 +339,9 @@ Public NotInheritable Class frmEwidencje
 
                     lRet.MessageBox("", MsgBoxStyle.Information)
 
+                    e.Cancel = True
+                    Exit Sub
+
                 End If
 
         End Select
