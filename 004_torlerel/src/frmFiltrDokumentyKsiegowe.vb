@@ -54,7 +54,7 @@ Public Class frmFiltrDokumentyKsiegowe
         RbStatusKsiegi.Checked = (objItem.StatusDokumentu.Value = CBaseDokument.eStatusType.Ksiegi)
 
         ChkOwner.Checked = objItem.Owner.Is
-        ObjApp.FillAnyCbo(CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(ObjApp.Db.CurrentUser.Id), Nothing)
+        ObjApp.FillAnyCbo(CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(If(objItem.Owner.Is, objItem.Owner.Owner.Id, ObjApp.Db.CurrentUser.Id)), Nothing)
 
         Text = "Kryteria - dokumenty księgowe"
 
