@@ -63,7 +63,7 @@ Public Class frmFiltrDokumentyMagazynowe
         ChkOwner.Checked = mItem.Owner.Is
         ObjApp.FillAnyCbo(CboOwner, _
                           "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", _
-                          New CListItem(ObjApp.Db.CurrentUser.Id), Nothing)
+                          New CListItem(If(mItem.Owner.Is, mItem.Owner.Owner.Id, ObjApp.Db.CurrentUser.Id)), Nothing)
         ChkKontrahent.Checked = mItem.Kontrahent.Is
         TxtKontrahent.Text = mItem.Kontrahent.Item.ToText
 
