@@ -90,10 +90,16 @@ Public Class frmFiltrDokumentyPozaksiegowe
             'właściciel
             ChkOwner.Checked = .Owner.Is
 
-            ' Preselects the logged-in user, not the owner stored in the filter.
+            ' Preselects the owner stored in the filter, or the logged-in user when none is set.
+            Dim ownerItem As CListItem
+            If .Owner.Is Then
+                ownerItem = New CListItem(.Owner.Owner.Id)
+            Else
+                ownerItem = New CListItem(ObjApp.Db.CurrentUser.Id)
+            End If
             ObjApp.FillAnyCbo(CboOwner, _
                 "SELECT Id, Nazwa FROM tbUsers " & _
-                "ORDER BY Nazwa", New CListItem(ObjApp.Db.CurrentUser.Id), Nothing)
+                "ORDER BY Nazwa", ownerItem, Nothing)
 
             Text = "Kryteria - dokumenty pozaksięgowe"
 
