@@ -62,7 +62,7 @@ Public Class frmFiltrDokumentySprzedazy
         Me.RbStatusKsiegi.Checked = obj.StatusDokumentu.Value = CBaseDokument.eStatusType.Ksiegi
 
         Me.ChkOwner.Checked = obj.Owner.Is
-        Call ObjApp.FillAnyCbo(Me.CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(torlerel.ObjApp.Db.CurrentUser.Id), Nothing)
+        Call ObjApp.FillAnyCbo(Me.CboOwner, "SELECT Id, Nazwa FROM tbUsers ORDER BY Nazwa", New CListItem(If(obj.Owner.Is, obj.Owner.Owner.Id, torlerel.ObjApp.Db.CurrentUser.Id)), Nothing)
 
         Me.ChkKontrahent.Checked = obj.Kontrahent.Is
         TxtKontrahent.Text = obj.Kontrahent.Item.ToText
