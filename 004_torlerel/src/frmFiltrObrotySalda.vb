@@ -176,8 +176,8 @@ Public NotInheritable Class frmFiltrObrotySalda
     ''' Runs on both check and uncheck, including changes made in code by the other handlers.
     ''' </summary>
     Private Sub ChkKontoOdDo_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChkKontoOdDo.CheckedChanged
-        If ChkKontoSlownikowe.Checked = True Then ChkKontoSlownikowe.Checked = False
-        If ChkKontoPattern.Checked = True Then ChkKontoPattern.Checked = False
+        If ChkKontoOdDo.Checked AndAlso ChkKontoSlownikowe.Checked = True Then ChkKontoSlownikowe.Checked = False
+        If ChkKontoOdDo.Checked AndAlso ChkKontoPattern.Checked = True Then ChkKontoPattern.Checked = False
         PVKlawisze()
     End Sub
 
@@ -185,8 +185,8 @@ Public NotInheritable Class frmFiltrObrotySalda
     ''' Runs on both check and uncheck, including changes made in code by the other handlers.
     ''' </summary>
     Private Sub ChkKontoPattern_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ChkKontoPattern.CheckedChanged
-        If ChkKontoSlownikowe.Checked = True Then ChkKontoSlownikowe.Checked = False
-        If ChkKontoOdDo.Checked = True Then ChkKontoOdDo.Checked = False
+        If ChkKontoPattern.Checked AndAlso ChkKontoSlownikowe.Checked = True Then ChkKontoSlownikowe.Checked = False
+        If ChkKontoPattern.Checked AndAlso ChkKontoOdDo.Checked = True Then ChkKontoOdDo.Checked = False
         PVKlawisze()
     End Sub
 
