@@ -32,8 +32,9 @@ Public Class frmFiltrRaportyKasowe
     Protected Overrides Function PVValidateForm() As CRet
         Dim bRetVal As Boolean = True
 
-        ' Checked even when ChkKasa is cleared, so a cash register must always be selected.
-        If IsNothing(Me.CboKasa.SelectedItem) Then bRetVal = False
+        ' A cash register is required only when ChkKasa is checked.
+        If IsNothing(Me.CboOkres.SelectedItem) Then bRetVal = False
+        If ChkKasa.Checked AndAlso IsNothing(Me.CboKasa.SelectedItem) Then bRetVal = False
 
         Return New CRet(bRetVal)
     End Function
