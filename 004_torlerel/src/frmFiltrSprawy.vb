@@ -134,6 +134,8 @@ Public NotInheritable Class frmFiltrSprawy
         ok = obj.Is
 
         If Me.ChkRejestrSpraw.Checked And IsNothing(Me.CboRejestrSpraw.SelectedItem) Then ok = False
+        If Me.ChkZleceniodawca.Checked And IsNothing(Me.CboZleceniodawca.SelectedItem) Then ok = False
+        If Me.ChkZleceniobiorca.Checked And IsNothing(Me.CboZleceniobiorca.SelectedItem) Then ok = False
 
         Return New CRet(ok)
     End Function
