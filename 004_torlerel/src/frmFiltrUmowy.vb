@@ -42,6 +42,7 @@ Public Class frmFiltrUmowy
                 ObjApp.FillAnyCbo(Me.CboRejestrUmow, "SELECT Id, Nazwa FROM tbRejestryUmow WHERE Kontekst = " & .Kontekst & " ORDER BY Nazwa")
             End If
 
+            Me.ChkKontrahent.Checked = .Kontrahent.Is
             Me.TxtKontrahent.Text = .Kontrahent.Item.ToText
 
             ' 8. Tytuł okna
@@ -116,9 +117,9 @@ Public Class frmFiltrUmowy
 
         f = Me.Item
 
-        ' The form is rejected whenever no register is selected, whatever the state of
-        ' ChkRejestrUmow.
-        If IsNothing(Me.CboRejestrUmow.SelectedItem) Then is_valid = False
+        ' The form is rejected when ChkRejestrUmow is checked and no register is
+        ' selected.
+        If Me.ChkRejestrUmow.Checked And IsNothing(Me.CboRejestrUmow.SelectedItem) Then is_valid = False
         If Me.ChkKontrahent.Checked And IsNothing(f.Kontrahent) Then is_valid = False
 
         Return New CRet(is_valid)
