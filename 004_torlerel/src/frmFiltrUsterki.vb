@@ -23,7 +23,7 @@ Public Class frmFiltrUsterki
 
     ''' <summary>
     ''' Removes exactly the handlers added in Load, so the checkboxes and buttons keep no references
-    ''' to this form after it closes.
+    ''' to this form after it closes, and closes any lookup window still open.
     ''' </summary>
     Private Sub frmFiltrRemonty_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
 
@@ -39,6 +39,18 @@ Public Class frmFiltrUsterki
 
         RemoveHandler BtWykonawca.Click, AddressOf Button_Click
         RemoveHandler BtLokal.Click, AddressOf Button_Click
+
+        If Not IsNothing(fWykonawcy) Then
+            Dim FW As frmPozycjeSlownikow = fWykonawcy
+            fWykonawcy = Nothing
+            FW.Close()
+        End If
+
+        If Not IsNothing(fZasobyTech) Then
+            Dim FZ As frmZasobyTech = fZasobyTech
+            fZasobyTech = Nothing
+            FZ.Close()
+        End If
 
     End Sub
 
