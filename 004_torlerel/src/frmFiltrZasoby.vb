@@ -53,6 +53,7 @@ Public Class frmFiltrZasoby
 
         ChkCecha.Checked = Obj.Cecha.Is
         ObjApp.FillCboCechyLokalu(CboCecha)
+        CboCecha.Text = Obj.Cecha.Value
 
         ChkPlatnik.Checked = Obj.PlatnikWlasciciel.Platnik.Is
         TxtPlatnik.Text = Obj.PlatnikWlasciciel.Platnik.Item.ToText
@@ -130,10 +131,10 @@ Public Class frmFiltrZasoby
         Obj.PlatnikWlasciciel.Platnik.Is = ChkPlatnik.Checked
         Obj.PlatnikWlasciciel.Wlasciciel.Is = ChkWlasciciel.Checked
 
-        ' Tekst.Is is written only when the box is checked and an entry is selected; otherwise it
-        ' keeps the value loaded into the filter.
+        ' Tekst.Is follows the check box; the text is written only when the box is checked and an
+        ' entry is selected; otherwise it keeps the value loaded into the filter.
+        Obj.Tekst.Is = ChkTekst.Checked
         If ChkTekst.Checked And CboTekst.SelectedIndex >= 0 Then
-            Obj.Tekst.Is = ChkTekst.Checked
             LstItem = CType(CboTekst.SelectedItem, CListItem)
             Obj.Tekst.Tekst = New CTekst(LstItem.Id)
         End If
@@ -182,9 +183,13 @@ Public Class frmFiltrZasoby
 
 		Dim Check As Boolean = True
 
-        ' Only the status criterion is checked here: status switched on with nothing selected
-        ' fails validation.
+        ' A combo criterion switched on with nothing selected fails validation.
         If ChkStatusLokalu.Checked And IsNothing(CboStatusLokalu.SelectedItem) Then Check = False
+        If ChkTypDokumentow.Checked And IsNothing(CboTypDokumentow.SelectedItem) Then Check = False
+        If ChkOsiedle.Checked And IsNothing(CboOsiedle.SelectedItem) Then Check = False
+        If ChkBudynek.Checked And IsNothing(CboBudynek.SelectedItem) Then Check = False
+        If ChkNieruchomosc.Checked And IsNothing(CboNieruchomosc.SelectedItem) Then Check = False
+        If ChkTypLokalu.Checked And IsNothing(CboTypLokalu.SelectedItem) Then Check = False
 
         Return New CRet(Check)
 
