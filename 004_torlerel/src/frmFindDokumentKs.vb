@@ -46,6 +46,7 @@ Public NotInheritable Class frmFindDokumentKs
 
             ' Tekst
             ChkTekst.Checked = .IsTekst
+            TxtTekst.Text = .Tekst
             ChkAllEw.Checked = .IsAllEw
 
         End With
