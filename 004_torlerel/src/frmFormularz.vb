@@ -264,7 +264,7 @@ Public NotInheritable Class frmFormularz
         Dim lObjFormularz As CBaseFormularz = Item
         Dim lRet As New CRet
 
-        Dim lSaveFileDialog As SaveFileDialog = New SaveFileDialog
+        Using lSaveFileDialog As SaveFileDialog = New SaveFileDialog
         Dim lObjXmlTools As CXmlTools = New CXmlTools
 
         lSaveFileDialog.OverwritePrompt = True
@@ -285,6 +285,7 @@ Public NotInheritable Class frmFormularz
                 lRet.MessageBox("Eksport do pliku XML", MsgBoxStyle.Information)
             End If
         End If
+        End Using
 
     End Sub
 End Class
