@@ -186,7 +186,7 @@ Public Class frmGenJpk_1_0
         If Not IsNothing(ObjJpkFile) Then
             mRet = ObjJpkFile.Fill()
             If mRet.BResult Then
-                Dim mSaveFileDialog As New SaveFileDialog()
+                Using mSaveFileDialog As New SaveFileDialog()
 
                 mSaveFileDialog.FileName = ObjJpkFile.FileName
                 mSaveFileDialog.DefaultExt = "xml"
@@ -218,6 +218,7 @@ Public Class frmGenJpk_1_0
                         mRet.MessageBox("Zapisywanie pliku JPK", MsgBoxStyle.Information)
                     End If
                 End If
+                End Using
             Else
                 mRet.MessageBox("Generowanie pliku JPK", MsgBoxStyle.Information)
             End If
