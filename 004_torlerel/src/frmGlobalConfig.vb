@@ -43,6 +43,7 @@ Public NotInheritable Class frmGlobalConfig
         TxtFirmaNip.Text = lObjGcf.FirmaNip
         TxtFirmaKrs.Text = lObjGcf.FirmaKrs
         TxtFirmaKraj.Text = lObjGcf.FirmaKraj
+        TxtFirmaKodKraju.Text = lObjGcf.FirmaKodKraju
         TxtFirmaWojewodztwo.Text = lObjGcf.FirmaWojewodztwo
         TxtFirmaPowiat.Text = lObjGcf.FirmaPowiat
         TxtFirmaGmina.Text = lObjGcf.FirmaGmina
@@ -299,6 +300,7 @@ Public NotInheritable Class frmGlobalConfig
                 If lFrmOpenFile.ShowDialog(Me) = DialogResult.OK Then
                     TxtKsefApp.Text = lFrmOpenFile.FileName
                 End If
+                lFrmOpenFile.Dispose()
 
             Case Else
                 Return (MyBase.PVButtonClick(lStrTag))
