@@ -267,7 +267,7 @@ Public NotInheritable Class frmGlobalImpDokKs
                     Else
                         lLI.SubItems.Add("Z")
                     End If
-                    lLI.Tag = lObjRejestr
+                    lLI.Tag = lObjOkres
                     ListV.Items.Add(lLI)
                 Next lObjOkres
 
@@ -470,10 +470,15 @@ Public NotInheritable Class frmGlobalImpDokKs
                     End If
                 End If
             Case "PRINT"
-                ' Only the messages list and the posted-documents list have reports. For any other
-                ' node, PRINT does nothing here.
+                ' Only the messages, posting-errors and posted-documents lists have reports. For
+                ' any other node, PRINT does nothing here.
                 If GetSelectedNodeTag() = TAG_KOMUNIKATY Then
                     Dim lObjReport As New CReportInfoItems(ObjImpExp.ChkInfoListItems, "Komunikaty")
+                    Dim lFReport As New frmBaseReport
+                    lFReport.Show()
+                    lFReport.SetReport(lObjReport)
+                ElseIf GetSelectedNodeTag() = TAG_KSIEGOWANIE Then
+                    Dim lObjReport As New CReportInfoItems(ObjImpExp.InfoListKsieguj, "Błędy księgowania")
                     Dim lFReport As New frmBaseReport
                     lFReport.Show()
                     lFReport.SetReport(lObjReport)
