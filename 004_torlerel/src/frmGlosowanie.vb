@@ -442,6 +442,7 @@ Public NotInheritable Class frmGlosowanie
             Try
                 Process.Start(lFile.TempPathAndFileName)
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, "Załącznik")
             End Try
         End If
         PVKlawisze()
