@@ -127,6 +127,7 @@ Public NotInheritable Class frmGrupaCechyZapisu
             lGrupaCech.Podgrupy.Add(lObjPodgrupa)
             FillListVPodgrupy(lObjPodgrupa.Index)
           End If
+          fPodgrupaCechyZapisu.Dispose()
         End If
 
       Case "OPENPODGRUPA"
@@ -138,6 +139,7 @@ Public NotInheritable Class frmGrupaCechyZapisu
             lGrupaCech.Podgrupy(lObjPodgrupa.Index) = lObjPodgrupa
             FillListVPodgrupy(lObjPodgrupa.Index)
           End If
+          fPodgrupaCechyZapisu.Dispose()
         End If
 
       Case "DELETEPODGRUPA"
@@ -162,6 +164,7 @@ Public NotInheritable Class frmGrupaCechyZapisu
             lObjPodgrupa.Cechy.Add(lCecha)
             FillListVCechy(lObjPodgrupa, lCecha.Index)
           End If
+          fCechaZapisu.Dispose()
         End If
 
       Case "OPENCECHA"
@@ -175,6 +178,7 @@ Public NotInheritable Class frmGrupaCechyZapisu
               lObjPodgrupa.Cechy(lCecha.Index) = lCecha
               FillListVCechy(lObjPodgrupa, lCecha.Index)
             End If
+            fCechaZapisu.Dispose()
           End If
         End If
 
