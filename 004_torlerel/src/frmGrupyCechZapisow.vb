@@ -113,6 +113,7 @@ Public NotInheritable Class frmGrupyCechZapisow
                             Dim lForm As New frmCechyZapisow
                             lForm.Item = lObjCecha
                             lForm.ShowDialog(Me)
+                            lForm.Dispose()
                         End If
                     End If
                 End If
