@@ -71,6 +71,8 @@ Public NotInheritable Class frmHelpArticleItem
 
         If Not IsNumeric(TxtSort.Text) Then
             lBResult = False
+        ElseIf Math.Round(CDbl(TxtSort.Text)) > Integer.MaxValue OrElse Math.Round(CDbl(TxtSort.Text)) < Integer.MinValue Then
+            lBResult = False
         End If
 
         Return New CRet(lBResult)
