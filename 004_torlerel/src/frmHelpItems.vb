@@ -52,17 +52,18 @@ Public NotInheritable Class frmHelpItems
             lObjDataTable = ObjApp.HelpDb.GetDataTable(lObjSqlCommand)
 
             ListV.SuspendLayout()
+            Try
+                ListV.Items.Clear()
 
-            ListV.Items.Clear()
-
-            For Each lObjRow In lObjDataTable.Rows
-                lObjListVItem = New ListViewItem
-                PVFillListVItem(lObjListVItem, lObjRow)
-                ListV.Items.Add(lObjListVItem)
-                lObjListVItem.StateImageIndex = lIntImageIndex
-            Next
-
-            ListV.ResumeLayout()
+                For Each lObjRow In lObjDataTable.Rows
+                    lObjListVItem = New ListViewItem
+                    PVFillListVItem(lObjListVItem, lObjRow)
+                    ListV.Items.Add(lObjListVItem)
+                    lObjListVItem.StateImageIndex = lIntImageIndex
+                Next
+            Finally
+                ListV.ResumeLayout()
+            End Try
             ListV.Focus()
 
         Catch ex As Exception
