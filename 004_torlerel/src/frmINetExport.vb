@@ -157,6 +157,7 @@ Public NotInheritable Class frmINetExport
         Dim lResultDelete As Boolean = True
         '--
         lMsg = Tab.SelectedTab.Tag
+        If IsNothing(CboRok.SelectedItem) Then lResult = False
 
         ' An update must include at least one of owners, premises, financial data or documents.
         If Not ChkAktWlasciciele.Checked And Not ChkAktLokale.Checked And Not ChkAktInformacjeFinansowe.Checked And Not ChkAktPisma.Checked Then lResultUpdate = False
@@ -164,7 +165,7 @@ Public NotInheritable Class frmINetExport
         If ChkAktInformacjeFinansowe.Checked And Not ChkAktZapisy.Checked And Not ChkAktDokumentyCzynszowe.Checked Then lResultUpdate = False
         If ChkAktInformacjeFinansowe.Checked And (ChkAktZapisy.Checked Or ChkAktDokumentyCzynszowe.Checked) Then If IsNothing(CboAktOkres.SelectedItem) Then lResultUpdate = False
         '--
-        BtAkt.Enabled = (lResultUpdate And lMsg = "UPDATE")
+        BtAkt.Enabled = (lResult And lResultUpdate And lMsg = "UPDATE")
         '--
         If RbDelInformacjeFinansowe.Checked Then
             If Not ChkDelDokumentyCzynszowe.Checked And Not ChkDelZapisyKsiegowe.Checked Then lResultDelete = False
@@ -175,9 +176,12 @@ Public NotInheritable Class frmINetExport
         Else
         End If
         '--
-        BtDel.Enabled = (lResultDelete And lMsg = "DELETE")
+        BtDel.Enabled = (lResult And lResultDelete And lMsg = "DELETE")
         '--
-        BtZarz.Enabled = (lMsg = "ADM")
+        BtZarz.Enabled = (lResult And lMsg = "ADM")
+        '--
+        If lMsg = "UPDATE" And Not lResultUpdate Then lResult = False
+        If lMsg = "DELETE" And Not lResultDelete Then lResult = False
         '--
         Return New CRet(lResult)
 
@@ -312,7 +316,7 @@ Public NotInheritable Class frmINetExport
             Exit Sub
         End If
         '--
-        If lObjParams.DelAll = CApp.YesNo.Yes Then
+        If lObjParams.Akcja = CINetExportParams.eAkcja.Usun AndAlso lObjParams.DelAll = CApp.YesNo.Yes Then
             ' This is only a warning. The full delete still goes ahead after it.
             MsgBox("Uwaga! Funkcja nie usuwa z ELVONIX Dokumentów ELVONIX oraz Głosowań. Aby usunąć z ELVONIX 'Dokumenty ELVONIX' oraz 'Głosowania' przejdż w wybranym roku do opcji 'Internet->Dokumenty ELVONIX' oraz 'Czynsze i eksploatacja->Głosowania'.", MsgBoxStyle.Exclamation, "Aktualizacja ELVONIX")
         End If
