@@ -38,7 +38,7 @@ Public NotInheritable Class frmImageScan
 
         lObjData = Me.Item
 
-        lObjData.CreateFromBitmap(System.IO.Path.GetTempFileName & ".JPG", Me.PicBox.Image)
+        lObjData.CreateFromBitmap(System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.Guid.NewGuid().ToString() & ".JPG"), Me.PicBox.Image)
 
     End Sub
     Private Function PVValidateForm() As CRet
@@ -113,7 +113,11 @@ Public NotInheritable Class frmImageScan
                 EndingScan()
                 lObjTwain.CloseSrc()
                 If Not IsNothing(bm) Then
+                    Dim lObjOldImage As Image = Me.PicBox.Image
                     Me.PicBox.Image = bm
+                    If Not IsNothing(lObjOldImage) Then
+                        lObjOldImage.Dispose()
+                    End If
                     Me.PicBox.BorderStyle = BorderStyle.Fixed3D
                     Me.PicBox.SizeMode = PictureBoxSizeMode.Normal
                     ' The box is sized to the image so that Panel2's AutoScroll can scroll a scan
