@@ -93,6 +93,7 @@ Public NotInheritable Class frmImportOdczyty
         If FilePath.ShowDialog = DialogResult.OK Then
             TxtFileNameAndPath.Text = FilePath.FileName
         End If
+        FilePath.Dispose()
 
         ' Re-checks the path so OK reflects the newly chosen file.
         PVKlawisze()
