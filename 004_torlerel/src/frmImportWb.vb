@@ -68,6 +68,7 @@ Public NotInheritable Class frmImportWb
 
             ' Jeżeli format to definioway CSV to jeszcze musi być wybrany format pliku
             If CType(Me.CboFormatPliku.SelectedItem, CListItem).Id = 36 Then
+                Me.BtPlik.Enabled = True
                 If IsNothing(Me.CboFormatCsv.SelectedItem) Then
                     bResult = False
                 End If
