@@ -133,7 +133,7 @@ Public MustInherit Class CXmlDoc
 
         'protected
         Protected Overrides Sub WriteValueAsXml(writer As XmlWriter)
-            writer.WriteString(Value.ToString(Format))
+            writer.WriteString(Value.ToString(Format, Globalization.CultureInfo.InvariantCulture))
         End Sub
 
         Public Shared Function Create(lXmlParentNode As XmlNode, lXmlDocElement As CXmlDocElementValueDate) As CXmlDocElementValueDate
@@ -171,9 +171,8 @@ Public MustInherit Class CXmlDoc
         Public Shared Function Create(lXmlParentNode As XmlNode, lXmlDocElement As CXmlDocElementValueDec) As CXmlDocElementValueDec
             Dim lValue As String = ""
             If GetValue(GetNode(lXmlParentNode, lXmlDocElement.Name), lValue) Then
-                ' CDec parses using the current culture's number format, unlike the
-                ' culture-independent output.
-                lXmlDocElement.Value = CDec(lValue)
+                ' Parsed with the invariant culture to match the culture-independent output.
+                lXmlDocElement.Value = Decimal.Parse(lValue, Globalization.CultureInfo.InvariantCulture)
                 Return lXmlDocElement
             End If
             Return Nothing
