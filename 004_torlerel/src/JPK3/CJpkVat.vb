@@ -210,8 +210,9 @@ Namespace JPK3
             ' pass.
             lDtVat = New DataTable
             ' Purchases pass Zakup and Inne. The Inne correction types that feed K_47..K_50 are
-            ' read from the documents returned here. This result replaces the sales result, so the
-            ' CRet returned reflects only the purchase query.
+            ' read from the documents returned here. The sales result is kept, so a failed sales
+            ' query is returned even when this one succeeds.
+            Dim lObjRetSprzedaz As CRet = lObjRet
             lObjRet = CRejestrVat.FillDTDokumentyVat(MdlMain.ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, lDtVat)
             If lObjRet.BResult = True AndAlso lDtVat.Rows.Count > 0 Then
                 For Each lDrVat In lDtVat.Rows
@@ -287,6 +288,7 @@ Namespace JPK3
                 Me("ZakupCtrl")("PodatekNaliczony").Value = lDecWrVat
             End If
 
+            If Not lObjRetSprzedaz.BResult Then Return lObjRetSprzedaz
             Return lObjRet
 
         End Function
