@@ -564,7 +564,9 @@ Public NotInheritable Class CJpk_V7_2
 
         ' Unlike the sales pass, the two kind arguments here are Zakup and Inne. Every row
         ' returned goes through the same purchase columns, including the correction types read for
-        ' K_44 to K_47.
+        ' K_44 to K_47. The sales query's result is kept, so a failed sales query is returned
+        ' even when this one succeeds.
+        Dim lRetSprzedaz As CRet = lRet
         lRet = CRejestrVat.FillDTDokumentyVat(MdlMain.ObjApp.Db, lObjOkresOd, lObjOkresDo, _
         CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, lDT)
 
@@ -746,8 +748,7 @@ Public NotInheritable Class CJpk_V7_2
         lObjEwidencja.Item("ZakupCtrl").Item("LiczbaWierszyZakupow").Value = lIntLicznik
         lObjEwidencja.Item("ZakupCtrl").Item("PodatekNaliczony").Value = lDecRazemVat
 
-        ' Only the purchase query's result is returned. A failed sales query shows up only as zero
-        ' sales rows.
+        If Not lRetSprzedaz.BResult Then Return lRetSprzedaz
         Return lRet
 
     End Function
