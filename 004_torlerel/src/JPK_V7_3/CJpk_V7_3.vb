@@ -597,6 +597,9 @@ Namespace JPK_V7_3
 
             ' This pass takes the range from Zakup to Inne, so documents of both kinds land in the
             ' purchase register. The sales pass instead used Sprzedaz for both ends of the range.
+            ' The sales result is kept, so a failed sales fetch is returned even when this one
+            ' succeeds.
+            Dim lObjRetSprzedaz As CRet = lObjRet
             lObjRet = CRejestrVat.FillDTDokumentyVat(MdlMain.ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, lDTDokumenty)
 
             If lObjRet.BResult Then
@@ -786,9 +789,7 @@ Namespace JPK_V7_3
             lObjEwidencja("ZakupCtrl")("LiczbaWierszyZakupow").Value = lLNumer
             lObjEwidencja("ZakupCtrl")("PodatekNaliczony").Value = lWr_K_31
 
-            ' lObjRet was overwritten by the purchase fetch, so the returned result reports only
-            ' that query. A failed sales fetch still yields an empty sales section with a zero
-            ' SprzedazCtrl.
+            If Not lObjRetSprzedaz.BResult Then Return lObjRetSprzedaz
             Return lObjRet
         End Function
 
