@@ -309,8 +309,9 @@ Public Class CJpk_Vat_1
         lDecPodatekNalezny = 0
         ' A new table makes the purchase pass start empty instead of from the sales result.
         lDtRes = New DataTable
-        ' Purchases also take the Inne kind, which is what K_46 to K_48 read. This result replaces
-        ' the sales result, so the returned CRet reflects only this query.
+        ' Purchases also take the Inne kind, which is what K_46 to K_48 read. The sales result is
+        ' kept, so a failed sales query is returned even when this one succeeds.
+        Dim lObjRetSprzedaz As CRet = lObjRet
         lObjRet = CRejestrVat.FillDTDokumentyVat(ObjApp.Db, lObjOkresOd, lObjOkresDo, CRejestrVat.eRodzajVat.Zakup, CRejestrVat.eRodzajVat.Inne, lDtRes)
         If lObjRet.BResult Then
             For Each lDrRes In lDtRes.Rows
@@ -399,6 +400,7 @@ Public Class CJpk_Vat_1
         ' Written even when the query failed, then as 0 rows and 0 tax.
         ZakupCtrl.LiczbaWierszyZakupow.Value = lLngLpSprzedaz
         ZakupCtrl.PodatekNaliczony.Value = lDecPodatekNalezny
+        If Not lObjRetSprzedaz.BResult Then Return lObjRetSprzedaz
         Return lObjRet
     End Function
     ''' <summary>
