@@ -41,8 +41,16 @@ Public Class TZnakowyJPK : Inherits PVXML.CXmlElementString
     MyBase.New(lStrElementName, lStrValue, lStrNameSpace)
   End Sub
   Public Overrides Function XMLValue() As String
-    ' Output is cut to the first 256 characters of the base value; shorter text passes unchanged.
-    Return Left(MyBase.XMLValue, 256)
+    ' The value is cut to its first 256 characters before the base class wraps it in CDATA, so
+    ' the wrapper is never cut; shorter text passes unchanged.
+    Dim lStrValue As String = Value
+    If Len(lStrValue) <= 256 Then Return MyBase.XMLValue
+    Value = Left(lStrValue, 256)
+    Try
+      Return MyBase.XMLValue
+    Finally
+      Value = lStrValue
+    End Try
   End Function
 End Class
 #End Region
