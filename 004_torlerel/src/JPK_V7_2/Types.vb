@@ -86,9 +86,17 @@ Public Class TZnakowyJPK : Inherits torlerel.ZENROLIX.CXmlElementString
     End Sub
 
     Public Overrides Function XMLValue() As String
-        ' A value longer than 256 characters is cut to its first 256 rather than rejected. Shorter
-        ' values pass unchanged.
-        Return Left(MyBase.XMLValue, 256)
+        ' A value longer than 256 characters is cut to its first 256 rather than rejected, before
+        ' the base class wraps it in CDATA, so the wrapper is never cut. Shorter values pass
+        ' unchanged.
+        Dim lStrValue As String = Value
+        If Len(lStrValue) <= 256 Then Return MyBase.XMLValue
+        Value = Left(lStrValue, 256)
+        Try
+            Return MyBase.XMLValue
+        Finally
+            Value = lStrValue
+        End Try
     End Function
 End Class
 
