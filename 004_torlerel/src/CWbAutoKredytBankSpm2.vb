@@ -128,7 +128,8 @@ Public Class CWbAutoKredytBankSpm2
 
             lArrStr = Split(lStr, ",")
 
-            lStrIdentyfikator2 = Mid(lArrStr(6), V_CONST_IDENT_POS, V_CONST_IDENT_LEN)
+            lStrIdentyfikator2 = ""
+            If lArrStr.GetUpperBound(0) >= 6 Then lStrIdentyfikator2 = Mid(lArrStr(6), V_CONST_IDENT_POS, V_CONST_IDENT_LEN)
 
             If lStrIdentyfikator2 <> "" Then
 
