@@ -72,6 +72,7 @@ Public Class CWbAutoBankPocztowyZb
             lInt = lIntA + 1
             If lIntA > 0 Then
                 lIntB = InStr(lInt, lStr, """")
+                If lIntB = 0 Then Exit Do
                 lInt = lIntB + 1
                 ' The replacement keeps the string length, so lInt stays just past the closing
                 ' quote.
