@@ -107,12 +107,13 @@ Public NotInheritable Class CWbAutoBnpParibasAllSzablEksp
         I = 1
         ' Inside each pair of quotes, commas become spaces so that Split on "," later yields the
         ' same field count. For example "A, B",12.50 becomes A  B,12.50 once the quotes are
-        ' removed. Quotes must come in pairs.
+        ' removed. An unpaired quote ends the scan.
         Do
             P = InStr(I, L, """")
             I = P + 1
             If P > 0 Then
                 K = InStr(I, L, """")
+                If K = 0 Then Exit Do
                 I = K + 1
                 L = Mid(L, 1, P - 1) & Mid(L, P, K - P + 1).Replace(",", " ") & Mid(L, K + 1)
             End If
