@@ -54,6 +54,7 @@ Public Class CImportWbFileAssecoDef3000_2_27_C_Lin
 
                     If liStartCudzy > 0 Then
                         liEndCudzy = InStr(lLongSearchLen, lStrRow, """")
+                        If liEndCudzy = 0 Then Exit Do
                         lLongSearchLen = liEndCudzy + 1
                         lStrRow = Mid(lStrRow, 1, liStartCudzy - 1) & Mid(lStrRow, liStartCudzy, liEndCudzy - liStartCudzy + 1).Replace(";", " ") & Mid(lStrRow, liEndCudzy + 1)
                     End If
