@@ -14,7 +14,7 @@ Public Class CXmlTools
     If InStr(lStr, "'") > 0 Then lSpecialChars = True
     If InStr(lStr, """") > 0 Then lSpecialChars = True
     If lSpecialChars Then
-      Return "<![CDATA[" & lStr & "]]>"
+      Return "<![CDATA[" & lStr.Replace("]]>", "]]]]><![CDATA[>") & "]]>"
     Else
       Return lStr
     End If
