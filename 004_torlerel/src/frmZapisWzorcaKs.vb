@@ -51,9 +51,9 @@ Public NotInheritable Class frmZapisWzorcaKs
         If Not IsNumeric(TxtSort.Text) Then
             bResult = False
         End If
-        ' The ratio must lie between 0 and 2 inclusive; the check rounds to 2 places, while
-        ' PVFillObject saves it with 4.
-        If Not IsNumeric(TxtWskaznik.Text) OrElse (PVToDecimal(TxtWskaznik.Text, 2) < 0 Or PVToDecimal(TxtWskaznik.Text, 2) > 2) Then
+        ' The ratio must lie between 0 and 2 inclusive; the check rounds to 4 places, as
+        ' PVFillObject saves it.
+        If Not IsNumeric(TxtWskaznik.Text) OrElse (PVToDecimal(TxtWskaznik.Text, 4) < 0 Or PVToDecimal(TxtWskaznik.Text, 4) > 2) Then
             bResult = False
         End If
         If IsNothing(Me.CboStrona.SelectedItem) Then
