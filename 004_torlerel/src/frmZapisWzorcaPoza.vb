@@ -52,7 +52,7 @@ Public NotInheritable Class frmZapisWzorcaPoza
 
         ' The ratio must be numeric and lie between 0 and 2 inclusive; OrElse skips the conversion
         ' when the text is not numeric.
-        If Not IsNumeric(Me.TxtWskaznik.Text) OrElse (PVToDecimal(Me.TxtWskaznik.Text, 2) < 0 Or PVToDecimal(Me.TxtWskaznik.Text, 2) > 2) Then
+        If Not IsNumeric(Me.TxtWskaznik.Text) OrElse (PVToDecimal(Me.TxtWskaznik.Text, 4) < 0 Or PVToDecimal(Me.TxtWskaznik.Text, 4) > 2) Then
             rslt = False
         End If
 
