@@ -132,7 +132,7 @@ Public Class CCrpReport
                                 ObjCrReport.DataDefinition.FormulaFields(lOFormulaField.Name).Text = "formula = " & CStr(lOFormulaField.Value)
 
                             Case CReportFormulaField.FieldType.Other
-                                ObjCrReport.DataDefinition.FormulaFields(lOFormulaField.Name).Text = "formula = " & Chr(34) & lOFormulaField.Value & Chr(34)
+                                ObjCrReport.DataDefinition.FormulaFields(lOFormulaField.Name).Text = "formula = " & Chr(34) & Replace(CStr(lOFormulaField.Value), Chr(34), Chr(34) & Chr(34)) & Chr(34)
                         End Select
                     Catch ex As Exception
                         Dim lError As Boolean = True
