@@ -114,4 +114,69 @@ Public Class Fa3ExportTests
         Assert.Equal("", New CDokumentMagazynowy(mvarApp.Db).NrDokumentu)
     End Sub
 
+    ' An FA(3) invoice read back (CFa3.Create, as a document downloaded from KSeF is read) and written
+    ' again: this invoice with lEdit applied to its XML, read and written once more.
+    Private Function ReadBack(ByVal lEdit As Action(Of XElement, XNamespace)) As XDocument
+        Dim lDok As CDokumentSprzedazy = NewFaktura()
+        Assert.True(lDok.CreateFa3XmlHtmlAndValidate(mvarApp).BResult)
+        Dim lXml As XDocument = XDocument.Parse(lDok.Xml)
+        lEdit(lXml.Root, lXml.Root.Name.Namespace)
+        Return XDocument.Parse(Ksef.Fa3.CFa3.Create(lXml.ToString()).GetAsXmlString())
+    End Function
+
+    ' New means of transport with P_22 (the date, the flag and each vehicle) are read as such, not as
+    ' the P_22N variant.
+    <Fact>
+    Public Sub ReadInvoiceKeepsNewMeansOfTransport()
+        Dim lXml As XDocument = ReadBack(Sub(lRoot, lNs)
+                                             lRoot.Descendants(lNs + "NoweSrodkiTransportu").Single().ReplaceNodes(
+                                                 New XElement(lNs + "P_22", "1"), New XElement(lNs + "P_42_5", "2"),
+                                                 New XElement(lNs + "NowySrodekTransportu", New XElement(lNs + "P_22A", "2025-02-14"),
+                                                              New XElement(lNs + "P_NrWierszaNST", "1"), New XElement(lNs + "P_22BMK", "Skoda")))
+                                         End Sub)
+        Dim lNs2 As XNamespace = lXml.Root.Name.Namespace
+        Assert.Equal("1", lXml.Descendants(lNs2 + "P_22").Single().Value)
+        Assert.Equal("2", lXml.Descendants(lNs2 + "P_42_5").Single().Value)
+        Assert.Equal("2025-02-14", lXml.Descendants(lNs2 + "P_22A").Single().Value)
+        Assert.Equal("Skoda", lXml.Descendants(lNs2 + "P_22BMK").Single().Value)
+    End Sub
+
+    ' A third party in another role (RolaInna with OpisRoli, both children of Podmiot3) keeps that role.
+    <Fact>
+    Public Sub ReadInvoiceKeepsOtherRoleOfThirdParty()
+        Dim lXml As XDocument = ReadBack(Sub(lRoot, lNs)
+                                             lRoot.Element(lNs + "Podmiot2").AddAfterSelf(New XElement(lNs + "Podmiot3",
+                                                 New XElement(lNs + "DaneIdentyfikacyjne", New XElement(lNs + "NIP", "5260250274"), New XElement(lNs + "Nazwa", "Zarządca Nieruchomości")),
+                                                 New XElement(lNs + "Adres", New XElement(lNs + "KodKraju", "PL"), New XElement(lNs + "AdresL1", "ul. Długa 5")),
+                                                 New XElement(lNs + "RolaInna", "1"), New XElement(lNs + "OpisRoli", "Zarządca")))
+                                         End Sub)
+        Dim lNs2 As XNamespace = lXml.Root.Name.Namespace
+        Dim lPodmiot3 As XElement = lXml.Root.Element(lNs2 + "Podmiot3")
+        Assert.Equal("1", lPodmiot3.Element(lNs2 + "RolaInna").Value)
+        Assert.Equal("Zarządca", lPodmiot3.Element(lNs2 + "OpisRoli").Value)
+    End Sub
+
+    ' A foreign buyer identified by NrID alone (KodKraju is optional in FA(3)) is written back without
+    ' a country code.
+    <Fact>
+    Public Sub ReadInvoiceKeepsForeignBuyerWithoutCountryCode()
+        Dim lXml As XDocument = ReadBack(Sub(lRoot, lNs)
+                                             lRoot.Element(lNs + "Podmiot2").Descendants(lNs + "NIP").Single().ReplaceWith(New XElement(lNs + "NrID", "DE-77123"))
+                                         End Sub)
+        Dim lNs2 As XNamespace = lXml.Root.Name.Namespace
+        Dim lDane As XElement = lXml.Root.Element(lNs2 + "Podmiot2").Element(lNs2 + "DaneIdentyfikacyjne")
+        Assert.Equal("DE-77123", lDane.Element(lNs2 + "NrID").Value)
+        Assert.Null(lDane.Element(lNs2 + "KodKraju"))
+    End Sub
+
+    ' The amount due of a settlement (Rozliczenie/DoZaplaty) keeps the amount read.
+    <Fact>
+    Public Sub ReadInvoiceKeepsAmountDue()
+        Dim lXml As XDocument = ReadBack(Sub(lRoot, lNs)
+                                             lRoot.Element(lNs + "Fa").Add(New XElement(lNs + "Rozliczenie", New XElement(lNs + "DoZaplaty", "12.50")))
+                                         End Sub)
+        Dim lNs2 As XNamespace = lXml.Root.Name.Namespace
+        Assert.Equal(12.5D, Decimal.Parse(lXml.Descendants(lNs2 + "DoZaplaty").Single().Value, Globalization.CultureInfo.InvariantCulture))
+    End Sub
+
 End Class

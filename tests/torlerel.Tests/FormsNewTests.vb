@@ -186,4 +186,134 @@ Public Class FormsNewTests
         Next
     End Sub
 
+    ''' <summary>A months count past the Integer range keeps OK off, instead of OK failing on the conversion.</summary>
+    <Fact>
+    Public Sub PrintTarczaEnergetyczna_TakesOnlyAWholeMonthsCount()
+        Dim lObjTarcza As New CPrintTarczaEnergetyczna
+        lObjTarcza.Skladniki.Add(New CPrintTarczaEnergetyczna.CTarczaEnergetycznaSkladnik With {.Skladnik = New CSkladnik With {.Nazwa = "Ciepło"}})
+        Dim lFrm As New FrmPrintTarczaEnergetyczna
+        lFrm.Item = lObjTarcza
+        lFrm.Show()
+        Try
+            lFrm.CboTekst.Items.Add(New CListItem(1, "Tarcza"))
+            lFrm.CboTekst.SelectedIndex = lFrm.CboTekst.Items.Count - 1
+            lFrm.TxtIloscMiesiecyRok.Text = "3000000000"
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtIloscMiesiecyRok.Text = "10"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>A Sort past the Integer range keeps OK off; saving it would overflow in PVFillObject.</summary>
+    <Fact>
+    Public Sub HelpArticleItem_RefusesASortPastTheIntegerRange()
+        Dim lFrm As New frmHelpArticleItem
+        lFrm.Item = New CHelpArticleItem
+        lFrm.Show()
+        Try
+            lFrm.TxtSort.Text = "3000000000"
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtSort.Text = "30"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' A correction of a past period opens with the dates it was given: the pickers' bounds are set
+    ''' first, and the clamp that follows must not overwrite them.
+    ''' </summary>
+    <Fact>
+    Public Sub KorektaPlusMinusDokCz_PastPeriodKeepsItsCorrectionDates()
+        Dim lKorekta As New CKorektaPlusMinusDokCz(New Date(2020, 1, 1), New Date(2020, 1, 31))
+        Dim lFrm As New frmKorektaPlusMinusDokCz
+
+        lFrm.Item = lKorekta
+        Dim lRes As DialogResult = RunDialog(lFrm, Sub() lFrm.BtOk.PerformClick())
+
+        Assert.Equal(DialogResult.OK, lRes)
+        Assert.Equal(New Date(2020, 1, 1), lKorekta.DataKorektyOd)
+        Assert.Equal(New Date(2020, 1, 31), lKorekta.DataKorektyDo)
+        Assert.Equal(-1D, lKorekta.WskaznikKorekty())
+    End Sub
+
+    ''' <summary>Ticking the account range while the pattern is ticked switches to the range.</summary>
+    <Fact>
+    Public Sub FiltrObrotySalda_RangeReplacesPattern()
+        Dim lFrm As New frmFiltrObrotySalda
+
+        lFrm.Item = New CFiltrObrotySalda(New COkres)
+        lFrm.Show()
+        Try
+            lFrm.RbAnal.Checked = True
+            lFrm.ChkKontoPattern.Checked = True
+            lFrm.ChkKontoOdDo.Checked = True
+            Assert.True(lFrm.ChkKontoOdDo.Checked)
+            Assert.False(lFrm.ChkKontoPattern.Checked)
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>A saved counterparty criterion is shown ticked and stays on after OK.</summary>
+    <Fact>
+    Public Sub FiltrUmowy_KeepsTheCounterpartyCriterion()
+        Dim lFiltr As New CFiltrUmowy(CRejestrUmow.eKontekst.Sekretariat, New Date(2024, 3, 1))
+        Dim lFrm As New frmFiltrUmowy
+
+        lFiltr.Kontrahent.Is = True
+        lFrm.Item = lFiltr
+        lFrm.Show()
+        Try
+            Assert.True(lFrm.ChkKontrahent.Checked)
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' With no year to pick (no register has periods), OK and the action buttons stay off, since
+    ''' PVFillObject reads the selected year.
+    ''' </summary>
+    <Fact>
+    Public Sub INetExport_WithoutAYearKeepsOkAndTheActionsOff()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New frmINetExport
+        Try
+            lFrm.Item = New CINetExportParams(2024, 3)
+            lFrm.Show()
+            lFrm.ChkAktWlasciciele.Checked = True
+            Assert.Equal(0, lFrm.CboRok.Items.Count)
+            Assert.False(lFrm.BtAkt.Enabled)
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.Tab.SelectedTab = lFrm.TabAdministracja
+            Assert.False(lFrm.BtZarz.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>The stored country code is shown in the box that OK and Save write back.</summary>
+    <Fact>
+    Public Sub GlobalConfig_ShowsTheStoredCountryCode()
+        Dim lPrevApp As CApp = MdlMain.ObjApp
+        Dim lPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Dim lApp As CApp = DataTestApp.OpenApp()
+        Dim lFrm As New frmGlobalConfig
+        Try
+            lApp.Config.FirmaKodKraju = "DE"
+            lFrm.Item = lApp.Config
+            lFrm.Show()
+            Assert.Equal("DE", lFrm.TxtFirmaKodKraju.Text)
+        Finally
+            lFrm.Dispose()
+            MdlMain.ObjApp = lPrevApp
+            Threading.Thread.CurrentThread.CurrentCulture = lPrevCulture
+        End Try
+    End Sub
+
 End Class

@@ -280,4 +280,42 @@ Public Class ImportWbTests
         AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, "", VIRT, PAYER, "")
     End Sub
 
+    <Fact>
+    Public Sub UnclosedQuote_IsReadAsTextInOleckoIngOWI2AndAsseco()
+        Dim lObj As CImportWbFile = New CImportWbFileBSOleckoElixir(WbChanged(F.BS_Olecko, "BSOlecko.txt", "Czynsz 03/2024", "Czynsz ""03/2024"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME & "|ul. Długa 1", NAME & "; Czynsz 03/2024; lokal 5", VIRT, PAYER, MAIN)
+        lObj = New CImportWbFileIngOWI2(WbChanged(F.ING_BANK_OWI2, "IngOWI2.txt", ",Czynsz,", ",""Czynsz,"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, NAME & " Czynsz 03/2024 lokal 5", VIRT, PAYER, "")
+        lObj = New CImportWbFileAssecoDef3000_2_27_C_Lin(WbChanged(F.ASSECO_DEF3000_V2_27_C_LIN, "AssecoDef3000.txt", "Czynsz 03/2024", "Czynsz ""03/2024"))
+        AssertRow(Load(lObj, 1)(0), 150.5D, T.Wplata, NAME, NAME & " Czynsz 03/2024", VIRT, "", "")
+    End Sub
+
+    ' --- Automatic statements (frmWbAuto): the row as PrepareOrygFileRow hands it on ---
+
+    <Fact>
+    Public Sub WbAuto_UnclosedQuote_IsReadAsText()
+        Const ROW As String = "110,20240315,15050,Czynsz ""03/2024,lokal 5"
+        Const ZERO As String = ",00000000000000000000000000"
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5", New CWbAutoBankBSZb().PrepareOrygFileRow(ROW))
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5", New CWbAutoBankPocztowyZb(New CWbAutoBankPocztowyZb.CWbAutoBankPocztowyZbRodzajDaty).PrepareOrygFileRow(ROW))
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5", New CWbAutoBnpParibasAllSzablEksp().PrepareOrygFileRow(ROW))
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5" & ZERO, New CWbAutoSantanderZb().PrepareOrygFileRow(ROW))
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5" & ZERO, New CWbAutoIngRapZbAll().PrepareOrygFileRow(ROW))
+        Assert.Equal("110,20240315,15050,Czynsz 03/2024,lokal 5" & ZERO, New CWbAutoIngOwi2Zb().PrepareOrygFileRow(ROW))
+    End Sub
+
+    ''' <summary>
+    ''' ING rows carry no main account: it is found through the virtual account in the first field,
+    ''' which the bank may quote. PreFillObject loads the virtual accounts from SQL, so the one
+    ''' account is put straight into the parser's list.
+    ''' </summary>
+    <Fact>
+    Public Sub WbAuto_QuotedVirtualAccount_FindsMainAccount()
+        Dim lObjField As Reflection.FieldInfo = GetType(CBaseWbAuto).GetField("mvarAllRachunkiWirtualne", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each lObj As CBaseWbAuto In New CBaseWbAuto() {New CWbAutoIngOwi2Zb(), New CWbAutoIngRapZbAll()}
+            CType(lObjField.GetValue(lObj), CWbAutoRachunkiWirtualne).Add(New CWbAutoRachunekWirtualny With {.NrRachunku = Mid(VIRT, 3, 20), .NrRachunkuGlownego = MAIN})
+            Assert.EndsWith("," & MAIN, lObj.PrepareOrygFileRow("""" & VIRT & """,15050,20240315"))
+        Next
+    End Sub
+
 End Class

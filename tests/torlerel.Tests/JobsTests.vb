@@ -64,4 +64,22 @@ Public Class JobsTests
         Assert.Equal("Eksportuj format do pliku", lItem.Text)
     End Sub
 
+    ''' <summary>Ustawienia dokumentów zewnętrznych: Utwórz bazę danych comes back once a cleared field is typed in again.</summary>
+    <Fact>
+    Public Sub DokZewnCfg_CreateDatabaseComesBackWhenTheInputIsFixed()
+        With mvarApp.LicenseOwner
+            .DokZewn = CApp.YesNo.Yes
+            .DokZewnComputerName = "SERWER"
+            .DokZewnUserName = "ksiegowa"
+        End With
+        Dim lFrm As New frmDokZewnCfg
+        lFrm.Show()
+        Assert.True(lFrm.BtCreateDatabase.Enabled)
+
+        lFrm.TxtDokZewnUserName.Text = ""
+        Assert.False(lFrm.BtCreateDatabase.Enabled)
+        lFrm.TxtDokZewnUserName.Text = "ksiegowa"
+        Assert.True(lFrm.BtCreateDatabase.Enabled)
+    End Sub
+
 End Class

@@ -45,4 +45,40 @@ Public Class JpkV7Tests
         Assert.Contains(lJpk.GetCollInfoListItems().Cast(Of CInfoListItem)(), Function(i) i.Opis.StartsWith("Brak adresu e-mail!"))
     End Sub
 
+    ' A contractor's name longer than 256 characters with an ampersand, as the JPK files write
+    ' NazwaKontrahenta: the text is cut to 256 characters and the CDATA around it stays whole.
+    <Fact>
+    Public Sub LongContractorNameWithAmpersandStaysWellFormed()
+        Dim lStrNazwa As String = "Spółdzielnia Mieszkaniowa ""Dom & Ogród"" " & New String("x"c, 300)
+        For Each lElem As ZENROLIX.CBaseXmlElement In New ZENROLIX.CBaseXmlElement() {New JPK3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_2.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_Schema_1.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns")}
+            Dim lXml As XElement = XElement.Parse("<JPK xmlns:tns=""urn:jpk"">" & lElem.XMLString() & "</JPK>")
+            Assert.Equal(Left(lStrNazwa, 256), lXml.Value)
+        Next
+        Dim lElemJpk As New JPK.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns")
+        Assert.Equal(Left(lStrNazwa, 256), XElement.Parse("<JPK xmlns:tns=""urn:jpk"">" & lElemJpk.XMLString() & "</JPK>").Value.TrimEnd())
+    End Sub
+
+    ' The JPK_FA file (frmGenJpk_1_0): the rates block names 5% as Stawka3 and 4% as Stawka4, as
+    ' P_13_3/P_14_3 carry the 5% amounts.
+    <Fact>
+    Public Sub JpkFaRatesBlock()
+        Dim lParams As New JPK_Schema_1.CJpkParams_1_0
+        Dim lJpk As New JPK_Schema_1.CJpkFA(mvarApp.Db, lParams)
+        lJpk.Fill()
+
+        Dim lStawki As XElement = XElement.Parse(lJpk.Item("StawkiPodatku").XMLString())
+        Assert.Equal("0.05", lStawki.Element("Stawka3").Value)
+        Assert.Equal("0.04", lStawki.Element("Stawka4").Value)
+    End Sub
+
+    ' A plain element of the file (ZENROLIX.CBaseXmlElement) whose text holds an ampersand, as a company
+    ' or contractor name often does, is written escaped, so the file stays well-formed XML.
+    <Fact>
+    Public Sub ElementTextWithAmpersandStaysWellFormed()
+        Dim lElem As New ZENROLIX.CBaseXmlElement("Nazwa")
+        lElem.Value = "Kowalski & Syn <Budownictwo>"
+
+        Assert.Equal("Kowalski & Syn <Budownictwo>", XElement.Parse(lElem.XMLString()).Value)
+    End Sub
+
 End Class

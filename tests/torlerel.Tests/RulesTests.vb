@@ -300,4 +300,48 @@ Public Class RulesTests
         Assert.Equal("false", lObjA.XmlValue())
     End Sub
 
+    ' A VAT-7(21) or VAT-7K(15) return exported to a file (ExportAsXmlFile): the header sits in the
+    ' form's namespace, beside PozycjeSzczegolowe, as the declaration schema wants.
+    <Fact>
+    Public Sub VatReturnXmlHeaderInFormNamespace()
+        For Each lForm As CBaseFormularz In New CBaseFormularz() {New CVat7_21, New CVat7K_15}
+            lForm.PreparePola()
+            lForm.OkresDo = New COkres(MdlMain.ObjApp.Db)
+            Dim lStrFile As String = Path.GetTempFileName()
+            Try
+                Assert.True(lForm.ExportAsXmlFile(lStrFile).BResult)
+                Dim lXml As XDocument = XDocument.Load(lStrFile)
+                Dim lNs As XNamespace = lXml.Root.Name.Namespace
+                Assert.NotNull(lXml.Root.Element(lNs + "Naglowek"))
+                Assert.NotNull(lXml.Root.Element(lNs + "PozycjeSzczegolowe"))
+            Finally
+                File.Delete(lStrFile)
+            End Try
+        Next
+    End Sub
+
+    ' The key of a cost template (frmWzorzecKosztow): the combo selects by position, so each key has
+    ' to be shown at the position of its value, or another key is shown and saved.
+    <Fact>
+    Public Sub CostTemplateKeyComboShowsTheTemplatesKey()
+        Dim lObjWzorzec As New CWzorzecKosztow
+        Using lObjCbo As New Windows.Forms.ComboBox
+            For Each lKlucz As CWzorzecKosztow.eKlucz In [Enum].GetValues(GetType(CWzorzecKosztow.eKlucz))
+                lObjWzorzec.FillCboKlucz(lObjCbo, New CListItem(lKlucz))
+                Assert.Equal(CInt(lKlucz), CType(lObjCbo.SelectedItem, CListItem).Id)
+            Next
+        End Using
+    End Sub
+
+    ' A financial statement (SFKrs) of the "inna" entity type without the income-tax information
+    ' (CSFKrsSprawozdanie.ValidateSFKrs, run before SaveAsXmlFile writes the file) fails validation
+    ' and names what is missing.
+    <Fact>
+    Public Sub StatementOfInnaEntityWithoutIncomeTaxInfoFailsValidation()
+        Dim lObjSpr As New SFKrs_1_0.CSFKrsSprawozdanie(New SFKrs_1_0.CSFKrsParams)
+        Dim lRet As New CRet
+        lObjSpr.ValidateSFKrs(lRet)
+        Assert.Contains("Brak informacji dodatkowej dotyczącej podatku dochodowego!", lRet.InfoItemsAsString(100))
+    End Sub
+
 End Class
