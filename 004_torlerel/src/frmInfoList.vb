@@ -112,7 +112,7 @@ Public NotInheritable Class frmInfoList
             SText = SText & ": " & LItem.Opis & vbCrLf
         Next
 
-        My.Computer.Clipboard.SetText(SText)
+        If SText.Length > 0 Then My.Computer.Clipboard.SetText(SText)
 
     End Sub
 
