@@ -38,14 +38,16 @@ Public NotInheritable Class frmInstalacja
     Protected Overrides Sub PVKlawisze()
 
         Dim objI As CInstalacja = Item
-        Dim status As CInstalacja.eStatus = CType(CType(CboStatus.SelectedItem, CListItem).Id, CInstalacja.eStatus)
+        Dim hasStatus As Boolean = Not IsNothing(CboStatus.SelectedItem)
+        Dim status As CInstalacja.eStatus
+        If hasStatus Then status = CType(CType(CboStatus.SelectedItem, CListItem).Id, CInstalacja.eStatus)
         ' Type and location can be chosen only for a new installation (Id = 0).
         CboTypInstalacji.Enabled = (objI.Id = 0)
         TxtLokalizacja.Enabled = (objI.Id = 0)
         BtZasoby.Enabled = (objI.Id = 0)
         ' Both dates are editable only while the status is Uzytkowana.
-        DtDataOddania.Enabled = status = CInstalacja.eStatus.Uzytkowana
-        DtDataPrzegladu.Enabled = status = CInstalacja.eStatus.Uzytkowana
+        DtDataOddania.Enabled = hasStatus AndAlso status = CInstalacja.eStatus.Uzytkowana
+        DtDataPrzegladu.Enabled = hasStatus AndAlso status = CInstalacja.eStatus.Uzytkowana
         Dim res As Boolean
         res = PVValidateForm.BResult
         BtOk.Enabled = res
