@@ -288,7 +288,7 @@ Public NotInheritable Class frmKartotekaKonta
 
                 ' The right is checked again here, not only through the toolbar state. This way
                 ' the message is shown whenever OPEN is reached without it.
-                If Me.PVGetUserSecurityRole().AllowUpdate = CApp.YesNo.Yes Then
+                If ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.DokumentyKsiegowe, CUserSecurityRole.eRoleType.AllowUpdate, CUserSecurityRole.eRoleApply.Any) Then
 
                     If (DtGrid.CurrentRowIndex >= 0) Then
                         lObjFiltr = Filtr
