@@ -340,10 +340,13 @@ Public NotInheritable Class frmKonto
                 lFrmNameValueList.Dispose()
             Case "S_12_1_DELETE"
                 TxtJpk_Kr_Pd_S_12_1.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_1.Text = ""
             Case "S_12_2_DELETE"
                 TxtJpk_Kr_Pd_S_12_2.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_2.Text = ""
             Case "S_12_3_DELETE"
                 TxtJpk_Kr_Pd_S_12_3.Text = ""
+                LblOpisJpk_Kr_Pd_S_12_3.Text = ""
 
             Case Else
                 Return MyBase.PVButtonClick(lStrTag)
@@ -433,6 +436,11 @@ Public NotInheritable Class frmKonto
         fZasoby.Show()
         fZasoby.PVSetFocus("DEFAULT")
 
+    End Sub
+
+    Private Sub frmKonto_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this account.
+        fZasoby = Nothing
     End Sub
 
     Private Sub fZasoby_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fZasoby.PVFormEvent
