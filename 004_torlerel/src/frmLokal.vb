@@ -149,7 +149,7 @@ Inherits torlerel.frmBaseDbItem
     ' and delete on all three tabs follow it.
     Dim lCanNew As Boolean = ObjApp.CurrentUser.Config.Okres.Status = COkres.StatusOkresu.Otwarty
     TBarSkladnikiNew.Enabled = lCanNew
-    ' Open needs exactly one selected row. Delete acts on SelectedItems(0) only.
+    ' Open needs exactly one selected row. Delete acts on every selected row.
     TBarSkladnikiOpen.Enabled = (lCanNew And ListVSkladniki.SelectedItems.Count = 1)
     TBarSkladnikiDelete.Enabled = (lCanNew And ListVSkladniki.SelectedItems.Count > 0)
 
@@ -180,7 +180,7 @@ Inherits torlerel.frmBaseDbItem
     If Not PVIsDecimal(TxtPowierzchniaDod2.Text) Then lIsValid = False
     If Not PVIsDecimal(TxtIloscOsob.Text) Then lIsValid = False
     If Not PVIsDecimal(TxtIloscIzb.Text) Then lIsValid = False
-    If Not PVIsDecimal(TxtSort.Text) Then lIsValid = False
+    If Not PVIsDecimal(TxtSort.Text) OrElse Math.Abs(PVToDecimal(TxtSort.Text, 0)) > Integer.MaxValue Then lIsValid = False
     Return New CRet(lIsValid)
   End Function
 
@@ -232,14 +232,18 @@ Inherits torlerel.frmBaseDbItem
         End If
 
       Case "DELETESKLADNIK"
-        lSkladnikDlaLokalu = lLokal.Skladniki(CType(CType(ListVSkladniki.SelectedItems(0).Tag, CTag).Item, CSkladnikDlaLokalu).Index)
-
-        If MsgBox("Usunąć składnik " & lSkladnikDlaLokalu.Skladnik.Nazwa & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
-          ' Removing a component only changes the in-memory collection, while removing a meter or
-          ' a person below is saved at once.
-          lLokal.Skladniki.Remove(lSkladnikDlaLokalu)
-          FillListVSkladniki()
-        End If
+        Dim aSkladniki(ListVSkladniki.SelectedItems.Count - 1) As CSkladnikDlaLokalu
+        For i As Integer = 0 To aSkladniki.Length - 1
+          aSkladniki(i) = lLokal.Skladniki(CType(CType(ListVSkladniki.SelectedItems(i).Tag, CTag).Item, CSkladnikDlaLokalu).Index)
+        Next
+        For Each lSkladnikDlaLokalu In aSkladniki
+          If MsgBox("Usunąć składnik " & lSkladnikDlaLokalu.Skladnik.Nazwa & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
+            ' Removing a component only changes the in-memory collection, while removing a meter or
+            ' a person below is saved at once.
+            lLokal.Skladniki.Remove(lSkladnikDlaLokalu)
+            FillListVSkladniki()
+          End If
+        Next
 
         PVKlawisze()
 
@@ -265,14 +269,18 @@ Inherits torlerel.frmBaseDbItem
         End If
 
       Case "DELETEMIERNIK"
-        lMiernikLokalu = lLokal.Mierniki(ListVMierniki.SelectedItems(0).Index)
-
-        If MsgBox("Usunąć miernik nr " & lMiernikLokalu.Miernik.NrMiernika & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
-          lLokal.Mierniki.Remove(lMiernikLokalu)
-          ' The Save result becomes the return value of PVButtonClick.
-          lRet = lLokal.Mierniki.Save()
-          FillListVMierniki()
-        End If
+        Dim aMierniki(ListVMierniki.SelectedItems.Count - 1) As CMiernikLokalu
+        For i As Integer = 0 To aMierniki.Length - 1
+          aMierniki(i) = lLokal.Mierniki(ListVMierniki.SelectedItems(i).Index)
+        Next
+        For Each lMiernikLokalu In aMierniki
+          If MsgBox("Usunąć miernik nr " & lMiernikLokalu.Miernik.NrMiernika & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
+            lLokal.Mierniki.Remove(lMiernikLokalu)
+            ' The Save result becomes the return value of PVButtonClick.
+            lRet = lLokal.Mierniki.Save()
+            FillListVMierniki()
+          End If
+        Next
 
         PVKlawisze()
 
@@ -290,13 +298,17 @@ Inherits torlerel.frmBaseDbItem
         End If
 
       Case "DELETEOSOBA"
-        lOsobaLokalu = lLokal.Osoby(ListVOsoby.SelectedItems(0).Index)
-
-        If MsgBox("Usunąć powiązanie osoby " & lOsobaLokalu.Osoba.Nazwa & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
-          lLokal.Osoby.Remove(lOsobaLokalu)
-          lRet = lLokal.Osoby.Save()
-          FillListVOsoby()
-        End If
+        Dim aOsoby(ListVOsoby.SelectedItems.Count - 1) As COsobaLokalu
+        For i As Integer = 0 To aOsoby.Length - 1
+          aOsoby(i) = lLokal.Osoby(ListVOsoby.SelectedItems(i).Index)
+        Next
+        For Each lOsobaLokalu In aOsoby
+          If MsgBox("Usunąć powiązanie osoby " & lOsobaLokalu.Osoba.Nazwa & "?", MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
+            lLokal.Osoby.Remove(lOsobaLokalu)
+            lRet = lLokal.Osoby.Save()
+            FillListVOsoby()
+          End If
+        Next
 
         PVKlawisze()
       Case Else
@@ -434,6 +446,12 @@ Inherits torlerel.frmBaseDbItem
     End Select
   End Sub
 
+  Private Sub frmLokal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    fSkladniki = Nothing
+    fZestawySkladnikow = Nothing
+    fPozycjeSlownikow = Nothing
+  End Sub
+
   Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fSkladniki.PVFormEvent
     Dim lLokal As CLokal = Item
     Select Case e.Event
@@ -480,10 +498,12 @@ Inherits torlerel.frmBaseDbItem
           ' Without a default document type on the unit, the component keeps its own type.
           If Not IsNothing(lLokal.TypDokumentuCzynszowego) Then lSkladnikDlaLokalu.TypDokumentuCzynszowego = New CTypDokumentuCzynszowego(lLokal.TypDokumentuCzynszowego.Id)
 
-          fSkladnikDlaLokalu = New frmSkladnikDlaLokalu
-          fSkladnikDlaLokalu.Item = lSkladnikDlaLokalu
-          fSkladnikDlaLokalu.Show()
-          fSkladnikDlaLokalu.PVSetFocus("DEFAULT")
+          If IsNothing(fSkladnikDlaLokalu) Then
+            fSkladnikDlaLokalu = New frmSkladnikDlaLokalu
+            fSkladnikDlaLokalu.Item = lSkladnikDlaLokalu
+            fSkladnikDlaLokalu.Show()
+            fSkladnikDlaLokalu.PVSetFocus("DEFAULT")
+          End If
         End If
     End Select
   End Sub
