@@ -634,7 +634,7 @@ Partial Class frmLokalItem
         '
         'CHMiernikiWskaznik
         '
-        Me.CHMiernikiWskaznik.Text = "Stan pocz."
+        Me.CHMiernikiWskaznik.Text = "Wskaźnik"
         Me.CHMiernikiWskaznik.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.CHMiernikiWskaznik.Width = 80
         '
