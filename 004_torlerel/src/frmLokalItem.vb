@@ -25,7 +25,7 @@ Public NotInheritable Class frmLokalItem
         Dim lLokal As CLokal = Me.Item
 
         With ObjApp
-            Call .FillAnyCbo(CboTypLokalu, "SELECT * FROM tbTypyLokali ORDER BY Sort")
+            Call .FillAnyCbo(CboTypLokalu, "SELECT * FROM tbTypyLokali ORDER BY Sort", New CListItem(lLokal.TypLokalu.Id))
         End With
 
         ' pola tekstowe
