@@ -173,14 +173,19 @@ Public NotInheritable Class frmLokalTech
                     End If
                 Case "DELETEMIERNIK"
                     'Usuwanie miernika
-                    Dim oMiernikLokalu As CMiernikLokalu = .Mierniki.Item(Me.ListVMierniki.SelectedItems(0).Index)
-                    If MsgBox("Usunąć miernik nr " + oMiernikLokalu.Miernik.NrMiernika + "?", CType(MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, MsgBoxStyle), "Usuwanie") = CType(MsgBoxResult.Yes, MsgBoxResult) Then
-                        .Mierniki.Remove(oMiernikLokalu)
-                        ' A deleted meter is saved at once. A deleted document below is only taken
-                        ' out of the collection.
-                        oRet = .Mierniki.Save
-                        FillListVMierniki()
-                    End If
+                    Dim aMierniki(Me.ListVMierniki.SelectedItems.Count - 1) As CMiernikLokalu
+                    For i As Integer = 0 To aMierniki.Length - 1
+                        aMierniki(i) = .Mierniki.Item(Me.ListVMierniki.SelectedItems(i).Index)
+                    Next
+                    For Each oMiernikLokalu As CMiernikLokalu In aMierniki
+                        If MsgBox("Usunąć miernik nr " + oMiernikLokalu.Miernik.NrMiernika + "?", CType(MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, MsgBoxStyle), "Usuwanie") = CType(MsgBoxResult.Yes, MsgBoxResult) Then
+                            .Mierniki.Remove(oMiernikLokalu)
+                            ' A deleted meter is saved at once. A deleted document below is only taken
+                            ' out of the collection.
+                            oRet = .Mierniki.Save
+                            FillListVMierniki()
+                        End If
+                    Next
                 Case "NEWDOKUMENT"
                     'Nowy dokument zewnętrzny
                     If IsNothing(Me.fDokumentZewnetrzny) Then
@@ -193,6 +198,7 @@ Public NotInheritable Class frmLokalTech
                     End If
                 Case "OPENDOKUMENT"
                     'Edycja dokumentu zewnętrznego
+                    If Not IsNothing(Me.fDokumentZewnetrzny) Then Exit Select
                     Dim oDokumentZewnetrzny As CDokumentZewnetrzny = .DokumentyZewnetrzne.Item(Me.ListVDokumenty.SelectedItems(0).Index)
                     ' Only documents in the DzTechniczny context open here. Their content is
                     ' loaded from the database with the license logon info before the window
@@ -215,8 +221,13 @@ Public NotInheritable Class frmLokalTech
                     End If
                 Case "DELETEDOKUMENT"
                     'Usuwanie dokumentu
-                    Dim oDokumentZewnetrzny As CDokumentZewnetrzny = .DokumentyZewnetrzne.Item(Me.ListVDokumenty.SelectedItems(0).Index)
-                    .DokumentyZewnetrzne.Remove(oDokumentZewnetrzny)
+                    Dim aDokumenty(Me.ListVDokumenty.SelectedItems.Count - 1) As CDokumentZewnetrzny
+                    For i As Integer = 0 To aDokumenty.Length - 1
+                        aDokumenty(i) = .DokumentyZewnetrzne.Item(Me.ListVDokumenty.SelectedItems(i).Index)
+                    Next
+                    For Each oDokumentZewnetrzny As CDokumentZewnetrzny In aDokumenty
+                        .DokumentyZewnetrzne.Remove(oDokumentZewnetrzny)
+                    Next
                     FillListVDokumenty()
                 Case Else
                     Return MyBase.PVButtonClick(lStrTag)
@@ -286,6 +297,7 @@ Public NotInheritable Class frmLokalTech
                 ListVMierniki.Items.Item(lIndex).Selected = True
                 ListVMierniki.Items.Item(lIndex).Focused = True
             End If
+            PVKlawisze()
         End With
     End Sub
 
