@@ -114,7 +114,7 @@ Public NotInheritable Class frmNaliczanie
         MdlMain.ObjApp.BudynkiAll.FillCbo(CboBudynek, New CListItem(lObjNaliczanieOplat.Budynek.Id), Nothing)
         MdlMain.ObjApp.NieruchomosciAll.FillCbo(CboNieruchomosc, New CListItem(lObjNaliczanieOplat.Nieruchomosc.Id), Nothing)
         MdlMain.ObjApp.TypyLokali.FillCbo(CboTypLokalu, New CListItem(lObjNaliczanieOplat.TypLokalu.Id), Nothing)
-        MdlMain.ObjApp.TypyDokumentowCzynszowych.FillCbo(CboTypDokumentuCzynszowego, New CListItem(lObjNaliczanieOplat.TypDokumentu.Id), Nothing)
+        If Not IsNothing(lObjNaliczanieOplat.TypDokumentu) Then MdlMain.ObjApp.TypyDokumentowCzynszowych.FillCbo(CboTypDokumentuCzynszowego, New CListItem(lObjNaliczanieOplat.TypDokumentu.Id), Nothing)
         ' Only document types with Zaliczka = 1 are offered here. With no current type, Id 0 is
         ' passed as the preselection.
         If Not IsNothing(lObjNaliczanieOplat.TypDokumentu) Then
@@ -144,7 +144,7 @@ Public NotInheritable Class frmNaliczanie
 
 #Region " Obiekty okreslone "
 
-        If lObjNaliczanieOplat.BTypDokumentu Then lObjNaliczanieOplat.TypDokumentu = New CTypDokumentuCzynszowego(CType(CboTypDokumentuCzynszowego.SelectedItem, CListItem).Id)
+        If ChkTypDokumentuCzynszowego.Checked Then lObjNaliczanieOplat.TypDokumentu = New CTypDokumentuCzynszowego(CType(CboTypDokumentuCzynszowego.SelectedItem, CListItem).Id)
 
 #End Region
 
