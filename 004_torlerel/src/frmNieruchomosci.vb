@@ -44,10 +44,11 @@ Partial Public NotInheritable Class frmNieruchomosci
         Select Case lStrButtonTag
             Case "NEWAUTO"
                 ' The action runs only when the list is empty, and does nothing otherwise. Once it
-                ' runs, the form closes even if a save failed.
+                ' runs, the form closes, after a message if a save failed.
                 If ListV.Items.Count > 0 Then
                 Else
                     lORet = NewAuto()
+                    If Not lORet.BResult Then lORet.MessageBox("Utwórz nieruchomości na podstawie słowników", MsgBoxStyle.Critical)
                     Call Close()
                 End If
             Case Else
