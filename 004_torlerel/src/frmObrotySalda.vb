@@ -545,11 +545,11 @@ Public NotInheritable Class frmObrotySalda
                 fPrintObrotySalda = New frmPrintObotySalda
                 fPrintObrotySalda.Item = New CPrintObrotySalda
                 fPrintObrotySalda.Show()
-                ' The "only with entries" option is disabled for the analytic view.
+                ' The "only with entries" option is disabled for the synthetic view.
                 Select Case CType(Filtr, CFiltrObrotySalda).RodzajKont
                     Case Is = CKonto.eRodzajKonta.Syntetyczne
-                    Case Is = CKonto.eRodzajKonta.Analityczne
                         fPrintObrotySalda.ChkTylkoZZapisami.Enabled = False
+                    Case Is = CKonto.eRodzajKonta.Analityczne
                     Case Is = CKonto.eRodzajKonta.AnalityczneAll
                 End Select
                 fPrintObrotySalda.PVSetFocus("DEFAULT")
