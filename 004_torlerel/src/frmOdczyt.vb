@@ -208,6 +208,7 @@ Public NotInheritable Class frmOdczyt
                             lfrmPozycjaOdczytu.Dispose()
                             FillListVPozycje(lObjPozycja.Index)
                         Else
+                            lfrmPozycjaOdczytu.Dispose()
                             Exit For
                         End If
                     Else
@@ -244,6 +245,11 @@ Public NotInheritable Class frmOdczyt
 
         Return lObjRet
     End Function
+
+    Private Sub frmOdczyt_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fTypyMiernikow = Nothing
+        fZasoby = Nothing
+    End Sub
 
     Private Sub fTypyMiernikow_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fTypyMiernikow.PVFormEvent
 
