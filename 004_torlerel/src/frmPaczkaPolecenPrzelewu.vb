@@ -256,6 +256,7 @@ Public NotInheritable Class frmPaczkaPolecenPrzelewu
                             lObj.PoleceniaPrzelewu.Add(rcPoleceniePrzelewu)
                             FillListV(rcPoleceniePrzelewu.Index)
                         End If
+                        lFrm.Dispose()
                     End If
                     lFrm2.Dispose()
 
@@ -330,6 +331,7 @@ Public NotInheritable Class frmPaczkaPolecenPrzelewu
                             FillListV()
                         End If
                     End If
+                    lFrm2.Dispose()
                 Case Else
                     Return MyBase.PVButtonClick(lStrTag)
             End Select
@@ -377,6 +379,9 @@ Public NotInheritable Class frmPaczkaPolecenPrzelewu
                 Cursor = Cursors.WaitCursor
                 lRet = lParamLZ.FillCollLista(ObjApp.Db, ObjApp.Ewidencja, False)
                 Cursor = Cursors.Default
+                If Not lRet.BResult Then
+                    MsgBox("Błąd pobierania listy należności z ewidencji " & ObjApp.Ewidencja.Nazwa & "! " & lRet.Item(0), MsgBoxStyle.Critical, "Tworzenie listy zobowiązań")
+                End If
 
                 lFrm = New frmListaZobowiazan
                 lFrm.Item = lParamLZ
