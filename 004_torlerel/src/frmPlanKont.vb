@@ -260,7 +260,7 @@ Public NotInheritable Class frmPlanKont
                 lObjListViewItem.Text = lObjKontoSl.NrKonta & lObjItem.NrKonta
                 lObjListViewItem.SubItems.Add(lObjItem.Nazwa)
                 lObjListViewItem.SubItems.Add(lObjItem.Ulica)
-                lObjListViewItem.SubItems.Add(lObjItem.Poczta)
+                lObjListViewItem.SubItems.Add(lObjItem.Miejscowosc)
                 lObjListViewItem.SubItems.Add(lObjItem.Opis)
                 lObjListViewItem.SubItems.Add(lObjItem.Nip)
                 If lObjItem.Akt = CApp.YesNo.Yes Then
@@ -548,9 +548,9 @@ Public NotInheritable Class frmPlanKont
                             If lRet.BResult Then
                                 RemoveListVItem(ListV.SelectedItems(0))
                                 ' A sub-account deleted from the list also loses its tree node,
-                                ' found by id at any loaded level.
+                                ' found by id at any loaded level. Dictionary entries have none.
                                 lTreeNode = FindNode(TreeV.Nodes, lObjDbItem.Id)
-                                If Not IsNothing(lTreeNode) Then
+                                If Not IsNothing(lTreeNode) AndAlso TypeOf lObjDbItem Is CKonto Then
                                     RemoveTreeVNode(lTreeNode)
                                 End If
                             Else
@@ -1248,6 +1248,7 @@ Public NotInheritable Class frmPlanKont
                         lRet = lObjSubKonto.Save()
                         If Not lRet.BResult Then Exit For
                     Next
+                    If Not lRet.BResult Then Exit For
                 Next
 
 
@@ -1278,6 +1279,7 @@ Public NotInheritable Class frmPlanKont
                         lRet = lObjSubKonto.Save()
                         If Not lRet.BResult Then Exit For
                     Next
+                    If Not lRet.BResult Then Exit For
                 Next
 
 
@@ -1381,6 +1383,8 @@ Public NotInheritable Class frmPlanKont
                         Else
                             lRet.MessageBox("Import planu kont", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information)
                         End If
+                    Else
+                        lRet.MessageBox("Import planu kont", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information)
                     End If
                 End If
             Case Else
