@@ -386,11 +386,13 @@ Public NotInheritable Class frmPlanKontPoza
                             lLngRet = DeleteDbItem(lObjDbItem)
                             If lLngRet.BResult Then
                                 RemoveListVItem(ListV.SelectedItems(0))
-                                ' After a list item is deleted, any tree node whose tag has the
-                                ' same Id is removed too. The match is by Id alone.
-                                lObjTreeNode = FindNode(TreeV.Nodes, lObjDbItem.Id)
-                                If Not IsNothing(lObjTreeNode) Then
-                                    RemoveTreeVNode(lObjTreeNode)
+                                ' After an account list item is deleted, the tree node whose tag has
+                                ' the same Id is removed too. Dictionary entries have no tree node.
+                                If TypeOf lObjDbItem Is CKontoPozaksiegowe Then
+                                    lObjTreeNode = FindNode(TreeV.Nodes, lObjDbItem.Id)
+                                    If Not IsNothing(lObjTreeNode) Then
+                                        RemoveTreeVNode(lObjTreeNode)
+                                    End If
                                 End If
                             Else
                                 MsgBox("Nie można usunąć konta. Możliwe, że na koncie występują zapisy! ")
