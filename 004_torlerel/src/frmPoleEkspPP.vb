@@ -49,7 +49,7 @@ Public NotInheritable Class frmPoleEkspPP
         pola.TypWartosci = CType(CType(CboTypWartosci.SelectedItem, CListItem).Id, CPoleEkspPP.eTypWartosci)
         pola.StalaWartosc = TxtStalaWartosc.Text
         pola.IloscPodpol = Convert.ToInt32(NumIloscPodpol.Value)
-        pola.DlugoscPodpola = CInt(NumDlugoscPodpola.Text)
+        pola.DlugoscPodpola = Convert.ToInt32(NumDlugoscPodpola.Value)
         pola.SeparatorPodpol = TxtSeparatorPodpol.Text
         pola.SeparatorDziesietny = CboSeperatorDziesietny.Text
         pola.FormatString = CboFormatString.Text
@@ -184,6 +184,7 @@ Public NotInheritable Class frmPoleEkspPP
     End Sub
 
     Private Sub CboTypWartosci_SelectedIndexChanged(sender As Object, e As EventArgs) Handles CboTypWartosci.SelectedIndexChanged
+        FillTxtStalaFormula()
         PVKlawisze()
     End Sub
 
