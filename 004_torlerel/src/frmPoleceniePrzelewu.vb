@@ -130,8 +130,8 @@ Public NotInheritable Class frmPoleceniePrzelewu
         End If
 
         If Not PVIsDecimal(TxtKwotaVat.Text) Then bResult = False
-        If PVIsDecimal(TxtKwota.Text) Then
-            If PVToDecimal(TxtKwota.Text, 2) < 0 Then bResult = False
+        If PVIsDecimal(TxtKwotaVat.Text) Then
+            If PVToDecimal(TxtKwotaVat.Text, 2) < 0 Then bResult = False
         End If
 
         If Trim(TxtTytulPlatnosci.Text) = "" Then bResult = False
