@@ -64,8 +64,8 @@ Public NotInheritable Class frmPozycjaDokumentuMagazynowegoPrzychod
         TxtCena.Enabled = (DecIloscUzyta = 0) And Bmodify
         CboJm.Enabled = (DecIloscUzyta = 0) And Bmodify
         CboStawkaVat.Enabled = (DecIloscUzyta = 0) And Bmodify
-        ' Depends only on the value type, not on issued stock or document state.
-        TxtWartosc.Enabled = ObjItem.TypWartosc = CPozycjaDokumentuMagazynowego.eTypWartosc.Reczna
+        ' Depends on the value type, issued stock and document state.
+        TxtWartosc.Enabled = (ObjItem.TypWartosc = CPozycjaDokumentuMagazynowego.eTypWartosc.Reczna) And (DecIloscUzyta = 0) And Bmodify
 
         B = PVValidateForm().BResult
         Call FillTxtWr()
