@@ -156,7 +156,7 @@ Partial Public NotInheritable Class frmPozycjaDokumentuMagazynowegoRozchodKopia
             ' in PVFillObject.
             Dim TmpPoz As New CPozycjaDokumentuMagazynowego(DirectCast(Poz.Parent, CDokumentMagazynowy))
 
-            TmpPoz.Ilosc = PVToDecimal(TxtIlosc.Text, 4)
+            TmpPoz.Ilosc = PVToDecimal(TxtIlosc.Text, Poz.Towar.Precyzja)
             TmpPoz.CenaNetto = PVToDecimal(TxtCenaNetto.Text, 2)
             TmpPoz.StawkaVat = New CStawkaVat(DirectCast(CboStawkaVat.SelectedItem, CListItem).Id)
 
