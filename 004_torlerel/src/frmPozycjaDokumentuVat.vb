@@ -129,9 +129,10 @@ Public NotInheritable Class frmPozycjaDokumentuVat
 
     Item = MyBase.Item
 
-    Item.TypVat = New CTypVat((CType(CboTypVat.SelectedItem, CListItem).Id))
+    Dim TypPod As Nullable(Of CTypVat.eTypPod) = Nothing
+    If IsNothing(CboTypVat.SelectedItem) = False Then TypPod = New CTypVat((CType(CboTypVat.SelectedItem, CListItem).Id)).TypPod
 
-    Select Case Item.TypVat.TypPod
+    Select Case TypPod
       Case CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1
         LblData.Text = "Termin pł."
         LblData.Visible = True
