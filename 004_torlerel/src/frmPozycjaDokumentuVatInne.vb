@@ -86,7 +86,7 @@ Public NotInheritable Class frmPozycjaDokumentuVatInne
     Protected Overrides Sub PVKlawisze()
 
         Dim objItem As CPozycjaDokumentuVat = Me.Item
-        objItem.TypVat = New CTypVat(CType(CboTypVat.SelectedItem, CListItem).Id)
+        If Not IsNothing(CboTypVat.SelectedItem) Then objItem.TypVat = New CTypVat(CType(CboTypVat.SelectedItem, CListItem).Id)
         Dim B As Boolean
         Select Case objItem.TypVat.TypPod
             Case CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1
