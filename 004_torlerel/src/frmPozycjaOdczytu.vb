@@ -42,7 +42,7 @@ Public NotInheritable Class frmPozycjaOdczytu
 
 		' Both values must parse as numbers and the current one must not be negative.
 		If IsNumeric(TxtStanPop.Text) And IsNumeric(TxtStanAkt.Text) Then
-			If PVToDecimal(TxtStanAkt.Text, 2) < 0 Then lBResult = False
+			If PVToDecimal(TxtStanAkt.Text, 4) < 0 Then lBResult = False
 		Else
 			lBResult = False
 		End If
