@@ -104,7 +104,7 @@ Public NotInheritable Class frmPozycjaRaportuKs
         TxtFormula.Enabled = (loItem.Pozycje.Count = 0) And (loItem.Kwoty.Count = 0) And (lTypSumowania = CBasePozycjaRaportu.eTypSumowania.Formula)
         CboSymboleFormuly.Enabled = (loItem.Pozycje.Count = 0) And (loItem.Kwoty.Count = 0) And (lTypSumowania = CBasePozycjaRaportu.eTypSumowania.Formula)
 
-        TBarRejestryNew.Enabled = ((loItem.Pozycje.Count = 0) And RbRejestryInclude.Checked) Or (RbRejestryExclude.Checked And Not lTypSumowania = CBasePozycjaRaportu.eTypSumowania.Formula)
+        TBarRejestryNew.Enabled = (loItem.Pozycje.Count = 0) And (Not lTypSumowania = CBasePozycjaRaportu.eTypSumowania.Formula) And (RbRejestryInclude.Checked Or RbRejestryExclude.Checked)
         TBarRejestryDelete.Enabled = (loItem.Pozycje.Count = 0) And (Not lTypSumowania = CBasePozycjaRaportu.eTypSumowania.Formula) And (ListVRejestry.SelectedItems.Count = 1)
 
         ' PVValidateForm runs again on every call, so OK and Save follow the current state of the
@@ -157,12 +157,16 @@ Public NotInheritable Class frmPozycjaRaportuKs
                 ' While a picker is open, a second click does nothing. Its FORM_EVENT_CLOSE
                 ' handler clears the field so the picker can be opened again.
                 If IsNothing(fPlanKontKonto) Then
+                    fPlanKontKonta = Nothing
+                    fPlanKontSubKontaNr = Nothing
                     fPlanKontKonto = ObjApp.FrmPlanKont
                     fPlanKontKonto.Show()
                     fPlanKontKonto.PVSetFocus()
                 End If
             Case "NEWKONTA"
                 If IsNothing(fPlanKontKonta) Then
+                    fPlanKontKonto = Nothing
+                    fPlanKontSubKontaNr = Nothing
                     fPlanKontKonta = ObjApp.FrmPlanKont
                     fPlanKontKonta.Show()
                     fPlanKontKonta.PVSetFocus()
@@ -170,6 +174,8 @@ Public NotInheritable Class frmPozycjaRaportuKs
 
             Case "NEWSUBKONTANR"
                 If IsNothing(fPlanKontSubKontaNr) Then
+                    fPlanKontKonto = Nothing
+                    fPlanKontKonta = Nothing
                     fPlanKontSubKontaNr = ObjApp.FrmPlanKont
                     fPlanKontSubKontaNr.Show()
                     fPlanKontSubKontaNr.PVSetFocus()
@@ -335,6 +341,13 @@ Public NotInheritable Class frmPozycjaRaportuKs
 
         PVKlawisze()
 
+    End Sub
+
+    Private Sub frmPozycjaRaportuKs_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontKonto = Nothing
+        fPlanKontKonta = Nothing
+        fPlanKontSubKontaNr = Nothing
+        fRejestryDokumentow = Nothing
     End Sub
 
     Private Sub fPlanKontKonto_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontKonto.PVFormEvent
