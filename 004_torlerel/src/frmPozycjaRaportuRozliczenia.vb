@@ -64,6 +64,8 @@ Public NotInheritable Class frmPozycjaRaportuRozliczenia
 
         ' A name of only spaces counts as empty. Both amount texts may stay blank.
         If Trim(TxtNazwa.Text) = "" Then bResult = False
+        ' PVFillObject converts the sort text with CInt, so it must be numeric and within Integer range.
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then bResult = False
         ' PVFillObject casts SelectedItem of every combo, so an empty combo must keep OK off.
         If IsNothing(CboKonto.SelectedItem) Then bResult = False
         If IsNothing(CboTypKwoty.SelectedItem) Then bResult = False
