@@ -171,7 +171,7 @@ Public NotInheritable Class frmPozycjaSlownika
 
         ' PVKlawisze calls this on every refresh to enable OK and Save. A failed rule only
         ' disables them and shows no message.
-        If IsNumeric(TxtSort.Text) = False Then Return New CRet(False)
+        If IsNumeric(TxtSort.Text) = False OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then Return New CRet(False)
         If Trim(TxtNazwa.Text) = "" Then Return New CRet(False)
         If IsNothing(CboKraj.SelectedItem) Then Return New CRet(False)
         If IsNothing(CboRachunekBankowyZ.SelectedItem) Then Return New CRet(False)
@@ -187,7 +187,7 @@ Public NotInheritable Class frmPozycjaSlownika
             If IsNothing(CboRodzajCzlonka.SelectedItem) Then Return New CRet(False)
         End If
         If ChkCzlSkreslony.Checked Then
-            If Trim(TxtCzlPodstawaPrzyjecia.Text) = "" Then Return New CRet(False)
+            If Trim(TxtCzlPodstawaSkreslenia.Text) = "" Then Return New CRet(False)
         End If
         If ChkJST.Checked Or ChkGV.Checked Then
 
@@ -636,6 +636,7 @@ Public NotInheritable Class frmPozycjaSlownika
                     End Try
                 End If
             End If
+            lFPasswd.Dispose()
         End If
     End Sub
 
