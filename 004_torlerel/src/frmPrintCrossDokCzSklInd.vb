@@ -40,15 +40,23 @@ Public Class frmPrintCrossDokCzSklInd
         ' selection for every ticked box.
         If Me.ChkOsiedle.Checked = True Then
             Filtr.Osiedle = New COsiedle(CType(Me.CboOsiedle.SelectedItem, CListItem).Id)
+        Else
+            Filtr.Osiedle = Nothing
         End If
         If Me.ChkNieruchomosc.Checked = True Then
             Filtr.Nieruchomosc = New CNieruchomosc(CType(Me.CboNieruchomosc.SelectedItem, CListItem).Id)
+        Else
+            Filtr.Nieruchomosc = Nothing
         End If
         If Me.ChkBudynek.Checked = True Then
             Filtr.Budynek = New CBudynek(CType(Me.CboBudynek.SelectedItem, CListItem).Id)
+        Else
+            Filtr.Budynek = Nothing
         End If
         If Me.ChkTypDokumentu.Checked = True Then
             Filtr.TypDokumentuCzynszowego = New CTypDokumentuCzynszowego(CType(Me.CboTypDokumentuCzynszowego.SelectedItem, CListItem).Id)
+        Else
+            Filtr.TypDokumentuCzynszowego = Nothing
         End If
 
         ' Filtr.Skladniki is left as it is in both modes. Only this flag says whether it is used.
@@ -137,6 +145,10 @@ Public Class frmPrintCrossDokCzSklInd
                     End If
                 End If
         End Select
+    End Sub
+
+    Private Sub frmPrintCrossDokCzSklInd_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fSkladniki = Nothing
     End Sub
 
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent
