@@ -4,8 +4,8 @@ Public Class frmPrintDokCzPowWl
         Dim O As CPrintDokCzPowWl = Item
         SummaryTypeRadio.Checked = (O.PrintType = CPrintDokCzPowWl.PrintKind.Summary)
         RbTypDokumenty.Checked = (O.PrintType = CPrintDokCzPowWl.PrintKind.Dokumenty)
-        ' The title is always reset to this fixed text, whatever O.Tytul holds.
-        TxtTytul.Text = "Zbiorcze zestawienie opłat"
+        ' The stored title is shown; this fixed text is used only when O.Tytul is empty.
+        TxtTytul.Text = If(String.IsNullOrEmpty(O.Tytul), "Zbiorcze zestawienie opłat", O.Tytul)
         ChkSalda.Checked = (O.Salda = CApp.YesNo.Yes)
         DtDataSalda.Value = O.DataSalda
         RBVatYes.Checked = (O.Vat = CApp.YesNo.Yes)
