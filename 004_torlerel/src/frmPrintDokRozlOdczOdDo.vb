@@ -16,7 +16,7 @@ Public Class frmPrintDokRozlOdczOdDo
                           "ORDER BY Rok, Miesiac", New CListItem(Obj.OkresOd.Id), Nothing)
         ObjApp.FillAnyCbo(Me.CboOkresDo, _
                           "SELECT Id, Nazwa FROM tbOkresy WHERE Miesiac <> 0 " & _
-                          "ORDER BY Rok, Miesiac", New CListItem(Obj.OkresOd.Id), Nothing)
+                          "ORDER BY Rok, Miesiac", New CListItem(Obj.OkresDo.Id), Nothing)
 
     End Sub
 
