@@ -37,6 +37,7 @@ Public Class frmPrintDokRozlPow
         Me.ListVRaporty.Items.Clear()
         Dim LI As ListViewItem
         Dim R As CRaportRozliczenia
+        Dim S As CRaportRozliczenia
         ObjApp.RaportyRozliczen.FillCollection(True)
         '
         For Each R In ObjApp.RaportyRozliczen
@@ -44,6 +45,11 @@ Public Class frmPrintDokRozlPow
             ' The tag keeps only the report Id. PVFillObject uses it to look the report up in
             ' ObjApp.RaportyRozliczen again.
             LI.Tag = New CTag(R.Id)
+            If Not Obj.Raporty Is Nothing Then
+                For Each S In Obj.Raporty
+                    If S.Id = R.Id Then LI.Checked = True
+                Next
+            End If
         Next
     End Sub
 
