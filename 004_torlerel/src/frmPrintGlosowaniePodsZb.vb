@@ -5,6 +5,14 @@ Public NotInheritable Class frmPrintGlosowaniePodsZb
         ItemLocal = CType(Item, CPrintGlosowania)
         ChkTekst.Checked = Not IsNothing(ItemLocal.Tekst)
         MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(10) & " ORDER BY Nazwa", Nothing, Nothing)
+        If Not IsNothing(ItemLocal.Tekst) Then
+            For Each Li As Object In CboTekst.Items
+                If CType(Li, CListItem).Id = ItemLocal.Tekst.Id Then
+                    CboTekst.SelectedItem = Li
+                    Exit For
+                End If
+            Next
+        End If
         ChkTrescUchwaly.Checked = ItemLocal.TrescUchwaly = CApp.YesNo.Yes
     End Sub
 
