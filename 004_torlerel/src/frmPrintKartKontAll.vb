@@ -68,15 +68,22 @@ Public NotInheritable Class frmPrintKartKontAll
     End Sub
 
     Private Sub BtKontoOd_Click(sender As Object, e As EventArgs) Handles BtKontoOd.Click
+        fPlanKontDo = Nothing
         fPlanKontOd = ObjApp.FrmPlanKont
         fPlanKontOd.Show()
         fPlanKontOd.PVSetFocus()
     End Sub
     Private Sub BtKontoDo_Click(sender As Object, e As EventArgs) Handles BtKontoDo.Click
+        fPlanKontOd = Nothing
         fPlanKontDo = ObjApp.FrmPlanKont
         fPlanKontDo.Show()
         fPlanKontDo.PVSetFocus()
     End Sub
+    Private Sub frmPrintKartKontAll_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontOd = Nothing
+        fPlanKontDo = Nothing
+    End Sub
+
     Private Sub fPlanKontOd_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKontOd.PVFormEvent
 
         Dim mItem As CPrintKartKontAll
