@@ -26,6 +26,8 @@ Public Class frmPrintMagRuchTow
         End If
 
         ChkMagazyn.Checked = Not IsNothing(oP.Magazyn)
+        ChkDodzajDokumentu.Checked = Not IsNothing(oP.RodzajDokumentu)
+        ChkKontrahent.Checked = Not IsNothing(oP.Kontrahent)
         If Not IsNothing(oP.Towar) Then
             TxtTowar.Text = oP.Towar.Nazwa
         End If
@@ -97,6 +99,11 @@ Public Class frmPrintMagRuchTow
 
         fTowaryList.Show()
         fTowaryList.SetFocus()
+    End Sub
+
+    Private Sub frmPrintMagRuchTow_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fTowaryList = Nothing
+        fKontrahenci = Nothing
     End Sub
 
     Private Sub fTowaryList_PVFormEvent(sender As Form, e As CFormEvent) Handles fTowaryList.PVFormEvent
