@@ -56,17 +56,17 @@ Public Class frmPrintSendDokCzPowZbDok
 
     Private Sub FillCboOsiedle()
         Dim LObjPrint As CPrintDokCzPowZbDok = Item
-        ObjApp.FillAnyCbo(CboOsiedle, "SELECT Id, Nazwa FROM tbOsiedla ORDER BY Sort, Nazwa", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboOsiedle, "SELECT Id, Nazwa FROM tbOsiedla ORDER BY Sort, Nazwa", If(IsNothing(LObjPrint.Osiedle), Nothing, New CListItem(LObjPrint.Osiedle.Id)), Nothing)
     End Sub
 
     Private Sub FillCboBudynek()
         Dim LObjPrint As CPrintDokCzPowZbDok = Item
-        ObjApp.FillAnyCbo(CboBudynek, "SELECT Id, Nazwa FROM tbBudynki ORDER BY Sort, Nazwa", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboBudynek, "SELECT Id, Nazwa FROM tbBudynki ORDER BY Sort, Nazwa", If(IsNothing(LObjPrint.Budynek), Nothing, New CListItem(LObjPrint.Budynek.Id)), Nothing)
     End Sub
 
     Private Sub FillCboTypLokalu()
         Dim LObjPrint As CPrintDokCzPowZbDok = Item
-        ObjApp.FillAnyCbo(CboTypLokalu, "SELECT Id, Nazwa FROM tbTypyLokali ORDER BY Sort, Nazwa", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboTypLokalu, "SELECT Id, Nazwa FROM tbTypyLokali ORDER BY Sort, Nazwa", If(IsNothing(LObjPrint.TypLokalu), Nothing, New CListItem(LObjPrint.TypLokalu.Id)), Nothing)
     End Sub
 
     Protected Overrides Sub PVFillObject()
