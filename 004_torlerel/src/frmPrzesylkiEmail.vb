@@ -177,7 +177,7 @@ Public NotInheritable Class frmPrzesylkiEmail
                                 lRet = lObjCurPrzesylka.Send(ObjApp.CurrentUser.SmtpBCCEmail)
                                 If lRet.BResult Then
                                     ' The sent flag, date and sender are set only after Send
-                                    ' succeeds. A failed save is rolled back without telling the
+                                    ' succeeds. A failed save is rolled back and reported to the
                                     ' user.
                                     lObjCurPrzesylka.Wyslano = CApp.YesNo.Yes
                                     lObjCurPrzesylka.DataWyslania = Now
@@ -190,6 +190,7 @@ Public NotInheritable Class frmPrzesylkiEmail
                                         lObjCurPrzesylka.CommitTrans()
                                     Else
                                         lObjCurPrzesylka.RollbackTrans()
+                                        lRet.MessageBox("Wysyłanie wiadomości e-mail", MsgBoxStyle.Critical)
                                     End If
                                 Else
                                     Dim lStrMsg As String = ""
