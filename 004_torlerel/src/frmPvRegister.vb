@@ -80,7 +80,7 @@ Public NotInheritable Class frmPvRegister
                         ' The prefix is everything but the last three characters, and the number
                         ' is zero-padded to three digits, so "ABC010" yields "ABC010", "ABC011",
                         ' "ABC012". Numbers above 999 get four digits.
-                        MultiEvidencja.Symbol = VB.Left(lPierwszyNumerEwidencji, Len(lPierwszyNumerEwidencji) - 3) & Format(i, "000")
+                        MultiEvidencja.Symbol = VB.Left(lPierwszyNumerEwidencji, Math.Max(0, Len(lPierwszyNumerEwidencji) - 3)) & Format(i, "000")
                         MultiEvidencja.MaxCount = CInt(lStrLiczbaLokali)
                         PvRegister.Ewidencje.Add(MultiEvidencja)
                     Next
@@ -360,8 +360,8 @@ Public NotInheritable Class frmPvRegister
 
         Dim lOpenDlg As OpenFileDialog = New OpenFileDialog()
 
-        Dim lfs As FileStream
-        Dim reader As XmlTextReader
+        Dim lfs As FileStream = Nothing
+        Dim reader As XmlTextReader = Nothing
 
         Dim BForce As Boolean = False
 
@@ -417,6 +417,8 @@ Public NotInheritable Class frmPvRegister
             Finally
                 'usuniecie dataset 
                 If DsReg IsNot Nothing Then DsReg.Dispose()
+                If reader IsNot Nothing Then reader.Close()
+                If lfs IsNot Nothing Then lfs.Close()
                 DsReg = Nothing
                 reader = Nothing
                 lfs = Nothing
@@ -511,6 +513,7 @@ Public NotInheritable Class frmPvRegister
                 ";" & Register.Ewidencje.Count
 
         If Not System.IO.File.Exists(lFile) Then
+            Directory.CreateDirectory(Path.GetDirectoryName(lFile))
             Dim fs As FileStream = File.Create(lFile)
             fs.Close()
         End If
