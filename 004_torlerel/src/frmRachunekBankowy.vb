@@ -3,8 +3,8 @@ Public NotInheritable Class frmRachunekBankowy
   Inherits frmBaseDbItem
 
   ''' <summary>
-  ''' Each chart-of-accounts window has its own WithEvents field, so a window's OK event fills only
-  ''' the text box that opened it.
+  ''' All four fields take the one shared ObjApp.FrmPlanKont. A button unhooks the other three
+  ''' before it hooks its own, so a window's OK event fills only the text box that opened it last.
   ''' </summary>
   Private WithEvents fPlanKontKontoBank As frmPlanKont
   Private WithEvents fPlanKontKontoNieIdent As frmPlanKont
@@ -99,9 +99,9 @@ Public NotInheritable Class frmRachunekBankowy
     Dim bRet As Boolean = True
 
     If Trim(TxtNazwa.Text) = "" Then bRet = False
-    If Not IsNumeric(TxtSort.Text) Then bRet = False
-    If (ChkRachunkiWirt.Checked) And Not (Len(Trim(TxtNrRachunku.Text)) = 20) _
-      And Not (Len(Trim(TxtNrRachunkuGl.Text)) = 26) Then bRet = False
+    If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then bRet = False
+    If (ChkRachunkiWirt.Checked) And (Not (Len(Trim(TxtNrRachunku.Text)) = 20) _
+      Or Not (Len(Trim(TxtNrRachunkuGl.Text)) = 26)) Then bRet = False
 
     Return New CRet(bRet)
   End Function
@@ -124,6 +124,7 @@ Public NotInheritable Class frmRachunekBankowy
   ''' </summary>
   Private Sub BtNrKontaBank_Click(sender As Object, e As EventArgs) Handles BtNrKontaBank.Click
     If IsNothing(fPlanKontKontoBank) Then
+      ClearPlanKont()
       fPlanKontKontoBank = ObjApp.FrmPlanKont
       fPlanKontKontoBank.Show()
       fPlanKontKontoBank.PVSetFocus()
@@ -132,10 +133,15 @@ Public NotInheritable Class frmRachunekBankowy
 
   Private Sub BtNrKontaNieIdent_Click(sender As Object, e As EventArgs) Handles BtNrKontaNieIdent.Click
     If IsNothing(fPlanKontKontoNieIdent) Then
+      ClearPlanKont()
       fPlanKontKontoNieIdent = ObjApp.FrmPlanKont
       fPlanKontKontoNieIdent.Show()
       fPlanKontKontoNieIdent.PVSetFocus()
     End If
+  End Sub
+
+  Private Sub frmRachunekBankowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ClearPlanKont()
   End Sub
 
   Private Sub fPlanKontKontoBank_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKontKontoBank.PVFormEvent
@@ -184,6 +190,7 @@ Public NotInheritable Class frmRachunekBankowy
 
   Private Sub BtNrKontaKoszty_Click(sender As Object, e As EventArgs) Handles BtNrKontaKoszty.Click
     If IsNothing(fPlanKontKontoKoszty) Then
+      ClearPlanKont()
       fPlanKontKontoKoszty = ObjApp.FrmPlanKont
       fPlanKontKontoKoszty.Show()
       fPlanKontKontoKoszty.PVSetFocus()
@@ -218,6 +225,7 @@ Public NotInheritable Class frmRachunekBankowy
 
   Private Sub BtNrKontaPrzychody_Click(sender As Object, e As EventArgs) Handles BtNrKontaPrzychody.Click
     If IsNothing(fPlanKontKontoPrzychody) Then
+      ClearPlanKont()
       fPlanKontKontoPrzychody = ObjApp.FrmPlanKont
       fPlanKontKontoPrzychody.Show()
       fPlanKontKontoPrzychody.PVSetFocus()
@@ -249,6 +257,13 @@ Public NotInheritable Class frmRachunekBankowy
     End Select
   End Sub
 
+
+  Private Sub ClearPlanKont()
+    fPlanKontKontoBank = Nothing
+    fPlanKontKontoNieIdent = Nothing
+    fPlanKontKontoKoszty = Nothing
+    fPlanKontKontoPrzychody = Nothing
+  End Sub
 
   Private Sub TxtNrRachunku_Leave(sender As Object, e As EventArgs) Handles TxtNrRachunku.Leave
     ' If the main-account box is empty, a full 26-character number typed here for a non-virtual
