@@ -466,8 +466,9 @@ Partial Public NotInheritable Class frmRaportKs
     If lObjItem.Ukryj = CApp.YesNo.Yes Then
       lObjItemL.Font = New System.Drawing.Font(lObjItemL.Font, Drawing.FontStyle.Italic)
       lObjItemL.ForeColor = Drawing.Color.LightGray
+    Else
+      lObjItemL.ForeColor = lObjItem.ForeColor
     End If
-    lObjItemL.ForeColor = lObjItem.ForeColor
     lObjItemL.BackColor = lObjItem.BackColor
 
 
@@ -739,6 +740,10 @@ Partial Public NotInheritable Class frmRaportKs
         fPlanKont = Nothing
     End Select
 
+  End Sub
+
+  Private Sub frmRaportKs_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    fPlanKont = Nothing
   End Sub
 
   Private Sub fRaporty_PVFormEvent(ByVal sender As Windows.Forms.Form, ByVal e As CFormEvent) Handles fRaporty.PVFormEvent
