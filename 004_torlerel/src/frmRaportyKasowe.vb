@@ -8,6 +8,7 @@ Public NotInheritable Class frmRaportyKasowe
     ''' FORM_EVENT_CLOSE sets it back to Nothing.
     ''' </summary>
     Private WithEvents fDataZamkniecia As frmData
+    Private mObjRKZamykany As CRaportKasowy
     Private WithEvents fPrintDokKasAllEw As frmPrintDokKasAllEw
 
     Public Sub New()
@@ -173,6 +174,7 @@ Public NotInheritable Class frmRaportyKasowe
                         If (IsNothing(fDataZamkniecia)) Then
                             lObjDataZamkniecia = New CDateTime(lObjRK.DataDo, lObjRK.GetLastDataKpw(), lObjRK.DataDo)
                             fDataZamkniecia = New frmData()
+                            mObjRKZamykany = lObjRK
                             fDataZamkniecia.Item = lObjDataZamkniecia
                             fDataZamkniecia.LblData.Text = "Podaj datę zamknięcia raportu " & lObjRK.NrDokumentu
                             fDataZamkniecia.Show()
@@ -303,10 +305,9 @@ Public NotInheritable Class frmRaportyKasowe
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 lObjDataZamkniecia = CType(e.Item, CDateTime)
-                ' The report is taken from the grid's current row when OK arrives, not kept from
-                ' when the date form opened. The status is checked again here because the report
-                ' may have changed since then.
-                lObjRK = CType(GetDbItemAtRow(DtGrid.CurrentRowIndex), CRaportKasowy)
+                ' The report is the one named on the date form when it opened, read again by Id.
+                ' The status is checked again here because the report may have changed since then.
+                lObjRK = CType(Me.PVGetDbItem(New CTag(mObjRKZamykany.Id)), CRaportKasowy)
                 If (lObjRK.Status = CRaportKasowy.eStatus.Otwarty) Then
                     lObjRK.Status = CRaportKasowy.eStatus.Zamkniety
                     ' Only the date part is kept as the report's end date.
@@ -322,6 +323,7 @@ Public NotInheritable Class frmRaportyKasowe
                 End If
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
                 fDataZamkniecia = Nothing
+                mObjRKZamykany = Nothing
         End Select
     End Sub
 
