@@ -178,6 +178,7 @@ Public NotInheritable Class frmRaportyKs
         ' The source register and period are opened on a separate connection. ObjApp.Db stays the
         ' destination throughout.
         lObjRet = lObjOpenDb.OtworzEwidencjeForDbAdmin(lObjRaportImportItem.Ewidencja, lObjRaportImportItem.Okres)
+        Try
         If lObjRet.BResult = True Then
             Dim lDataTable As DataTable = lObjOpenDb.GetDataTableBySql("SELECT * FROM tbRaportyKs WHERE Id = " & lObjRaportImportItem.IdRaportu & " ORDER BY PozValue, Sort")
             ' Anything other than exactly one row ends the import without a message. The
@@ -213,11 +214,13 @@ Public NotInheritable Class frmRaportyKs
 
         End If
 
+        Finally
         ' The source connection is closed only if it is still open, whether the import succeeded
         ' or not.
         If lObjOpenDb.Cnn.State = ConnectionState.Open Then
             lObjRet = lObjOpenDb.ZamknijEwidencjeForDbAdmin()
         End If
+        End Try
         lObjOpenDb = Nothing
 
     End Sub
