@@ -83,9 +83,12 @@ Public NotInheritable Class frmRaportyRozliczen
           Else
             lr.MessageBox("Import raportów rozliczeń", MsgBoxStyle.Information)
           End If
+        Else
+          Me.Cursor = Cursors.Default
+          lr.MessageBox("Import raportów rozliczeń", MsgBoxStyle.Information)
         End If
 
-        ' This also resets the cursor when OpenSrcDb fails, and in that case no message is shown.
+        ' This also resets the cursor when OpenSrcDb fails.
         Me.Cursor = Cursors.Default
         lDbSource = Nothing
 
