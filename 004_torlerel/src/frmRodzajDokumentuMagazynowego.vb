@@ -173,7 +173,7 @@ Public NotInheritable Class frmRodzajDokumentuMagazynowego
         If Trim(Me.TxtNazwa.Text) = "" Then lRes = False
         If Trim(Me.TxtSymbol.Text) = "" Then lRes = False
         ' With MaxLength 3 this accepts values such as "10" or "999".
-        If Not IsNumeric(Me.TxtSort.Text) Then lRes = False
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then lRes = False
 
         If Me.ChkRejestrdokumentow.Checked And IsNothing(Me.CboRejestrDokumentow.SelectedItem) Then lRes = False
 
@@ -182,6 +182,9 @@ Public NotInheritable Class frmRodzajDokumentuMagazynowego
 
             If Me.RbKontoMatTowWskazane.Checked And Me.TxtKontoMatTow.Text = "" Then lRes = False
 
+            If IsNothing(Me.CboRodzajDok.SelectedItem) Then
+                lRes = False
+            Else
             Select Case DirectCast(Me.CboRodzajDok.SelectedItem, CListItem).Id
                 Case CRodzajDokumentuMagazynowego.eRodzajDok.P_MM_PL, CRodzajDokumentuMagazynowego.eRodzajDok.R_MM_MI
                     ' brak konta przeciwstawnego
@@ -189,6 +192,7 @@ Public NotInheritable Class frmRodzajDokumentuMagazynowego
                     If Me.RbKontoPrzeciwWskazane.Checked And Me.TxtKontoPrzeciwWskazane.Text = "" Then lRes = False
                     If Me.RbKontoPrzeciwLista.Checked And Me.TxtKontoPrzeciwLista.Text = "" Then lRes = False
             End Select
+            End If
 
         End If
 
@@ -228,21 +232,33 @@ Public NotInheritable Class frmRodzajDokumentuMagazynowego
     Private WithEvents fPlanKontKontoPrzeciwWskazane As frmPlanKont
     Private WithEvents fPlanKontKontoPrzeciwLista As frmPlanKont
     Private Sub BtKontoMatTow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtKontoMatTow.Click
+        fPlanKontKontoPrzeciwLista = Nothing
+        fPlanKontKontoPrzeciwWskazane = Nothing
         fPlanKontKontoMatTow = MdlMain.ObjApp.FrmPlanKont
         fPlanKontKontoMatTow.Show()
         fPlanKontKontoMatTow.PVSetFocus()
     End Sub
 
     Private Sub BtKontoPrzeciwLista_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtKontoPrzeciwLista.Click
+        fPlanKontKontoMatTow = Nothing
+        fPlanKontKontoPrzeciwWskazane = Nothing
         fPlanKontKontoPrzeciwLista = MdlMain.ObjApp.FrmPlanKont
         fPlanKontKontoPrzeciwLista.Show()
         fPlanKontKontoPrzeciwLista.PVSetFocus()
     End Sub
 
     Private Sub BtKontoPrzeciwWskazane_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles BtKontoPrzeciwWskazane.Click
+        fPlanKontKontoMatTow = Nothing
+        fPlanKontKontoPrzeciwLista = Nothing
         fPlanKontKontoPrzeciwWskazane = MdlMain.ObjApp.FrmPlanKont
         fPlanKontKontoPrzeciwWskazane.Show()
         fPlanKontKontoPrzeciwWskazane.PVSetFocus()
+    End Sub
+
+    Private Sub frmRodzajDokumentuMagazynowego_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontKontoMatTow = Nothing
+        fPlanKontKontoPrzeciwWskazane = Nothing
+        fPlanKontKontoPrzeciwLista = Nothing
     End Sub
 
     Private Sub fPlanKontKontoMatTow_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) Handles fPlanKontKontoMatTow.PVFormEvent
