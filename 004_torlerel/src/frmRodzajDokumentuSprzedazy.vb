@@ -182,8 +182,6 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
 
         Item = Me.Item
 
-        bOk = Me.PVValidateForm.BResult
-
 
         ' In Pozaksiegowa records the document register is forced off and locked; the other record
         ' types force it on but leave it editable.
@@ -225,6 +223,7 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
         Me.LblTypDokumentuKsefOpis.Text = CRodzajDokumentuSprzedazy.TypDokumentuKsefOpis(tmpTyp)
 
         ' OK and Save follow validation, so every change that can affect it must call this method.
+        bOk = Me.PVValidateForm.BResult
         Me.BtOk.Enabled = bOk
         Me.BtSave.Enabled = bOk
     End Sub
@@ -238,10 +237,10 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
 
         If Trim(Me.TxtNazwa.Text) = "" Then bRes = False
         If Trim(Me.TxtSymbol.Text) = "" Then bRes = False
-        ' Sort must be numeric. The payment-days field defaults to 30 and must pass PVIsDecimal.
-        If Not IsNumeric(Me.TxtSort.Text) Then bRes = False
+        ' Sort and the payment days must be numbers within Integer range; the payment days default to 30.
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then bRes = False
 
-        If Not mdlPvFunctions.PVIsDecimal(Me.TxtDniTerminuPlatnosci.Text) Then bRes = False
+        If Not mdlPvFunctions.PVIsDecimal(Me.TxtDniTerminuPlatnosci.Text) OrElse Math.Abs(PVToDecimal(Me.TxtDniTerminuPlatnosci.Text, 0)) > Integer.MaxValue Then bRes = False
 
 
         If (Me.ChkRejestrdokumentow.Checked And IsNothing(Me.CboRejestrDokumentow.SelectedItem)) Then bRes = False
@@ -294,12 +293,16 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
     ''' event fills.
     ''' </summary>
     Private Sub BtKontoBrutto_Click(sender As Object, e As EventArgs) Handles BtKontoBrutto.Click
+        fPlanKontNetto = Nothing
+        fPlanKontVat = Nothing
         fPlanKontBrutto = ObjApp.FrmPlanKont
         fPlanKontBrutto.Show()
         fPlanKontBrutto.PVSetFocus()
     End Sub
 
     Private Sub BtKontoNetto_Click(sender As Object, e As EventArgs) Handles BtKontoNetto.Click
+        fPlanKontBrutto = Nothing
+        fPlanKontVat = Nothing
         fPlanKontNetto = ObjApp.FrmPlanKont
         fPlanKontNetto.Show()
         fPlanKontNetto.PVSetFocus()
@@ -307,9 +310,17 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
     End Sub
 
     Private Sub BtKontoVat_Click(sender As Object, e As EventArgs) Handles BtKontoVat.Click
+        fPlanKontBrutto = Nothing
+        fPlanKontNetto = Nothing
         fPlanKontVat = ObjApp.FrmPlanKont
         fPlanKontVat.Show()
         fPlanKontVat.PVSetFocus()
+    End Sub
+
+    Private Sub frmRodzajDokumentuSprzedazy_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontBrutto = Nothing
+        fPlanKontNetto = Nothing
+        fPlanKontVat = Nothing
     End Sub
 
     Private Sub fPlanKontBrutto_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKontBrutto.PVFormEvent
