@@ -71,7 +71,7 @@ Public Class frmRozliczenia
         PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTSKLADNIKI", Me.DtGrid.CurrentRowIndex >= 0)
         ' The collective print reads OkresKsiegowy.Okres from the filter, so it is enabled only
         ' when the filter sets an accounting period.
-        PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTPOWZB", lObjFiltr.OkresKsiegowy.Is)
+        PVSetEnabledToolStripItem(BaseToolStripPrint, "PRINTPOWZB", Not IsNothing(lObjFiltr) AndAlso lObjFiltr.OkresKsiegowy.Is)
 
         PVSetEnabledToolStripItem(BaseToolStripExt, "KSIEGUJ", Me.DtGrid.CurrentRowIndex >= 0)
         PVSetEnabledToolStripItem(BaseToolStripExt, "CREATEPRZESYLKIEMAIL", Me.DtGrid.CurrentRowIndex >= 0)
