@@ -69,6 +69,8 @@ Partial Public NotInheritable Class frmRozliczenie
 
                                 Next
 
+                                mvarSaved = False
+
                                 ' Documents already hold results calculated with the old
                                 ' parameters. The warning appears only when there are documents to
                                 ' recalculate.
@@ -375,7 +377,7 @@ Partial Public NotInheritable Class frmRozliczenie
 
                 If lFrmSave.ShowDialog(Me) = DialogResult.OK Then
 
-                    Cursor.Current = Cursors.Default
+                    Cursor.Current = Cursors.WaitCursor
                     ' Readings are written in format 2, as named in the success message below.
                     lRet = lObjRozliczenie.SaveWskazaniaToFilePV2(lFrmSave.FileName)
                     Cursor.Current = Cursors.Default
