@@ -633,7 +633,7 @@ Partial Public NotInheritable Class frmRozliczenie
             TxtStanAkt.Left = ListVWskazania.Left + GBoxWskazania.Padding.Left + ListVWskazania.Columns(0).Width + ListVWskazania.Columns(1).Width + ListVWskazania.Columns(2).Width + ListVWskazania.Columns(3).Width
             TxtStanAkt.Width = CHWskazaniaStanAkt.Width
             ' If the column reaches past the list's visible width, editing is simply not started.
-            If TxtStanAkt.Left + TxtStanAkt.Width < ListVWskazania.Width Then
+            If TxtStanAkt.Left + TxtStanAkt.Width < ListVWskazania.Left + GBoxWskazania.Padding.Left + ListVWskazania.Width Then
                 lObjWskazanie = lObjItem.Tag
                 ' Four decimals with a space before the last three integer digits, e.g. 12345.5
                 ' shows as 12 345.5000, with the culture's decimal mark.
