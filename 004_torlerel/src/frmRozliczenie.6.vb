@@ -109,6 +109,7 @@ Partial Public NotInheritable Class frmRozliczenie
                     & "kolejnego właściciela lokalu (" & lObjWskazanieMiernika.DokumentRozliczenia.PlatnikLokalu.Platnik.Nazwa & ").", MsgBoxStyle.Information, "Wskazania mierników")
 
                 End If
+                lObjPopulum = lObjWskazanieMiernika
             End If
         Next
 
