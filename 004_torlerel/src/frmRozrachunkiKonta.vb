@@ -557,6 +557,7 @@ Public NotInheritable Class frmRozrachunkiKonta
           Else
             lObjDokumentOdsetkowy.RollbackTrans()
             lRet.MessageBox("", MsgBoxStyle.Information)
+            lRet = New CRet(True)
           End If
         End If
 
@@ -1261,12 +1262,14 @@ Public NotInheritable Class frmRozrachunkiKonta
           PrintNota(lObjDokumentOdsetkowy)
         End If
       Case "PRINTNOTY"
-        lObjPrintRozrNotaOds = New CPrintRozrNotaOds
-        lObjPrintRozrNotaOds.Konto = lObjRozrachunekKonta.Konto
-        Me.fPrintRozrNotaOds = New frmPrintRozrNotaOds()
-        Me.fPrintRozrNotaOds.Item = lObjPrintRozrNotaOds
-        Me.fPrintRozrNotaOds.Show()
-        Me.fPrintRozrNotaOds.PVSetFocus("")
+        If IsNothing(Me.fPrintRozrNotaOds) Then
+          lObjPrintRozrNotaOds = New CPrintRozrNotaOds
+          lObjPrintRozrNotaOds.Konto = lObjRozrachunekKonta.Konto
+          Me.fPrintRozrNotaOds = New frmPrintRozrNotaOds()
+          Me.fPrintRozrNotaOds.Item = lObjPrintRozrNotaOds
+          Me.fPrintRozrNotaOds.Show()
+          Me.fPrintRozrNotaOds.PVSetFocus("")
+        End If
     End Select
   End Sub
 
@@ -1323,12 +1326,14 @@ Public NotInheritable Class frmRozrachunkiKonta
 
       Case "PRINTNOTY"
 
-        Me.fPrintRozrNotaOds = New frmPrintRozrNotaOds()
-        lObjPrintRozrNotaOds = New CPrintRozrNotaOds
-        lObjPrintRozrNotaOds.Konto = lObjRozrachunekKonta.Konto
-        Me.fPrintRozrNotaOds.Item = lObjPrintRozrNotaOds
-        Me.fPrintRozrNotaOds.Show()
-        Me.fPrintRozrNotaOds.PVSetFocus("")
+        If IsNothing(Me.fPrintRozrNotaOds) Then
+          Me.fPrintRozrNotaOds = New frmPrintRozrNotaOds()
+          lObjPrintRozrNotaOds = New CPrintRozrNotaOds
+          lObjPrintRozrNotaOds.Konto = lObjRozrachunekKonta.Konto
+          Me.fPrintRozrNotaOds.Item = lObjPrintRozrNotaOds
+          Me.fPrintRozrNotaOds.Show()
+          Me.fPrintRozrNotaOds.PVSetFocus("")
+        End If
 
       Case Else
         lObjDokumentOdsetkowy = GetCurrentNotaNie()
@@ -1437,9 +1442,11 @@ Public NotInheritable Class frmRozrachunkiKonta
   Private Function DeletePozycjaRozrachunkuWn(ByVal lObjPozycjaRozrachunku As CBasePozycjaRozrachunkuWn) As CRet
     Dim lRet As CRet
     Dim lObjRozrachunek As CBaseRozrachunek
+    Dim lIntIndex As Integer
 
     If Not IsNothing(lObjPozycjaRozrachunku) Then
       lObjRozrachunek = lObjPozycjaRozrachunku.RozrachunekWn
+      lIntIndex = lObjPozycjaRozrachunku.Index
       ' The entry is removed from the Wn's collection first. Saving the Wn then stores that
       ' removal.
       lObjRozrachunek.Pozycje.Remove(lObjPozycjaRozrachunku)
@@ -1449,6 +1456,12 @@ Public NotInheritable Class frmRozrachunkiKonta
         lObjRozrachunek.CommitTrans()
       Else
         lObjRozrachunek.RollbackTrans()
+        ' The entry leaves the deletion queue and goes back to its row, so a later save keeps it.
+        lObjRozrachunek.Pozycje.DeletedItems.Remove(lObjRozrachunek.Pozycje.DeletedItems.Count)
+        lObjRozrachunek.Pozycje.Add(lObjPozycjaRozrachunku)
+        Do While lObjPozycjaRozrachunku.Index > lIntIndex
+          lObjRozrachunek.Pozycje.MoveItemUp(lObjPozycjaRozrachunku)
+        Loop
       End If
     Else
       lRet = New CRet(False, "Nie wybrano pozycji rozrachunku!")
@@ -1682,6 +1695,7 @@ Public NotInheritable Class frmRozrachunkiKonta
   Private Sub BtOdsetki_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOdsetki.Click
     Dim lObjRozrachunekKonta As CBaseRozrachunekKonta = Me.Item
     Dim lObjRozrachunek As CBaseRozrachunek
+    Dim lRet As CRet
 
     If MsgBox("Obliczyć odsetki na dzień: " & Format(ObjApp.CurrentUser.Config.DataSystemowa, "yyyy-MM-dd") & " ?", _
               MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, _
@@ -1692,7 +1706,11 @@ Public NotInheritable Class frmRozrachunkiKonta
       ' Recalculates and saves interest for every open Wn document as of the user's system date.
       For Each lObjRozrachunek In lObjRozrachunekKonta.PozycjeWn
         lObjRozrachunek.ObliczOdsetki(ObjApp.CurrentUser.Config.DataSystemowa)
-        lObjRozrachunek.Save()
+        lRet = lObjRozrachunek.Save()
+        If Not lRet.BResult Then
+          lRet.MessageBox("", MsgBoxStyle.Information)
+          Exit For
+        End If
       Next
 
 
