@@ -760,6 +760,10 @@ Public NotInheritable Class frmRozrachunkiKs
                         End If
                     End If
                 Catch ex As Exception
+                    mRet = New CRet(False, ex.Message)
+                    If MsgBox("Wystąpił problem podczas obliczania odsetek. Kontynuować ?" & vbCrLf & ex.Message, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Obliczanie odsetek") = MsgBoxResult.No Then
+                        Exit For
+                    End If
 
                 Finally
                     lCommand.Dispose()
@@ -778,6 +782,10 @@ Public NotInheritable Class frmRozrachunkiKs
                         End If
                     End If
                 Catch ex As Exception
+                    mRet = New CRet(False, ex.Message)
+                    If MsgBox("Wystąpił problem podczas obliczania odsetek. Kontynuować ?" & vbCrLf & ex.Message, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Obliczanie odsetek (RPN)") = MsgBoxResult.No Then
+                        Exit For
+                    End If
 
                 Finally
                     lCommand.Dispose()
@@ -845,6 +853,7 @@ Public NotInheritable Class frmRozrachunkiKs
     Private Sub fRozrachunkiRozliczAuto_PVFormEvent(ByVal sender As Form, ByVal e As CFormEvent) Handles fRozrachunkiRozliczAuto.PVFormEvent
         Dim mRet As New CRet
         Dim mObjParams As CRozrachunkiAutoParams = Nothing
+        Dim mRetBlad As CRet = Nothing
         Dim mObjKonto As CKonto = Nothing
         Dim mObjFiltr As CFiltrRozrachunkiKs = Filtr
         Dim mObjRozrKonta As CBaseRozrachunekKonta = Nothing
@@ -886,6 +895,7 @@ Public NotInheritable Class frmRozrachunkiKs
                                     mRet = mObjRozrKonta.RozliczAutoKolejno(CBaseRozrachunekKonta.eRodzajPozycji.Odsetki)
                                     If mRet.BResult Then mRet = mObjRozrKonta.RozliczAutoKolejno(CBaseRozrachunekKonta.eRodzajPozycji.NaleznoscGlowna)
                             End Select
+                            If Not mRet.BResult And IsNothing(mRetBlad) Then mRetBlad = mRet
                         End If
                     End If
                 Next
@@ -894,8 +904,9 @@ Public NotInheritable Class frmRozrachunkiKs
                     fProgress.Close()
                 End If
                 fProgress = Nothing
-                ' mRet is overwritten for each account, so only the last account's result reaches
-                ' this message.
+                ' The first failing account's result is kept, so it reaches this message even when
+                ' later accounts succeed.
+                If Not IsNothing(mRetBlad) Then mRet = mRetBlad
                 If mRet.BResult = False Then
                     mRet.MessageBox("Automatyczne rozliczanie rozrachunków", MsgBoxStyle.Information)
                 End If
