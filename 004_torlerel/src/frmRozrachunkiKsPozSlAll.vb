@@ -214,7 +214,8 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
                             If fProgress.CancelPresed Then Exit For
                             If lObjKonto.Id > 0 Then
                                 lObjRozrachunekKonta = New CRozrachunekKontaKs(ObjApp.Db, lObjKonto, lObjFiltr.Okres)
-                                lObjRet2 = lObjRozrachunekKonta.RozliczAuto()
+                                lObjRet = lObjRozrachunekKonta.RozliczAuto()
+                                If Not lObjRet.BResult Then lObjRet2.AddInfoItemBlad(lObjKonto.NrKontaValue & " - " & lObjRet(0))
                             End If
                         End If
                     Next
@@ -224,8 +225,11 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
                     End If
                     fProgress = Nothing
 
-                    If Not lObjRet2.BResult Then
-                        lObjRet2.MessageBox("Automatyczne rozliczanie rozrachunków", MsgBoxStyle.Information)
+                    If lObjRet2.InfoItems.Count > 0 Then
+                        Dim lObjFormInfo As New frmInfoList
+                        lObjFormInfo.Item = lObjRet2.InfoItems
+                        lObjFormInfo.Show()
+                        lObjFormInfo.PVSetFocus("")
                     End If
                     ' The grid is reloaded even after a cancel, so partial results show.
                     FillDataGrid()
@@ -521,8 +525,8 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
 
     ''' <summary>
     ''' Recomputes and stores interest to lDataNaDzien for the open settlements of the filtered
-    ''' accounts, then refreshes the grid. Exceptions inside each update are swallowed, and the loop
-    ''' moves on.
+    ''' accounts, then refreshes the grid. An exception inside an update is reported, and the user
+    ''' chooses whether the loop moves on.
     ''' </summary>
     Private Function ObliczOdsetki(ByVal lDataNaDzien As Date) As CRet
         Dim comm As New CSqlCommand
@@ -622,6 +626,10 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
                         End If
                     End If
                 Catch e1 As Exception
+                    lobjRet = New CRet(False, e1.Message)
+                    If MsgBox("Wystąpił problem podczas obliczania odsetek. Kontynuować ?" & vbCrLf & e1.Message, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Obliczanie odsetek") = MsgBoxResult.No Then
+                        Exit For
+                    End If
 
                 Finally
                     lobjSqlCommand.Dispose()
@@ -639,6 +647,10 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
                         End If
                     End If
                 Catch e1 As Exception
+                    lobjRet = New CRet(False, e1.Message)
+                    If MsgBox("Wystąpił problem podczas obliczania odsetek. Kontynuować ?" & vbCrLf & e1.Message, MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Obliczanie odsetek (RPN)") = MsgBoxResult.No Then
+                        Exit For
+                    End If
 
                 Finally
                     lobjSqlCommand.Dispose()
