@@ -263,6 +263,7 @@ Public NotInheritable Class frmSFKrs
                 fDodatkoweInformacje = New frmSFKrsDodatkoweInformacje
                 fDodatkoweInformacje.Item = lItem
                 fDodatkoweInformacje.ShowDialog(Me)
+                fDodatkoweInformacje.Dispose()
                 ' Labels are refilled after the notes dialog closes, so the notes label shows the
                 ' current type.
                 FillLabels()
@@ -301,6 +302,7 @@ Public NotInheritable Class frmSFKrs
                 fIDPD.TypPozycji = frmSFKrsBRZR.eTypPozycji.IDPD
                 fIDPD.Item = lItem
                 fIDPD.ShowDialog(Me)
+                fIDPD.Dispose()
             Case "IDPDDELETE"
                 If MsgBox("Usunąć " + lItem.TypIDPDAsString + "?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Usuwanie") = MsgBoxResult.Yes Then
                     lItem.TypIDPD = SFKrs_1_0.CSFKrsSprawozdanie.eTypIDPD.Brak
