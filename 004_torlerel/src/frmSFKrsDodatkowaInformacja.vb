@@ -82,6 +82,7 @@ Public NotInheritable Class frmSFKrsDodatkowaInformacja
                             lRet = LOBJ2xml.ValidateFileName(lOpenFileDialog.FileName)
                             If lRet.BResult Then
                                 lRet = LOBJ2xml.LoadFromFile(lOpenFileDialog.FileName)
+                                If Not lRet.BResult Then lRet.MessageBox("Załączanie pliku", MsgBoxStyle.Exclamation)
                             Else
                                 lRet.MessageBox("Kontrola nazwy pliku", MsgBoxStyle.Information)
                             End If
@@ -92,6 +93,7 @@ Public NotInheritable Class frmSFKrsDodatkowaInformacja
                             MsgBox("Załączany plik musi być w formacie PDF!", MsgBoxStyle.Exclamation, "Załączanie pliku")
                         End If
                     End If
+                    lOpenFileDialog.Dispose()
                 End If
             Case "PLIKDELETE"
                 If MsgBox("Usunąć plik załącznika?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Usuwanie pliku załącznika") = MsgBoxResult.Yes Then
