@@ -183,7 +183,7 @@ Public NotInheritable Class frmSFKrsDodatkoweInformacje
         If e.KeyData = Keys.Insert Then
             e.Handled = True
 
-            PVButtonClick("ADD")
+            PVButtonClick("NEW")
         End If
 
         If e.KeyData = Keys.Delete Then
