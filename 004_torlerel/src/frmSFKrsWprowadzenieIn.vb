@@ -67,8 +67,12 @@ Public NotInheritable Class frmSFKrsWprowadzenieIn
 
         If Me.ChkP5A.Checked Then lPodmiot.WprP5.A = CApp.YesNo.Yes Else lPodmiot.WprP5.A = CApp.YesNo.No
 
-        ' If neither radio button is checked, B is saved as No.
-        If Me.Rb5BYes.Checked Then lPodmiot.WprP5.B = CApp.YesNo.Yes Else lPodmiot.WprP5.B = CApp.YesNo.No
+        ' If neither radio button is checked, B keeps the value it was loaded with.
+        If Me.Rb5BYes.Checked Then
+            lPodmiot.WprP5.B = CApp.YesNo.Yes
+        ElseIf Me.Rb5BNo.Checked Then
+            lPodmiot.WprP5.B = CApp.YesNo.No
+        End If
         lPodmiot.WprP5.C = Me.TxtP5C.Text
 
         lPodmiot.WprP7_In.A = Me.TxtP7A.Text
