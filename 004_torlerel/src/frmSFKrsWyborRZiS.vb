@@ -22,9 +22,16 @@ Public NotInheritable Class frmSFKrsWyborRZiS
             Me.RbInna.Checked = (.TypSprawozdania = CSFKrsSprawozdanie.eTypSprawozdania.SprFinJednostkaInna)
             Me.RbMala.Checked = (.TypSprawozdania = CSFKrsSprawozdanie.eTypSprawozdania.SprFinJednostkaMala)
             Me.RbMikro.Checked = (.TypSprawozdania = CSFKrsSprawozdanie.eTypSprawozdania.SprFinJednostkaMikro)
-            ' The basic version is preselected so the version group is never empty when the form
-            ' opens.
-            Me.RbWersjaUstawa.Checked = True
+            ' A micro entity keeps the universal variant that RbMikro's handler checked.
+            If .WariantRZiS = CSFKrsSprawozdanie.eWariantRZiS.Porownawczy And Not Me.RbMikro.Checked Then Me.RbWariantPorownawczy.Checked = True
+            If .WariantRZiS = CSFKrsSprawozdanie.eWariantRZiS.Kalkulacyjny And Not Me.RbMikro.Checked Then Me.RbWariantKalkulacyjny.Checked = True
+            ' The stored version is selected, otherwise the basic one, so the version group is never
+            ' empty when the form opens.
+            If .WersjaRZiS = CSFKrsSprawozdanie.eWersjaRZiS.WersjaGo Then
+                Me.RbWersjaGo.Checked = True
+            Else
+                Me.RbWersjaUstawa.Checked = True
+            End If
         End With
     End Sub
 
