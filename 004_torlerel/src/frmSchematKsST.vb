@@ -89,7 +89,7 @@ Partial Public NotInheritable Class FrmSchematKsST
     Protected Overrides Function PVValidateForm() As CRet
         Dim lBOk As Boolean = True
         If Trim(TxtNazwa.Text) = "" Then lBOk = False
-        If Not IsNumeric(TxtSort.Text) Then lBOk = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lBOk = False
         If Trim(TxtTresc.Text) = "" Then lBOk = False
         ' A scheme without positions cannot be saved.
         If ListVPozycje.Items.Count = 0 Then lBOk = False
@@ -103,20 +103,22 @@ Partial Public NotInheritable Class FrmSchematKsST
         Select Case lStrTag
 
             Case "NEW"
-                FPozycja = New FrmPozycjaSchematuKsST()
+                Dim lForm As New FrmPozycjaSchematuKsST()
+                AddHandler lForm.PVFormEvent, AddressOf FDekret_PVFormEvent
                 Dim lPozycja As New CPozycjaSchematuKsST(lSchemat)
-                FPozycja.PVSetItem(lPozycja)
-                FPozycja.Show()
-                FPozycja.PVSetFocus("DEFAULT")
+                lForm.PVSetItem(lPozycja)
+                lForm.Show()
+                lForm.PVSetFocus("DEFAULT")
             Case "OPEN"
                 ' The row index doubles as the index into Pozycje, because FillListV adds exactly
                 ' one row per position in list order.
                 Dim lPozycja As CPozycjaSchematuKsST = lSchemat.Pozycje(ListVPozycje.SelectedItems(0).Index)
 
-                FPozycja = New FrmPozycjaSchematuKsST()
-                FPozycja.PVSetItem(lPozycja)
-                FPozycja.Show()
-                FPozycja.PVSetFocus("DEFAULT")
+                Dim lForm As New FrmPozycjaSchematuKsST()
+                AddHandler lForm.PVFormEvent, AddressOf FDekret_PVFormEvent
+                lForm.PVSetItem(lPozycja)
+                lForm.Show()
+                lForm.PVSetFocus("DEFAULT")
             Case "DELETE"
                 If MsgBox("Usunąć zaznaczony element?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Usuwanie") = MsgBoxResult.Yes Then
 
@@ -134,8 +136,8 @@ Partial Public NotInheritable Class FrmSchematKsST
     End Function
 
     ''' <summary>
-    ''' Only the form currently held in FPozycja reports here; assigning a new form to it in NEW or
-    ''' OPEN detaches the earlier one.
+    ''' Every position form opened in NEW or OPEN reports here through its own handler, so
+    ''' opening another one does not detach an earlier one.
     ''' </summary>
     Private Sub FDekret_PVFormEvent(sender As Form, e As CFormEvent) Handles FPozycja.PVFormEvent
         Dim lSchemat As CSchematKsST = Item
@@ -153,7 +155,7 @@ Partial Public NotInheritable Class FrmSchematKsST
                 ' Passing the Index makes the refreshed list select that position's row again.
                 FillListV(lPozycja.Index)
             Case CFormEvent.FORM_EVENT.FORM_EVENT_CLOSE
-                ' Clearing the field detaches the closed form's events.
+                ' Clearing the field releases any form still held in it.
                 FPozycja = Nothing
         End Select
 
