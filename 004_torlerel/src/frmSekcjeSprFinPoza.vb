@@ -66,7 +66,7 @@ Public NotInheritable Class frmSekcjeSprFinPoza
                 lObjDb = New CDb()
                 lItemImport = New CEwImportSekcjeSprFinPoza(ObjApp.Db, lObjDb, New COldNewItemsCollection())
                 lRet = lItemImport.OpenSrcDb(lObjParams.Ewidencja, lObjParams.OkresEwidencji)
-                ' If the source ledger cannot be opened, no message is shown and the list stays
+                ' If the source ledger cannot be opened, the reason is shown and the list stays
                 ' open.
                 If lRet.BResult Then
                     lRet = lItemImport.Import()
@@ -79,6 +79,9 @@ Public NotInheritable Class frmSekcjeSprFinPoza
                     Else
                         lRet.MessageBox("Import sekcji sprawozdania finansowego", MsgBoxStyle.Information)
                     End If
+                Else
+                    Me.Cursor = Cursors.Default
+                    lRet.MessageBox("Import sekcji sprawozdania finansowego", MsgBoxStyle.Information)
                 End If
                 Me.Cursor = Cursors.Default
                 lObjDb = Nothing
