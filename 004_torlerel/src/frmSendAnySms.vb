@@ -75,6 +75,7 @@ Public NotInheritable Class frmSendAnySms
             ' MaxLength only limits typing, so the text is cut to 160 here to match it.
             TxtTrescSms.Text = Microsoft.VisualBasic.Left(rtfText.Text, 160)
 
+            rtfText.Dispose()
             rtfText = Nothing
 
         End If
@@ -155,6 +156,10 @@ Public NotInheritable Class frmSendAnySms
         fPozycjeSlownikow.Show()
         fPozycjeSlownikow.PVSetFocus()
 
+    End Sub
+
+    Private Sub frmSendAnySms_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPozycjeSlownikow = Nothing
     End Sub
 
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As Object, e As CFormEvent) Handles fPozycjeSlownikow.PVFormEvent
