@@ -209,6 +209,10 @@ Public NotInheritable Class frmSkladnikDlaLokalu
         PVKlawisze()
     End Sub
 
+    Private Sub frmSkladnikDlaLokalu_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontMaNetto = Nothing
+    End Sub
+
     Private Sub fPlanKontMaNetto_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKontMaNetto.PVFormEvent
         Dim lObjSldlk As CSkladnikDlaLokalu = DirectCast(Item, CSkladnikDlaLokalu)
 
@@ -222,7 +226,7 @@ Public NotInheritable Class frmSkladnikDlaLokalu
                 ' Only an analytic account is accepted, of the plain or dictionary-item type, or a
                 ' dictionary account whose owners dictionary is the parent building's own. Any
                 ' other pick shows a message and leaves the current account unchanged.
-                If lObjKonto.Analityczne And (lObjKonto.TypKonta = CBaseKonto.eTypKonta.PozycjaSlownika Or lObjKonto.TypKonta = CBaseKonto.eTypKonta.Zwykle Or (lObjKonto.TypKonta = CBaseKonto.eTypKonta.Slownikowe AndAlso lObjKonto.Slownik.Typ = CSlownik.eTypSlownika.Wlasciciele AndAlso lObjKonto.Slownik.Id = DirectCast(lObjSldlk.Parent, CBudynek).Slownik.Id)) Then
+                If lObjKonto.Analityczne And (lObjKonto.TypKonta = CBaseKonto.eTypKonta.PozycjaSlownika Or lObjKonto.TypKonta = CBaseKonto.eTypKonta.Zwykle Or (lObjKonto.TypKonta = CBaseKonto.eTypKonta.Slownikowe AndAlso lObjKonto.Slownik.Typ = CSlownik.eTypSlownika.Wlasciciele AndAlso lObjKonto.Slownik.Id = DirectCast(DirectCast(lObjSldlk.Parent, CLokal).Parent, CBudynek).Slownik.Id)) Then
                     lObjSldlk.KontoMaNetto = lObjKonto
                     FillTxtKontoMaNettoCecha()
                 Else
