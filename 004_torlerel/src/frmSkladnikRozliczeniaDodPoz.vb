@@ -51,7 +51,7 @@ Public NotInheritable Class frmSkladnikRozliczeniaDodPoz
         Me.DtDataDo.MinDate = CType(objItem.Parent, CRozliczenie).DataOd
         Me.DtDataDo.MaxDate = CType(objItem.Parent, CRozliczenie).DataDo
 
-        ' The end date is not checked against the start date here or in PVValidateForm.
+        ' The end date is checked against the start date in PVValidateForm.
         Me.DtDataDo.Value = objItem.DataDo.Date
 
         'jednostka miary
@@ -161,10 +161,11 @@ Public NotInheritable Class frmSkladnikRozliczeniaDodPoz
 
         If IsNothing(CboJm.SelectedItem) Then ret = False
         If IsNothing(CboStawkaVat.SelectedItem) Then ret = False
+        If ChkInnaDataOdDo.Checked AndAlso DtDataDo.Value.Date < DtDataOd.Value.Date Then ret = False
 
         ' OrElse means PVToDecimal only runs on text that PVIsDecimal accepted. A typed quantity
-        ' must not be zero, and it is checked at 2 places although it is saved at 4.
-        If RbIloscWskazana.Checked And (Not PVIsDecimal(Me.TxtIlosc.Text) OrElse PVToDecimal(Me.TxtIlosc.Text, 2) = 0) Then
+        ' must not be zero, and it is checked at 4 places, as it is saved.
+        If RbIloscWskazana.Checked And (Not PVIsDecimal(Me.TxtIlosc.Text) OrElse PVToDecimal(Me.TxtIlosc.Text, 4) = 0) Then
             ret = False
         End If
 
