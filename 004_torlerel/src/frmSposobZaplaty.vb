@@ -52,9 +52,9 @@ Public NotInheritable Class frmSposobZaplaty
             bResult = False
         End If
 
-        ' Guards the Integer conversion in PVFillObject. MaxLength 5 keeps typed digits within
-        ' Integer range.
-        If Not IsNumeric(TxtSort.Text) Then
+        ' Guards the Integer conversion in PVFillObject. The value must also lie within Integer
+        ' range.
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             Return New CRet(False)
         End If
 
