@@ -169,12 +169,14 @@ Public NotInheritable Class frmSprawaUser
                     ' Taken before saving, so it reflects whether the case was unsaved when OK was
                     ' pressed and selects the ADD or UPD event.
                     lBIsNew = (lObjSprawa.Id = 0)
-                    ' This save runs before BeginTrans, so the rollback below covers only
-                    ' lObjSprawa.Save.
-                    lObjOsobaSprawy.Save()
+                    ' Both saves run inside the transaction, so the rollback below covers
+                    ' lObjOsobaSprawy.Save and lObjSprawa.Save.
                     lObjSprawa.BeginTrans()
                     Dim lObjRetSave As New CRet
-                    lObjRetSave = lObjSprawa.Save()
+                    lObjRetSave = lObjOsobaSprawy.Save()
+                    If lObjRetSave.BResult Then
+                        lObjRetSave = lObjSprawa.Save()
+                    End If
                     If lObjRetSave.BResult Then
                         lObjSprawa.CommitTrans()
                     Else
