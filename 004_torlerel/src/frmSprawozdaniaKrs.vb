@@ -249,6 +249,7 @@ Public NotInheritable Class frmSprawozdaniaKrs
                 lObjRet = New CRet(False, "Anulowano")
             End If
         End With
+        lObjSaveDialog.Dispose()
 
         Return lObjRet
 
