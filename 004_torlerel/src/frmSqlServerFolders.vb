@@ -16,11 +16,15 @@ Public NotInheritable Class frmSqlServerFolders
 
         CboFileName.Text = objFolder.RetFileName
 
-        ' With FolderAndFile the name must be picked from the files listed for the selected
-        ' folder.
+        ' With FolderAndFile and an extension set, the name must be picked from the files listed
+        ' for the selected folder.
         Select Case objFolder.RetType
             Case CServerFolder.eRetType.FolderAndFile
-                CboFileName.DropDownStyle = ComboBoxStyle.DropDownList
+                If objFolder.RetFileExt <> "" Then
+                    CboFileName.DropDownStyle = ComboBoxStyle.DropDownList
+                Else
+                    CboFileName.DropDownStyle = ComboBoxStyle.DropDown
+                End If
             Case CServerFolder.eRetType.OnlyFolder
                 CboFileName.DropDownStyle = ComboBoxStyle.DropDown
         End Select
