@@ -212,7 +212,7 @@ Public NotInheritable Class frmTypDokumentuCzynszowego
             ChkAutoNumer.Checked = True
             ChkAutoNumer.Enabled = False
         Else
-            ChkAutoNumer.Enabled = True
+            ChkAutoNumer.Enabled = (lObjItem.Id = 0)
         End If
 
         TxtSymbolRejestruEksport.Enabled = ObjApp.CurrentUser.HaveSecurityRole(CSecurityRoles.eRoleValue.Admin, CUserSecurityRole.eRoleType.Any, CUserSecurityRole.eRoleApply.Any)
@@ -238,8 +238,8 @@ Public NotInheritable Class frmTypDokumentuCzynszowego
         ' Trim makes a name or symbol made only of spaces count as empty.
         If Trim(TxtNazwa.Text) = "" Then lBOk = False
         If Trim(TxtSymbol.Text) = "" Then lBOk = False
-        If Not IsNumeric(TxtSort.Text) Then lBOk = False
-        If Not PVIsDecimal(TxtDniTerminuPlatnosci.Text) Then lBOk = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lBOk = False
+        If Not PVIsDecimal(TxtDniTerminuPlatnosci.Text) OrElse Math.Abs(PVToDecimal(TxtDniTerminuPlatnosci.Text, 0)) > Integer.MaxValue Then lBOk = False
         If (ChkRejestrdokumentow.Checked And IsNothing(CboRejestrDokumentow.SelectedItem)) Then lBOk = False
         If (ChkTypDokumentuPoza.Checked And IsNothing(CboTypyDokumentowPoza.SelectedItem)) Then lBOk = False
 
