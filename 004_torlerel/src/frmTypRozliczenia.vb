@@ -306,6 +306,7 @@ Public NotInheritable Class frmTypRozliczenia
 
                     ElseIf TabMPS.SelectedTab Is TabSkladniki Then
                         If IsNothing(fSkladniki) Then
+                            fSkladnikiDodPozycje = Nothing
                             fSkladniki = ObjApp.fSkladniki
                             fSkladniki.Show()
                         End If
@@ -313,6 +314,7 @@ Public NotInheritable Class frmTypRozliczenia
 
                     ElseIf TabMPS.SelectedTab Is TabDodPozycje Then
                         If IsNothing(fSkladnikiDodPozycje) Then
+                            fSkladniki = Nothing
                             fSkladnikiDodPozycje = ObjApp.fSkladniki
                             fSkladnikiDodPozycje.Show()
                         End If
@@ -352,6 +354,12 @@ Public NotInheritable Class frmTypRozliczenia
 
 #Region " Dodaj składnik "
 
+    Private Sub frmTypRozliczenia_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fSkladniki = Nothing
+        fTypyMiernikow = Nothing
+        fSkladnikiDodPozycje = Nothing
+    End Sub
+
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, _
         ByVal e As kcomponents.CFormEvent) Handles fSkladniki.PVFormEvent
         With DirectCast(Item, CTypRozliczenia)
@@ -363,7 +371,7 @@ Public NotInheritable Class frmTypRozliczenia
 
                     ' A component is rejected when it is already linked or when a linked meter
                     ' type already settles it, so the same cost is never split twice.
-                    If Not .Skladniki.Exist(Skladnik) Then
+                    If Not .Skladniki.Exist(Skladnik) And Not .DodPozycje.Exist(Skladnik) Then
 
                         For Each Miernik As CTypMiernikaTypuRozliczenia In .TypyMiernikow
                             For Each Skl As CSkladnikTypuMiernika In Miernik.TypMiernika.Skladniki
@@ -422,14 +430,14 @@ Public NotInheritable Class frmTypRozliczenia
                     ' Meters of the share kind are rejected for meter-reading settlements, and
                     ' meters of the consumption kind for allocator settlements. Components and
                     ' combined settlements accept either kind.
-                    Select Case .Typ
+                    Select Case True
 
-                        Case CTypRozliczenia.ETypRozliczenia.WgMiernikow
+                        Case RbTypMierniki.Checked
                             If TypMiernika.RodzajPomiaru = CTypMiernika.eRodzajPomiaru.Udzial Then
                                 mRet = New CRet(False, "Zły typ miernika. Wymierz miernik mierzący faktyczne zużycie.")
                             End If
 
-                        Case CTypRozliczenia.ETypRozliczenia.WgPodzielnikow
+                        Case RbTypPodzielniki.Checked
                             If TypMiernika.RodzajPomiaru = CTypMiernika.eRodzajPomiaru.Zuzycie Then
                                 mRet = New CRet(False, "Zły typ miernika. Wymierz miernik mierzący udział w zużyciu.")
                             End If
