@@ -82,6 +82,8 @@ Public NotInheritable Class frmWbAuto
                     If lFormBPRodzajDaty.ShowDialog(Me) = DialogResult.OK Then
                         lBankPocztowy = lFormBPRodzajDaty.Item
                         ObjWbAuto = New CWbAutoBankPocztowyZb(lBankPocztowy)
+                    Else
+                        ObjWbAuto = Nothing
                     End If
                     ' A form shown with ShowDialog is not disposed when it closes, so it is
                     ' disposed here.
@@ -700,13 +702,21 @@ Public NotInheritable Class frmWbAuto
                 If Not IsNothing(lObjNode) Then
                     lObjNode.Text = "Księgowanie - komunikaty (" & ObjWbAuto.KsiegiInfoItems.Count & ")"
                     ' Setting SelectedNode raises AfterSelect, which refills the list with the
-                    ' posting messages and refreshes the buttons.
-                    TreeV.SelectedNode = lObjNode
+                    ' posting messages and refreshes the buttons; an already selected node is
+                    ' refilled directly.
+                    If TreeV.SelectedNode Is lObjNode Then
+                        FillListV(lObjNode)
+                    Else
+                        TreeV.SelectedNode = lObjNode
+                    End If
                 End If
 
                 ' Logged after every posting attempt, successful or not.
                 Dim lObjAppEvent As CAppEvent = New CAppEvent(ObjApp.Db, CAppEvent.eType.ImportWb, CAppEvent.ePriority.None, PVGetFileNameFromPatch(ObjWbAuto.FileName))
-                lObjAppEvent.Save()
+                lObjRet = lObjAppEvent.Save()
+                If Not lObjRet.BResult Then
+                    MsgBox("Nie można zapisać zdarzenia księgowania wyciągu bankowego", MsgBoxStyle.Critical, "Zapisywanie zdarzenia ")
+                End If
             End If
         End If
         PVKlawisze()
