@@ -43,7 +43,7 @@ Partial Class frmWzorcePoza
         '
         Me.lblTitle.Location = New System.Drawing.Point(165, 0)
         Me.lblTitle.Size = New System.Drawing.Size(483, 33)
-        Me.lblTitle.Text = "Wzorce księgowań"
+        Me.lblTitle.Text = "Wzorce dokumentów pozaksięgowych"
         '
         'ListV
         '
@@ -68,7 +68,7 @@ Partial Class frmWzorcePoza
         Me.ClientSize = New System.Drawing.Size(660, 394)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Name = "frmWzorcePoza"
-        Me.Text = "Wzorce księgowań"
+        Me.Text = "Wzorce dokumentów pozaksięgowych"
         Me.PanelTop.ResumeLayout(False)
         Me.ResumeLayout(False)
 
