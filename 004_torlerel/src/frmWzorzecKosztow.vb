@@ -14,6 +14,15 @@ Public NotInheritable Class frmWzorzecKosztow
             Me.TxtKontoAnal.Text = .KontoAnal.NrKonta
             .FillCboKlucz(Me.CboKlucz, New CListItem(.Klucz))
 
+            If .KontoSynt.Id > 0 Then
+                Me.FillTreeVKonta(.KontoSynt)
+                If .Pozycje.Count > 0 Then
+                    For Each lNode As TreeNode In Me.TreeVKonta.Nodes
+                        Me.SetCheckedFromPozycje(lNode)
+                    Next
+                End If
+            End If
+
             Me.Tab.SelectedTab = Me.TabKonta
         End With
     End Sub
@@ -100,6 +109,24 @@ Public NotInheritable Class frmWzorzecKosztow
         lNode.Tag = New CTag(lObjKonto.Id, lObjKonto)
         Me.FillNode(lNode)
         lNode.Expand()
+    End Sub
+    Private Sub SetCheckedFromPozycje(ByVal lObjNode As TreeNode)
+        Dim lItem As CWzorzecKosztow = Me.Item
+        Dim lObjKonto As CKonto = CType(CType(lObjNode.Tag, CTag).Item, CKonto)
+        Dim lPozWzorca As CPozycjaWzorcaKosztow
+        Dim lSubNode As TreeNode
+        Dim lBFound As Boolean = False
+
+        If lObjKonto.Analityczne Then
+            For Each lPozWzorca In lItem.Pozycje
+                If lPozWzorca.Konto.Id = lObjKonto.Id Then lBFound = True
+            Next
+            lObjNode.Checked = lBFound
+        Else
+            For Each lSubNode In lObjNode.Nodes
+                Me.SetCheckedFromPozycje(lSubNode)
+            Next
+        End If
     End Sub
     Private Sub FillNode(ByVal lObjParentNode As TreeNode)
         Dim lItem As CWzorzecKosztow = Me.Item
@@ -220,6 +247,10 @@ Public NotInheritable Class frmWzorzecKosztow
         Me.fPlanKontAnal.Show()
         Me.fPlanKontAnal.PVSetFocus()
     End Sub
+    Private Sub frmWzorzecKosztow_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontAnal = Nothing
+    End Sub
+
     Private Sub fPlanKontAnal_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontAnal.PVFormEvent
         Dim lItem As CWzorzecKosztow = Me.Item
 
