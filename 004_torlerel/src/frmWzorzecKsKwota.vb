@@ -17,7 +17,7 @@ Public NotInheritable Class frmWzorzecKsKwota
             ' IsNumeric accepts during validation.
             .TxtKwota.Text = Format(lObjItem.Kwota, "0.00")
         End With
-        FillCboWzorzec()
+        FillCboWzorzec(lObjItem.Wzorzec)
     End Sub
 
     Private Sub FillCboWzorzec(Optional ByVal lObjSelectedWzorzec As CWzorzecKs = Nothing)
@@ -81,6 +81,10 @@ Public NotInheritable Class frmWzorzecKsKwota
             fWzorceKs.SetFocus()
         End If
     End Sub
+    Private Sub frmWzorzecKsKwota_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fWzorceKs = Nothing
+    End Sub
+
     Private Sub fWzorceKs_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fWzorceKs.PVFormEvent
         Dim lObjItem As CWzorzecKsKwota = Item
         Select Case e.Event
