@@ -8,7 +8,7 @@ Public NotInheritable Class frmWzorzecPozaKwota
         With lObjWzorzecPozaKwot
             TxtKwota.Text = Format(.Kwota, "0.00")
 
-            FillCboWzorzec()
+            FillCboWzorzec(.Wzorzec)
         End With
     End Sub
 
@@ -75,6 +75,10 @@ Public NotInheritable Class frmWzorzecPozaKwota
         End If
     End Sub
 
+    Private Sub frmWzorzecPozaKwota_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fWzorcePoza = Nothing
+    End Sub
+
     Private Sub fWzorcePoza_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fWzorcePoza.PVFormEvent
         Dim lObjWzorzecPozaKwot As CWzorzecPozaKwota = Item
 
@@ -91,11 +95,12 @@ Public NotInheritable Class frmWzorzecPozaKwota
     End Sub
 
     Private Sub CboWzorzec_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CboWzorzec.SelectedIndexChanged
+        Dim lObjWzorzecPoza As CWzorzecPoza = Nothing
         If Not IsNothing(CboWzorzec.SelectedItem) Then
-            Dim lObjWzorzecPoza As New CWzorzecPoza(CType(CboWzorzec.SelectedItem, CListItem).Id)
+            lObjWzorzecPoza = New CWzorzecPoza(CType(CboWzorzec.SelectedItem, CListItem).Id)
         End If
 
-        FillLblKwota()
+        FillLblKwota(lObjWzorzecPoza)
         PVKlawisze()
     End Sub
 End Class
