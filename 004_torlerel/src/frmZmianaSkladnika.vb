@@ -38,7 +38,7 @@ Public NotInheritable Class frmZmianaSkladnika
         TxtIlosc.Text = Format(fObject.Ilosc, "### ##0.0000")
         TxtCenaNetto.Text = Format(fObject.CenaNetto, "### ### ##0.00")
         TxtCenaBrutto.Text = Format(fObject.CenaBrutto, "### ### ##0.00")
-        TxtCenaWskaznik.Text = Format(fObject.CenaWskaznik, 0.0)
+        TxtCenaWskaznik.Text = Format(fObject.CenaWskaznik, "0.0000")
         TxtSkladnikFrom.Text = fObject.SkladnikFrom.Nazwa
         TxtLokalOsoby.Text = Format(fObject.LokalOsoby, "0")
         TxtLokalPowOd.Text = Format(fObject.LokalPowOd, "0.00")
@@ -49,6 +49,7 @@ Public NotInheritable Class frmZmianaSkladnika
         ChkTypLokalu.Checked = fObject.BTypLokalu
         ChkCecha.Checked = fObject.BCecha
         ChkLokalOsoby.Checked = fObject.BLokalOsoby
+        ChkStatusLokalu.Checked = fObject.BStatusLokalu
         ChkLokalPowOdDo.Checked = fObject.BLokalPowOdDo
         ChkIlosc.Checked = fObject.BIlosc
         ChkJm.Checked = fObject.BJm
@@ -63,7 +64,7 @@ Public NotInheritable Class frmZmianaSkladnika
         ObjApp.NieruchomosciAll.FillCbo(CboNieruchomosc, New CListItem(fObject.Nieruchomosc.Id), Nothing)
         ObjApp.TypyLokali.FillCbo(CboTypLokalu, New CListItem(fObject.TypLokalu.Id), Nothing)
         ObjApp.FillCboCechyLokalu(CboCecha)
-        ObjApp.FillAnyCbo(CboStatusLokalu, "SELECT * FROM tbStatusyLokali ORDER BY Id", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboStatusLokalu, "SELECT * FROM tbStatusyLokali ORDER BY Id", New CListItem(fObject.StatusLokalu.Id), Nothing)
         ObjApp.JednostkiMiar.FillCbo(CboJm, New CListItem(fObject.Jm.Id), Nothing)
         ObjApp.JednostkiMiar.FillCbo(CboJmNa, New CListItem(fObject.JmNa.Id), Nothing)
         ObjApp.StawkiVat.FillCbo(CboStawkaVat, New CListItem(fObject.StawkaVat.Id), Nothing)
@@ -224,8 +225,9 @@ Public NotInheritable Class frmZmianaSkladnika
         ' The source period is stored only in the from-year mode, and only when one is selected.
         If RbParamsFromSkladnikRok.Checked And Not IsNothing(CboOkresEwidencji.SelectedItem) Then _
             fObject.OkresEwidencji = ObjApp.Ewidencja.Okresy.ItemById(CType(CboOkresEwidencji.SelectedItem, CListItem).Id)
-        ' The usage period is read in every parameter mode, not only in the usage mode.
-        fObject.ZuzycieOkresEwidencji = ObjApp.Ewidencja.Okresy.ItemById(CType(CboZuzycieOkresEwidencji.SelectedItem, CListItem).Id)
+        ' The usage period is read in every parameter mode, not only in the usage mode, when one is selected.
+        If Not IsNothing(CboZuzycieOkresEwidencji.SelectedItem) Then _
+            fObject.ZuzycieOkresEwidencji = ObjApp.Ewidencja.Okresy.ItemById(CType(CboZuzycieOkresEwidencji.SelectedItem, CListItem).Id)
         ' .Date drops the time part, so the range covers whole days.
         fObject.ZuzycieDataOd = DtZuzycieDataOd.Value.Date
         fObject.ZuzycieDataDo = DtZuzycieDataDo.Value.Date
@@ -474,6 +476,7 @@ Public NotInheritable Class frmZmianaSkladnika
             End If
         Else
             If IsNothing(fSkladnikiSkladnik) Then
+                fSkladnikiSkladnikFrom = Nothing
                 fSkladnikiSkladnik = ObjApp.fSkladniki
                 fSkladnikiSkladnik.Show()
                 fSkladnikiSkladnik.SetFocus()
@@ -482,6 +485,7 @@ Public NotInheritable Class frmZmianaSkladnika
     End Sub
     Private Sub BtSkladnikFrom_Click(sender As Object, e As EventArgs) Handles BtSkladnikFrom.Click
         If IsNothing(fSkladnikiSkladnikFrom) Then
+            fSkladnikiSkladnik = Nothing
             fSkladnikiSkladnikFrom = ObjApp.fSkladniki
             fSkladnikiSkladnikFrom.Show()
             fSkladnikiSkladnikFrom.SetFocus()
@@ -551,6 +555,12 @@ Public NotInheritable Class frmZmianaSkladnika
         fForm.Dispose()
         PVKlawisze()
     End Sub
+    Private Sub frmZmianaSkladnika_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fSkladnikiSkladnik = Nothing
+        fSkladnikiSkladnikFrom = Nothing
+        fZestawySkladnikow = Nothing
+    End Sub
+
     Private Sub fSkladnikiSkladnik_PVFormEvent(sender As System.Windows.Forms.Form, e As CFormEvent) Handles fSkladnikiSkladnik.PVFormEvent
         Dim fObject As CZmianaSkladnika = Item
         Select Case e.Event
