@@ -334,8 +334,8 @@ Public Class CInfoKonta
     End Sub
 
     Friend Sub RefreshAllValues()
-        Call Bo()
-        Call Obroty()
+        Call Bo(True)
+        Call Obroty(True)
     End Sub
 
     Friend Function Bo(Optional ByVal lBRefresh As Boolean = False) As CWnMa
@@ -411,9 +411,12 @@ Public Class CInfoKonta
                     CDec(lDRow("KwotaWn")),
                     CDec(lDRow("KwotaMa")))
 
+            Else
+                ' CDb.GetDataTable gives back an empty table when the query fails.
+                Throw New DataException("Nie można odczytać zapisów konta " & mvarKonto.NrKonta)
             End If
         Catch ex As Exception
-            lCWnMa = New CWnMa()
+            Throw
         Finally
             lCmd.Dispose()
             lCmd = Nothing
@@ -462,9 +465,11 @@ Public Class CInfoKonta
                     CDec(lDRow("KwotaWn")),
                     CDec(lDRow("KwotaMa")))
 
+            Else
+                Throw New DataException("Nie można odczytać zapisów konta " & mvarKonto.NrKonta)
             End If
         Catch ex As Exception
-            lCWnMa = New CWnMa()
+            Throw
         Finally
             lCmd.Dispose()
             lCmd = Nothing
@@ -511,9 +516,11 @@ Public Class CInfoKonta
                 lCWnMa = New CWnMa(
                     CDec(lDRow("KwotaWn")),
                     CDec(lDRow("KwotaMa")))
+            Else
+                Throw New DataException("Nie można odczytać zapisów konta " & mvarKonto.NrKonta)
             End If
         Catch ex As Exception
-            lCWnMa = New CWnMa()
+            Throw
 
         Finally
             lCmd.Dispose()
@@ -710,9 +717,11 @@ Public Class CInfoKontaPoza
                 lDRow = lDTab.Rows(0)
                 SumZapisy = CDec(lDRow("Kwota"))
 
+            Else
+                Throw New DataException("Nie można odczytać zapisów konta " & mvarKonto.NrKonta)
             End If
         Catch ex As Exception
-            SumZapisy = 0
+            Throw
 
         Finally
             lCmd.Dispose()
