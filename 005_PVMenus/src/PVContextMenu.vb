@@ -149,9 +149,11 @@ End Sub
                 ' Case values match the whole DrawItemState flag combination exactly, not single
                 ' bits, so any combination not listed here takes Case Else.
                 Case 262, 263, DrawItemState.Grayed Or DrawItemState.Disabled, DrawItemState.Selected Or DrawItemState.Grayed Or DrawItemState.Disabled
+                    backBrush.Dispose()
                     backBrush = New SolidBrush(SystemColors.Menu)
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     Dim col As Drawing.Color = Color.FromKnownColor(KnownColor.White)
+                    textBrush.Dispose()
                     textBrush = New SolidBrush(col)
                     ' The disabled look draws the text twice: white shifted one pixel down and
                     ' right, then InactiveCaption on top. The order matters, because the second
@@ -159,10 +161,12 @@ End Sub
                     e.Graphics.DrawString(mi.Text, e.Font, textBrush, e.Bounds.X + mvarTextSpaceLeft + 1, e.Bounds.Y + mvarTextSpaceTop + 1)
 
                     col = Color.FromKnownColor(KnownColor.InactiveCaption)
+                    textBrush.Dispose()
                     textBrush = New SolidBrush(col)
                     e.Graphics.DrawString(mi.Text, e.Font, textBrush, e.Bounds.X + mvarTextSpaceLeft, e.Bounds.Y + mvarTextSpaceTop)
 
                 Case 256, DrawItemState.None
+                    backBrush.Dispose()
                     backBrush = New SolidBrush(SystemColors.Menu)
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
                     e.Graphics.DrawString(mi.Text, e.Font, textBrush, e.Bounds.X + mvarTextSpaceLeft, e.Bounds.Y + mvarTextSpaceTop)
@@ -174,9 +178,11 @@ End Sub
 
                 Case Else
                     e.Graphics.FillRectangle(backBrush, e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
-                    e.Graphics.DrawString(mi.Text & e.State, e.Font, textBrush, e.Bounds.X + mvarTextSpaceLeft, e.Bounds.Y + mvarTextSpaceTop)
+                    e.Graphics.DrawString(mi.Text, e.Font, textBrush, e.Bounds.X + mvarTextSpaceLeft, e.Bounds.Y + mvarTextSpaceTop)
 
             End Select
+            textBrush.Dispose()
+            backBrush.Dispose()
 
 
             ' The icon is drawn after the background fill so the fill cannot cover it. It sits at
