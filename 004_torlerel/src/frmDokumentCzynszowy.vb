@@ -503,10 +503,12 @@ Public NotInheritable Class frmDokumentCzynszowy
 
                     ' Assigning to the WithEvents field routes this window's OK to
                     ' fPozycjaDokumentuCzynszowego_PVFormEvent.
-                    fPozycjaDokumentuCzynszowego = New frmPozycjaDokumentuCzynszowego
-                    fPozycjaDokumentuCzynszowego.Item = lPozycja
-                    fPozycjaDokumentuCzynszowego.Show()
-                    fPozycjaDokumentuCzynszowego.PVSetFocus("DEFAULT")
+                    If IsNothing(fPozycjaDokumentuCzynszowego) Then
+                        fPozycjaDokumentuCzynszowego = New frmPozycjaDokumentuCzynszowego
+                        fPozycjaDokumentuCzynszowego.Item = lPozycja
+                        fPozycjaDokumentuCzynszowego.Show()
+                        fPozycjaDokumentuCzynszowego.PVSetFocus("DEFAULT")
+                    End If
                 End If
         End Select
     End Sub
@@ -618,6 +620,11 @@ Public NotInheritable Class frmDokumentCzynszowy
         fZasoby = ObjApp.fZasoby
         fZasoby.Show()
         fZasoby.PVSetFocus("DEFAULT")
+    End Sub
+
+    Private Sub frmDokumentCzynszowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fZasoby = Nothing
     End Sub
 
     Private Sub fZasoby_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fZasoby.PVFormEvent
