@@ -448,6 +448,11 @@ Public NotInheritable Class frmGlosowanie
         PVKlawisze()
     End Sub
 
+    Private Sub frmGlosowanie_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fZasoby = Nothing
+    End Sub
+
     Private Sub fZasoby_PVFormEvent(sender As Form, e As CFormEvent) Handles fZasoby.PVFormEvent
         Dim lGlosowanie As CGlosowanie = Item
         Dim lPozycjaSlownika As CPozycjaSlownika = Nothing
