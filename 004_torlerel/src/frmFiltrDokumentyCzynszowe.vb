@@ -259,6 +259,11 @@ Public Class frmFiltrDokumentyCzynszowe
       End Select
    End Sub
 
+   Private Sub frmFiltrDokumentyCzynszowe_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+      ' Detach from the shared form so its later picks do not reach this window.
+      fLokale = Nothing
+   End Sub
+
    Private Sub fLokale_PVFormEvent(sender As System.Windows.Forms.Form, e As CFormEvent) Handles fLokale.PVFormEvent
       Dim LObjFiltr As CFiltrDokumentyCzynszowe = CType(Me.Item, CFiltrDokumentyCzynszowe)
 
