@@ -314,6 +314,11 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
     Private WithEvents fPlatnicy As frmPozycjeSlownikow
     Private WithEvents fWlasciciele As frmPozycjeSlownikow
 
+    Private Sub frmLokalPlatnikWlasciciel_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fLokale = Nothing
+    End Sub
+
     Private Sub fLokale_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fLokale.PVFormEvent
 
         Select Case e.Event
