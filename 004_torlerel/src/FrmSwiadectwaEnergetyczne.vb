@@ -147,6 +147,11 @@ Public NotInheritable Class FrmSwiadectwaEnergetyczne
         Return lObjDbItem
     End Function
 
+    Private Sub FrmSwiadectwaEnergetyczne_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fZasobyTech = Nothing
+    End Sub
+
     Private Sub fZasobyTech_PVFormEvent(sender As Form, e As CFormEvent) Handles fZasobyTech.PVFormEvent
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
