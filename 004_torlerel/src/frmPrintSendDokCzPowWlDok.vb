@@ -8,7 +8,7 @@ Partial Public Class frmPrintSendDokCzPowWlDok
         DtDataOd.Value = ObjApp.CurrentUser.Config.DataSystemowa.Date
         DtDataDo.Value = ObjApp.CurrentUser.Config.DataSystemowa.Date
 
-        TxtTytul.Text = "Zestawienie opłat"
+        TxtTytul.Text = If(String.IsNullOrEmpty(MyItem.Tytul), "Zestawienie opłat", MyItem.Tytul)
 
         ChkSalda.Checked = (MyItem.Salda = CApp.YesNo.Yes)
         DtDataSalda.Value = MyItem.DataSalda
