@@ -221,6 +221,7 @@ Public NotInheritable Class frmRozrachunkiPoza
                     ' lObjRet is created up front so the check after the loop works even when no
                     ' account is processed.
                     lObjRet = New CRet
+                    Dim lObjRetBlad As CRet = Nothing
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
                     fProgress = New frmProgress
@@ -242,6 +243,7 @@ Public NotInheritable Class frmRozrachunkiPoza
                                 ' filter.
                                 lObjRozrachunek = New CRozrachunekKontaPoza(ObjApp.Db, lObjKonto, lObjFiltr.Okres)
                                 lObjRet = lObjRozrachunek.RozliczAuto()
+                                If Not lObjRet.BResult And IsNothing(lObjRetBlad) Then lObjRetBlad = lObjRet
                             End If
                         End If
                     Next i
@@ -249,6 +251,8 @@ Public NotInheritable Class frmRozrachunkiPoza
                     If Not IsNothing(fProgress) Then fProgress.Close()
                     fProgress = Nothing
 
+                    ' The first failing account's result is shown even when later accounts succeed.
+                    If Not IsNothing(lObjRetBlad) Then lObjRet = lObjRetBlad
                     If Not lObjRet.BResult Then lObjRet.MessageBox("Automatyczne rozliczanie rozrachunków", MsgBoxStyle.Information)
 
                     ' The list is reloaded so balances reflect the new settlements.
@@ -415,6 +419,10 @@ Public NotInheritable Class frmRozrachunkiPoza
                         End If
                     End If
                 Catch ex As Exception
+                    lObjRet = New CRet(False, ex.Message)
+                    If MsgBox("Wystąpił problem podczas obliczania odsetek. Kontynuować ?" & vbCrLf & ex.Message, MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, "Obliczanie odsetek") = MsgBoxResult.No Then
+                        Exit For
+                    End If
                 Finally
                     ' A new command is created and disposed for every row, so parameters never
                     ' pile up between updates.
