@@ -86,10 +86,10 @@ Public NotInheritable Class frmSFKrsWprowadzenieMaMi
             lItem.WprP5.A = CApp.YesNo.No
         End If
 
+        ' If neither radio button is selected, B keeps the value it was loaded with.
         If Rb5BYes.Checked Then
             lItem.WprP5.B = CApp.YesNo.Yes
-        Else
-            ' If neither radio button is selected, B is saved as No.
+        ElseIf Rb5BNo.Checked Then
             lItem.WprP5.B = CApp.YesNo.No
         End If
 
