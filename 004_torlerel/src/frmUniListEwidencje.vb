@@ -95,7 +95,7 @@ Public NotInheritable Class frmUniListEwidencje
 
     ''' <summary>
     ''' OK and Save stay disabled while the filter box has focus, so Enter there refilters instead
-    ''' of confirming. Focus changes re-check this via TxtFind_GotFocus.
+    ''' of confirming. Focus changes re-check this via TxtFind_GotFocus and TxtFind_LostFocus.
     ''' </summary>
     Protected Overrides Function PVValidateForm() As CRet
 
@@ -125,6 +125,12 @@ Public NotInheritable Class frmUniListEwidencje
     End Sub
 
     Private Sub TxtFind_GotFocus(sender As Object, e As EventArgs) Handles TxtFind.GotFocus
+
+        PVKlawisze()
+
+    End Sub
+
+    Private Sub TxtFind_LostFocus(sender As Object, e As EventArgs) Handles TxtFind.LostFocus
 
         PVKlawisze()
 
