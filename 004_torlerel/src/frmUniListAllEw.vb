@@ -107,6 +107,10 @@ Public NotInheritable Class frmUniListAllEw
         Call PVKlawisze()
     End Sub
 
+    Private Sub TxtFind_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TxtFind.LostFocus
+        Call PVKlawisze()
+    End Sub
+
     Private Sub TxtFind_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TxtFind.KeyUp
 
         Dim lObjUniLista As CUniListAllEw
