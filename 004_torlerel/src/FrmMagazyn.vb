@@ -96,6 +96,8 @@ Public NotInheritable Class frmMagazyn
     Private WithEvents fPlanKont As frmPlanKont
 
     Private Sub BtKonto_Click(sender As Object, e As EventArgs) Handles BtKonto.Click
+        fPlanKontKontoVatNaliczony = Nothing
+        fPlanKontRozlZakupu = Nothing
         fPlanKont = ObjApp.FrmPlanKont
         fPlanKont.Show()
         fPlanKont.PVSetFocus()
@@ -131,6 +133,8 @@ Public NotInheritable Class frmMagazyn
     Private WithEvents fPlanKontKontoVatNaliczony As frmPlanKont
 
     Private Sub BtNrKontaVatNaliczony_Click(sender As Object, e As EventArgs) Handles BtNrKontaVatNaliczony.Click
+        fPlanKont = Nothing
+        fPlanKontRozlZakupu = Nothing
         fPlanKontKontoVatNaliczony = ObjApp.FrmPlanKont
         fPlanKontKontoVatNaliczony.Show()
         fPlanKontKontoVatNaliczony.PVSetFocus()
@@ -191,6 +195,8 @@ Public NotInheritable Class frmMagazyn
     End Sub
 
     Private Sub BtNrKontaRozlZakupu_Click(sender As Object, e As EventArgs) Handles BtNrKontaRozlZakupu.Click
+        fPlanKont = Nothing
+        fPlanKontKontoVatNaliczony = Nothing
         fPlanKontRozlZakupu = ObjApp.FrmPlanKont
         fPlanKontRozlZakupu.Show()
         fPlanKontRozlZakupu.PVSetFocus()
