@@ -7,7 +7,8 @@ Public Class FrmSchematKsSTAuto
 
     ''' <summary>
     ''' Each account role has its own picker field, so the OK event lands in the handler that sets
-    ''' the matching property on the scheme.
+    ''' the matching property on the scheme. All take the one shared ObjApp.FrmPlanKont, so a pick
+    ''' button unhooks the other fields first.
     ''' </summary>
     Private WithEvents fPlanKontNrKontaRozlZakupu As frmPlanKont
     Private WithEvents fPlanKontNrKontaST As frmPlanKont
@@ -182,6 +183,7 @@ Public Class FrmSchematKsSTAuto
 
     Protected Overrides Function PVButtonClick(ByVal lStrTag As String) As CRet
 
+        If lStrTag.StartsWith("NRKONTA") Then ClearPlanKont()
         With CType(Item, CSchematKsST)
             Select Case lStrTag
 
@@ -276,6 +278,18 @@ Public Class FrmSchematKsSTAuto
         ' result is what this method returns.
         Return MyBase.PVButtonClick(lStrTag)
     End Function
+
+    Private Sub ClearPlanKont()
+        fPlanKontNrKontaRozlZakupu = Nothing
+        fPlanKontNrKontaST = Nothing
+        fPlanKontNrKontaSTWBudowie = Nothing
+        fPlanKontNrKontaUmorzenia = Nothing
+        fPlanKontNrKontaKoszty4XX = Nothing
+        fPlanKontNrKontaKoszty490 = Nothing
+        fPlanKontNrKontaKoszty5XX = Nothing
+        fPlanKontNrKontaPozPrzychOper = Nothing
+        fPlanKontNrKontaPozKosztyOper = Nothing
+    End Sub
 
     Private Sub fPlanKontNrKontaRozlZakupu_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontNrKontaRozlZakupu.PVFormEvent
 
