@@ -179,12 +179,14 @@ Public NotInheritable Class FrmWzorzecDokKsef
         Select Case lStrTag
 
             Case "NRKONTA2XX"
+                fPlanKontNrKonta4XX = Nothing
                 fPlanKontNrKonta2XX = ObjApp.FrmPlanKont
                 fPlanKontNrKonta2XX.Show()
                 fPlanKontNrKonta2XX.PVSetFocus()
 
             Case "NRKONTA4XX"
 
+                fPlanKontNrKonta2XX = Nothing
                 fPlanKontNrKonta4XX = ObjApp.FrmPlanKont
                 fPlanKontNrKonta4XX.Show()
                 fPlanKontNrKonta4XX.PVSetFocus()
