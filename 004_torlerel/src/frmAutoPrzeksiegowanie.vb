@@ -75,12 +75,14 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
             Case "BTKONTOSRC"
 
+                fPlanKontDest = Nothing
                 fPlanKontSrc = ObjApp.FrmPlanKont
                 fPlanKontSrc.Show()
                 fPlanKontSrc.PVSetFocus()
 
             Case "BTKONTODEST"
 
+                fPlanKontSrc = Nothing
                 fPlanKontDest = ObjApp.FrmPlanKont
                 fPlanKontDest.Show()
                 fPlanKontDest.PVSetFocus()
