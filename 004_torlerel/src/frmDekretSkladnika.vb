@@ -143,18 +143,24 @@ Public NotInheritable Class frmDekretSkladnika
                 ' Each field keeps at most one chart window open. The reference is cleared on that
                 ' window's CLOSE event, and only then will the button open a new one.
                 If IsNothing(fPlanKontWn) Then
+                    fPlanKontMaNetto = Nothing
+                    fPlanKontMaVat = Nothing
                     fPlanKontWn = ObjApp.FrmPlanKont
                     fPlanKontWn.Show()
                     fPlanKontWn.PVSetFocus()
                 End If
             Case "BTKONTOMANETTO"
                 If IsNothing(fPlanKontMaNetto) Then
+                    fPlanKontWn = Nothing
+                    fPlanKontMaVat = Nothing
                     fPlanKontMaNetto = ObjApp.FrmPlanKont
                     fPlanKontMaNetto.Show()
                     fPlanKontMaNetto.PVSetFocus()
                 End If
             Case "BTKONTOMAVAT"
                 If IsNothing(fPlanKontMaVat) Then
+                    fPlanKontWn = Nothing
+                    fPlanKontMaNetto = Nothing
                     fPlanKontMaVat = ObjApp.FrmPlanKont
                     fPlanKontMaVat.Show()
                     fPlanKontMaVat.PVSetFocus()
