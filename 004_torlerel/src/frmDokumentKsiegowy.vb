@@ -540,12 +540,14 @@ Public NotInheritable Class frmDokumentKsiegowy
         ' fPlanKontPrzeksR_PVFormEvent or fPlanKontPrzeksM_PVFormEvent.
         If lObjRejestr.Rola = CRejestrDokumentow.eRole.PrzeksiegowaniaRoczne Then
 
+            fPlanKontPrzeksM = Nothing
             fPlanKontPrzeksR = ObjApp.FrmPlanKont
             fPlanKontPrzeksR.Show()
             fPlanKontPrzeksR.PVSetFocus()
 
         ElseIf lObjRejestr.Rola = CRejestrDokumentow.eRole.PrzeksiegowaniaMiesieczne Then
 
+            fPlanKontPrzeksR = Nothing
             fPlanKontPrzeksM = ObjApp.FrmPlanKont
             fPlanKontPrzeksM.Show()
             fPlanKontPrzeksM.PVSetFocus()
