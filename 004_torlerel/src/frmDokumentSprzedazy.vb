@@ -667,6 +667,7 @@ Public NotInheritable Class frmDokumentSprzedazy
         ' Only one dictionary window per party. The reference is cleared by the form's close
         ' event, which allows a new one to open.
         If IsNothing(fPozycjeSlownikowKontrahent) Then
+            fPozycjeSlownikowOdbiorca = Nothing
             fPozycjeSlownikowKontrahent = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
             fPozycjeSlownikowKontrahent.Show()
             fPozycjeSlownikowKontrahent.PVSetFocus()
@@ -708,6 +709,7 @@ Public NotInheritable Class frmDokumentSprzedazy
 
     Private Sub BtOdbiorca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOdbiorca.Click
         If IsNothing(fPozycjeSlownikowOdbiorca) Then
+            fPozycjeSlownikowKontrahent = Nothing
             fPozycjeSlownikowOdbiorca = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
             fPozycjeSlownikowOdbiorca.Show()
             fPozycjeSlownikowOdbiorca.PVSetFocus()
