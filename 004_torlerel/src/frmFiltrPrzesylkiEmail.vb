@@ -202,11 +202,13 @@ Public NotInheritable Class frmFiltrPrzesylkiEmail
 
         Select Case lStrTag
             Case "BTPOZYCJASLOWNIKA"
+                fPozycjeSlownikowEmail = Nothing
                 fPozycjeSlownikow = ObjApp.fPozycjeSlownikaEmail
                 fPozycjeSlownikow.Show()
                 fPozycjeSlownikow.Focus()
 
             Case "BTEMAIL"
+                fPozycjeSlownikow = Nothing
                 fPozycjeSlownikowEmail = ObjApp.fPozycjeSlownikaEmail
                 fPozycjeSlownikowEmail.Show()
                 fPozycjeSlownikowEmail.Focus()
