@@ -221,6 +221,7 @@ Public Class frmFiltrZasoby
                 ' At most one picker window per field; the reference is cleared on
                 ' FORM_EVENT_CLOSE so the next click opens a new one.
                 If IsNothing(fPlatnicy) Then
+                    fWlasciciele = Nothing
                     fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fPlatnicy.Show()
                     fPlatnicy.PVSetFocus()
@@ -229,6 +230,7 @@ Public Class frmFiltrZasoby
             Case "WLASCICIEL"
 
                 If IsNothing(fWlasciciele) Then
+                    fPlatnicy = Nothing
                     fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fWlasciciele.Show()
                     fWlasciciele.PVSetFocus()
