@@ -291,6 +291,7 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
 
             Case "PLATNIK"
                 If IsNothing(fPlatnicy) Then
+                    fWlasciciele = Nothing
                     fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fPlatnicy.Show()
                     Me.fPlatnicy.PVSetFocus()
@@ -298,6 +299,7 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
 
             Case "WLASCICIEL"
                 If IsNothing(fWlasciciele) Then
+                    fPlatnicy = Nothing
                     fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fWlasciciele.Show()
                     Me.fWlasciciele.PVSetFocus()
