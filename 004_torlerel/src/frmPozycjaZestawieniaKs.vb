@@ -84,12 +84,14 @@ Public Class frmPozycjaZestawieniaKs
         ' Only one picker of each kind can be open at a time. The field is reset to Nothing when
         ' the picker sends its CLOSE event.
         If IsNothing(fPlanKontKonto) Then
+          fPlanKontKonta = Nothing
           fPlanKontKonto = ObjApp.FrmPlanKont
           fPlanKontKonto.Show()
           fPlanKontKonto.PVSetFocus()
         End If
       Case "NEWKONTA"
         If IsNothing(fPlanKontKonta) Then
+          fPlanKontKonto = Nothing
           fPlanKontKonta = ObjApp.FrmPlanKont
           fPlanKontKonta.Show()
           fPlanKontKonta.PVSetFocus()
