@@ -161,6 +161,8 @@ Public NotInheritable Class frmStawkaVat
         ' An open picker is reused. Its reference is cleared on its close event, so the next click
         ' takes a fresh form from ObjApp.FrmPlanKont.
         If IsNothing(fPlanKontVatNalezny) = True Then
+            fPlanKontVatNaleznyTerminPlatnosci = Nothing
+            fPlanKontVatNaliczony = Nothing
             fPlanKontVatNalezny = ObjApp.FrmPlanKont
             fPlanKontVatNalezny.Show()
             fPlanKontVatNalezny.PVSetFocus()
@@ -176,6 +178,8 @@ Public NotInheritable Class frmStawkaVat
                                            Handles BtVatTerminPlatnosci.Click
 
         If IsNothing(fPlanKontVatNaleznyTerminPlatnosci) = True Then
+            fPlanKontVatNalezny = Nothing
+            fPlanKontVatNaliczony = Nothing
             fPlanKontVatNaleznyTerminPlatnosci = ObjApp.FrmPlanKont
             fPlanKontVatNaleznyTerminPlatnosci.Show()
             fPlanKontVatNaleznyTerminPlatnosci.PVSetFocus()
@@ -191,6 +195,8 @@ Public NotInheritable Class frmStawkaVat
                                           Handles BtKontoVatNaliczony.Click
 
         If IsNothing(fPlanKontVatNaliczony) = True Then
+            fPlanKontVatNalezny = Nothing
+            fPlanKontVatNaleznyTerminPlatnosci = Nothing
             fPlanKontVatNaliczony = ObjApp.FrmPlanKont
             fPlanKontVatNaliczony.Show()
             fPlanKontVatNaliczony.PVSetFocus()
