@@ -87,7 +87,7 @@ Public NotInheritable Class frmMagazyn
         If Trim(TxtNazwa.Text) = "" Then flgValid = False
         If Trim(TxtSymbol.Text) = "" Then flgValid = False
         ' The order must be numeric. The box accepts at most 3 characters.
-        If Not IsNumeric(TxtSort.Text) Then flgValid = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then flgValid = False
 
         PVValidateForm = New CRet(flgValid)
 
