@@ -40,7 +40,7 @@ Public NotInheritable Class FrmMetodaAmortyzacjiST
             'Walidacja pól tekstowych
             If Trim(Me.TxtNazwa.Text) = "" Then lblnOk = False
             ' Sort must be numeric here because PVFillObject converts it with CInt.
-            If Not IsNumeric(Me.TxtSort.Text) Then lblnOk = False
+            If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then lblnOk = False
             ' A role must be selected, since PVFillObject casts SelectedItem to CListItem.
             If IsNothing(Me.CboRola.SelectedItem) Then lblnOk = False
 
