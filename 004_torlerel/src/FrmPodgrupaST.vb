@@ -65,8 +65,9 @@ Public NotInheritable Class FrmPodgrupaST
             lBValidate = False
         End If
 
-        ' Any text IsNumeric accepts passes, such as "-1" within the three-character limit.
-        If Not IsNumeric(TxtSort.Text) Then
+        ' Any text IsNumeric accepts within the Integer range passes, such as "-1" within the
+        ' three-character limit.
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             lBValidate = False
         End If
 
