@@ -47,7 +47,7 @@ Public NotInheritable Class frmPozycjaWzorcaDokKsef
         lOK = True
 
         If Trim(TxtNazwa.Text) = "" Then lOK = False
-        If Not IsNumeric(TxtSort.Text) Then lOK = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lOK = False
 
         PVValidateForm = New CRet(lOK)
     End Function
