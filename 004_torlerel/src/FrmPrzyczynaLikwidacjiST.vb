@@ -35,7 +35,7 @@ Public NotInheritable Class FrmPrzyczynaLikwidacjiST
 
         ' A name made only of spaces counts as empty.
         If Trim(Me.TxtNazwa.Text) = "" Then bRet = False
-        If Not IsNumeric(Me.TxtSort.Text) Then bRet = False
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then bRet = False
         If IsNothing(Me.CboRola.SelectedItem) Then bRet = False
 
         Return New CRet(bRet)
