@@ -131,7 +131,7 @@ Public NotInheritable Class FrmRodzajDokumentuST
 
         If Trim(Me.TxtSymbol.Text) = "" Then _Ret = False
         If Trim(Me.TxtNazwa.Text) = "" Then _Ret = False
-        If Not IsNumeric(Me.TxtSort.Text) Then _Ret = False
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then _Ret = False
 
         If IsNothing(Me.CboRola.SelectedItem) Then _Ret = False
 
