@@ -46,7 +46,7 @@ Public NotInheritable Class FrmSposobNabyciaST
         End If
 
         ' Sort is stored as the typed text, so a non-numeric value must block saving here.
-        If Not IsNumeric(TxtSort.Text) Then
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             lBRet = False
         End If
 
