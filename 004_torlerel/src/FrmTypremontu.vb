@@ -38,7 +38,7 @@ Public NotInheritable Class frmTypRemontu
         If Trim(TxtNazwa.Text) = "" Then
             bRet = False
         End If
-        If Not IsNumeric(TxtSort.Text) Then
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             bRet = False
         End If
         Return New CRet(bRet)
