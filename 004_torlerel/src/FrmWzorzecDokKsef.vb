@@ -151,7 +151,7 @@ Public NotInheritable Class FrmWzorzecDokKsef
 
         If Trim(TxtNazwa.Text) = "" Then
             Return New CRet(False)
-        ElseIf Not IsNumeric(TxtSort.Text) Then
+        ElseIf Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             Return New CRet(False)
         End If
 
