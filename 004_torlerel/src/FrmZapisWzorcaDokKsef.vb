@@ -87,7 +87,7 @@ Public NotInheritable Class FrmZapisWzorcaDokKsef
 
         Dim lBResult As Boolean = True
 
-        If Not IsNumeric(TxtSort.Text) Then lBResult = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lBResult = False
         If IsNothing(CboStrona.SelectedItem) Then lBResult = False
         If IsNothing(CboTypFiltra.SelectedItem) Then Return New CRet(False)
         ' A nonzero filter type requires filter text; type 0 means no filter.
