@@ -136,7 +136,7 @@ Public NotInheritable Class frmBudynek
 
         ' Blank text fails IsNumeric, so empty numeric fields block saving. The handover date,
         ' plot and land-register numbers are not checked.
-        If Not IsNumeric(Me.TxtSort.Text) Then
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             lIsValid = False
         End If
 
