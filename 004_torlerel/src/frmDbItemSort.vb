@@ -28,7 +28,7 @@ Public Class frmDbItemSort
         Dim Ret As Boolean = True
         If Trim(TxtNazwa.Text) = "" Then Ret = False
         ' An empty or non-numeric order blocks confirming. The box takes at most three characters.
-        If Not IsNumeric(TxtSort.Text) Then Ret = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then Ret = False
         Return New CRet(Ret)
     End Function
 
