@@ -36,7 +36,7 @@ Public NotInheritable Class frmFolderPrzesylekEmail
         If (Trim(TxtNazwa.Text) = "") Then result = False
         If IsNothing(CboKontekst.SelectedItem) Then result = False
         ' Sort must parse as a number, so an empty box fails.
-        If Not IsNumeric(TxtSort.Text) Then result = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then result = False
 
 
         Return New CRet(result)
