@@ -36,7 +36,7 @@ Public NotInheritable Class frmGrupaTowarow
         Dim bRes As Boolean = True
         ' A name made only of spaces counts as empty.
         If Trim(TxtNazwa.Text) = "" Then bRes = False
-        If Not IsNumeric(TxtSort.Text) Then bRes = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then bRes = False
         Return New CRet(bRes)
     End Function
 End Class
