@@ -61,8 +61,8 @@ Public NotInheritable Class frmHelpArticle
     Protected Overrides Function PVValidateForm() As CRet
         Dim lResult As Boolean = True
 
-        ' TxtSort allows at most 3 characters, so a valid sort value is at most "999".
-        If IsNumeric(Me.TxtSort.Text) = False Then
+        ' TxtSort allows at most 3 characters, yet exponent notation such as "9e9" exceeds Integer.
+        If IsNumeric(Me.TxtSort.Text) = False OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             lResult = False
         End If
 
