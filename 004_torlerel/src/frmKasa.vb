@@ -52,7 +52,7 @@ Public NotInheritable Class frmKasa
         lBOk = True
         If Trim(TxtNazwa.Text) = "" Then lBOk = False
         If Trim(TxtSymbol.Text) = "" Then lBOk = False
-        If Not IsNumeric(TxtSort.Text) Then lBOk = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lBOk = False
 
         If IsNothing(CboUser.SelectedItem) Then lBOk = False
         If IsNothing(CboRejestrDokumentow.SelectedItem) Then lBOk = False
