@@ -64,7 +64,7 @@ Public NotInheritable Class frmPozycjaWzorcaKs
             lbValid = False
         End If
 
-        If Not IsNumeric(Me.TxtSort.Text) Then
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             lbValid = False
         End If
 
