@@ -49,7 +49,7 @@ Public NotInheritable Class frmSekcjaSprFinPoza
 
         ' OK and Save stay off until the title is non-blank and the order is numeric.
         If Trim(TxtNazwa.Text) = "" Then lFValid = False
-        If Not IsNumeric(TxtSort.Text) Then lFValid = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then lFValid = False
 
         PVValidateForm = New CRet(lFValid)
     End Function
