@@ -110,7 +110,7 @@ Public NotInheritable Class frmSkladnik
         TmpResult = True
 
         If Trim(TxtNazwa.Text) = "" Then TmpResult = False
-        If IsNumeric(TxtSort.Text) = False Then TmpResult = False
+        If IsNumeric(TxtSort.Text) = False OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then TmpResult = False
         If PVIsDecimal(TxtIlosc.Text) = False Then TmpResult = False
         If PVIsDecimal(TxtCenaNetto.Text) = False Then TmpResult = False
         If PVIsDecimal(TxtCenaBrutto.Text) = False Then TmpResult = False
