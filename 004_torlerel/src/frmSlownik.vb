@@ -64,7 +64,7 @@ Public NotInheritable Class frmSlownik
             res = False
         End If
 
-        If Not IsNumeric(Me.TxtSort.Text) Then
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             res = False
         End If
 
