@@ -117,7 +117,7 @@ Public NotInheritable Class frmTypDokumentuKasowego
     If Trim(TxtSymbol.Text()) = "" Then
       lResult = False
     End If
-    If Not IsNumeric(TxtSort.Text()) Then
+    If Not IsNumeric(TxtSort.Text()) OrElse Math.Abs(CDbl(TxtSort.Text())) > Integer.MaxValue Then
       lResult = False
     End If
     Return New CRet(lResult)
