@@ -44,7 +44,7 @@ Public NotInheritable Class frmWzorzecDokumentuKasowego
         If Trim(Me.TxtNazwa.Text) = "" Then lBIsFormValid = False
         If Trim(Me.TxtNrKontaOd.Text) = "" Then lBIsFormValid = False
         If Trim(Me.TxtNrKontaDo.Text) = "" Then lBIsFormValid = False
-        If Not PVIsDecimal(Me.TxtSort.Text) Then lBIsFormValid = False
+        If Not PVIsDecimal(Me.TxtSort.Text) OrElse Math.Abs(PVToDecimal(Me.TxtSort.Text, 0)) > Integer.MaxValue Then lBIsFormValid = False
         Return New CRet(lBIsFormValid)
 
     End Function
