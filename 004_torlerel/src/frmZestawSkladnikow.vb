@@ -38,7 +38,7 @@ Partial Public NotInheritable Class frmZestawSkladnikow
             lBResult = False
         End If
 
-        If Not IsNumeric(TxtSort.Text) Then
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             lBResult = False
         End If
 
