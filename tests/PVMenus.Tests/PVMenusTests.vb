@@ -69,4 +69,23 @@ Public Class PVMenusTests
         menu.MenuItems(1).PerformClick()
         Assert.Equal("B", clicked)
     End Sub
+
+    <Fact>
+    Public Sub CheckedItemIsDrawnWithItsTextOnly()
+        Dim item As New CMenuItem("Dodaj")
+        NewMenu().PVMenuItems.AddRange({item})
+        Dim draw = Function(state As DrawItemState)
+                       Dim bmp As New Bitmap(150, 20)
+                       Using g = Graphics.FromImage(bmp)
+                           Raise(item, "OnDrawItem", New DrawItemEventArgs(g, SystemInformation.MenuFont, New Rectangle(0, 0, 150, 20), 0, state, Color.Black, Color.White))
+                       End Using
+                       Return bmp
+                   End Function
+        ' Checked falls to Case Else, Selected has its own case; both fill and write the text alike.
+        Using checkedBmp = draw(DrawItemState.Checked), selectedBmp = draw(DrawItemState.Selected)
+            Dim differing = From x In Enumerable.Range(0, 150), y In Enumerable.Range(0, 20)
+                            Where checkedBmp.GetPixel(x, y) <> selectedBmp.GetPixel(x, y)
+            Assert.Empty(differing)
+        End Using
+    End Sub
 End Class

@@ -316,4 +316,277 @@ Public Class FormsNewTests
         End Try
     End Sub
 
+    ''' <summary>With nothing to report only the placeholder row shows; Copy on it must not fail.</summary>
+    <Fact>
+    Public Sub InfoList_CopyWithNoItemsDoesNotFail()
+        Dim lFrm As New frmInfoList
+        lFrm.Item = New Collection
+        lFrm.Show()
+        Try
+            Assert.Equal(1, lFrm.ListV.SelectedItems.Count)
+            lFrm.CtxMnuStCopy.PerformClick()
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>Delete on the unit's documents takes out every selected document, not only the first.</summary>
+    <Fact>
+    Public Sub LokalTech_DeleteRemovesEverySelectedDocument()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        ObjApp.CurrentUser.Config.Okres = New COkres
+        Dim lLokal As New CLokal(New CBudynek)
+        For Each lStr As String In {"A", "B", "C"}
+            lLokal.DokumentyZewnetrzne.Add(New CDokumentZewnetrzny(lLokal) With {.Nazwa = lStr})
+        Next
+        Dim lFrm As New frmLokalTech
+        Try
+            lFrm.Item = lLokal
+            lFrm.Show()
+            lFrm.Tab.SelectedTab = lFrm.TabDokumenty
+            lFrm.ListVDokumenty.Items(0).Selected = True
+            lFrm.ListVDokumenty.Items(2).Selected = True
+            Assert.Equal(2, lFrm.ListVDokumenty.SelectedItems.Count)
+            GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lFrm.TBarDokumenty, {New ToolBarButtonClickEventArgs(lFrm.TBarDokumentyBtDelete)})
+            Assert.Equal({"B"}, lLokal.DokumentyZewnetrzne.Cast(Of CDokumentZewnetrzny).Select(Function(d) d.Nazwa))
+        Finally
+            lFrm.Dispose()
+            ObjApp.CurrentUser.Config.Okres = Nothing
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Switching a transfer-export field from per-type constants to per-type formulas shows the
+    ''' stored formulas, so OK does not save the constants as formulas.
+    ''' </summary>
+    <Fact>
+    Public Sub PoleEkspPP_SwitchToFormulasKeepsTheStoredFormulas()
+        Dim lPole As New CPoleEkspPP(New CFormatEkspPP)
+        Dim lFrm As New frmPoleEkspPP
+
+        lPole.Nazwa = "Pole"
+        lPole.TypPola = CPoleEkspPP.eTypPola.Tekst
+        lPole.TypWartosci = CPoleEkspPP.eTypWartosci.StalaDlaTypuPrzelewu
+        lPole.StalaDlaTypuPrzelewu = "[1:S1][2:S2]"
+        lPole.FormulaDlaTypuPrzelewu = "[1:F1][2:F2]"
+        lFrm.Item = lPole
+        Dim lRes As DialogResult = RunDialog(lFrm, Sub()
+                                                        For Each lItm As CListItem In lFrm.CboTypWartosci.Items
+                                                            If lItm.Id = CPoleEkspPP.eTypWartosci.FormulaDlaTypuPrzelewu Then lFrm.CboTypWartosci.SelectedItem = lItm
+                                                        Next
+                                                        lFrm.BtOk.PerformClick()
+                                                    End Sub)
+
+        Assert.Equal(DialogResult.OK, lRes)
+        Assert.Equal(CPoleEkspPP.eTypWartosci.FormulaDlaTypuPrzelewu, lPole.TypWartosci)
+        Assert.Equal("[1:F1][2:F2]", lPole.FormulaDlaTypuPrzelewu)
+        Assert.Equal("[1:S1][2:S2]", lPole.StalaDlaTypuPrzelewu)
+    End Sub
+
+    ''' <summary>A current meter reading below zero keeps OK off, even one that rounds to 0,00.</summary>
+    <Fact>
+    Public Sub PozycjaOdczytu_RefusesASlightlyNegativeReading()
+        Dim lPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("pl-PL")
+        Dim lPoz As New COdczyt.CPozycjaOdczytu(New COdczyt)
+        lPoz.Lokal = New CLokal
+        lPoz.Platnik = New CPozycjaSlownika
+        lPoz.Miernik = New CMiernik
+        Dim lFrm As New frmPozycjaOdczytu
+        Try
+            lFrm.Item = lPoz
+            lFrm.Show()
+            lFrm.TxtStanAkt.Text = "-0,004"
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtStanAkt.Text = "12,5"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+            Threading.Thread.CurrentThread.CurrentCulture = lPrevCulture
+        End Try
+    End Sub
+
+    ''' <summary>A blank sort order keeps OK off; saving it would fail in the Integer conversion.</summary>
+    <Fact>
+    Public Sub PozycjaRaportuRozliczenia_BlankSortKeepsOkOff()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New frmPozycjaRaportuRozliczenia
+        Try
+            lFrm.Item = New CPozycjaRaportuRozliczenia
+            lFrm.Show()
+            lFrm.CboKonto.Items.Add(New CListItem(1, "200 - Rozrachunki"))
+            lFrm.CboKonto.SelectedIndex = 0
+            lFrm.TxtNazwa.Text = "Saldo"
+            lFrm.TxtSort.Text = ""
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtSort.Text = "5"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>With no VAT type to pick for the register, the entry opens with OK off instead of failing.</summary>
+    <Fact>
+    Public Sub PozycjaDokumentuVatInne_WithoutAVatTypeOpensWithOkOff()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New frmPozycjaDokumentuVatInne
+        Try
+            ' A VAT document takes the logged-in user's period; a user logged in always has one.
+            ObjApp.CurrentUser.Config.Okres = New COkres
+            lFrm.Item = New CPozycjaDokumentuVat(New CDokumentVat)
+            lFrm.Show()
+            Assert.Equal(0, lFrm.CboTypVat.Items.Count)
+            Assert.False(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.CurrentUser.Config.Okres = Nothing
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>On an approved receipt the value of a manual-value line stays locked like its price.</summary>
+    <Fact>
+    Public Sub PozycjaDokumentuMagazynowegoPrzychod_ApprovedDocumentLocksTheValue()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New frmPozycjaDokumentuMagazynowegoPrzychod
+        Try
+            ObjApp.CurrentUser.Config.Okres = New COkres
+            Dim lDok As New CDokumentMagazynowy(ObjApp.Db)
+            lDok.RodzajDokumentu = New CRodzajDokumentuMagazynowego With {.RodzajDok = CRodzajDokumentuMagazynowego.eRodzajDok.P_PZ}
+            lDok.Zatwierdzony = CApp.YesNo.Yes
+            Dim lPoz As New CPozycjaDokumentuMagazynowego(lDok)
+            lPoz.TypWartosc = CPozycjaDokumentuMagazynowego.eTypWartosc.Reczna
+            lFrm.Item = lPoz
+            lFrm.Show()
+            Assert.False(lFrm.TxtCena.Enabled)
+            Assert.False(lFrm.TxtWartosc.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.CurrentUser.Config.Okres = Nothing
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>A virtual account needs the 26-digit main account number as well as its own 20 digits.</summary>
+    <Fact>
+    Public Sub RachunekBankowy_VirtualAccountNeedsTheMainNumber()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New frmRachunekBankowy
+        Try
+            lFrm.Item = New CRachunekBankowy(ObjApp.Db)
+            lFrm.Show()
+            lFrm.TxtNazwa.Text = "Rachunek wirtualny"
+            lFrm.TxtSort.Text = "1"
+            lFrm.ChkRachunkiWirt.Checked = True
+            lFrm.TxtNrRachunku.Text = "12345678901234567890"
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtNrRachunkuGl.Text = "12345678901234567890123456"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Both ends share one chart window: with the start picker still open, the end button takes it
+    ''' over, and a pick then fills the end only.
+    ''' </summary>
+    <Fact>
+    Public Sub PrintKartKontAll_APickFillsOnlyTheEndThatOpenedThePickerLast()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lItem As New CPrintKartKontAll
+        Dim lFrm As New frmPrintKartKontAll
+        Try
+            lFrm.Item = lItem
+            lFrm.Show()
+            lFrm.BtKontoOd.PerformClick()
+            lFrm.BtKontoDo.PerformClick()
+            Dim lKonto As New CKonto(ObjApp.Db) With {.Nr = 201}
+            GetType(frmBaseExplorer).GetMethod("OnPVFormEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ObjApp.FrmPlanKont, {ObjApp.FrmPlanKont, New CFormEvent(CFormEvent.FORM_EVENT.FORM_EVENT_OK, lKonto)})
+            Assert.Null(lItem.KontoOd)
+            Assert.Same(lKonto, lItem.KontoDo)
+        Finally
+            ObjApp.FrmPlanKont.Dispose()
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>The RZiS chooser opens on the stored variant and version and keeps them on OK.</summary>
+    <Fact>
+    Public Sub SFKrsWyborRZiS_KeepsTheStoredVariantAndVersion()
+        Dim lParams As New SFKrs_1_0.CSFKrsParams With {.WersjaRZiS = SFKrs_1_0.CSFKrsSprawozdanie.eWersjaRZiS.WersjaGo}
+        Dim lFrm As New frmSFKrsWyborRZiS
+        lFrm.Item = lParams
+        Assert.Equal(DialogResult.OK, RunDialog(lFrm, Sub() lFrm.BtOk.PerformClick()))
+        Assert.Equal(SFKrs_1_0.CSFKrsSprawozdanie.eWariantRZiS.Porownawczy, lParams.WariantRZiS)
+        Assert.Equal(SFKrs_1_0.CSFKrsSprawozdanie.eWersjaRZiS.WersjaGo, lParams.WersjaRZiS)
+
+        lParams = New SFKrs_1_0.CSFKrsParams With {.TypSprawozdania = SFKrs_1_0.CSFKrsSprawozdanie.eTypSprawozdania.SprFinJednostkaMikro}
+        lFrm = New frmSFKrsWyborRZiS
+        lFrm.Item = lParams
+        Assert.Equal(DialogResult.OK, RunDialog(lFrm, Sub() lFrm.BtOk.PerformClick()))
+        Assert.Equal(SFKrs_1_0.CSFKrsSprawozdanie.eWariantRZiS.Uniwersalny, lParams.WariantRZiS)
+    End Sub
+
+    ''' <summary>A Sort in exponent notation within the five-character limit keeps OK off; saving it would overflow in PVFillObject.</summary>
+    <Fact>
+    Public Sub SposobZaplaty_RefusesASortInExponentNotationPastTheIntegerRange()
+        Dim lFrm As New frmSposobZaplaty
+        lFrm.Item = New CSposobZaplaty
+        lFrm.Show()
+        Try
+            lFrm.TxtNazwa.Text = "Przelew"
+            lFrm.CboFormaPlatnosci.SelectedIndex = 6
+            lFrm.TxtSort.Text = "1e10"
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.TxtSort.Text = "10"
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>A separate date range that ends before it starts keeps OK off instead of being saved on the item.</summary>
+    <Fact>
+    Public Sub SkladnikRozliczeniaDodPoz_RefusesAReversedDateRange()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        ObjApp.CurrentUser.Config.Okres = New COkres
+        Dim lRozliczenie As New CRozliczenie With {.DataOd = New Date(2024, 1, 1), .DataDo = New Date(2024, 12, 31)}
+        ObjApp.CurrentUser.Config.Okres = Nothing
+        Dim lSkladnik As New CSkladnikRozliczenia(lRozliczenie) With {.DataOd = New Date(2024, 1, 1), .DataDo = New Date(2024, 12, 31)}
+        Dim lFrm As New frmSkladnikRozliczeniaDodPoz
+        Try
+            lFrm.Item = lSkladnik
+            lFrm.Show()
+            lFrm.CboStawkaVat.Items.Add(New CListItem(1, "23%"))
+            lFrm.CboStawkaVat.SelectedIndex = 0
+            lFrm.CboJm.Items.Add(New CListItem(1, "szt"))
+            lFrm.CboJm.SelectedIndex = 0
+            lFrm.RbIloscJm.Checked = True
+            lFrm.RbCenaWskazana.Checked = True
+            lFrm.TxtCena.Text = "10"
+            lFrm.ChkInnaDataOdDo.Checked = True
+            lFrm.DtDataOd.Value = New Date(2024, 6, 1)
+            lFrm.DtDataDo.Value = New Date(2024, 5, 1)
+            Assert.False(lFrm.BtOk.Enabled)
+            lFrm.DtDataDo.Value = New Date(2024, 7, 1)
+            Assert.True(lFrm.BtOk.Enabled)
+        Finally
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
 End Class

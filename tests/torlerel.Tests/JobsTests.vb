@@ -82,4 +82,30 @@ Public Class JobsTests
         Assert.True(lFrm.BtCreateDatabase.Enabled)
     End Sub
 
+    ''' <summary>Rodzaj dokumentu magazynowego: with the register box ticked, a type change that empties the kind keeps OK off.</summary>
+    <Fact>
+    Public Sub RodzajDokumentuMagazynowego_TypeChangeWithRegisterTickedKeepsOkOff()
+        Dim lFrm As New frmRodzajDokumentuMagazynowego
+        lFrm.Item = New CRodzajDokumentuMagazynowego(mvarApp.Db)
+        lFrm.Show()
+        lFrm.TxtSymbol.Text = "PZ"
+        lFrm.TxtNazwa.Text = "Przyjęcie"
+        lFrm.TxtSort.Text = "1"
+        lFrm.ChkRejestrdokumentow.Checked = True
+
+        lFrm.CboTyp.SelectedIndex = 1
+
+        Assert.Null(lFrm.CboRodzajDok.SelectedItem)
+        Assert.False(lFrm.BtOk.Enabled)
+    End Sub
+
+    ''' <summary>Kartoteka konta: a sum whose query fails (no server) is not shown as a zero balance.</summary>
+    <Fact>
+    Public Sub InfoKonta_FailedQueryIsNoZeroBalance()
+        Dim lOkres As New COkres With {.Rok = 2026, .Miesiac = 3}
+        Dim lInfo As New CInfoKonta(New CKonto(mvarApp.Db), lOkres, lOkres)
+
+        Assert.Throws(Of DataException)(Function() lInfo.Saldo())
+    End Sub
+
 End Class
