@@ -48,7 +48,7 @@ Public NotInheritable Class frmZapisWzorcaKs
     Protected Overrides Function PVValidateForm() As CRet
         Dim bResult As Boolean = True
 
-        If Not IsNumeric(TxtSort.Text) Then
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             bResult = False
         End If
         ' The ratio must lie between 0 and 2 inclusive; the check rounds to 4 places, as
