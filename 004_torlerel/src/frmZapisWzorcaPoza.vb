@@ -48,7 +48,7 @@ Public NotInheritable Class frmZapisWzorcaPoza
         Dim rslt As Boolean = True
 
 
-        If Not IsNumeric(Me.TxtSort.Text) Then rslt = False
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then rslt = False
 
         ' The ratio must be numeric and lie between 0 and 2 inclusive; OrElse skips the conversion
         ' when the text is not numeric.
