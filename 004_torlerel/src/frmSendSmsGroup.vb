@@ -101,6 +101,7 @@ Public NotInheritable Class frmSendSmsGroup
             lText = New RichTextBox()
             lText.Rtf = lObjT.Tresc
             TxtTrescSms.Text = Strings.Left(lText.Text, 160)
+            lText.Dispose()
             lText = Nothing
         End If
 
