@@ -192,6 +192,11 @@ Public NotInheritable Class FrmFiltrDokumentyST
   End Sub
 
 
+  Private Sub FrmFiltrDokumentyST_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' Detach from the shared form so its later picks do not reach this window.
+    FDostawcy = Nothing
+  End Sub
+
   Private Sub FDostawcy_PVFormEvent(sender As Object, e As CFormEvent) Handles FDostawcy.PVFormEvent
     Dim Item As CFiltrDokumentyST = Me.Item
     Select Case e.Event
