@@ -163,6 +163,12 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
     End Sub
 
+    Private Sub frmAutoPrzeksiegowanie_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontSrc = Nothing
+        fPlanKontDest = Nothing
+    End Sub
+
     Private Sub fPlanKontSrc_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontSrc.PVFormEvent
 
         Dim LObjX As CAutoPrzeksiegowanie = Item
