@@ -438,6 +438,11 @@ Public NotInheritable Class frmBudynek
         FillListVSkladniki()
     End Sub
 
+    Private Sub frmBudynek_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fSkladniki = Nothing
+    End Sub
+
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent
         Dim lObjBudynek As CBudynek = Item
         Dim lObjSkladnik As CSkladnik
