@@ -181,6 +181,13 @@ Public NotInheritable Class frmDekretSkladnika
         PVKlawisze()
     End Sub
 
+    Private Sub frmDekretSkladnika_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontWn = Nothing
+        fPlanKontMaNetto = Nothing
+        fPlanKontMaVat = Nothing
+    End Sub
+
     Private Sub fPlanKontWn_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKontWn.PVFormEvent
         Dim lObjDekretSkladnika As CDekretSkladnika
         lObjDekretSkladnika = Item
