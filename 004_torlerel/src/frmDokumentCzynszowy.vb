@@ -625,6 +625,9 @@ Public NotInheritable Class frmDokumentCzynszowy
     Private Sub frmDokumentCzynszowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Detach from the shared form so its later picks do not reach this window.
         fZasoby = Nothing
+        fSkladniki = Nothing
+        fZestawySkladnikow = Nothing
+        fOdbiorcy = Nothing
     End Sub
 
     Private Sub fZasoby_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fZasoby.PVFormEvent
