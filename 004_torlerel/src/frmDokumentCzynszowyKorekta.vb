@@ -263,6 +263,11 @@ Public Class frmDokumentCzynszowyKorekta
 
 #Region "Hanlers"
 
+    Private Sub frmDokumentCzynszowyKorekta_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fSkladniki = Nothing
+    End Sub
+
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fSkladniki.PVFormEvent
         Dim RTItem As CSkladnik = Nothing
         Dim Pozycja As CPozycjaDokumentuCzynszowego = Nothing
