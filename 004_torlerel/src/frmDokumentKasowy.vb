@@ -349,6 +349,11 @@ Public NotInheritable Class frmDokumentKasowy
         End Select
     End Sub
 
+    Private Sub frmDokumentKasowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontOdDo = Nothing
+    End Sub
+
     ''' <summary>
     ''' Reacts to the account chooser. On OK, the chosen account becomes the document account, and
     ''' lines are appended to Pozycje, which is not cleared first.
