@@ -1680,6 +1680,12 @@ Public NotInheritable Class frmDokumentKsiegowy
 
     End Sub
 
+    Private Sub frmDokumentKsiegowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontPrzeksR = Nothing
+        fPlanKontPrzeksM = Nothing
+    End Sub
+
     Private Sub fPlanKontPrzeksR_PVFormEvent(ByVal sender As System.Object, ByVal e As torlerel.CFormEvent) Handles fPlanKontPrzeksR.PVFormEvent
 
         Dim lObjDokumentKsiegowy As CDokumentKsiegowy = Item
