@@ -879,6 +879,12 @@ Public NotInheritable Class frmDokumentMagazynowy
                 End If
         End Select
     End Sub
+    Private Sub frmDokumentMagazynowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikow = Nothing
+        fTowaryList = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As Object, ByVal e As PVDatabase.CFormEvent) Handles fPozycjeSlownikow.PVFormEvent
         Dim lObjDokument As CDokumentMagazynowy = CType(Item, CDokumentMagazynowy)
 
