@@ -323,6 +323,11 @@ Public Class frmDokumentPozaPrzychZak
 		fKontaPoza.PVSetFocus()
 	End Sub
 
+	Private Sub frmDokumentPozaPrzychZak_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+		' Detach from the shared form so its later picks do not reach this window.
+		fKontaPoza = Nothing
+	End Sub
+
 	Private Sub fKontaPoza_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fKontaPoza.PVFormEvent
 		Dim lObjKonto As CKontoPozaksiegowe
 		Dim lObjZapis As CZapisPozaksiegowy
