@@ -260,6 +260,11 @@ Public Class frmDokumentPozaWb
     fKontaPoza.Show()
     fKontaPoza.PVSetFocus()
   End Sub
+  Private Sub frmDokumentPozaWb_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' Detach from the shared form so its later picks do not reach this window.
+    fKontaPoza = Nothing
+  End Sub
+
   Private Sub fKontaPoza_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) Handles fKontaPoza.PVFormEvent
     Dim lObjKontoP As CKontoPozaksiegowe
     Dim lObjDok As CDokumentPozaksiegowy = Item
