@@ -675,6 +675,13 @@ Public NotInheritable Class frmDokumentSprzedazy
     End Sub
 
 
+    Private Sub frmDokumentSprzedazy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikowKontrahent = Nothing
+        fPozycjeSlownikowOdbiorca = Nothing
+        fTowaryList = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikowKontrahent_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) Handles fPozycjeSlownikowKontrahent.PVFormEvent
         Dim lObjDokSprz As CDokumentSprzedazy = DirectCast(Item, CDokumentSprzedazy)
 
