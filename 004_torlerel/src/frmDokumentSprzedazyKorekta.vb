@@ -421,6 +421,11 @@ Public NotInheritable Class frmDokumentSprzedazyKorekta
     End Sub
 
 
+    Private Sub frmDokumentSprzedazyKorekta_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fTowary = Nothing
+    End Sub
+
     Private Sub fTowary_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fTowary.PVFormEvent
         Dim lVDok As CDokumentSprzedazy = Item
         Dim lVTowar As CTowar = Nothing
