@@ -29,6 +29,8 @@ Public NotInheritable Class frmDokumentVat
         RemoveHandler CtxMnuPozycjeDelete.Click, AddressOf Ctx_Click
         RemoveHandler CtxMnuSumyStawki.Click, AddressOf Ctx_Click
         RemoveHandler CtxMnuSumyTypy.Click, AddressOf Ctx_Click
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
     End Sub
 
     ''' <summary>
