@@ -160,6 +160,12 @@ Public NotInheritable Class frmEmail
 
     End Sub
 
+    Private Sub frmEmail_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikaCC = Nothing
+        fPozycjeSlownikaTo = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikaCC_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fPozycjeSlownikaCC.PVFormEvent
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
