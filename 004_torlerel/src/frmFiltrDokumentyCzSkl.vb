@@ -148,6 +148,12 @@ Public Class frmFiltrDokumentyCzSkl
     End Select
   End Sub
   '------------------------------------------------------------------------------------------------------
+  Private Sub frmFiltrDokumentyCzSkl_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' Detach from the shared form so its later picks do not reach this window.
+    fSkladniki = Nothing
+    fZestawySkladnikow = Nothing
+  End Sub
+
   Private WithEvents fSkladniki As torlerel.frmSkladniki
   Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent
     Dim a_Filtr As CFiltrDokumentyCzSkl = DirectCast(Me.Item, CFiltrDokumentyCzSkl)
