@@ -244,12 +244,14 @@ Public Class frmFiltrDokumentyCzynszowe
             End If
          Case "PLATNIK"
             If IsNothing(Me.fPlatnicy) Then
+               Me.fWlasciciele = Nothing
                Me.fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                Me.fPlatnicy.Show()
                Me.fPlatnicy.PVSetFocus()
             End If
          Case "WLASCICIEL"
             If IsNothing(Me.fWlasciciele) Then
+               Me.fPlatnicy = Nothing
                Me.fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                Me.fWlasciciele.Show()
                Me.fWlasciciele.PVSetFocus()
@@ -262,6 +264,8 @@ Public Class frmFiltrDokumentyCzynszowe
    Private Sub frmFiltrDokumentyCzynszowe_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
       ' Detach from the shared form so its later picks do not reach this window.
       fLokale = Nothing
+      fPlatnicy = Nothing
+      fWlasciciele = Nothing
    End Sub
 
    Private Sub fLokale_PVFormEvent(sender As System.Windows.Forms.Form, e As CFormEvent) Handles fLokale.PVFormEvent
