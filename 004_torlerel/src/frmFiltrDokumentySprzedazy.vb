@@ -32,6 +32,8 @@ Public Class frmFiltrDokumentySprzedazy
         RemoveHandler ChkStatusDokumentu.CheckedChanged, AddressOf Chk_CheckedChanged
         RemoveHandler ChkOwner.CheckedChanged, AddressOf Chk_CheckedChanged
         RemoveHandler ChkKontrahent.CheckedChanged, AddressOf Chk_CheckedChanged
+        ' Detach from the shared form so its later picks do not reach this window.
+        fKontrahenci = Nothing
     End Sub
 
     Protected Overrides Sub PVFillForm()
