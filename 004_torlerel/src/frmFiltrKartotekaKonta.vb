@@ -126,6 +126,11 @@ Public NotInheritable Class frmFiltrKartotekaKonta
 
 #Region " Obsluga zdarzen "
 
+    Private Sub frmFiltrKartotekaKonta_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKont.PVFormEvent
         Dim cFiltr As CFiltrKartotekaKonta = Item
 
