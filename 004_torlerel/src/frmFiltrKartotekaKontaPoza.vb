@@ -107,6 +107,11 @@ Public NotInheritable Class frmFiltrKartotekaKontaPoza
 
 #Region " // --- ZDARZENIE ON-CLICK ----------------------------------------- "
 
+    Private Sub frmFiltrKartotekaKontaPoza_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) _
     Handles fPlanKont.PVFormEvent
         With CType(Item, CFiltrKartotekaKontaPoza)
