@@ -211,6 +211,7 @@ Public NotInheritable Class frmFiltrObrotySalda
     End Sub
 
     Private Sub BtKontoOd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtKontoOd.Click
+        ClearPlanKont()
         fPlanKontOd = MdlMain.ObjApp.FrmPlanKont
         fPlanKontOd.Show()
         fPlanKontOd.PVSetFocus()
@@ -218,17 +219,30 @@ Public NotInheritable Class frmFiltrObrotySalda
 
 
     Private Sub BtKontoDo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtKontoDo.Click
+        ClearPlanKont()
         fPlanKontDo = MdlMain.ObjApp.FrmPlanKont
         fPlanKontDo.Show()
         fPlanKontDo.PVSetFocus()
     End Sub
 
     Private Sub BtKontoPattern_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtKontoPattern.Click
+        ClearPlanKont()
         fPlanKontPattern = MdlMain.ObjApp.FrmPlanKont
         fPlanKontPattern.Show()
         fPlanKontPattern.PVSetFocus()
     End Sub
 
+
+    Private Sub frmFiltrObrotySalda_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        ClearPlanKont()
+    End Sub
+
+    Private Sub ClearPlanKont()
+        fPlanKontOd = Nothing
+        fPlanKontDo = Nothing
+        fPlanKontPattern = Nothing
+    End Sub
 
     Private Sub fPlanKontOd_PVFormEvent(ByVal sender As Object, ByVal FormEvent As CFormEvent) Handles fPlanKontOd.PVFormEvent
         Dim Filtr As CFiltrObrotySalda = CType(Item, CFiltrObrotySalda)
