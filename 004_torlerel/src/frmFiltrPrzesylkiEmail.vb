@@ -219,6 +219,12 @@ Public NotInheritable Class frmFiltrPrzesylkiEmail
 
     End Sub
 
+    Private Sub frmFiltrPrzesylkiEmail_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikow = Nothing
+        fPozycjeSlownikowEmail = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fPozycjeSlownikow.PVFormEvent
 
         Dim mLCPozycjaSlownika As CPozycjaSlownika
