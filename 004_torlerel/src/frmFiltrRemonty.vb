@@ -42,6 +42,8 @@ Public Class frmFiltrRemonty
         RemoveHandler ChkFiltrWykonawca.CheckedChanged, AddressOf Chk_CheckedChanged
         RemoveHandler ChkFiltrStatus.CheckedChanged, AddressOf Chk_CheckedChanged
         RemoveHandler ChkFiltrNazwa.CheckedChanged, AddressOf Chk_CheckedChanged
+        ' Detach from the shared form so its later picks do not reach this window.
+        fWykonawcy = Nothing
     End Sub
 #End Region
 
