@@ -139,6 +139,11 @@ Public NotInheritable Class frmFiltrRozrachunkiKs
 
   End Function
 
+  Private Sub frmFiltrRozrachunkiKs_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    ' Detach from the shared form so its later picks do not reach this window.
+    fPlanKont = Nothing
+  End Sub
+
   '/*
   '/* fPlanKont_PVFormEvent()
   '/*
