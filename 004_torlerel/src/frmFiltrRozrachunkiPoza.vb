@@ -80,6 +80,11 @@ Partial Public NotInheritable Class frmFiltrRozrachunkiPoza
         Return New CRet(Ok)
     End Function
 
+    Private Sub frmFiltrRozrachunkiPoza_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) _
         Handles fPlanKont.PVFormEvent
         Dim Filtr As CFiltrRozrachunkiPoza = Item
