@@ -164,6 +164,11 @@ Public NotInheritable Class frmFiltrSprawy
         End Select
     End Sub
 
+    Private Sub frmFiltrSprawy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fKontrahenci = Nothing
+    End Sub
+
     Private Sub fKontrahenci_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fKontrahenci.PVFormEvent
         Dim obj As CFiltrSprawy = CType(Me.Item, CFiltrSprawy)
 
