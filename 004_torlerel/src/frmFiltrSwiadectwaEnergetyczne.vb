@@ -181,6 +181,11 @@ Public NotInheritable Class FrmFiltrSwiadectwaEnergetyczne
 
 #Region "Metody Form'y"
 
+    Private Sub FrmFiltrSwiadectwaEnergetyczne_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fZasobyTech = Nothing
+    End Sub
+
 #Region "ZasobyTech"
     Dim WithEvents fZasobyTech As frmZasobyTech
     Private Sub fZasobyTech_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fZasobyTech.PVFormEvent
