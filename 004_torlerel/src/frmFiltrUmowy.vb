@@ -158,6 +158,11 @@ Public Class frmFiltrUmowy
     End Sub
 
 
+    Private Sub frmFiltrUmowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fKontrahenci = Nothing
+    End Sub
+
     Private Sub fKontrahenci_PVFormEvent(sender As Object, e As CFormEvent) Handles fKontrahenci.PVFormEvent
 
         Dim f As CFiltrUmowy
