@@ -253,6 +253,12 @@ Public Class frmFiltrZasoby
 
     ' PRIVATE EVENTS
 
+    Private Sub frmFiltrZasoby_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlatnicy = Nothing
+        fWlasciciele = Nothing
+    End Sub
+
     Private Sub fPlatnicy_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlatnicy.PVFormEvent
 
         Dim ObjP As CFiltrZasoby
