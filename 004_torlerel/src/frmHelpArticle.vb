@@ -203,6 +203,11 @@ Public NotInheritable Class frmHelpArticle
 
 #Region "Form PVFormEvens handling"
 
+    Private Sub frmHelpArticle_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fHelpArticles = Nothing
+    End Sub
+
     Private Sub fHelpArticles_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fHelpArticles.PVFormEvent
         Dim lObjectSender As CHelpArticle
         Dim lObject As CHelpArticle
