@@ -94,6 +94,11 @@ Public NotInheritable Class frmHelpItem
         End With
     End Sub
 
+    Private Sub frmHelpItem_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fHelpArticles = Nothing
+    End Sub
+
     Private Sub fHelpArticles_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fHelpArticles.PVFormEvent
         With CType(Item, CHelpItem)
             Select Case e.Event
