@@ -16,6 +16,8 @@ Public NotInheritable Class frmKluczPodzialowyKosztow
     Private Sub frmKluczPodzialowyKosztow_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         RemoveHandler CtxMnuListVNew.Click, AddressOf CtxMnuListV_Click
         RemoveHandler CtxMnuListVDelete.Click, AddressOf CtxMnuListV_Click
+        ' Detach from the shared form so its later picks do not reach this window.
+        fSkladniki = Nothing
     End Sub
 
     Protected Overrides Sub PVFillForm()
