@@ -71,6 +71,11 @@ Public Class frmKontoZestawieniaKs
     End Function
 #End Region
 #Region " Private functions "
+    Private Sub frmKontoZestawieniaKs_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
+    End Sub
+
     ''' <summary>
     ''' The buttons are refreshed after either event, since the chosen account decides validity.
     ''' </summary>
