@@ -90,6 +90,11 @@ Public NotInheritable Class frmKwotaRaportuKs
         PVValidateForm = New CRet(bOk)
     End Function
 
+    Private Sub frmKwotaRaportuKs_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As System.Object, ByVal e As torlerel.CFormEvent) Handles fPlanKont.PVFormEvent
         Dim lItem As CBaseDbObject
 
