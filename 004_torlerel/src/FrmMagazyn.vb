@@ -103,6 +103,12 @@ Public NotInheritable Class frmMagazyn
         fPlanKont.PVSetFocus()
     End Sub
 
+    Private Sub frmMagazyn_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+        fPlanKontKontoVatNaliczony = Nothing
+        fPlanKontRozlZakupu = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKont.PVFormEvent
         Dim my As CMagazyn
         Dim nrKonta As CKonto
