@@ -140,6 +140,10 @@ Public NotInheritable Class FrmPrintTarczaEnergetyczna
         MyBase.PVButtonClick(lStrTag)
 
     End Sub
+    Private Sub FrmPrintTarczaEnergetyczna_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fSkladniki = Nothing
+    End Sub
+
     ''' <summary>
     ''' Nothing checks for duplicates, so the same component can be added twice.
     ''' </summary>
