@@ -291,6 +291,10 @@ Public Class FrmSchematKsSTAuto
         fPlanKontNrKontaPozKosztyOper = Nothing
     End Sub
 
+    Private Sub FrmSchematKsSTAuto_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ClearPlanKont()
+    End Sub
+
     Private Sub fPlanKontNrKontaRozlZakupu_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontNrKontaRozlZakupu.PVFormEvent
 
         With CType(Item, CSchematKsST)
