@@ -271,6 +271,11 @@ Public NotInheritable Class FrmWzorzecDokKsef
         End Select
     End Sub
 
+    Private Sub FrmWzorzecDokKsef_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontNrKonta2XX = Nothing
+        fPlanKontNrKonta4XX = Nothing
+    End Sub
+
     Private Sub fPlanKontNrKonta2XX_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontNrKonta2XX.PVFormEvent
 
         Select Case e.Event
