@@ -107,6 +107,10 @@ Public NotInheritable Class FrmZapisPozycjiSchematuKsST
     End Sub
 #End Region
 
+    Private Sub FrmZapisPozycjiSchematuKsST_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        FPlanKont = Nothing
+    End Sub
+
     Private Sub FPlanKontWn_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles FPlanKont.PVFormEvent
         Dim lObjZapisPozycjiSchematuKsST As CZapisPozycjiSchematuKsST = DirectCast(Item, CZapisPozycjiSchematuKsST)
         Select Case e.Event
