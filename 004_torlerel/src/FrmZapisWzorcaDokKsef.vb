@@ -162,6 +162,10 @@ Public NotInheritable Class FrmZapisWzorcaDokKsef
     End Sub
 
 
+    Private Sub FrmZapisWzorcaDokKsef_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKont.PVFormEvent
 
         Dim lObjItem As CZapisWzorcaDokKsef = Item
