@@ -319,6 +319,8 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
     Private Sub frmLokalPlatnikWlasciciel_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Detach from the shared form so its later picks do not reach this window.
         fLokale = Nothing
+        fPlatnicy = Nothing
+        fWlasciciele = Nothing
     End Sub
 
     Private Sub fLokale_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fLokale.PVFormEvent
