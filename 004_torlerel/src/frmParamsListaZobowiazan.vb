@@ -69,6 +69,10 @@ Public NotInheritable Class frmParamsListaZobowiazan
         fPlanKont.PVSetFocus()
     End Sub
 
+    Private Sub frmParamsListaZobowiazan_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKont.PVFormEvent
         Select Case e.Event
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
