@@ -146,6 +146,7 @@ Public NotInheritable Class frmPlatnikLokalu
 		' One picker per role at a time. The reference is cleared on CLOSE, which lets the button
 		' open a new one.
 		If IsNothing(Me.fPozycjeSlownikaPlatnik) Then
+			Me.fPozycjeSlownikaWlasciciel = Nothing
 			Me.fPozycjeSlownikaPlatnik = ObjApp.fPozycjeSlownika(CType(item.Parent, CLokal).Budynek.Slownik)
 			Me.fPozycjeSlownikaPlatnik.Show()
 			Me.fPozycjeSlownikaPlatnik.SetFocus()
@@ -156,6 +157,7 @@ Public NotInheritable Class frmPlatnikLokalu
 		Dim item As CPlatnikLokalu = CType(Me.Item, CPlatnikLokalu)
 
 		If IsNothing(Me.fPozycjeSlownikaWlasciciel) Then
+			Me.fPozycjeSlownikaPlatnik = Nothing
 			Me.fPozycjeSlownikaWlasciciel = ObjApp.fPozycjeSlownika(CType(item.Parent, CLokal).Budynek.Slownik)
 			Me.fPozycjeSlownikaWlasciciel.Show()
 			Me.fPozycjeSlownikaWlasciciel.SetFocus()
@@ -175,6 +177,13 @@ Public NotInheritable Class frmPlatnikLokalu
 				Me.fPozycjeSlownikow.PVSetFocus()
 			End If
 		End If
+	End Sub
+
+	Private Sub frmPlatnikLokalu_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+		fPozycjeSlownikaWlasciciel = Nothing
+		fPozycjeSlownikaPlatnik = Nothing
+		fPozycjeSlownikow = Nothing
+		fPlanKont = Nothing
 	End Sub
 
 	Private WithEvents fPozycjeSlownikaWlasciciel As frmPozycjeSlownika
