@@ -145,6 +145,11 @@ Public Class frmPozycjaZestawieniaKs
 
     PVKlawisze()
   End Sub
+  Private Sub frmPozycjaZestawieniaKs_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    fPlanKontKonto = Nothing
+    fPlanKontKonta = Nothing
+  End Sub
+
   Private Sub fPlanKontKonto_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontKonto.PVFormEvent
     Dim lObjPz As CPozycjaZestawieniaKs
     Dim lObjKonto As CKonto
