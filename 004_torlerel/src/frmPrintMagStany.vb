@@ -84,6 +84,10 @@ Public Class frmPrintMagStany
         fTowaryList.SetFocus()
     End Sub
 
+    Private Sub frmPrintMagStany_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fTowaryList = Nothing
+    End Sub
+
     Private Sub fTowaryList_PVFormEvent(sender As Form, e As CFormEvent) Handles fTowaryList.PVFormEvent
         Dim OItm As CPrintMagStany = CType(Item, CPrintMagStany)
         Dim OItem As CTowar = Nothing
