@@ -65,6 +65,10 @@ Public Class frmPrintPrzelew
         fPozycjeSlownikow.Show()
         fPozycjeSlownikow.PVSetFocus()
     End Sub
+    Private Sub frmPrintPrzelew_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPozycjeSlownikow = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) Handles fPozycjeSlownikow.PVFormEvent
         Dim LocItem As CPrintPrzelew = Me.Item
 
