@@ -79,6 +79,10 @@ Public Class frmPrintRozrachunkiKsNal
 
     Private WithEvents fPlanKont As frmPlanKont
 
+    Private Sub frmPrintRozrachunkiKsNal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKont.PVFormEvent
         Dim I As CPrintRozrachunkiKsNalZob
         I = Item
