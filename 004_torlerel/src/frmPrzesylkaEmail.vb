@@ -339,6 +339,10 @@ Public NotInheritable Class frmPrzesylkaEmail
 
     End Function
 
+    Private Sub frmPrzesylkaEmail_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPozycjeSlownikowEmail = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikowEmail_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fPozycjeSlownikowEmail.PVFormEvent
         Dim lObjPrzesylka As CPrzesylkaEmail = Me.Item
         Select Case e.Event
