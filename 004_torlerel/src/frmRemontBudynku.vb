@@ -238,6 +238,10 @@ Public NotInheritable Class frmRemontBudynku
         End If
 
     End Sub
+    Private Sub frmRemontBudynku_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPozycjeSlownikow = Nothing
+    End Sub
+
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPozycjeSlownikow.PVFormEvent
         Dim lobjItem As CRemontBudynku = CType(Item, CRemontBudynku)
 
