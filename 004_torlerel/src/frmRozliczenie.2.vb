@@ -16,6 +16,10 @@ Partial Public NotInheritable Class frmRozliczenie
 
     End Sub
 
+    Private Sub frmRozliczenie_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fZasoby = Nothing
+    End Sub
+
 #End Region
 
 #Region "Var"
