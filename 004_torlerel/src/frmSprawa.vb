@@ -391,6 +391,10 @@ Public NotInheritable Class frmSprawa
 
     End Sub
 
+    Private Sub frmSprawa_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fKontrahenci = Nothing
+    End Sub
+
     Private Sub fKontrahenci_PVFormEvent(sender As Object, e As CFormEvent) Handles fKontrahenci.PVFormEvent
         Dim Spr As CSprawa = Item
 
