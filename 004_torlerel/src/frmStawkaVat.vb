@@ -207,6 +207,12 @@ Public NotInheritable Class frmStawkaVat
 
     End Sub
 
+    Private Sub frmStawkaVat_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontVatNalezny = Nothing
+        fPlanKontVatNaliczony = Nothing
+        fPlanKontVatNaleznyTerminPlatnosci = Nothing
+    End Sub
+
     Private Sub fPlanKontVatNalezny_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) _
                                                 Handles fPlanKontVatNalezny.PVFormEvent
 
