@@ -148,6 +148,10 @@ Public NotInheritable Class frmTypMiernika
 
 #Region "Form - PVFormEvent from frmSkladniki"
   Private WithEvents fSkladniki As frmSkladniki
+  Private Sub frmTypMiernika_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    fSkladniki = Nothing
+  End Sub
+
   Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent
     Dim lObjTypMiernika As CTypMiernika = CType(Item, CTypMiernika)
 
