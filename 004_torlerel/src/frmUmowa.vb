@@ -205,6 +205,10 @@ Public NotInheritable Class frmUmowa
         fKontrahenci.PVSetFocus()
     End Sub
 
+    Private Sub frmUmowa_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fKontrahenci = Nothing
+    End Sub
+
     Private Sub fKontrahenci_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fKontrahenci.PVFormEvent
         Dim lItem As CUmowa = Item
 
