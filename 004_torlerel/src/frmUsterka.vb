@@ -196,6 +196,10 @@ Public NotInheritable Class frmUsterka
 #End Region
 
 #Region "Wykonawcy"
+    Private Sub frmUsterka_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPozycjeSlownikow = Nothing
+    End Sub
+
     Private WithEvents fPozycjeSlownikow As frmPozycjeSlownikow
 
     Private Sub BtWykonawca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
