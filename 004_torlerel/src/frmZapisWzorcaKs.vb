@@ -74,6 +74,10 @@ Public NotInheritable Class frmZapisWzorcaKs
         End If
     End Sub
 
+    Private Sub frmZapisWzorcaKs_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKont.PVFormEvent
         Dim zapis As CZapisWzorcaKs = Item
         Select Case e.Event
