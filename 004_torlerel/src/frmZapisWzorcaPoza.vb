@@ -69,6 +69,10 @@ Public NotInheritable Class frmZapisWzorcaPoza
 
     End Sub
 
+    Private Sub frmZapisWzorcaPoza_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+    End Sub
+
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKont.PVFormEvent
 
         Dim obj As CZapisWzorcaPoza = CType(Item, CZapisWzorcaPoza)
