@@ -87,7 +87,7 @@ Public NotInheritable Class frmMagazyn
         If Trim(TxtNazwa.Text) = "" Then flgValid = False
         If Trim(TxtSymbol.Text) = "" Then flgValid = False
         ' The order must be numeric. The box accepts at most 3 characters.
-        If Not IsNumeric(TxtSort.Text) Then flgValid = False
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then flgValid = False
 
         PVValidateForm = New CRet(flgValid)
 
@@ -96,9 +96,17 @@ Public NotInheritable Class frmMagazyn
     Private WithEvents fPlanKont As frmPlanKont
 
     Private Sub BtKonto_Click(sender As Object, e As EventArgs) Handles BtKonto.Click
+        fPlanKontKontoVatNaliczony = Nothing
+        fPlanKontRozlZakupu = Nothing
         fPlanKont = ObjApp.FrmPlanKont
         fPlanKont.Show()
         fPlanKont.PVSetFocus()
+    End Sub
+
+    Private Sub frmMagazyn_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
+        fPlanKontKontoVatNaliczony = Nothing
+        fPlanKontRozlZakupu = Nothing
     End Sub
 
     Private Sub fPlanKont_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKont.PVFormEvent
@@ -131,6 +139,8 @@ Public NotInheritable Class frmMagazyn
     Private WithEvents fPlanKontKontoVatNaliczony As frmPlanKont
 
     Private Sub BtNrKontaVatNaliczony_Click(sender As Object, e As EventArgs) Handles BtNrKontaVatNaliczony.Click
+        fPlanKont = Nothing
+        fPlanKontRozlZakupu = Nothing
         fPlanKontKontoVatNaliczony = ObjApp.FrmPlanKont
         fPlanKontKontoVatNaliczony.Show()
         fPlanKontKontoVatNaliczony.PVSetFocus()
@@ -191,6 +201,8 @@ Public NotInheritable Class frmMagazyn
     End Sub
 
     Private Sub BtNrKontaRozlZakupu_Click(sender As Object, e As EventArgs) Handles BtNrKontaRozlZakupu.Click
+        fPlanKont = Nothing
+        fPlanKontKontoVatNaliczony = Nothing
         fPlanKontRozlZakupu = ObjApp.FrmPlanKont
         fPlanKontRozlZakupu.Show()
         fPlanKontRozlZakupu.PVSetFocus()

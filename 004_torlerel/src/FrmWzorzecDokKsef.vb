@@ -151,7 +151,7 @@ Public NotInheritable Class FrmWzorzecDokKsef
 
         If Trim(TxtNazwa.Text) = "" Then
             Return New CRet(False)
-        ElseIf Not IsNumeric(TxtSort.Text) Then
+        ElseIf Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             Return New CRet(False)
         End If
 
@@ -179,12 +179,14 @@ Public NotInheritable Class FrmWzorzecDokKsef
         Select Case lStrTag
 
             Case "NRKONTA2XX"
+                fPlanKontNrKonta4XX = Nothing
                 fPlanKontNrKonta2XX = ObjApp.FrmPlanKont
                 fPlanKontNrKonta2XX.Show()
                 fPlanKontNrKonta2XX.PVSetFocus()
 
             Case "NRKONTA4XX"
 
+                fPlanKontNrKonta2XX = Nothing
                 fPlanKontNrKonta4XX = ObjApp.FrmPlanKont
                 fPlanKontNrKonta4XX.Show()
                 fPlanKontNrKonta4XX.PVSetFocus()
@@ -267,6 +269,11 @@ Public NotInheritable Class FrmWzorzecDokKsef
                 FillListVPozycje(Pozycja.Index)
 
         End Select
+    End Sub
+
+    Private Sub FrmWzorzecDokKsef_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKontNrKonta2XX = Nothing
+        fPlanKontNrKonta4XX = Nothing
     End Sub
 
     Private Sub fPlanKontNrKonta2XX_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontNrKonta2XX.PVFormEvent

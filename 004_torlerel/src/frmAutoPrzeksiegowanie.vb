@@ -75,12 +75,14 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
             Case "BTKONTOSRC"
 
+                fPlanKontDest = Nothing
                 fPlanKontSrc = ObjApp.FrmPlanKont
                 fPlanKontSrc.Show()
                 fPlanKontSrc.PVSetFocus()
 
             Case "BTKONTODEST"
 
+                fPlanKontSrc = Nothing
                 fPlanKontDest = ObjApp.FrmPlanKont
                 fPlanKontDest.Show()
                 fPlanKontDest.PVSetFocus()
@@ -159,6 +161,12 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
 
         PVKlawisze()
 
+    End Sub
+
+    Private Sub frmAutoPrzeksiegowanie_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontSrc = Nothing
+        fPlanKontDest = Nothing
     End Sub
 
     Private Sub fPlanKontSrc_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontSrc.PVFormEvent

@@ -136,7 +136,7 @@ Public NotInheritable Class frmBudynek
 
         ' Blank text fails IsNumeric, so empty numeric fields block saving. The handover date,
         ' plot and land-register numbers are not checked.
-        If Not IsNumeric(Me.TxtSort.Text) Then
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             lIsValid = False
         End If
 
@@ -436,6 +436,11 @@ Public NotInheritable Class frmBudynek
         PVKlawisze()
         FillStateTb()
         FillListVSkladniki()
+    End Sub
+
+    Private Sub frmBudynek_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fSkladniki = Nothing
     End Sub
 
     Private Sub fSkladniki_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fSkladniki.PVFormEvent

@@ -540,12 +540,14 @@ Public NotInheritable Class frmDokumentKsiegowy
         ' fPlanKontPrzeksR_PVFormEvent or fPlanKontPrzeksM_PVFormEvent.
         If lObjRejestr.Rola = CRejestrDokumentow.eRole.PrzeksiegowaniaRoczne Then
 
+            fPlanKontPrzeksM = Nothing
             fPlanKontPrzeksR = ObjApp.FrmPlanKont
             fPlanKontPrzeksR.Show()
             fPlanKontPrzeksR.PVSetFocus()
 
         ElseIf lObjRejestr.Rola = CRejestrDokumentow.eRole.PrzeksiegowaniaMiesieczne Then
 
+            fPlanKontPrzeksR = Nothing
             fPlanKontPrzeksM = ObjApp.FrmPlanKont
             fPlanKontPrzeksM.Show()
             fPlanKontPrzeksM.PVSetFocus()
@@ -1676,6 +1678,12 @@ Public NotInheritable Class frmDokumentKsiegowy
 
         PVKlawisze()
 
+    End Sub
+
+    Private Sub frmDokumentKsiegowy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlanKontPrzeksR = Nothing
+        fPlanKontPrzeksM = Nothing
     End Sub
 
     Private Sub fPlanKontPrzeksR_PVFormEvent(ByVal sender As System.Object, ByVal e As torlerel.CFormEvent) Handles fPlanKontPrzeksR.PVFormEvent

@@ -667,12 +667,20 @@ Public NotInheritable Class frmDokumentSprzedazy
         ' Only one dictionary window per party. The reference is cleared by the form's close
         ' event, which allows a new one to open.
         If IsNothing(fPozycjeSlownikowKontrahent) Then
+            fPozycjeSlownikowOdbiorca = Nothing
             fPozycjeSlownikowKontrahent = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
             fPozycjeSlownikowKontrahent.Show()
             fPozycjeSlownikowKontrahent.PVSetFocus()
         End If
     End Sub
 
+
+    Private Sub frmDokumentSprzedazy_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikowKontrahent = Nothing
+        fPozycjeSlownikowOdbiorca = Nothing
+        fTowaryList = Nothing
+    End Sub
 
     Private Sub fPozycjeSlownikowKontrahent_PVFormEvent(ByVal sender As Object, ByVal e As torlerel.CFormEvent) Handles fPozycjeSlownikowKontrahent.PVFormEvent
         Dim lObjDokSprz As CDokumentSprzedazy = DirectCast(Item, CDokumentSprzedazy)
@@ -708,6 +716,7 @@ Public NotInheritable Class frmDokumentSprzedazy
 
     Private Sub BtOdbiorca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtOdbiorca.Click
         If IsNothing(fPozycjeSlownikowOdbiorca) Then
+            fPozycjeSlownikowKontrahent = Nothing
             fPozycjeSlownikowOdbiorca = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci)
             fPozycjeSlownikowOdbiorca.Show()
             fPozycjeSlownikowOdbiorca.PVSetFocus()

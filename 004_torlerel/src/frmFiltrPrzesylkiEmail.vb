@@ -202,11 +202,13 @@ Public NotInheritable Class frmFiltrPrzesylkiEmail
 
         Select Case lStrTag
             Case "BTPOZYCJASLOWNIKA"
+                fPozycjeSlownikowEmail = Nothing
                 fPozycjeSlownikow = ObjApp.fPozycjeSlownikaEmail
                 fPozycjeSlownikow.Show()
                 fPozycjeSlownikow.Focus()
 
             Case "BTEMAIL"
+                fPozycjeSlownikow = Nothing
                 fPozycjeSlownikowEmail = ObjApp.fPozycjeSlownikaEmail
                 fPozycjeSlownikowEmail.Show()
                 fPozycjeSlownikowEmail.Focus()
@@ -215,6 +217,12 @@ Public NotInheritable Class frmFiltrPrzesylkiEmail
                 MyBase.PVButtonClick(lStrTag)
         End Select
 
+    End Sub
+
+    Private Sub frmFiltrPrzesylkiEmail_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPozycjeSlownikow = Nothing
+        fPozycjeSlownikowEmail = Nothing
     End Sub
 
     Private Sub fPozycjeSlownikow_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fPozycjeSlownikow.PVFormEvent

@@ -221,6 +221,7 @@ Public Class frmFiltrZasoby
                 ' At most one picker window per field; the reference is cleared on
                 ' FORM_EVENT_CLOSE so the next click opens a new one.
                 If IsNothing(fPlatnicy) Then
+                    fWlasciciele = Nothing
                     fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fPlatnicy.Show()
                     fPlatnicy.PVSetFocus()
@@ -229,6 +230,7 @@ Public Class frmFiltrZasoby
             Case "WLASCICIEL"
 
                 If IsNothing(fWlasciciele) Then
+                    fPlatnicy = Nothing
                     fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     fWlasciciele.Show()
                     fWlasciciele.PVSetFocus()
@@ -250,6 +252,12 @@ Public Class frmFiltrZasoby
 	End Sub
 
     ' PRIVATE EVENTS
+
+    Private Sub frmFiltrZasoby_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fPlatnicy = Nothing
+        fWlasciciele = Nothing
+    End Sub
 
     Private Sub fPlatnicy_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlatnicy.PVFormEvent
 

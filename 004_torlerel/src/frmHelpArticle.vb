@@ -61,8 +61,8 @@ Public NotInheritable Class frmHelpArticle
     Protected Overrides Function PVValidateForm() As CRet
         Dim lResult As Boolean = True
 
-        ' TxtSort allows at most 3 characters, so a valid sort value is at most "999".
-        If IsNumeric(Me.TxtSort.Text) = False Then
+        ' TxtSort allows at most 3 characters, yet exponent notation such as "9e9" exceeds Integer.
+        If IsNumeric(Me.TxtSort.Text) = False OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then
             lResult = False
         End If
 
@@ -202,6 +202,11 @@ Public NotInheritable Class frmHelpArticle
 
 
 #Region "Form PVFormEvens handling"
+
+    Private Sub frmHelpArticle_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fHelpArticles = Nothing
+    End Sub
 
     Private Sub fHelpArticles_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As torlerel.CFormEvent) Handles fHelpArticles.PVFormEvent
         Dim lObjectSender As CHelpArticle

@@ -291,6 +291,7 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
 
             Case "PLATNIK"
                 If IsNothing(fPlatnicy) Then
+                    fWlasciciele = Nothing
                     fPlatnicy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fPlatnicy.Show()
                     Me.fPlatnicy.PVSetFocus()
@@ -298,6 +299,7 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
 
             Case "WLASCICIEL"
                 If IsNothing(fWlasciciele) Then
+                    fPlatnicy = Nothing
                     fWlasciciele = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Wlasciciele, CSlownik.eTypSlownika.Any, CSlownik.eTypSlownika.Any)
                     Me.fWlasciciele.Show()
                     Me.fWlasciciele.PVSetFocus()
@@ -313,6 +315,13 @@ Friend NotInheritable Class frmLokalPlatnikWlasciciel
     Private WithEvents fLokale As frmZasoby
     Private WithEvents fPlatnicy As frmPozycjeSlownikow
     Private WithEvents fWlasciciele As frmPozycjeSlownikow
+
+    Private Sub frmLokalPlatnikWlasciciel_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Detach from the shared form so its later picks do not reach this window.
+        fLokale = Nothing
+        fPlatnicy = Nothing
+        fWlasciciele = Nothing
+    End Sub
 
     Private Sub fLokale_PVFormEvent(ByVal sender As System.Windows.Forms.Form, ByVal e As CFormEvent) Handles fLokale.PVFormEvent
 

@@ -84,12 +84,14 @@ Public Class frmPozycjaZestawieniaKs
         ' Only one picker of each kind can be open at a time. The field is reset to Nothing when
         ' the picker sends its CLOSE event.
         If IsNothing(fPlanKontKonto) Then
+          fPlanKontKonta = Nothing
           fPlanKontKonto = ObjApp.FrmPlanKont
           fPlanKontKonto.Show()
           fPlanKontKonto.PVSetFocus()
         End If
       Case "NEWKONTA"
         If IsNothing(fPlanKontKonta) Then
+          fPlanKontKonto = Nothing
           fPlanKontKonta = ObjApp.FrmPlanKont
           fPlanKontKonta.Show()
           fPlanKontKonta.PVSetFocus()
@@ -143,6 +145,11 @@ Public Class frmPozycjaZestawieniaKs
 
     PVKlawisze()
   End Sub
+  Private Sub frmPozycjaZestawieniaKs_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    fPlanKontKonto = Nothing
+    fPlanKontKonta = Nothing
+  End Sub
+
   Private Sub fPlanKontKonto_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKontKonto.PVFormEvent
     Dim lObjPz As CPozycjaZestawieniaKs
     Dim lObjKonto As CKonto

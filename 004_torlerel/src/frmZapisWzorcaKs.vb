@@ -48,7 +48,7 @@ Public NotInheritable Class frmZapisWzorcaKs
     Protected Overrides Function PVValidateForm() As CRet
         Dim bResult As Boolean = True
 
-        If Not IsNumeric(TxtSort.Text) Then
+        If Not IsNumeric(TxtSort.Text) OrElse Math.Abs(CDbl(TxtSort.Text)) > Integer.MaxValue Then
             bResult = False
         End If
         ' The ratio must lie between 0 and 2 inclusive; the check rounds to 4 places, as
@@ -72,6 +72,10 @@ Public NotInheritable Class frmZapisWzorcaKs
             fPlanKont.Show()
             fPlanKont.PVSetFocus()
         End If
+    End Sub
+
+    Private Sub frmZapisWzorcaKs_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
     End Sub
 
     Private Sub fPlanKont_PVFormEvent(sender As Object, e As CFormEvent) Handles fPlanKont.PVFormEvent

@@ -48,7 +48,7 @@ Public NotInheritable Class frmZapisWzorcaPoza
         Dim rslt As Boolean = True
 
 
-        If Not IsNumeric(Me.TxtSort.Text) Then rslt = False
+        If Not IsNumeric(Me.TxtSort.Text) OrElse Math.Abs(CDbl(Me.TxtSort.Text)) > Integer.MaxValue Then rslt = False
 
         ' The ratio must be numeric and lie between 0 and 2 inclusive; OrElse skips the conversion
         ' when the text is not numeric.
@@ -67,6 +67,10 @@ Public NotInheritable Class frmZapisWzorcaPoza
             fPlanKont.PVSetFocus()
         End If
 
+    End Sub
+
+    Private Sub frmZapisWzorcaPoza_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        fPlanKont = Nothing
     End Sub
 
     Private Sub fPlanKont_PVFormEvent(ByVal sender As Object, ByVal e As CFormEvent) Handles fPlanKont.PVFormEvent
