@@ -4,15 +4,7 @@ Public NotInheritable Class frmPrintGlosowaniePodsZb
         Dim ItemLocal As CPrintGlosowania
         ItemLocal = CType(Item, CPrintGlosowania)
         ChkTekst.Checked = Not IsNothing(ItemLocal.Tekst)
-        MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(10) & " ORDER BY Nazwa", Nothing, Nothing)
-        If Not IsNothing(ItemLocal.Tekst) Then
-            For Each Li As Object In CboTekst.Items
-                If CType(Li, CListItem).Id = ItemLocal.Tekst.Id Then
-                    CboTekst.SelectedItem = Li
-                    Exit For
-                End If
-            Next
-        End If
+        MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(10) & " ORDER BY Nazwa", If(IsNothing(ItemLocal.Tekst), Nothing, New CListItem(ItemLocal.Tekst.Id)), Nothing)
         ChkTrescUchwaly.Checked = ItemLocal.TrescUchwaly = CApp.YesNo.Yes
     End Sub
 
