@@ -1,5 +1,5 @@
 Imports System.Xml
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 Public MustInherit Class CBaseFormularz
     Inherits CBaseDbObjectItem

@@ -1,4 +1,4 @@
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 Imports System.Collections.ObjectModel
 ''' <summary>
 ''' Base for the monthly VAT records file. Subclasses supply the info list items and fill the

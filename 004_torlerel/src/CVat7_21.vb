@@ -1776,10 +1776,10 @@ Public Class CVat7_21
     ''' The element is handed back through lObjRetXmlElement even when lRet reports a failure,
     ''' so callers must check lRet before using it.
     ''' </summary>
-    Public Overrides Function GetAsPVXmlElement(ByRef lObjRetXmlElement As torlerel.ZENROLIX.CBaseXmlElement) As CRet
+    Public Overrides Function GetAsPVXmlElement(ByRef lObjRetXmlElement As torlerel.PVXML.CBaseXmlElement) As CRet
         Dim lRet As New CRet
         Dim lStrNameSpace As String = "tns"
-        Dim lObjXmlElem As torlerel.ZENROLIX.CBaseXmlElement = Nothing
+        Dim lObjXmlElem As torlerel.PVXML.CBaseXmlElement = Nothing
         Dim lObjXmlElementDeklaracja As PVXML.CBaseXmlElement
         Dim lObjXmlElementNaglowek As PVXML.CBaseXmlElement
         Dim lObjXmlElementPozycjeSzczegolowe As PVXML.CBaseXmlElement
@@ -1791,7 +1791,7 @@ Public Class CVat7_21
 
         Try
             '-------------------------------
-            lObjXmlElem = New torlerel.ZENROLIX.CXmlElementString("KodFormularzaDekl", lStrNameSpace)
+            lObjXmlElem = New torlerel.PVXML.CXmlElementString("KodFormularzaDekl", lStrNameSpace)
             lObjXmlElem.Value = "VAT-7"               'reprezentuje pole "Kod formularza deklaracji"
             lObjXmlElem.Attribs.Add(New PVXML.CXmlElementAttrib("kodPodatku", "VAT"))
             lObjXmlElem.Attribs.Add(New PVXML.CXmlElementAttrib("kodSystemowy", "VAT-7 (21)"))
@@ -1799,7 +1799,7 @@ Public Class CVat7_21
             lObjXmlElem.Attribs.Add(New PVXML.CXmlElementAttrib("wersjaSchemy", "1-2E"))
             lObjXmlElementNaglowek.AppendChild(lObjXmlElem)       'dodajemy do nagłówka
 
-            lObjXmlElem = New torlerel.ZENROLIX.CXmlElementInt("WariantFormularzaDekl", lStrNameSpace)
+            lObjXmlElem = New torlerel.PVXML.CXmlElementInt("WariantFormularzaDekl", lStrNameSpace)
             ' The variant is written as an integer and must match the "21" shown in the header
             ' tab and written by GetAsXmlDocument.
             lObjXmlElem.Value = CInt(21)               'reprezentuje pole "Wariant formularza deklaracj"

@@ -50,7 +50,7 @@ Public Class JpkV7Tests
     <Fact>
     Public Sub LongContractorNameWithAmpersandStaysWellFormed()
         Dim lStrNazwa As String = "Spółdzielnia Mieszkaniowa ""Dom & Ogród"" " & New String("x"c, 300)
-        For Each lElem As ZENROLIX.CBaseXmlElement In New ZENROLIX.CBaseXmlElement() {New JPK3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_2.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_Schema_1.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns")}
+        For Each lElem As PVXML.CBaseXmlElement In New PVXML.CBaseXmlElement() {New JPK3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_2.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_V7_3.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns"), New JPK_Schema_1.TZnakowyJPK("NazwaKontrahenta", lStrNazwa, "tns")}
             Dim lXml As XElement = XElement.Parse("<JPK xmlns:tns=""urn:jpk"">" & lElem.XMLString() & "</JPK>")
             Assert.Equal(Left(lStrNazwa, 256), lXml.Value)
         Next
@@ -71,11 +71,11 @@ Public Class JpkV7Tests
         Assert.Equal("0.04", lStawki.Element("Stawka4").Value)
     End Sub
 
-    ' A plain element of the file (ZENROLIX.CBaseXmlElement) whose text holds an ampersand, as a company
+    ' A plain element of the file (PVXML.CBaseXmlElement) whose text holds an ampersand, as a company
     ' or contractor name often does, is written escaped, so the file stays well-formed XML.
     <Fact>
     Public Sub ElementTextWithAmpersandStaysWellFormed()
-        Dim lElem As New ZENROLIX.CBaseXmlElement("Nazwa")
+        Dim lElem As New PVXML.CBaseXmlElement("Nazwa")
         lElem.Value = "Kowalski & Syn <Budownictwo>"
 
         Assert.Equal("Kowalski & Syn <Budownictwo>", XElement.Parse(lElem.XMLString()).Value)

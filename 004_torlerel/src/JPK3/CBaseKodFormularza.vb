@@ -1,6 +1,6 @@
 Namespace JPK3
 Public MustInherit Class CBaseKodFormularza
-    Inherits torlerel.ZENROLIX.CXmlElementString
+    Inherits torlerel.PVXML.CXmlElementString
     Public wersjaSchemy As New torlerel.JPK.CJpkElementAttrib("wersjaSchemy", "1-0")
     Public kodSystemowy As New torlerel.JPK.CJpkElementAttrib("kodSystemowy", "JPK_VAT (1)")
 

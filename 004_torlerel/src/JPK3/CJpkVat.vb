@@ -1,4 +1,4 @@
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 Imports torlerel.JPK3
 Imports System.Xml
 

@@ -1,4 +1,4 @@
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 Namespace JPK3
 ''' <summary>

@@ -1,4 +1,4 @@
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 Namespace JPK_Schema_1
 Public MustInherit Class CBaseJpkFile_Schema_1

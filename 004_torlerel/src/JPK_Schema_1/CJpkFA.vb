@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 Imports torlerel.PvXsd
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 
 Namespace JPK_Schema_1

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 Namespace JPK_Schema_1
     ''' <summary>

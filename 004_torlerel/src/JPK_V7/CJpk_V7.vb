@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 Imports torlerel.PVXsd
 
 Namespace JPK_V7

@@ -2,7 +2,7 @@ Namespace JPK_V7_2
 ''' <summary>
 ''' Fixes the element name to KodFormularza, so subclasses supply only the value and namespace.
 ''' </summary>
-Public MustInherit Class CBaseKodFormularza : Inherits torlerel.ZENROLIX.CXmlElementString
+Public MustInherit Class CBaseKodFormularza : Inherits torlerel.PVXML.CXmlElementString
     Public Sub New(ByVal lStrValue As String, ByVal lStrNamespace As String)
         MyBase.New("KodFormularza", lStrValue, lStrNamespace)
     End Sub
@@ -11,55 +11,55 @@ End Class
 Public Class KodFormularza : Inherits CBaseKodFormularza
     Public Sub New(ByVal lStrKodSystemowy As String, ByVal lStrWersjaSchemy As String)
         MyBase.New("JPK_VAT", "tns")
-        MyBase.Attribs.Add(New torlerel.ZENROLIX.CXmlElementAttrib("kodSystemowy", lStrKodSystemowy))
-        MyBase.Attribs.Add(New torlerel.ZENROLIX.CXmlElementAttrib("wersjaSchemy", lStrWersjaSchemy))
+        MyBase.Attribs.Add(New torlerel.PVXML.CXmlElementAttrib("kodSystemowy", lStrKodSystemowy))
+        MyBase.Attribs.Add(New torlerel.PVXML.CXmlElementAttrib("wersjaSchemy", lStrWersjaSchemy))
     End Sub
 End Class
 
-Public Class TNaglowek : Inherits torlerel.ZENROLIX.CBaseXmlElement
+Public Class TNaglowek : Inherits torlerel.PVXML.CBaseXmlElement
     Public Sub New(ByVal lStrKodSystemowy As String, ByVal lStrWersjaSchemy As String, ByVal lStrCelZlozenia As String, ByVal lStrKodUS As String, ByVal lRok As Integer, ByVal lMiesiac As Integer)
         MyBase.New("Naglowek", "tns")
         MyBase.AppendChild(New KodFormularza(lStrKodSystemowy, lStrWersjaSchemy))
         ' The variant is fixed at "2" whatever schema version is passed in.
-        MyBase.AppendChild(New torlerel.ZENROLIX.CXmlElementString("WariantFormularza", "2", "tns"))
+        MyBase.AppendChild(New torlerel.PVXML.CXmlElementString("WariantFormularza", "2", "tns"))
         ' The creation stamp is taken from Now at the moment this header object is constructed.
         MyBase.AppendChild(New TDataCzas("DataWytworzeniaJPK", Now, "tns"))
         ' CInt throws on a purpose code that is not numeric, such as "" or "x", so the whole
         ' header fails to build. "1" becomes 1.
-        Dim lObjCelZlozenia As torlerel.ZENROLIX.CBaseXmlElement = New torlerel.ZENROLIX.CXmlElementInt32("CelZlozenia", CInt(lStrCelZlozenia), "tns")
-        lObjCelZlozenia.Attribs.Add(New torlerel.ZENROLIX.CXmlElementAttrib("poz", "P_7"))
+        Dim lObjCelZlozenia As torlerel.PVXML.CBaseXmlElement = New torlerel.PVXML.CXmlElementInt32("CelZlozenia", CInt(lStrCelZlozenia), "tns")
+        lObjCelZlozenia.Attribs.Add(New torlerel.PVXML.CXmlElementAttrib("poz", "P_7"))
         MyBase.AppendChild(lObjCelZlozenia)
-        MyBase.AppendChild(New torlerel.ZENROLIX.CXmlElementString("KodUrzedu", lStrKodUS, "tns"))
-        MyBase.AppendChild(New torlerel.ZENROLIX.CXmlElementInt32("Rok", lRok, "tns"))
-        MyBase.AppendChild(New torlerel.ZENROLIX.CXmlElementInt32("Miesiac", lMiesiac, "tns"))
+        MyBase.AppendChild(New torlerel.PVXML.CXmlElementString("KodUrzedu", lStrKodUS, "tns"))
+        MyBase.AppendChild(New torlerel.PVXML.CXmlElementInt32("Rok", lRok, "tns"))
+        MyBase.AppendChild(New torlerel.PVXML.CXmlElementInt32("Miesiac", lMiesiac, "tns"))
     End Sub
 End Class
 
-Public Class Podmiot1 : Inherits torlerel.ZENROLIX.CBaseXmlElement
+Public Class Podmiot1 : Inherits torlerel.PVXML.CBaseXmlElement
     Public Sub New()
         MyBase.New("Podmiot1", "tns")
-        MyBase.Attribs.Add(New torlerel.ZENROLIX.CXmlElementAttrib("rola", "Podatnik"))
+        MyBase.Attribs.Add(New torlerel.PVXML.CXmlElementAttrib("rola", "Podatnik"))
         MyBase.Elements.Add(New OsobaNiefizyczna)
     End Sub
 End Class
 
-Public Class OsobaNiefizyczna : Inherits torlerel.ZENROLIX.CBaseXmlElement
+Public Class OsobaNiefizyczna : Inherits torlerel.PVXML.CBaseXmlElement
     Public Sub New()
         MyBase.New("OsobaNiefizyczna", "tns")
         ' Hyphens are stripped, so "123-456-78-90" goes out as "1234567890". Spaces and other
         ' separators are kept.
-        MyBase.Elements.Add(New torlerel.ZENROLIX.CXmlElementString("NIP", ObjApp.Config.FirmaNip.Replace("-", ""), "tns"))
-        MyBase.Elements.Add(New torlerel.ZENROLIX.CXmlElementString("PelnaNazwa", ObjApp.Config.FirmaNazwa, "tns"))
-        MyBase.Elements.Add(New torlerel.ZENROLIX.CXmlElementString("Email", Trim(ObjApp.Config.FirmaEMail), "tns"))
+        MyBase.Elements.Add(New torlerel.PVXML.CXmlElementString("NIP", ObjApp.Config.FirmaNip.Replace("-", ""), "tns"))
+        MyBase.Elements.Add(New torlerel.PVXML.CXmlElementString("PelnaNazwa", ObjApp.Config.FirmaNazwa, "tns"))
+        MyBase.Elements.Add(New torlerel.PVXML.CXmlElementString("Email", Trim(ObjApp.Config.FirmaEMail), "tns"))
         ' Telefon is written only when the trimmed phone is not empty. Email above is always
         ' written, even when empty.
         If Trim(ObjApp.Config.FirmaTelefonPod) <> "" Then
-            MyBase.Elements.Add(New torlerel.ZENROLIX.CXmlElementString("Telefon", Trim(ObjApp.Config.FirmaTelefonPod), "tns"))
+            MyBase.Elements.Add(New torlerel.PVXML.CXmlElementString("Telefon", Trim(ObjApp.Config.FirmaTelefonPod), "tns"))
         End If
     End Sub
 End Class
 
-Public Class SprzedazCtrl : Inherits torlerel.ZENROLIX.CBaseXmlElement
+Public Class SprzedazCtrl : Inherits torlerel.PVXML.CBaseXmlElement
     Public Sub New()
         MyBase.New("SprzedazCtrl", "tns")
         ' Both control elements start without a value here.
@@ -68,7 +68,7 @@ Public Class SprzedazCtrl : Inherits torlerel.ZENROLIX.CBaseXmlElement
     End Sub
 End Class
 
-Public Class ZakupCtrl : Inherits torlerel.ZENROLIX.CBaseXmlElement
+Public Class ZakupCtrl : Inherits torlerel.PVXML.CBaseXmlElement
     Public Sub New()
         MyBase.New("ZakupCtrl", "tns")
         MyBase.Elements.Add(New TNaturalnyJPK("LiczbaWierszyZakupow", "tns"))
@@ -76,7 +76,7 @@ Public Class ZakupCtrl : Inherits torlerel.ZENROLIX.CBaseXmlElement
     End Sub
 End Class
 
-Public Class TZnakowyJPK : Inherits torlerel.ZENROLIX.CXmlElementString
+Public Class TZnakowyJPK : Inherits torlerel.PVXML.CXmlElementString
     Public Sub New(ByVal lStrElementName As String)
         MyBase.New(lStrElementName)
     End Sub
@@ -100,7 +100,7 @@ Public Class TZnakowyJPK : Inherits torlerel.ZENROLIX.CXmlElementString
     End Function
 End Class
 
-Public Class TKwotowyJPK : Inherits torlerel.ZENROLIX.CXmlElementDecimal
+Public Class TKwotowyJPK : Inherits torlerel.PVXML.CXmlElementDecimal
     Public Sub New(ByVal lStrElementName As String)
         MyBase.New(lStrElementName)
     End Sub
@@ -109,7 +109,7 @@ Public Class TKwotowyJPK : Inherits torlerel.ZENROLIX.CXmlElementDecimal
     End Sub
 End Class
 
-Public Class TNaturalnyJPK : Inherits torlerel.ZENROLIX.CXmlElementInt32
+Public Class TNaturalnyJPK : Inherits torlerel.PVXML.CXmlElementInt32
     Public Sub New(ByVal lStrElementName As String)
         MyBase.New(lStrElementName)
     End Sub
@@ -118,7 +118,7 @@ Public Class TNaturalnyJPK : Inherits torlerel.ZENROLIX.CXmlElementInt32
     End Sub
 End Class
 
-Public Class TDataCzas : Inherits torlerel.ZENROLIX.CXmlElementDateTime
+Public Class TDataCzas : Inherits torlerel.PVXML.CXmlElementDateTime
     Public Sub New(ByVal lStrElementName As String)
         MyBase.New(lStrElementName)
     End Sub
@@ -132,7 +132,7 @@ Public Class TDataCzas : Inherits torlerel.ZENROLIX.CXmlElementDateTime
     End Sub
 End Class
 
-Public Class TData : Inherits torlerel.ZENROLIX.CXmlElementDate
+Public Class TData : Inherits torlerel.PVXML.CXmlElementDate
     Public Sub New(ByVal lStrElementName As String)
         MyBase.New(lStrElementName)
     End Sub

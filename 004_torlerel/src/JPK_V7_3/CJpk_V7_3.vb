@@ -1,5 +1,5 @@
 Imports torlerel.KsiegoweExtensions
-Imports torlerel.ZENROLIX
+Imports torlerel.PVXML
 
 Namespace JPK_V7_3
     Public NotInheritable Class CJpk_V7_3

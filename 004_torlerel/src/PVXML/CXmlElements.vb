@@ -1,4 +1,4 @@
-Namespace ZENROLIX
+Namespace PVXML
 Public Class CXmlElements
     Inherits System.Collections.CollectionBase
     Private mvarCurIndex As Integer = -1

@@ -1,4 +1,4 @@
-Namespace ZENROLIX
+Namespace PVXML
 Public Class CXmlElementString
     Inherits CBaseXmlElement
     Sub New(ByVal lStrElementName As String)

@@ -1,4 +1,4 @@
-Namespace ZENROLIX
+Namespace PVXML
 ''' <summary>
 ''' Node of the XML tree: either a leaf holding Value or a parent whose Elements are written in
 ''' order. Once any child exists, Value is not written.

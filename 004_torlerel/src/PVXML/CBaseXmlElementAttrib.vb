@@ -1,4 +1,4 @@
-Namespace ZENROLIX
+Namespace PVXML
 Public MustInherit Class CBaseXmlElementAttrib
     Private mvarAttribName As String = ""
     Protected mvarValue As Object = Nothing

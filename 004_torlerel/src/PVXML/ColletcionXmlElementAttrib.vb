@@ -1,4 +1,4 @@
-Namespace ZENROLIX
+Namespace PVXML
 Public Class CXmlElementAttrib
     Inherits CBaseXmlElementAttrib
 
