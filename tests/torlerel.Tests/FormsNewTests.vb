@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' The forms written new for issue 9, driven as their callers drive them: filter forms are shown
+''' The forms written new, driven as their callers drive them: filter forms are shown
 ''' (Show) and hand their item back in PVFormEvent; edit dialogs are run with ShowDialog(owner) and
 ''' their caller reads the item after DialogResult.OK.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Jobs of issue 20 that run without SQL Server, on the application state DataTestApp opens (no
+''' Jobs that run without SQL Server, on the application state DataTestApp opens (no
 ''' server: the program's queries come back empty).
 ''' </summary>
 <Collection("App")>

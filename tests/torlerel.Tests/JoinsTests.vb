@@ -1,6 +1,6 @@
 Imports Xunit
 
-' Jobs followed from their menu command to what they produce (issue 17), without SQL Server: the
+' Jobs followed from their menu command to what they produce, without SQL Server: the
 ' application state of DataTestApp, forms run as their callers run them.
 <Collection("App")>
 Public Class JoinsTests
