@@ -274,6 +274,7 @@ Public Class FormsNewTests
         End Try
     End Sub
 
+    ''' <summary>
     ''' With no year to pick (no register has periods), OK and the action buttons stay off, since
     ''' PVFillObject reads the selected year.
     ''' </summary>
