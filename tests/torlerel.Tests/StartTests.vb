@@ -46,7 +46,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub MenuCommandsCarryTagsTheDispatcherHandles()
-        Dim lStrSource = File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Data", "Start", "FrmMain.5.vb"))
+        Dim lStrSource = File.ReadAllText(Path.Combine(AppContext.BaseDirectory, "Data", "Start", "FrmMain.MnuCtxClick.vb"))
         Dim lLstCases = Regex.Matches(lStrSource, "^\s*Case ("".*)$", RegexOptions.Multiline).Cast(Of Match) _
             .SelectMany(Function(c) Regex.Matches(c.Groups(1).Value, """([^""]*)""").Cast(Of Match).Select(Function(t) t.Groups(1).Value)).ToList()
         MdlMain.fMain.Show()
