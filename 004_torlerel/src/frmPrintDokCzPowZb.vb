@@ -8,7 +8,7 @@ Public NotInheritable Class frmPrintDokCzPowZb
         Dim lObjPrint As CPrintDokCzPowZb = CType(Item, CPrintDokCzPowZb)
 
         TxtTytul.Text = lObjPrint.Tytul
-        ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = 0", New CListItem(lObjPrint.Tekst.Id), New CListItem(0, "Brak"))
+        ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.DokumentCzynszowy, New CListItem(lObjPrint.Tekst.Id), New CListItem(0, "Brak"))
         RBWlasciciel.Checked = (lObjPrint.PlatnikWlasciciel = CPrintDokCzPowZb.ePlatnikWlasciciel.Wlasciciel)
         RBPlatnik.Checked = (lObjPrint.PlatnikWlasciciel = CPrintDokCzPowZb.ePlatnikWlasciciel.Platnik)
     End Sub
