@@ -160,10 +160,7 @@ Partial Public Class CDatabaseVersion
 #Region "18.0.12.0"
   Friend Function Chk_v18_0_12_Ksef_ZwolnieniePrzepis() As CRet
     ' The result of the widening is returned, so a failed widening stops the upgrade.
-    Dim lObjRet As CRet = SprawdzPoleGlobalConfigZwolnieniePrzepis()
-
-
-    Return lObjRet
+    Return SprawdzPoleGlobalConfigZwolnieniePrzepis()
   End Function
 #End Region
 
