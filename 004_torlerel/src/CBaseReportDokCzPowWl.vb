@@ -41,9 +41,9 @@ Public Class CBaseReportDokCzPowWl
         ' other value adds no condition, so both groups are loaded.
         Select Case Me.mvarPrintDokCzPowWl.SposobDostarczenia
             Case CPrintDokCzPowWl.eSposobDostarczenia.Druk
-                lObjCmd.WhereItems.Add("EmailSendOplatyPlatnik = " & 0)
+                lObjCmd.WhereItems.Add("EmailSendOplatyPlatnik = " & CApp.YesNo.No)
             Case CPrintDokCzPowWl.eSposobDostarczenia.Email
-                lObjCmd.WhereItems.Add("EmailSendOplatyPlatnik = " & 1)
+                lObjCmd.WhereItems.Add("EmailSendOplatyPlatnik = " & CApp.YesNo.Yes)
         End Select
 
         ' With an owner id the filter is not applied at all, not even its period, so every
@@ -94,7 +94,7 @@ Public Class CBaseReportDokCzPowWl
 
         ' Both settlement tables use the same IdRefType value. Keep them aligned so readings and
         ' settlement items come from the same references.
-        lObjCmd.WhereItems.Add("tbDokCzRefItems.IdRefType = " & 8)
+        lObjCmd.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
 
         If (mvarIdWlasciciela > 0) Then
             lObjCmd.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
@@ -133,7 +133,7 @@ Public Class CBaseReportDokCzPowWl
         lObjCmd.GroupBy = "GROUP BY V_DOKUMENTY_CZYNSZOWE.Id, tbDokumentyRozliczen.Id, V_DOKUMENTY_CZYNSZOWE.NrDokumentu, tbDokumentyRozliczen.NrDokumentu, tbPozycjeDokumentowRozliczen.IdSkladnika, " & _
                         "tbSkladniki.Nazwa, tbJm.Nazwa, tbPozycjeDokumentowRozliczen.CenaNetto"
 
-        lObjCmd.WhereItems.Add("tbDokCzRefItems.IdRefType = " & 8)
+        lObjCmd.WhereItems.Add("tbDokCzRefItems.IdRefType = " & CGlobalRefItem.ERefType.DokumentRozliczenia)
 
         If (mvarIdWlasciciela > 0) Then
             lObjCmd.WhereItems.Add("V_DOKUMENTY_CZYNSZOWE.IdWlasciciela = " & mvarIdWlasciciela)
@@ -222,8 +222,8 @@ Public Class CBaseReportDokCzPowWl
                     ' join.
                     lObjCmd.Command = "SELECT tbPozycjeSlownikow.Id AS IdPlatnika, tbKonta.NrKontaValue + tbPozycjeSlownikow.NrKontaValue AS NrKontaValue, ISNULL(tbKonta_1.Nazwa, tbKonta.Nazwa) AS NazwaKonta"
                     lObjCmd.From = "FROM  tbKonta INNER JOIN tbSlowniki INNER JOIN tbPozycjeSlownikow ON tbSlowniki.Id = tbPozycjeSlownikow.IdSlownika ON tbKonta.IdSlownika = tbPozycjeSlownikow.IdSlownika LEFT OUTER JOIN tbKonta AS tbKonta_1 ON tbKonta.IdParent = tbKonta_1.Id"
-                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & 1)
-                    lObjCmd.WhereItems.Add("tbKonta.Rozrachunkowe = " & 1)
+                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
+                    lObjCmd.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.YesNo.Yes)
                     lObjCmd.GroupBy = "GROUP BY tbPozycjeSlownikow.Id, tbKonta.NrKontaValue + tbPozycjeSlownikow.NrKontaValue, ISNULL(tbKonta_1.Nazwa, tbKonta.Nazwa)"
                     lObjCmd.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
                     lObjReportTable.SqlCommand = lObjCmd
@@ -235,7 +235,7 @@ Public Class CBaseReportDokCzPowWl
                     ' 300 and Wn 450 give -150.
                     lObjCmd.Command = "SELECT tbZapisy.IdPozycjiSlownika, tbZapisy.NrKontaValue, SUM(ISNULL(tbZapisy.KwotaMa, 0) - ISNULL(tbZapisy.KwotaWn, 0)) AS Saldo"
                     lObjCmd.From = "FROM  tbZapisy INNER JOIN tbDokumenty ON tbZapisy.IdDokumentu = tbDokumenty.Id INNER JOIN tbPozycjeSlownikow ON tbZapisy.IdPozycjiSlownika = tbPozycjeSlownikow.Id INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id"
-                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & 1)
+                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                     ' The cut-off date is passed as a parameter, and entries dated on or before it
                     ' are summed.
                     lObjCmd.WhereItems.Add("tbDokumenty.DataDokumentu <= @DataDokumentu")
@@ -249,8 +249,8 @@ Public Class CBaseReportDokCzPowWl
                     lObjReportTable = New CReportTable("tbKonta")
                     lObjCmd.Command = "SELECT tbPozycjeSlownikow.Id AS IdPlatnika, tbKontaPozaksiegowe.NrKontaValue + tbPozycjeSlownikow.NrKontaValue AS NrKontaValue, tbKontaPozaksiegowe.Nazwa AS NazwaKonta"
                     lObjCmd.From = "FROM  tbKontaPozaksiegowe INNER JOIN tbSlowniki INNER JOIN tbPozycjeSlownikow ON tbSlowniki.Id = tbPozycjeSlownikow.IdSlownika ON tbKontaPozaksiegowe.IdSlownika = tbPozycjeSlownikow.IdSlownika"
-                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & 1)
-                    lObjCmd.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & 1)
+                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
+                    lObjCmd.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CApp.YesNo.Yes)
                     lObjCmd.GroupBy = "GROUP BY tbPozycjeSlownikow.Id, tbKontaPozaksiegowe.NrKontaValue + tbPozycjeSlownikow.NrKontaValue, tbKontaPozaksiegowe.Nazwa"
                     lObjCmd.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
                     lObjReportTable.SqlCommand = lObjCmd
@@ -261,7 +261,7 @@ Public Class CBaseReportDokCzPowWl
                     ' Off-ledger entries carry one signed Kwota, so the balance is a plain sum.
                     lObjCmd.Command = "SELECT tbZapisyPozaksiegowe.IdPozycjiSlownika, tbZapisyPozaksiegowe.NrKontaValue, SUM(tbZapisyPozaksiegowe.Kwota) AS Saldo"
                     lObjCmd.From = "FROM  tbZapisyPozaksiegowe INNER JOIN tbDokumentyPozaksiegowe ON tbZapisyPozaksiegowe.IdDokumentu = tbDokumentyPozaksiegowe.Id INNER JOIN tbPozycjeSlownikow ON tbZapisyPozaksiegowe.IdPozycjiSlownika = tbPozycjeSlownikow.Id INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id"
-                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & 1)
+                    lObjCmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                     lObjCmd.WhereItems.Add("tbDokumentyPozaksiegowe.DataDokumentu <= @DataDokumentu")
                     lObjCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDokumentu", PVMaxDate(mvarPrintDokCzPowWl.DataSalda)))
                     lObjCmd.GroupBy = "GROUP BY tbZapisyPozaksiegowe.IdPozycjiSlownika, tbZapisyPozaksiegowe.NrKontaValue"
@@ -281,7 +281,7 @@ Public Class CBaseReportDokCzPowWl
             ' Filtering on Typ = -1 instead of 1 keeps out the type 1 dictionary rows that are
             ' loaded when balances are printed.
             lObjCmd.WhereItems.Add("tbSlowniki.Typ = -1")
-            lObjCmd.WhereItems.Add("tbKonta.Rozrachunkowe = " & 1)
+            lObjCmd.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.YesNo.Yes)
             lObjCmd.GroupBy = "GROUP BY tbPozycjeSlownikow.Id, tbKonta.NrKontaValue + tbPozycjeSlownikow.NrKontaValue, ISNULL(tbKonta_1.Nazwa, tbKonta.Nazwa)"
             lObjCmd.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
             lObjReportTable.SqlCommand = lObjCmd
