@@ -98,8 +98,8 @@ Public Class CReportDokRozlPowSaldaZb
                     "tbKonta AS tbKonta_1 ON tbKonta.IdParent = tbKonta_1.Id"
                 ' Accounts are limited to dictionary type 1 and settlement accounts, the same
                 ' dictionary type used for the balances below.
-                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & 1)
-                lObjSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & 1)
+                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
+                lObjSqlCommand.WhereItems.Add("tbKonta.Rozrachunkowe = " & CApp.YesNo.Yes)
                 lObjSqlCommand.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
 
                 lObjTable.SqlCommand = lObjSqlCommand
@@ -116,7 +116,7 @@ Public Class CReportDokRozlPowSaldaZb
                     "tbDokumenty ON tbZapisy.IdDokumentu = tbDokumenty.Id INNER JOIN " &
                     "tbPozycjeSlownikow ON tbZapisy.IdPozycjiSlownika = tbPozycjeSlownikow.Id INNER JOIN " &
                     "tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id"
-                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & 1)
+                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 ' Only entries dated up to the balance date count; the date goes in as a
                 ' parameter, not as text.
                 lObjSqlCommand.WhereItems.Add("tbDokumenty.DataDokumentu <= @DataDokumentu")
@@ -136,8 +136,8 @@ Public Class CReportDokRozlPowSaldaZb
                 lObjSqlCommand.From = "FROM  tbKontaPozaksiegowe INNER JOIN " &
                     "tbSlowniki INNER JOIN " &
                     "tbPozycjeSlownikow ON tbSlowniki.Id = tbPozycjeSlownikow.IdSlownika ON tbKontaPozaksiegowe.IdSlownika = tbPozycjeSlownikow.IdSlownika"
-                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & 1)
-                lObjSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & 1)
+                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
+                lObjSqlCommand.WhereItems.Add("tbKontaPozaksiegowe.Rozrachunkowe = " & CApp.YesNo.Yes)
                 lObjSqlCommand.GroupBy = "GROUP BY tbPozycjeSlownikow.Id, tbKontaPozaksiegowe.NrKontaValue + tbPozycjeSlownikow.NrKontaValue, tbKontaPozaksiegowe.Nazwa"
                 lObjSqlCommand.OrderBy = "ORDER BY IdPlatnika, NrKontaValue"
 
@@ -154,7 +154,7 @@ Public Class CReportDokRozlPowSaldaZb
                     "tbDokumentyPozaksiegowe ON tbZapisyPozaksiegowe.IdDokumentu = tbDokumentyPozaksiegowe.Id INNER JOIN " &
                     "tbPozycjeSlownikow ON tbZapisyPozaksiegowe.IdPozycjiSlownika = tbPozycjeSlownikow.Id INNER JOIN " &
                     "tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id"
-                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & 1)
+                lObjSqlCommand.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele)
                 lObjSqlCommand.WhereItems.Add("tbDokumentyPozaksiegowe.DataDokumentu <= @DataDokumentu")
                 lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDokumentu", PVMaxDate(mvarPrintDokRozlPowZb.DataSalda)))
                 lObjSqlCommand.GroupBy = "GROUP BY tbZapisyPozaksiegowe.IdPozycjiSlownika, tbZapisyPozaksiegowe.NrKontaValue"
