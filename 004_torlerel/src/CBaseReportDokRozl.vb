@@ -59,7 +59,7 @@ Public Class CBaseReportDokRozl
 		' excluded here as well. Only tbDokumenty is narrowed this way. Line items, readings and
 		' units still contain rows for the excluded documents.
 		If mvarZakresOdbiorcow = CApp.EZakresOdbiorcow.TylkoOdbiorcyWydrukow Then
-			lObjSqlCommand.WhereItems.Add("PS.EmailSendOplaty = " & 0)
+			lObjSqlCommand.WhereItems.Add("PS.EmailSendOplaty = " & CApp.YesNo.No)
 		End If
 
 
