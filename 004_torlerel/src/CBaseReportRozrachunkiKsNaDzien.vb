@@ -115,7 +115,7 @@ Public MustInherit Class CBaseReportRozrachunkiKsNaDzien
         ' Akt = 1 also drops accounts with no dictionary position, because a null Akt never equals
         ' 1.
         If mvarWezwPotw.PominNieAktywne Then
-            lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.Akt = " & 1)
+            lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.Akt = " & CApp.YesNo.Yes)
         End If
 
         lObjSqlCommand.Parameters.Add(New CSqlCommand.CSqlParameter("@NrKontaValueOd", mvarKontoOd.NrKontaValue))
