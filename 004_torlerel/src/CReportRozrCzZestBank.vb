@@ -44,7 +44,7 @@ Public Class CReportRozrCzZestBank
         End If
 
         ' Only payers marked for bank notices are listed.
-        lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.BankSendInfo = " & 1)
+        lObjSqlCommand.WhereItems.Add("tbPozycjeSlownikow.BankSendInfo = " & CApp.YesNo.Yes)
         lObjSqlCommand.WhereItems.Add("tbDokumenty.DataDokumentu >= @DataOd")
         lObjSqlCommand.WhereItems.Add("tbDokumenty.DataDokumentu <= @DataDo")
 
