@@ -54,7 +54,7 @@ Public Class CReportMagStany
         ' document up to the date does not appear at all.
         lObjSqlCommand.WhereItems.Add("(tbRodzajeDokumentowMagazynowych.IdTypu <> 0)")
 
-        lObjSqlCommand.WhereItems.Add("(tbTowary.ObslugaMagazynu = " & CStr(1) & ")")
+        lObjSqlCommand.WhereItems.Add("(tbTowary.ObslugaMagazynu = " & CStr(CApp.YesNo.Yes) & ")")
         ' Counts every document up to the chosen date, giving the cumulative stock on that day.
         lObjSqlCommand.WhereItems.Add("(tbDokumentyMagazynowe.DataDokumentu <= @DataDokumentu)")
 
