@@ -38,7 +38,7 @@ Public Class CGlosowaniaTools
         Dim lRetDataTime As DateTime = CDate("1900-01-01")
         Dim lPartialSql = "SELECT TOP(1) GE.Description"
         lPartialSql &= " FROM tbGlobalEvents GE"
-        lPartialSql &= " WHERE GE.Type = " & 2
+        lPartialSql &= " WHERE GE.Type = " & CGlobalEvent.eType.ImportGlobalGlosy
         lPartialSql &= " ORDER BY GE.CrDateTime DESC"
         Dim lDRow As DataRow = lObjConfigDb.GetDataTableRow(lPartialSql, False)
         If IsNothing(lDRow) = False Then
@@ -309,11 +309,11 @@ Public Class CGlosowaniaTools
                                 ' Only votings marked Elvonix = 1 are touched, and only rows whose
                                 ' Glos is still 0. Re-importing a vote that is already filled
                                 ' therefore changes nothing.
-                                lObjCmd.WhereItems.Add("GA.Elvonix = " & 1)
+                                lObjCmd.WhereItems.Add("GA.Elvonix = " & CApp.YesNo.Yes)
                                 lObjCmd.WhereItems.Add("G.Id = @OrgId")
                                 lObjCmd.WhereItems.Add("G.IdGlosowania = @IdGlosowania")
                                 lObjCmd.WhereItems.Add("G.IdPozycjiSlownika = @IdPozycjiSlownika")
-                                lObjCmd.WhereItems.Add("G.Glos = " & 0)
+                                lObjCmd.WhereItems.Add("G.Glos = " & CGlos.eGlos.Brak)
                                 '
                                 lObjCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@Glos", lObjGlosElvonix.Glos))
                                 lObjCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataGodzina", lObjGlosElvonix.DataGodzina))
