@@ -201,7 +201,7 @@ Public Class CKsefTools
             ' returns.
             .Command = "SELECT TOP(1) DC.Id"
             .From = "FROM tbDokumentyCzynszowe DC INNER JOIN tbTypyDokumentowCzynszowych TDC ON Dc.IdTypuDokumentu = TDC.Id"
-            .WhereItems.Add("TDC.Ksef = " & 1 & " AND DC.KsefNumber=''")
+            .WhereItems.Add("TDC.Ksef = " & CApp.YesNo.Yes & " AND DC.KsefNumber=''")
             .WhereItems.Add("DC.DataDokumentu > @DataDokumentu")
             ' Only documents dated after this fixed cut-off count.
             .Parameters.Add(New CSqlCommand.CSqlParameter("@DataDokumentu", CDate("2026-03-31")))
@@ -218,7 +218,7 @@ Public Class CKsefTools
         With cmd
             .Command = "SELECT TOP(1) DS.Id"
             .From = "FROM tbDokumentySprzedazy DS INNER JOIN tbRodzajeDokumentowSprzedazy RDS ON DS.IdRodzajuDokumentu = RDS.Id"
-            .WhereItems.Add("RDS.Ksef = " & 1 & " AND DS.KsefNumber=''")
+            .WhereItems.Add("RDS.Ksef = " & CApp.YesNo.Yes & " AND DS.KsefNumber=''")
             .WhereItems.Add("DS.DataDokumentu > @DataDokumentu")
             .Parameters.Add(New CSqlCommand.CSqlParameter("@DataDokumentu", CDate("2026-03-31")))
         End With
