@@ -24,9 +24,9 @@ Public Class CFiltrStatusDokumentu
             ' Any other status adds no condition, so all rows pass.
             Select Case Value
                 Case CBaseDokument.eStatusType.Bufor
-                    lObjSqlCommand.WhereItems.Add(FieldName + " = " & 0)
+                    lObjSqlCommand.WhereItems.Add(FieldName + " = " & CApp.YesNo.No)
                 Case CBaseDokument.eStatusType.Ksiegi
-                    lObjSqlCommand.WhereItems.Add(FieldName + " = " & 1)
+                    lObjSqlCommand.WhereItems.Add(FieldName + " = " & CApp.YesNo.Yes)
             End Select
         End If
 
