@@ -108,7 +108,7 @@ Public Class COkresyOtwarte
 
     Protected Overrides ReadOnly Property SqlWhere() As String
         Get
-            Return "Status = " & 0
+            Return "Status = " & COkres.StatusOkresu.Otwarty
         End Get
     End Property
 
