@@ -100,7 +100,7 @@ Public Class CKasa
     Friend Function GetOtwartyRaport() As CRaportKasowy
         Dim lDtTable As DataTable = Nothing
         GetOtwartyRaport = Nothing
-        lDtTable = ObjApp.Db.GetDataTableBySql("SELECT Id FROM tbRaportyKasowe WHERE IdKasy = " & Id & " AND Status = " & 0)
+        lDtTable = ObjApp.Db.GetDataTableBySql("SELECT Id FROM tbRaportyKasowe WHERE IdKasy = " & Id & " AND Status = " & CRaportKasowy.eStatus.Otwarty)
         If lDtTable.Rows.Count > 0 Then
             GetOtwartyRaport = New CRaportKasowy(CInt(lDtTable.Rows(0)("Id")))
         End If
