@@ -130,7 +130,7 @@ Public Class CKontoPozaksiegowe
         If BeforeUpdate.BResult And TypKonta = CBaseKonto.eTypKonta.Slownikowe Then
           ' Rows are matched on TypEwidencji 2 and this account's Id. The delete result becomes
           ' the return value.
-          BeforeUpdate = Db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & 2 & " AND IdKonta = " & Id)
+          BeforeUpdate = Db.ExecuteNonQuerySqlCommand("DELETE FROM tbRachunkiBankowePozycjiSlownika WHERE TypEwidencji = " & CEwidencja.eTypEwidencji.Pozaksiegowa & " AND IdKonta = " & Id)
         End If
     End Select
   End Function
