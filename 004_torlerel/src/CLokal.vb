@@ -668,7 +668,7 @@ Public Class CLokal
 
             ' Only advance-type documents count, selected by DataDokumentu rather than by the
             ' period they cover.
-            lDbCmd.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & 1)
+            lDbCmd.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & CApp.YesNo.Yes)
             lDbCmd.WhereItems.Add("tbPozycjeDokumentowCzynszowych.IdSkladnika = " & lObjSkladnik.Id)
             lDt = Db.GetDataTable(lDbCmd)
             If lDt.Rows.Count > 0 Then
