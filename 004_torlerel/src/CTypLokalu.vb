@@ -222,7 +222,7 @@ Public Class CTypLokalu
                    "tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id INNER JOIN " &
                    "tbBudynki ON tbUsterki.IdBudynku = tbBudynki.Id INNER JOIN " &
                    "tbLokale ON tbUsterki.IdLokalu = tbLokale.Id"
-        lCmd.WhereItems.Add("tbSlowniki.Typ = " & 5)
+        lCmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.PracownicyTechn)
         lCmd.WhereItems.Add("tbUsterki.DataUsun >= @DataOd")
         lCmd.WhereItems.Add("tbUsterki.DataUsun <= @DataDo")
         lCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", lObjOkres.MinDate))
