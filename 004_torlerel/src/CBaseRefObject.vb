@@ -177,7 +177,7 @@ Public MustInherit Class CBaseRefObject
                         End Select
                         ' Ksiegi is cleared only on the row with Id = IdRef, in the table of the
                         ' class matched above.
-                        If lObjRet.BResult AndAlso Not IsNothing(lObjDok) Then lObjRet = Db.ExecuteNonQuerySqlCommand("UPDATE " & lObjDok.GetDataTableName() & " SET Ksiegi = " & 0 & " WHERE Id = " & IdRef)
+                        If lObjRet.BResult AndAlso Not IsNothing(lObjDok) Then lObjRet = Db.ExecuteNonQuerySqlCommand("UPDATE " & lObjDok.GetDataTableName() & " SET Ksiegi = " & CApp.YesNo.No & " WHERE Id = " & IdRef)
                     End If
                 End If
             Case Else
