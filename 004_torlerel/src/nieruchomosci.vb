@@ -139,7 +139,7 @@ Public Class CNieruchomosc
         lSqlCmd.From = "FROM tbDokumentyCzynszowe INNER JOIN tbPozycjeDokumentowCzynszowych ON tbDokumentyCzynszowe.Id = tbPozycjeDokumentowCzynszowych.IdDokumentuCzynszowego INNER JOIN tbTypyDokumentowCzynszowych ON tbDokumentyCzynszowe.IdTypuDokumentu = tbTypyDokumentowCzynszowych.Id INNER JOIN tbLokale ON tbDokumentyCzynszowe.IdLokalu = tbLokale.Id INNER JOIN tbBudynki ON tbLokale.IdBudynku = tbBudynki.Id"
         lSqlCmd.WhereItems.Add("tbDokumentyCzynszowe.IdOkresu = " & lObjOkres.Id)
         lSqlCmd.WhereItems.Add("tbPozycjeDokumentowCzynszowych.IdSkladnika = " & lObjSkladnik.Id)
-        lSqlCmd.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & 1)
+        lSqlCmd.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & CApp.YesNo.Yes)
         lSqlCmd.WhereItems.Add("tbBudynki.IdNieruchomosci = " & Me.Id)
         lSqlDt = Me.Db.GetDataTable(lSqlCmd)
         If lSqlDt.Rows.Count > 0 Then
@@ -458,7 +458,7 @@ Public Class COkres
         Dim lIntCount As Integer = 0
         ' A document counts as unposted when Ksiegi = 0. The table name comes from the empty
         ' document instance passed in, so one query serves every document type.
-        lIntCount = Db.ExecuteScalar("SELECT COUNT(*) AS Ilosc FROM " & lObjDokument.GetDataTableName() & " WHERE IdOkresu = " & Me.Id & " AND (Ksiegi = " & 0 & ")")
+        lIntCount = Db.ExecuteScalar("SELECT COUNT(*) AS Ilosc FROM " & lObjDokument.GetDataTableName() & " WHERE IdOkresu = " & Me.Id & " AND (Ksiegi = " & CApp.YesNo.No & ")")
         If lIntCount > 0 Then
             lRetVal = New CRet(False, "Istnieją nie zaksięgowane dokumenty typu: " & lObjDokument.FriendName)
         End If
@@ -470,7 +470,7 @@ Public Class COkres
         Dim lIntCount As Integer = 0
         ' Only warehouse documents with WrNetto above zero block closing. Unposted documents with
         ' zero or negative value are ignored.
-        lIntCount = Db.ExecuteScalar("SELECT COUNT(*) AS Ilosc FROM tbDokumentyMagazynowe WHERE WrNetto > 0 AND IdOkresu = " & Me.Id & " AND (Ksiegi = " & 0 & ")")
+        lIntCount = Db.ExecuteScalar("SELECT COUNT(*) AS Ilosc FROM tbDokumentyMagazynowe WHERE WrNetto > 0 AND IdOkresu = " & Me.Id & " AND (Ksiegi = " & CApp.YesNo.No & ")")
         If lIntCount > 0 Then
             lRetVal = New CRet(False, "Istnieją nie zaksięgowane dokumenty magazynowe")
         End If
