@@ -34,31 +34,31 @@ Partial Public Class CDatabaseVersion
                 ' prefixes overlap, so each one-digit rule must stay before its narrower two-digit
                 ' rules. For example, account 640 gets 101 from the '6' rule and then 103 from the
                 ' '64' rule, and account 715 gets 201 and then 202.
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '01' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '02' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '03' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(102) & " WHERE LEFT(NrKonta,2) = '07' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '08' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,1) = '1' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,1) = '2' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,2) = '30' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '31' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '32' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,2) = '33' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,2) = '34' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,2) = '35' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,2) = '36' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '01' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '02' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '03' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Pasywa) & " WHERE LEFT(NrKonta,2) = '07' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '08' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,1) = '1' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,1) = '2' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,2) = '30' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '31' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '32' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,2) = '33' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,2) = '34' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,2) = '35' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,2) = '36' ")
                 ' Accounts starting with 39 get 0, unlike the neighbouring 3x prefixes.
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(0) & " WHERE LEFT(NrKonta,2) = '39' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(202) & " WHERE LEFT(NrKonta,1) = '4' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(202) & " WHERE LEFT(NrKonta,1) = '5' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(101) & " WHERE LEFT(NrKonta,1) = '6' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Pozabilansowe) & " WHERE LEFT(NrKonta,2) = '39' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Koszty) & " WHERE LEFT(NrKonta,1) = '4' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Koszty) & " WHERE LEFT(NrKonta,1) = '5' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Aktywa) & " WHERE LEFT(NrKonta,1) = '6' ")
                 ' This must follow the '6' rule or it would be overwritten by 101.
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(103) & " WHERE LEFT(NrKonta,2) = '64' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(201) & " WHERE LEFT(NrKonta,1) = '7' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.AktywaPasywa) & " WHERE LEFT(NrKonta,2) = '64' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Przychody) & " WHERE LEFT(NrKonta,1) = '7' ")
                 ' This must follow the '7' rule or it would be overwritten by 201.
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(202) & " WHERE LEFT(NrKonta,2) = '71' ")
-                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(102) & " WHERE LEFT(NrKonta,1) = '8' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Koszty) & " WHERE LEFT(NrKonta,2) = '71' ")
+                lDbTools.ExecuteSqlCommand("UPDATE tbKonta SET TypAPPK = " & CStr(CKonto.eTypAPPK.Pasywa) & " WHERE LEFT(NrKonta,1) = '8' ")
             End If
         End If
 
