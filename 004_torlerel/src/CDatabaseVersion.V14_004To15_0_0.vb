@@ -237,7 +237,7 @@ Partial Public Class CDatabaseVersion
 
         lTable = "tbRodzajeDokumentowSprzedazy"
         ' The default 1 fills every existing row when the column is added.
-        If Chk_v14_010_RodzDokSprz_VatOkres.BResult Then If Not lDbTools.ExistColumn(lTable, "VatOkres") Then Chk_v14_010_RodzDokSprz_VatOkres = lDbTools.CreateColumn(lTable, "VatOkres", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(1))
+        If Chk_v14_010_RodzDokSprz_VatOkres.BResult Then If Not lDbTools.ExistColumn(lTable, "VatOkres") Then Chk_v14_010_RodzDokSprz_VatOkres = lDbTools.CreateColumn(lTable, "VatOkres", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(CRodzajDokumentuSprzedazy.eVatOkres.OkresKsiegowy))
 
         ' *** koniec zmian wersji v14.010
 
@@ -250,7 +250,7 @@ Partial Public Class CDatabaseVersion
 
         lTable = "tbTypyDokumentowCzynszowych"
         ' The default 1 fills every existing row when the column is added.
-        If Chk_v14_009_TypDokCz_VatOkres.BResult Then If Not lDbTools.ExistColumn(lTable, "VatOkres") Then Chk_v14_009_TypDokCz_VatOkres = lDbTools.CreateColumn(lTable, "VatOkres", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(1))
+        If Chk_v14_009_TypDokCz_VatOkres.BResult Then If Not lDbTools.ExistColumn(lTable, "VatOkres") Then Chk_v14_009_TypDokCz_VatOkres = lDbTools.CreateColumn(lTable, "VatOkres", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(CTypDokumentuCzynszowego.eVatOkres.OkresKsiegowy))
 
         ' *** koniec zmian wersji v14.009
 
