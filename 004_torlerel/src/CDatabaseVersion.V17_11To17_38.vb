@@ -416,8 +416,8 @@ Partial Public Class CDatabaseVersion
     If lRet.BResult Then
       lTable = "tbPozycjeSlownikow"
       If Not lDbTools.ExistColumn(lTable, "NrEORI") Then lRet = lDbTools.CreateColumn(lTable, "NrEORI", CSqlDatabaseTools.eFieldType.varchar, 256, 0, False, "''")
-      ' CStr(1) yields the literal "1", so existing dictionary entries get Typ 1.
-      If Not lDbTools.ExistColumn(lTable, "Typ") Then lRet = lDbTools.CreateColumn(lTable, "Typ", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(1))
+      ' CStr of the enum member yields the literal "1", so existing dictionary entries get Typ 1.
+      If Not lDbTools.ExistColumn(lTable, "Typ") Then lRet = lDbTools.CreateColumn(lTable, "Typ", CSqlDatabaseTools.eFieldType.smallint, 0, 0, False, CStr(CPozycjaSlownika.ETyp.Krajowy))
       If Not lDbTools.ExistColumn(lTable, "NrVatUE") Then lRet = lDbTools.CreateColumn(lTable, "NrVatUE", CSqlDatabaseTools.eFieldType.varchar, 20, 0, False, "''")
       If Not lDbTools.ExistColumn(lTable, "NrID") Then lRet = lDbTools.CreateColumn(lTable, "NrID", CSqlDatabaseTools.eFieldType.varchar, 50, 0, False, "''")
       If Not lDbTools.ExistColumn(lTable, "NrIDKodKraju") Then lRet = lDbTools.CreateColumn(lTable, "NrIDKodKraju", CSqlDatabaseTools.eFieldType.varchar, 10, 0, False, "''")
