@@ -791,7 +791,7 @@ Public Class CGlobalConfig
     Public Function GetWspolczynnikOdliczeniaVat() As Decimal
         Dim lNum As Object
         ' ProcentOdliczenia is a percentage and is returned as a fraction: 75 becomes 0.75.
-        lNum = Db.ExecuteScalar("SELECT ProcentOdliczenia FROM tbTypyVat WHERE TypPod = " & 201)
+        lNum = Db.ExecuteScalar("SELECT ProcentOdliczenia FROM tbTypyVat WHERE TypPod = " & CTypVat.eTypPod.ZakupSrTrwZwZeSprzZwIOp)
         If Not IsNothing(lNum) Then
             GetWspolczynnikOdliczeniaVat = lNum / 100
         Else
