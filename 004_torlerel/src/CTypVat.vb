@@ -149,12 +149,12 @@ Public Class CTypVat
             lVwTypyVAT.Add(PVToStrArray("Dostawa towarów i usług (ter. kraju);" & CInt(CRejestrVat.eRodzajVat.Sprzedaz) & ";" & CInt(CTypVat.eTypPod.SprzedazTowUslKraj) & ";0", ";"))
             ' The 1 given for Rodzaj is replaced when TypPod is set: 102 falls in 100 to 199, so
             ' Rodzaj becomes Zakup.
-            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. wył. opodatk.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzOp) & ";100", ";"))
-            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. opodatk. i zw.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzZwIOp) & ";0", ";"))
-            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. wył. zw.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzZw) & ";0", ";"))
-            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. wył. opodatk.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzOp) & ";100", ";"))
-            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. opodatk. i zw.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzZwIOp) & ";0", ";"))
-            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. wył. zw.;" & 1 & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzZw) & ";0", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. wył. opodatk.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzOp) & ";100", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. opodatk. i zw.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzZwIOp) & ";0", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy zw. ze sprz. wył. zw.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupZwZeSprzZw) & ";0", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. wył. opodatk.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzOp) & ";100", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. opodatk. i zw.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzZwIOp) & ";0", ";"))
+            lVwTypyVAT.Add(PVToStrArray("Zakupy śr. trw. zw. ze sprz. wył. zw.;" & CRejestrVat.eRodzajVat.Zakup & ";" & CInt(CTypVat.eTypPod.ZakupSrTrwZwZeSprzZw) & ";0", ";"))
             For Each lAr In lVwTypyVAT
                 lObjTypVat = New CTypVat(lObjDb)
                 lObjTypVat.Nazwa = lAr(0)
