@@ -599,7 +599,7 @@ Public Class CImportFrom55
                     ' The posted state is set by updating the Ksiegi flag directly after the
                     ' commit. No posting entries are created for charge documents here.
                     If lObjRet.BResult And lObjDataRow("Zaksiegowane") = True Then
-                        lObjRet = mvarDstDb.ExecuteNonQuerySqlCommand("UPDATE tbDokumentyCzynszowe SET Ksiegi = " & CStr(1) & " WHERE Id = " & CStr(lObjDokument.Id))
+                        lObjRet = mvarDstDb.ExecuteNonQuerySqlCommand("UPDATE tbDokumentyCzynszowe SET Ksiegi = " & CStr(CApp.YesNo.Yes) & " WHERE Id = " & CStr(lObjDokument.Id))
                     End If
                 Else
                     lObjDokument.RollbackTrans()
