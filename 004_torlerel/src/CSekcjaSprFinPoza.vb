@@ -87,9 +87,9 @@ Public Class CSekcjaSprFinPoza
             ' Each entry is Sort;Nazwa;TekstWynikDod;TekstWynikUj;Suma split on ";", so a name
             ' must not contain a semicolon or the fields shift. For "3;Inne;;;0" the split gives
             ' five items, two of them empty.
-            lColValue.Add(PVToStrArray("1" & ";" & "Przychody i koszty zarządu nieruchomością wspólną" & ";" & "WYNIK ZYSK" & ";" & "WYNIK STRATA" & ";" & CStr(1), ";"))
-            lColValue.Add(PVToStrArray("2" & ";" & "Przychody i koszty dostawy mediów" & ";" & "WYNIK ZYSK" & ";" & "WYNIK STRATA" & ";" & CStr(1), ";"))
-            lColValue.Add(PVToStrArray("3" & ";" & "Inne" & ";" & "" & ";" & "" & ";" & CStr(0), ";"))
+            lColValue.Add(PVToStrArray("1" & ";" & "Przychody i koszty zarządu nieruchomością wspólną" & ";" & "WYNIK ZYSK" & ";" & "WYNIK STRATA" & ";" & CStr(CApp.YesNo.Yes), ";"))
+            lColValue.Add(PVToStrArray("2" & ";" & "Przychody i koszty dostawy mediów" & ";" & "WYNIK ZYSK" & ";" & "WYNIK STRATA" & ";" & CStr(CApp.YesNo.Yes), ";"))
+            lColValue.Add(PVToStrArray("3" & ";" & "Inne" & ";" & "" & ";" & "" & ";" & CStr(CApp.YesNo.No), ";"))
 
             For Each lTbValues In lColValue
                 lObjSekcja = New CSekcjaSprFinPoza(lObjDb)
