@@ -523,29 +523,29 @@ Public Class CVat7K_15
     '48 POLE - liczone na samej karcie
 
     '55 POLE
-    Me.SetPoleValue("P_55", CStr(0))
+    Me.SetPoleValue("P_55", CStr(CApp.YesNo.No))
 
     '56 POLE
-    Me.SetPoleValue("P_56", CStr(0))
+    Me.SetPoleValue("P_56", CStr(CApp.YesNo.No))
 
     '57 POLE
-    Me.SetPoleValue("P_57", CStr(0))
+    Me.SetPoleValue("P_57", CStr(CApp.YesNo.No))
 
     '58 POLE
-    Me.SetPoleValue("P_58", CStr(0))
+    Me.SetPoleValue("P_58", CStr(CApp.YesNo.No))
 
     '63 POLE
-    Me.SetPoleValue("P_63", CStr(0))
+    Me.SetPoleValue("P_63", CStr(CApp.YesNo.No))
 
     '64 i 65 POLE
-    Me.SetPoleValue("P_64", CStr(0))
-    Me.SetPoleValue("P_65", CStr(0))
+    Me.SetPoleValue("P_64", CStr(CApp.YesNo.No))
+    Me.SetPoleValue("P_65", CStr(CApp.YesNo.No))
 
     '66 POLE
-    Me.SetPoleValue("P_66", CStr(0))
+    Me.SetPoleValue("P_66", CStr(CApp.YesNo.No))
 
     '67 POLE
-    Me.SetPoleValue("P_67", CStr(0))
+    Me.SetPoleValue("P_67", CStr(CApp.YesNo.No))
 
     '68 i 69 POLA
 
@@ -560,7 +560,7 @@ Public Class CVat7K_15
 
     'Pouczenia
 
-    Me.SetPoleValue("Pouczenia", CStr(0))
+    Me.SetPoleValue("Pouczenia", CStr(CApp.YesNo.No))
 
     ' Przelicz must run last so that P_37, P_38, P_48 and the settlement fields reflect the values
     ' just loaded. Its CRet is not checked.
