@@ -213,7 +213,7 @@ Public MustInherit Class CBaseImportFileOdczyty
 		' Apostrophes are doubled because the number is embedded in SQL text. Only meters
 		' marked active in a flat are found. If several match, the first row is used.
 		lSqlCmd.WhereItems.Add("tbMierniki.NrMiernika = '" & VB.Replace(lStrNrMiernika, "'", "''") & "'")
-		lSqlCmd.WhereItems.Add("tbMiernikiLokali.Aktywny = " & 1 & "")
+		lSqlCmd.WhereItems.Add("tbMiernikiLokali.Aktywny = " & CApp.YesNo.Yes & "")
 
 
 		lDTable = ObjApp.Db.GetDataTable(lSqlCmd)
