@@ -622,7 +622,7 @@ Public Class CWbCsv
         If Trim(lStrNrRachunkuWirt) = "" Then Return Nothing
 
         Dim lDt As DataTable = ObjApp.Db.GetDataTableBySql("SELECT IdKonta, IdPozycjiSlownika FROM tbRachunkiBankowePozycjiSlownika " &
-                                                           " WHERE TypEwidencji = " & 1 & " AND RIGHT(NrRachunku," & Len(lStrNrRachunkuWirt) & ") = '" & lStrNrRachunkuWirt.Replace("'", "''") & "' ")
+                                                           " WHERE TypEwidencji = " & CEwidencja.eTypEwidencji.Ksiegi & " AND RIGHT(NrRachunku," & Len(lStrNrRachunkuWirt) & ") = '" & lStrNrRachunkuWirt.Replace("'", "''") & "' ")
         If lDt.Rows.Count > 0 Then
             Dim lDataRow As DataRow = lDt.Rows(0)
             lObjKonto = New CKonto(CInt(lDataRow.Item("IdKonta")), CInt(lDataRow.Item("IdPozycjiSlownika")))
