@@ -726,7 +726,7 @@ Public Class COsiedle
     mCSqlCommand.WhereItems.Add("tbPozycjeDokumentowCzynszowych.IdSkladnika = " & lObjSkladnik.Id)
     ' Only document types marked as advances (Zaliczka = 1) are summed, using the net value for
     ' the given period and component.
-    mCSqlCommand.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & 1)
+    mCSqlCommand.WhereItems.Add("tbTypyDokumentowCzynszowych.Zaliczka = " & CApp.YesNo.Yes)
     mCSqlCommand.WhereItems.Add("tbBudynki.IdOsiedla = " & Me.Id)
 
     mDataTable = Db.GetDataTable(mCSqlCommand)
