@@ -227,7 +227,7 @@ Public Class CDokumentKasowy
             lObjDokKs.BeginTrans()
             Zaksieguj = lObjDokKs.Save
             If Zaksieguj.BResult Then
-                Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+                Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
             End If
             If Zaksieguj.BResult Then
                 lObjDokKs.CommitTrans()

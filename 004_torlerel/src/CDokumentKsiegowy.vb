@@ -507,7 +507,7 @@ Public Class CDokumentKsiegowy
             BeginTrans()
 
             ' Only the stored row changes, and for Id 0 no row matches.
-            lRet = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+            lRet = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
 
             If lRet.BResult Then
                 CommitTrans()

@@ -921,7 +921,7 @@ Public Class CDokumentMagazynowy
         End If
         ' Opening-balance kinds only get the posted flag and produce no ledger document.
         If RodzajDokumentu.RodzajDok = CRodzajDokumentuMagazynowego.eRodzajDok.P_BO Or RodzajDokumentu.RodzajDok = CRodzajDokumentuMagazynowego.eRodzajDok.R_BO Then
-            Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+            Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
         Else
             'Przygotowanie definicji dokumentu księgowego
             lObjDokumentKsiegowy = New CDokumentKsiegowy
@@ -936,7 +936,7 @@ Public Class CDokumentMagazynowy
                 lObjDokumentKsiegowy.BeginTrans()
                 Zaksieguj = lObjDokumentKsiegowy.Save
                 If Zaksieguj.bResult Then
-                    Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+                    Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
                 End If
                 If Zaksieguj.bResult Then
                     lObjDokumentKsiegowy.CommitTrans()

@@ -216,7 +216,7 @@ Public Class CDokumentPozaksiegowy
         If Zaksieguj.BResult Then
             BeginTrans()
             '--- Przenieś dokument do ksiąg
-            Zaksieguj = Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+            Zaksieguj = Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
             If Zaksieguj.BResult Then
                 CommitTrans()
             Else

@@ -767,7 +767,7 @@ Public Class CDokumentRozliczenia
                         If Zaksieguj.BResult Then
                             ' Sets the Ksiegi flag on this settlement document. In the per-line
                             ' branch it is set again for every posted line.
-                            Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+                            Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
                         End If
                         If Zaksieguj.BResult Then
                             dokument.CommitTrans()
@@ -787,7 +787,7 @@ Public Class CDokumentRozliczenia
                 dokument.BeginTrans()
                 Zaksieguj = dokument.Save()
                 If Zaksieguj.BResult Then
-                    Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & 1 & " WHERE Id = " & Id)
+                    Zaksieguj = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & TableName() & " SET Ksiegi = " & CApp.YesNo.Yes & " WHERE Id = " & Id)
                 End If
                 If Zaksieguj.BResult Then
                     dokument.CommitTrans()
