@@ -224,7 +224,7 @@ Public Class CDokumentST
                     ' that document sets the flag back to 0.
                     If RodzajDokumentuST.Rola = CRodzajDokumentuST.ERola.LT Then
                         If Not IsNothing(SrodekTrwaly) Then
-                            AfterUpdate = Db.ExecuteNonQuerySqlCommand("UPDATE tbSrodkiTrwale SET Likwidacja = " & 1 & " WHERE Id = " & SrodekTrwaly.Id)
+                            AfterUpdate = Db.ExecuteNonQuerySqlCommand("UPDATE tbSrodkiTrwale SET Likwidacja = " & CApp.YesNo.Yes & " WHERE Id = " & SrodekTrwaly.Id)
                         End If
                     End If
                 End If
@@ -247,7 +247,7 @@ Public Class CDokumentST
                 If AfterUpdate.BResult Then
                     If RodzajDokumentuST.Rola = CRodzajDokumentuST.ERola.LT Then
                         If Not IsNothing(SrodekTrwaly) Then
-                            AfterUpdate = Db.ExecuteNonQuerySqlCommand("UPDATE tbSrodkiTrwale SET Likwidacja = " & CInt(0) & " WHERE Id = " & SrodekTrwaly.Id)
+                            AfterUpdate = Db.ExecuteNonQuerySqlCommand("UPDATE tbSrodkiTrwale SET Likwidacja = " & CInt(CApp.YesNo.No) & " WHERE Id = " & SrodekTrwaly.Id)
                         End If
                     End If
                 End If
