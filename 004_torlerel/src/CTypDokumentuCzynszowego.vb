@@ -310,12 +310,12 @@ Public Class CTypDokumentuCzynszowego
             ' "NC;Naliczenie czynszu;1;30;1;0" gives symbol NC, sort 1, 30 days, Zaliczka 1 and
             ' type 0 (Naliczenie). Symbols and names must not contain ';'. No corrective invoice
             ' type is seeded.
-            lCol.Add(PVToStrArray(("NC;Naliczenie czynszu;1;30;" & 1 & ";" & eTypDokumentuCzynszowego.Naliczenie), ";"))
-            lCol.Add(PVToStrArray(("FV;Faktura vat;2;30;" & 1 & ";" & eTypDokumentuCzynszowego.FakturaVat), ";"))
-            lCol.Add(PVToStrArray(("RZW;Rozliczenie zużycia wody;3;30;" & 0 & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
-            lCol.Add(PVToStrArray(("RCO;Rozliczenie CO;4;30;" & 0 & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
-            lCol.Add(PVToStrArray(("RR;Rozliczenie roczne;5;30;" & 0 & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
-            lCol.Add(PVToStrArray(("R;Rachunek;6;30;" & 1 & ";" & eTypDokumentuCzynszowego.Rachunek), ";"))
+            lCol.Add(PVToStrArray(("NC;Naliczenie czynszu;1;30;" & CApp.YesNo.Yes & ";" & eTypDokumentuCzynszowego.Naliczenie), ";"))
+            lCol.Add(PVToStrArray(("FV;Faktura vat;2;30;" & CApp.YesNo.Yes & ";" & eTypDokumentuCzynszowego.FakturaVat), ";"))
+            lCol.Add(PVToStrArray(("RZW;Rozliczenie zużycia wody;3;30;" & CApp.YesNo.No & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
+            lCol.Add(PVToStrArray(("RCO;Rozliczenie CO;4;30;" & CApp.YesNo.No & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
+            lCol.Add(PVToStrArray(("RR;Rozliczenie roczne;5;30;" & CApp.YesNo.No & ";" & eTypDokumentuCzynszowego.Rozliczenie), ";"))
+            lCol.Add(PVToStrArray(("R;Rachunek;6;30;" & CApp.YesNo.Yes & ";" & eTypDokumentuCzynszowego.Rachunek), ";"))
             Dim lObjCol As New CSposobyZaplaty(lObjDb)
             lObjCol.FillCollection(False)
 
