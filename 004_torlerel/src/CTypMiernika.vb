@@ -151,9 +151,9 @@ Public Class CTypMiernika
             ' The unit list is filled first because the default rows take their unit Id from it.
             lVwJednostki.FillCollection(False)
             ' Fields by position: symbol; name; unit Id; StanPoprzedni; RodzajPomiaru.
-            lVwTypyMiernikow.Add(PVToStrArray("LZW;Licznik zimnej wody;" & lVwJednostki.GetJmType(CJm.eJmTyp.m3).Id & ";" & 1 & ";" & 1, ";"))
-            lVwTypyMiernikow.Add(PVToStrArray("LCW;Licznik ciepłej wody;" & lVwJednostki.GetJmType(CJm.eJmTyp.m3).Id & ";" & 1 & ";" & 1, ";"))
-            lVwTypyMiernikow.Add(PVToStrArray("LEE;Licznik energii elektrycznej;" & lVwJednostki.GetJmType(CJm.eJmTyp.Energia).Id & ";" & 1 & ";" & 1, ";"))
+            lVwTypyMiernikow.Add(PVToStrArray("LZW;Licznik zimnej wody;" & lVwJednostki.GetJmType(CJm.eJmTyp.m3).Id & ";" & CApp.YesNo.Yes & ";" & eRodzajPomiaru.Zuzycie, ";"))
+            lVwTypyMiernikow.Add(PVToStrArray("LCW;Licznik ciepłej wody;" & lVwJednostki.GetJmType(CJm.eJmTyp.m3).Id & ";" & CApp.YesNo.Yes & ";" & eRodzajPomiaru.Zuzycie, ";"))
+            lVwTypyMiernikow.Add(PVToStrArray("LEE;Licznik energii elektrycznej;" & lVwJednostki.GetJmType(CJm.eJmTyp.Energia).Id & ";" & CApp.YesNo.Yes & ";" & eRodzajPomiaru.Zuzycie, ";"))
             For Each lAr In lVwTypyMiernikow
                 lObjTypMiernika = New CTypMiernika(lObjDb)
                 lObjTypMiernika.Symbol = lAr(0)
