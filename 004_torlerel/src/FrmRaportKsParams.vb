@@ -18,12 +18,12 @@ Public NotInheritable Class FrmRaportKsParams
         If Not IsNothing(objRaport.Tekst) Then
             MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa" & _
                                                 " FROM tbTeksty " & _
-                                                "WHERE Typ = " & 8 & _
+                                                "WHERE Typ = " & CTekst.eTypTekstu.TrescRaportuKsiegowego & _
                                                 " ORDER BY Nazwa", New CListItem(objRaport.Tekst.Id), Nothing)
         Else
             MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa" & _
                                                 " FROM tbTeksty " & _
-                                                "WHERE Typ = " & 8 & _
+                                                "WHERE Typ = " & CTekst.eTypTekstu.TrescRaportuKsiegowego & _
                                                 " ORDER BY Nazwa", Nothing, Nothing)
         End If
 
@@ -34,12 +34,12 @@ Public NotInheritable Class FrmRaportKsParams
         If Not IsNothing(objRaport.TekstStopki) Then
             MdlMain.ObjApp.FillAnyCbo(CboTekstStopki, "SELECT Id, Nazwa" & _
                                                 " FROM tbTeksty " & _
-                                                "WHERE Typ = " & 8 & _
+                                                "WHERE Typ = " & CTekst.eTypTekstu.TrescRaportuKsiegowego & _
                                                 " ORDER BY Nazwa", New CListItem(objRaport.TekstStopki.Id), Nothing)
         Else
             MdlMain.ObjApp.FillAnyCbo(CboTekstStopki, "SELECT Id, Nazwa" & _
                                                 " FROM tbTeksty " & _
-                                                "WHERE Typ = " & 8 & _
+                                                "WHERE Typ = " & CTekst.eTypTekstu.TrescRaportuKsiegowego & _
                                                 " ORDER BY Nazwa", Nothing, Nothing)
         End If
 
