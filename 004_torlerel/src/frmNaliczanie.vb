@@ -69,7 +69,7 @@ Public NotInheritable Class frmNaliczanie
         lObjNaliczanieOplat = CType(Item, CNaliczanieOplat)
 
         ' --- Okres
-        Call MdlMain.ObjApp.FillAnyCbo(CboOkres, "SELECT * FROM tbOkresy WHERE Miesiac <> 0 AND Status = " & 0 & " ORDER BY Rok, Miesiac", New CListItem(lObjNaliczanieOplat.Okres.Id), Nothing)
+        Call MdlMain.ObjApp.FillAnyCbo(CboOkres, "SELECT * FROM tbOkresy WHERE Miesiac <> 0 AND Status = " & COkres.StatusOkresu.Otwarty & " ORDER BY Rok, Miesiac", New CListItem(lObjNaliczanieOplat.Okres.Id), Nothing)
         ' --- Na podstawie pierwszego rekordu ustawiamy domyslne wartosci
         If Not IsNothing(CboOkres.SelectedItem) Then
             ' Defaults come from the selected period, for example dates from its first to its last
@@ -96,9 +96,9 @@ Public NotInheritable Class frmNaliczanie
         If Not IsNothing(lObjNaliczanieOplat.Tekst) Then
             ' The "Brak" row with Id 0 stands for no text. PVFillObject, PVKlawisze and
             ' BtTekst_Click all treat Id 0 that way.
-            Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & 0 & " ORDER BY Data DESC, Nazwa ", New CListItem(lObjNaliczanieOplat.Tekst.Id, Format(lObjNaliczanieOplat.Tekst.Data, "yyyy-MM-dd") & " - " & lObjNaliczanieOplat.Tekst.Nazwa), New CListItem(0, "Brak"))
+            Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.DokumentCzynszowy & " ORDER BY Data DESC, Nazwa ", New CListItem(lObjNaliczanieOplat.Tekst.Id, Format(lObjNaliczanieOplat.Tekst.Data, "yyyy-MM-dd") & " - " & lObjNaliczanieOplat.Tekst.Nazwa), New CListItem(0, "Brak"))
         Else
-            Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & 0 & " ORDER BY Data DESC, Nazwa ", New CListItem(0, "Brak"), New CListItem(0, "Brak"))
+            Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.DokumentCzynszowy & " ORDER BY Data DESC, Nazwa ", New CListItem(0, "Brak"), New CListItem(0, "Brak"))
         End If
 
         ' --- Zakres naliczen
@@ -118,9 +118,9 @@ Public NotInheritable Class frmNaliczanie
         ' Only document types with Zaliczka = 1 are offered here. With no current type, Id 0 is
         ' passed as the preselection.
         If Not IsNothing(lObjNaliczanieOplat.TypDokumentu) Then
-            Call MdlMain.ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & 1 & " ORDER BY Sort, Nazwa", New CListItem(lObjNaliczanieOplat.TypDokumentu.Id), Nothing)
+            Call MdlMain.ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & CApp.YesNo.Yes & " ORDER BY Sort, Nazwa", New CListItem(lObjNaliczanieOplat.TypDokumentu.Id), Nothing)
         Else
-            Call MdlMain.ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & 1 & " ORDER BY Sort, Nazwa", New CListItem(0), Nothing)
+            Call MdlMain.ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & CApp.YesNo.Yes & " ORDER BY Sort, Nazwa", New CListItem(0), Nothing)
         End If
 
         ' --- Zestawy skladnikow
@@ -419,7 +419,7 @@ Public NotInheritable Class frmNaliczanie
 
             Case CFormEvent.FORM_EVENT.FORM_EVENT_ADD_ITEM, CFormEvent.FORM_EVENT.FORM_EVENT_UPD_ITEM
                 lObjTekst = CType(e.Item, CTekst)
-                Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & 0 & " ORDER BY Data DESC, Nazwa", New CListItem(lObjTekst.Id, Format(lObjTekst.Data, "yyyy-MM-dd") & " - " & lObjTekst.Nazwa), New CListItem(0, "Brak"))
+                Call MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, CONVERT(varchar(10), Data, 21) + ' - ' + Nazwa AS Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.DokumentCzynszowy & " ORDER BY Data DESC, Nazwa", New CListItem(lObjTekst.Id, Format(lObjTekst.Data, "yyyy-MM-dd") & " - " & lObjTekst.Nazwa), New CListItem(0, "Brak"))
         End Select
 
     End Sub
