@@ -72,13 +72,13 @@ Public NotInheritable Class frmZmianaSkladnika
         ' extra entry.
         If Not IsNothing(fObject.TypDokumentu) Then
             ObjApp.FillAnyCbo(CboTypDokumentu, "SELECT * FROM tbTypyDokumentowCzynszowych " & _
-                            "WHERE Zaliczka = " & CStr(1) & " " & _
+                            "WHERE Zaliczka = " & CStr(CApp.YesNo.Yes) & " " & _
                             "ORDER BY Sort, Nazwa", _
                             New CListItem(fObject.TypDokumentu.Id), _
                             New CListItem(0, "Nie naliczaj opłat"))
         Else
             ObjApp.FillAnyCbo(CboTypDokumentu, "SELECT * FROM tbTypyDokumentowCzynszowych " & _
-                            "WHERE Zaliczka = " & CStr(1) & " " & _
+                            "WHERE Zaliczka = " & CStr(CApp.YesNo.Yes) & " " & _
                             "ORDER BY Sort, Nazwa", _
                             New CListItem(0), _
                             New CListItem(0, "Nie naliczaj opłat"))
@@ -86,7 +86,7 @@ Public NotInheritable Class frmZmianaSkladnika
         ' Id 0 here means the item follows the flat's default document. This combo always opens on
         ' that entry, whatever the object holds.
         ObjApp.FillAnyCbo(CboTypDokumentuNaliczeniaSkladnika, "SELECT * FROM tbTypyDokumentowCzynszowych " & _
-                            "WHERE Zaliczka = " & CStr(1) & " " & _
+                            "WHERE Zaliczka = " & CStr(CApp.YesNo.Yes) & " " & _
                             "ORDER BY Sort, Nazwa", _
                             New CListItem(0), _
                             New CListItem(0, "Taki jak domyślny dla lokalu"))
@@ -94,8 +94,8 @@ Public NotInheritable Class frmZmianaSkladnika
         ' and index 1 is "Nie aktywny" with Id 0. PVFillObject casts the Id straight to
         ' CApp.YesNo, so each Id must equal its YesNo value.
         CboAktStatus.Items.Clear()
-        CboAktStatus.Items.Add(New CListItem(1, "Aktywny"))
-        CboAktStatus.Items.Add(New CListItem(0, "Nie aktywny"))
+        CboAktStatus.Items.Add(New CListItem(CApp.YesNo.Yes, "Aktywny"))
+        CboAktStatus.Items.Add(New CListItem(CApp.YesNo.No, "Nie aktywny"))
         If fObject.AktStatus = CApp.YesNo.Yes Then
             CboAktStatus.SelectedIndex = 0
         Else
