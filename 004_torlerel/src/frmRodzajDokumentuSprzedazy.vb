@@ -54,7 +54,7 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
         End If
 
         ' Only document registers with Rola 9 or 0 are offered.
-        ObjApp.FillAnyCbo(Me.CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & 9 & " OR Rola = " & 0 & " ORDER BY Nazwa", ListItem, Nothing)
+        ObjApp.FillAnyCbo(Me.CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & CRejestrDokumentow.eRole.Sprzedaz & " OR Rola = " & CRejestrDokumentow.eRole.None & " ORDER BY Nazwa", ListItem, Nothing)
 
         If (Not IsNothing(Item.RejestrVat)) Then
             ListItem = New CListItem(Item.RejestrVat.Id)
@@ -79,7 +79,7 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
         End If
 
         ' The display text joins symbol and name with a space; only RodzajDok 12 is listed.
-        ObjApp.FillAnyCbo(Me.CboRodzajDokumentuMagazynowego, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowMagazynowych WHERE RodzajDok = " & 12 & " ORDER BY Sort, Symbol, Nazwa", ListItem, Nothing)
+        ObjApp.FillAnyCbo(Me.CboRodzajDokumentuMagazynowego, "SELECT Id, Symbol + ' ' + Nazwa AS Nazwa FROM tbRodzajeDokumentowMagazynowych WHERE RodzajDok = " & CRodzajDokumentuMagazynowego.eRodzajDok.R_WZ & " ORDER BY Sort, Symbol, Nazwa", ListItem, Nothing)
 
 
         If (Not IsNothing(Item.TypVat)) Then
@@ -89,7 +89,7 @@ Public NotInheritable Class frmRodzajDokumentuSprzedazy
         End If
 
         ' Only VAT types with Rodzaj 0 are listed.
-        ObjApp.FillAnyCbo(Me.CboTypVat, "SELECT Id, Nazwa AS Nazwa FROM tbTypyVat WHERE Rodzaj = " & 0 & " ORDER BY Nazwa", ListItem, Nothing)
+        ObjApp.FillAnyCbo(Me.CboTypVat, "SELECT Id, Nazwa AS Nazwa FROM tbTypyVat WHERE Rodzaj = " & CRejestrVat.eRodzajVat.Sprzedaz & " ORDER BY Nazwa", ListItem, Nothing)
 
         Me.TxtKontoBrutto.Text = Item.NrKontaBrutto
         Me.TxtKontoNetto.Text = Item.NrKontaNetto
