@@ -81,9 +81,9 @@ Public NotInheritable Class frmDokumentSprzedazy
         End If
 
         If Not IsNothing(lObjDokSprz.Magazyn) Then
-            ObjApp.FillAnyCbo(CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & 0 & " ORDER BY Sort, Nazwa", New CListItem(lObjDokSprz.Magazyn.Id), Nothing)
+            ObjApp.FillAnyCbo(CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & " ORDER BY Sort, Nazwa", New CListItem(lObjDokSprz.Magazyn.Id), Nothing)
         Else
-            ObjApp.FillAnyCbo(CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & 0 & " ORDER BY Sort, Nazwa", Nothing, Nothing)
+            ObjApp.FillAnyCbo(CboMagazyn, "SELECT * FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & " ORDER BY Sort, Nazwa", Nothing, Nothing)
         End If
 
         Me.TxtWrDokumentuNetto.Text = Format(lObjDokSprz.WrNetto, "### ### ##0.00")
@@ -142,7 +142,7 @@ Public NotInheritable Class frmDokumentSprzedazy
         ' number stays one SQL string literal.
         lObjTxtCbo.SqlString = "SELECT tbPozycjeSlownikow.Id, tbPozycjeSlownikow.Nazwa, tbPozycjeSlownikow.Ulica + ' ' + tbPozycjeSlownikow.Poczta AS Adres, tbPozycjeSlownikow.Nip " & _
                                 " FROM  tbPozycjeSlownikow INNER JOIN tbSlowniki ON tbPozycjeSlownikow.IdSlownika = tbSlowniki.Id INNER JOIN tbKonta ON tbSlowniki.Id = tbKonta.IdSlownika " & _
-                                " WHERE tbSlowniki.Typ = " & 3 & " AND tbKonta.NrKonta = '" & Replace(lObjDokSprz.RodzajDokumentu.NrKontaBrutto, "'", "''") & "'" & _
+                                " WHERE tbSlowniki.Typ = " & CSlownik.eTypSlownika.Kontrahenci & " AND tbKonta.NrKonta = '" & Replace(lObjDokSprz.RodzajDokumentu.NrKontaBrutto, "'", "''") & "'" & _
                                 " ORDER BY tbPozycjeSlownikow.Nazwa "
         lObjTxtCbo.Columns.Clear()
         lObjTxtCbo.Columns.Add(New PVTextBoxCombo.CTextBoxComboColumn("Nazwa", "Nazwa", 200, HorizontalAlignment.Left, ""))
@@ -221,9 +221,9 @@ Public NotInheritable Class frmDokumentSprzedazy
         ' KSeF number may be stored. When a warehouse document is attached, its Status must be
         ' non-zero too. OK and Save also depend on this flag, so once a KSeF number is stored the
         ' document can only be printed.
-        Dim lBoolKsefWysylano As Boolean = (lObjDokSprz.Status <> 0 And lObjDokSprz.KsefNumber = "")
+        Dim lBoolKsefWysylano As Boolean = (lObjDokSprz.Status <> CBaseDokument.eStatusType.Ksiegi And lObjDokSprz.KsefNumber = "")
         If Not IsNothing(lObjDokSprz.DokumentMagazynowy) Then
-            lBoolKsefWysylano = lBoolKsefWysylano And (lObjDokSprz.DokumentMagazynowy.Status <> 0)
+            lBoolKsefWysylano = lBoolKsefWysylano And (lObjDokSprz.DokumentMagazynowy.Status <> CBaseDokument.eStatusType.Ksiegi)
         End If
 
         ' Buyer and receiver can be changed only while the document is not approved, the edit gate
