@@ -1059,7 +1059,7 @@ Public NotInheritable Class frmZasobyTech
             ObjListItem.SubItems.Add(Format(ObjDataRow("DataZgl"), "yyyy-MM-dd"))
             ' Status 0 is a reported fault (MinusSmall image). Any other value is shown as removed
             ' (PlusSmall image).
-            If CInt(ObjDataRow("Status")) = 0 Then
+            If CInt(ObjDataRow("Status")) = CUsterka.EStatus.Zgloszona Then
                 ObjListItem.SubItems.Add("Zgłoszona")
                 ObjListItem.ImageIndex = 6
             Else
@@ -1099,7 +1099,7 @@ Public NotInheritable Class frmZasobyTech
             ObjListItem.SubItems.Add(ObjDataRow("NrInstalacji"))
             ObjListItem.SubItems.Add(Format(ObjDataRow("DataPrzegladu"), "yyyy-MM-dd"))
             ObjListItem.SubItems.Add(Format(ObjDataRow("DataOddania"), "yyyy-MM-dd"))
-            If CInt(ObjDataRow("Status")) = 1 Then
+            If CInt(ObjDataRow("Status")) = CInstalacja.eStatus.Uzytkowana Then
                 ObjListItem.SubItems.Add("Użytkowana")
             Else
                 ObjListItem.SubItems.Add("Nieczynna")
@@ -1323,9 +1323,9 @@ Public NotInheritable Class frmZasobyTech
                     ' status.
                     Select Case ObjIdElementu
                         Case 0
-                            ObjFields.WhereItems.Add("Status = " & 0)
+                            ObjFields.WhereItems.Add("Status = " & CUsterka.EStatus.Zgloszona)
                         Case 1
-                            ObjFields.WhereItems.Add("Status = " & 1)
+                            ObjFields.WhereItems.Add("Status = " & CUsterka.EStatus.Usunieta)
                     End Select
                     ObjFields.OrderBy = "ORDER BY tbUsterki.DataZgl, tbUsterki.Id"
                     ObjDataTable = ObjApp.Db.GetDataTable(ObjFields)
@@ -1373,11 +1373,11 @@ Public NotInheritable Class frmZasobyTech
                     ' Only 0, 1 and 2 narrow the list. -1 shows renovations of every status.
                     Select Case ObjIdElementu
                         Case 0
-                            ObjFields.WhereItems.Add("Status = " & 0)
+                            ObjFields.WhereItems.Add("Status = " & CRemontBudynku.eStatus.Planowany)
                         Case 1
-                            ObjFields.WhereItems.Add("Status = " & 1)
+                            ObjFields.WhereItems.Add("Status = " & CRemontBudynku.eStatus.WRealizacji)
                         Case 2
-                            ObjFields.WhereItems.Add("Status = " & 2)
+                            ObjFields.WhereItems.Add("Status = " & CRemontBudynku.eStatus.Wykonany)
                     End Select
                     ' Newest completion date first, then buildings in their sort order.
                     ObjFields.OrderBy = "ORDER BY tbRemontyBudynkow.DataDo DESC, tbBudynki.Sort"
