@@ -14,7 +14,7 @@ Public NotInheritable Class frmAutoPrzeksiegowanie
                                         "ORDER BY Rok, Miesiac", _
                                         New CListItem(ObjApp.CurrentUser.Config.Okres.Id), Nothing)
 
-        ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola <> " & 1 & " " & _
+        ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola <> " & CRejestrDokumentow.eRole.Bo & " " & _
                                                     "ORDER BY Nazwa", New CListItem(LObjX.RejestrDokumentow.Id), Nothing)
 
         TxtNrDokumentu.Text = LObjX.NrDokumentu

@@ -88,7 +88,7 @@ Public NotInheritable Class frmDokumentKsiegowy
             If .NrKontaBo = "" Then
                 ObjApp.FillAnyCbo(CboRejestr, "SELECT * FROM tbRejestryDokumentow " _
                             & "WHERE Id = " & .RejestrDokumentow.Id _
-                            & " OR Rola <> " & 1 _
+                            & " OR Rola <> " & CRejestrDokumentow.eRole.Bo _
                             & " ORDER BY Nazwa", New CListItem(.RejestrDokumentow.Id), Nothing)
             Else
                 ObjApp.FillAnyCbo(CboRejestr, "SELECT * FROM tbRejestryDokumentow " _

@@ -45,7 +45,7 @@ Public Class frmFiltrDokumentyKsiegowe
 
         ChkRejestrDokumentow.Checked = objItem.RejestrDokumentow.Is
         ' Registers whose Rola is 1 are never offered.
-        ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT Id, Nazwa FROM tbRejestryDokumentow WHERE Rola <> " & CStr(1) & " ORDER BY Nazwa", New CListItem(objItem.RejestrDokumentow.Rejestr.Id), Nothing)
+        ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT Id, Nazwa FROM tbRejestryDokumentow WHERE Rola <> " & CStr(CRejestrDokumentow.eRole.Bo) & " ORDER BY Nazwa", New CListItem(objItem.RejestrDokumentow.Rejestr.Id), Nothing)
 
         ChkStatusDokumentu.Checked = objItem.StatusDokumentu.Is
         ' If the stored status is neither Bufor nor Ksiegi, both radios end up unchecked, and

@@ -22,7 +22,7 @@ Public NotInheritable Class frmImportWb
 
         ' The item's own register is listed even when its Rola is not 4, so it can still be
         ' preselected.
-        ObjApp.FillAnyCbo(Me.CboRejestr, "SELECT * FROM tbRejestryDokumentow WHERE Id = " & CType(Me.Item, CImportWb).Rejestr.Id & " OR Rola = " & CStr(4) & " ORDER BY Nazwa", New CListItem(CType(Me.Item, CImportWb).Rejestr.Id), Nothing)
+        ObjApp.FillAnyCbo(Me.CboRejestr, "SELECT * FROM tbRejestryDokumentow WHERE Id = " & CType(Me.Item, CImportWb).Rejestr.Id & " OR Rola = " & CStr(CRejestrDokumentow.eRole.Bank) & " ORDER BY Nazwa", New CListItem(CType(Me.Item, CImportWb).Rejestr.Id), Nothing)
 
     End Sub
 

@@ -41,12 +41,12 @@ Public NotInheritable Class frmRachunekBankowy
       If IsNothing(.RejestrDokumentow) Then
         ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT Id, Nazwa " _
                           & "FROM tbRejestryDokumentow " _
-                          & "WHERE Rola = " & CStr(4) _
+                          & "WHERE Rola = " & CStr(CRejestrDokumentow.eRole.Bank) _
                           & " ORDER BY Nazwa", Nothing, New CListItem(0, "Brak"))
       Else
         ObjApp.FillAnyCbo(CboRejestrDokumentow, "SELECT Id, Nazwa " _
             & "FROM tbRejestryDokumentow " _
-            & "WHERE Rola = " & CStr(4) _
+            & "WHERE Rola = " & CStr(CRejestrDokumentow.eRole.Bank) _
             & " ORDER BY Nazwa ", New CListItem(.RejestrDokumentow.Id, .RejestrDokumentow.Nazwa), New CListItem(0, "Brak"))
 
       End If

@@ -51,7 +51,7 @@ Public NotInheritable Class frmRodzajDokumentuMagazynowego
         End If
         ' Only registers with Rola 0 are offered. A Nothing preselection leaves the combo with no
         ' selected item.
-        MdlMain.ObjApp.FillAnyCbo(Me.CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & 0 & " ORDER BY Nazwa", oItemRejestr, Nothing)
+        MdlMain.ObjApp.FillAnyCbo(Me.CboRejestrDokumentow, "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & CRejestrDokumentow.eRole.None & " ORDER BY Nazwa", oItemRejestr, Nothing)
 
         '--- księgowanie
         Select Case ibj.RodzajKontaMatTow

@@ -50,7 +50,7 @@ Public NotInheritable Class frmTypDokumentuCzynszowego
                 IItem = Nothing
             End If
             ObjApp.FillAnyCbo(CboRejestrDokumentow,
-                              "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & CStr(9) & " OR Rola = " & CStr(0) & " ORDER BY Nazwa",
+                              "SELECT * FROM tbRejestryDokumentow WHERE Rola = " & CStr(CRejestrDokumentow.eRole.Sprzedaz) & " OR Rola = " & CStr(CRejestrDokumentow.eRole.None) & " ORDER BY Nazwa",
                               IItem,
                               Nothing)
 
