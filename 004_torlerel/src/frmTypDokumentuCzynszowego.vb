@@ -64,7 +64,7 @@ Public NotInheritable Class frmTypDokumentuCzynszowego
             End If
 
             ObjApp.FillAnyCbo(CboTypyDokumentowPoza,
-                            "SELECT * FROM tbTypyDokumentowPozaksiegowych WHERE Rola = " & CStr(7) & " OR Rola = " & CStr(6) & " ORDER BY Nazwa",
+                            "SELECT * FROM tbTypyDokumentowPozaksiegowych WHERE Rola = " & CStr(CTypDokumentuPozaksiegowego.eRole.Naliczenie) & " OR Rola = " & CStr(CTypDokumentuPozaksiegowego.eRole.Rozliczenie) & " ORDER BY Nazwa",
                             IItem,
                             Nothing)
 
