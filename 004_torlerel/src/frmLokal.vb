@@ -32,9 +32,9 @@ Inherits torlerel.frmBaseDbItem
     If Not IsNothing(lLokal.TypDokumentuCzynszowego) Then
       ' The two branches differ only in the preselected item. With no default document type
       ' nothing is selected, and validation fails until the user picks one.
-      ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & 1 & " AND IdTypu IN (" & 0 & "," & 2 & "," & 4 & ") ORDER BY Sort, Nazwa", New CListItem(lLokal.TypDokumentuCzynszowego.Id), Nothing)
+      ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & CApp.YesNo.Yes & " AND IdTypu IN (" & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Naliczenie & "," & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat & "," & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Rachunek & ") ORDER BY Sort, Nazwa", New CListItem(lLokal.TypDokumentuCzynszowego.Id), Nothing)
     Else
-      ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & 1 & " AND IdTypu IN (" & 0 & "," & 2 & "," & 4 & ") ORDER BY Sort, Nazwa", Nothing, Nothing)
+      ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & CApp.YesNo.Yes & " AND IdTypu IN (" & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Naliczenie & "," & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.FakturaVat & "," & CTypDokumentuCzynszowego.eTypDokumentuCzynszowego.Rachunek & ") ORDER BY Sort, Nazwa", Nothing, Nothing)
     End If
     TxtNrLokalu.Text = lLokal.NrLokalu
     ' Four decimals here match PVToDecimal(..., 4) in PVFillObject. The areas below use two

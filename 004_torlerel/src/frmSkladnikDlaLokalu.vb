@@ -29,7 +29,7 @@ Public NotInheritable Class frmSkladnikDlaLokalu
         ObjApp.FillAnyCbo(CboStawkaVat, "SELECT * FROM tbStawkiVat", New CListItem(lObjSldlk.StawkaVat.Id), Nothing)
         ChkAkt.Checked = lObjSldlk.Akt = CApp.YesNo.Yes
         ' Only document types with Zaliczka = 1 are offered.
-        ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & 1 & " ORDER BY Sort, Nazwa", New CListItem(lObjSldlk.TypDokumentuCzynszowego.Id), Nothing)
+        ObjApp.FillAnyCbo(CboTypDokumentuCzynszowego, "SELECT * FROM tbTypyDokumentowCzynszowych WHERE Zaliczka = " & CApp.YesNo.Yes & " ORDER BY Sort, Nazwa", New CListItem(lObjSldlk.TypDokumentuCzynszowego.Id), Nothing)
         ChkInnyTypDokumentuCzynszowego.Checked = lObjSldlk.InnyTypDokumentuCzynszowego = CApp.YesNo.Yes
         ChkInneKontoMaNetto.Checked = lObjSldlk.InneKontoMaNetto = CApp.YesNo.Yes
         ' The account and tag labels are filled before the values, since they read only the item
