@@ -17,11 +17,11 @@ Public NotInheritable Class frmDekretSkladnikaPoza
         If (IsNothing(ObjSKladnik.KontoPozaksiegoweWn)) Then
             ' This list holds only settlement accounts (Rozrachunkowe = 1) from the building's own
             ' dictionary. The other two lists are not filtered by dictionary.
-            ObjApp.FillAnyCbo(CboKontoPozaksiegoweWn, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe WHERE Rozrachunkowe = " & 1 & " AND IdSlownika = " & ObjBudynek.Slownik.Id & " ORDER BY Nr", Nothing, Nothing)
+            ObjApp.FillAnyCbo(CboKontoPozaksiegoweWn, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe WHERE Rozrachunkowe = " & CApp.YesNo.Yes & " AND IdSlownika = " & ObjBudynek.Slownik.Id & " ORDER BY Nr", Nothing, Nothing)
         Else
             ' The stored account's Id is passed only when an account is already set, because
             ' reading .Id on Nothing would throw.
-            ObjApp.FillAnyCbo(CboKontoPozaksiegoweWn, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe WHERE Rozrachunkowe = " & 1 & " AND IdSlownika = " & ObjBudynek.Slownik.Id & " ORDER BY Nr", New CListItem(ObjSKladnik.KontoPozaksiegoweWn.Id), Nothing)
+            ObjApp.FillAnyCbo(CboKontoPozaksiegoweWn, "SELECT Id, NrKonta + ' - ' + Nazwa As Nazwa FROM tbKontaPozaksiegowe WHERE Rozrachunkowe = " & CApp.YesNo.Yes & " AND IdSlownika = " & ObjBudynek.Slownik.Id & " ORDER BY Nr", New CListItem(ObjSKladnik.KontoPozaksiegoweWn.Id), Nothing)
         End If
 
         If (IsNothing(ObjSKladnik.KontoPozaksiegoweNetto)) Then
