@@ -663,8 +663,8 @@ Public NotInheritable Class frmBo
         If lSumaWnMa.KwotaWn = lSumaWnMa.KwotaMa Then
             ObjApp.Db.BeginTransaction()
             lRet = ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE " & lDokuemnt.GetDataTableName & _
-                                              " SET Ksiegi = " & 1 & _
-                                              " WHERE Ksiegi = " & 0 & _
+                                              " SET Ksiegi = " & CApp.YesNo.Yes & _
+                                              " WHERE Ksiegi = " & CApp.YesNo.No & _
                                               " AND IdOkresu = " & lObjFiltr.Okres.Id)
             If lRet.BResult = True Then
                 ObjApp.Db.CommitTrans()
