@@ -43,9 +43,9 @@ Public NotInheritable Class frmSkladnikRozliczeniaWgMier
         TxtIloscBezMiernikow.Text = Format(objSkladnikRozliczeniaWgMier.IloscBezMiernikow, "### ### ##0.00")
         ' With no unit for unmetered premises, the list is filled with nothing preselected.
         If Not IsNothing(objSkladnikRozliczeniaWgMier.JmBezMiernikow) Then
-            ObjApp.FillAnyCbo(CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & 3 & " OR Typ = " & 1 & " OR Typ = " & 2 & " OR Typ = " & 4, New CListItem(objSkladnikRozliczeniaWgMier.JmBezMiernikow.Id), Nothing)
+            ObjApp.FillAnyCbo(CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & CJm.eJmTyp.Lokal & " OR Typ = " & CJm.eJmTyp.M2 & " OR Typ = " & CJm.eJmTyp.Osoba & " OR Typ = " & CJm.eJmTyp.Udzial, New CListItem(objSkladnikRozliczeniaWgMier.JmBezMiernikow.Id), Nothing)
         Else
-            ObjApp.FillAnyCbo(CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & 3 & " OR Typ = " & 1 & " OR Typ = " & 2 & " OR Typ = " & 4, Nothing, Nothing)
+            ObjApp.FillAnyCbo(CboJmBezMiernikow, "SELECT Id, Nazwa FROM tbJm WHERE Typ = " & CJm.eJmTyp.Lokal & " OR Typ = " & CJm.eJmTyp.M2 & " OR Typ = " & CJm.eJmTyp.Osoba & " OR Typ = " & CJm.eJmTyp.Udzial, Nothing, Nothing)
         End If
         ChkRozliczRoznice.Checked = (objSkladnikRozliczeniaWgMier.RozliczRoznice = CApp.YesNo.Yes)
         TxtWrNettoKosztow.Text = Format(objSkladnikRozliczeniaWgMier.WrNettoKosztow, "### ### ##0.00")

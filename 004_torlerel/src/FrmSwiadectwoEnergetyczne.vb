@@ -31,7 +31,7 @@ Public NotInheritable Class FrmSwiadectwoEnergetyczne
         ' Units offered are limited to tbJm types 7 and 16, and the item's current unit is
         ' preselected.
         ObjApp.FillAnyCbo(Me.CboJm,
-                          "SELECT * FROM tbJm WHERE Typ = " & 7 & " OR Typ = " & 16 &
+                          "SELECT * FROM tbJm WHERE Typ = " & CJm.eJmTyp.Energia & " OR Typ = " & CJm.eJmTyp.EnergiaCieplna &
                           " ORDER BY Id", New CListItem(objSwiadectwo.Jm.Id), Nothing)
         Me.TxtWRZEU.Text = Format(objSwiadectwo.WRZEU, "### ##0.0000")
         Me.TxtWRZEK.Text = Format(objSwiadectwo.WRZEK, "### ##0.0000")
