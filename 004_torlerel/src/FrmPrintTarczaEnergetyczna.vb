@@ -21,9 +21,9 @@ Public NotInheritable Class FrmPrintTarczaEnergetyczna
 
         With CType(Item, CPrintTarczaEnergetyczna)
             If IsNothing(.Tekst) = False Then
-                MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 1 & " ORDER BY Nazwa", New CListItem(.Tekst.Id, .Tekst.Nazwa))
+                MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.Pismo & " ORDER BY Nazwa", New CListItem(.Tekst.Id, .Tekst.Nazwa))
             Else
-                MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 1 & " ORDER BY Nazwa")
+                MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.Pismo & " ORDER BY Nazwa")
             End If
             TxtIloscMiesiecyRok.Text = Format(.IloscMiesiecyRok, "0")
             TxtTrescPodsumowania.Text = .TrescPodsumowania

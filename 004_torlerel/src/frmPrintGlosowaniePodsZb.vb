@@ -4,7 +4,7 @@ Public NotInheritable Class frmPrintGlosowaniePodsZb
         Dim ItemLocal As CPrintGlosowania
         ItemLocal = CType(Item, CPrintGlosowania)
         ChkTekst.Checked = Not IsNothing(ItemLocal.Tekst)
-        MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(10) & " ORDER BY Nazwa", If(IsNothing(ItemLocal.Tekst), Nothing, New CListItem(ItemLocal.Tekst.Id)), Nothing)
+        MdlMain.ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(CTekst.eTypTekstu.PodsumowanieGlosowan) & " ORDER BY Nazwa", If(IsNothing(ItemLocal.Tekst), Nothing, New CListItem(ItemLocal.Tekst.Id)), Nothing)
         ChkTrescUchwaly.Checked = ItemLocal.TrescUchwaly = CApp.YesNo.Yes
     End Sub
 

@@ -18,7 +18,7 @@ Public Class frmPrintSendDokCzPowZbDok
             TxtTytul.Text = .Tytul
             ChkSalda.Checked = .Salda = CApp.YesNo.Yes
             DtDataSalda.Value = .DataSalda
-            ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(0), Nothing, New CListItem(0, "Brak"))
+            ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CStr(CTekst.eTypTekstu.DokumentCzynszowy), Nothing, New CListItem(0, "Brak"))
             FillCboOsiedle()
             FillCboBudynek()
             FillCboTypLokalu()

@@ -18,7 +18,7 @@ Public NotInheritable Class frmPrzesylkaEmail
         lObjCommand.Command = "SELECT Id, Nazwa"
         lObjCommand.From = "FROM tbTeksty"
         ' Only texts of type 11 are offered in the insert menu.
-        lObjCommand.WhereItems.Add("Typ = " & 11)
+        lObjCommand.WhereItems.Add("Typ = " & CTekst.eTypTekstu.TrescEmail)
 
         Dim lTable As DataTable
         lTable = MdlMain.ObjApp.Db.GetDataTable(lObjCommand)

@@ -18,7 +18,7 @@ Public NotInheritable Class frmSendAnySms
         TxtTrescSms.Text = objItem.TrescSms
 
         ' Listy
-        Call MdlMain.ObjApp.FillAnyCbo(Me.CboTrescSms, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 9 & " ORDER BY Nazwa", New CListItem(0, "Wpisany ręcznie"), New CListItem(0, "Wpisany ręcznie"))
+        Call MdlMain.ObjApp.FillAnyCbo(Me.CboTrescSms, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.TrescSMS & " ORDER BY Nazwa", New CListItem(0, "Wpisany ręcznie"), New CListItem(0, "Wpisany ręcznie"))
     End Sub
 
     Protected Overrides Sub PVFillObject()

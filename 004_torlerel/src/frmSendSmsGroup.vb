@@ -19,7 +19,7 @@ Public NotInheritable Class frmSendSmsGroup
 
         ' Row 0 is the manual entry with Id 0; the selection handler skips it, so typed text
         ' stays.
-        ObjApp.FillAnyCbo(CboTrescSms, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 9 & " ORDER BY Nazwa", New CListItem(0, "Wpisany ręcznie"), New CListItem(0, "Wpisany ręcznie"))
+        ObjApp.FillAnyCbo(CboTrescSms, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & CTekst.eTypTekstu.TrescSMS & " ORDER BY Nazwa", New CListItem(0, "Wpisany ręcznie"), New CListItem(0, "Wpisany ręcznie"))
 
         FillListV()
     End Sub
