@@ -10,7 +10,7 @@ Public NotInheritable Class FrmNewPozycjaSlownikaKsef
 
         TxtDaneKontrahentaKsef.Text = DaneKontrahentaKsef
 
-        ObjApp.FillAnyCbo(CboSlownik, "SELECT Id, Nazwa FROM tbSlowniki WHERE Typ = " & 3 & " ORDER BY Sort, Nazwa", Nothing, Nothing)
+        ObjApp.FillAnyCbo(CboSlownik, "SELECT Id, Nazwa FROM tbSlowniki WHERE Typ = " & CSlownik.eTypSlownika.Kontrahenci & " ORDER BY Sort, Nazwa", Nothing, Nothing)
 
         If Not IsNothing(M.Kraj) Then
             ObjApp.FillAnyCbo(CboKraj, "SELECT Id, Nazwa FROM tbKraje", New CListItem(M.Kraj.Id, M.Kraj.Nazwa), Nothing)

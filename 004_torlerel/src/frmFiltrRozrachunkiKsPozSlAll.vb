@@ -121,7 +121,7 @@ Public Class frmFiltrRozrachunkiKsPozSlAll
         ' Only settlement accounts whose dictionary has type 1 are listed, sorted by NrKontaValue.
         lTabKonta = MdlMain.ObjApp.Db.GetDataTableBySql("SELECT tbKonta.Id, tbKonta.NrKonta, tbKonta.Nazwa " & _
                                             "FROM  tbKonta INNER JOIN tbSlowniki ON tbKonta.IdSlownika = tbSlowniki.Id " & _
-                                            "WHERE (tbKonta.Rozrachunkowe = 1) AND (tbSlowniki.Typ = " & 1 & ") " & _
+                                            "WHERE (tbKonta.Rozrachunkowe = 1) AND (tbSlowniki.Typ = " & CSlownik.eTypSlownika.Wlasciciele & ") " & _
                                             "ORDER BY tbKonta.NrKontaValue")
         For Each lRow In lTabKonta.Rows
             lLv = Nothing

@@ -73,7 +73,7 @@ Friend NotInheritable Class frmKontoPozaksiegowe
       CboSlownik.Items.Clear()
       Dim objType As New CTypKontaPoza(CType(CboTyp.SelectedItem, CListItem).Id)
       If objType.Typ = eTypPozaksiegowy.Rozrachunki Then
-        ObjApp.FillAnyCbo(Me.CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & 3 & " OR Typ = " & 1 & " ORDER By Nazwa ", New CListItem(lIdSlownika), Nothing)
+        ObjApp.FillAnyCbo(Me.CboSlownik, "SELECT * FROM tbSlowniki WHERE Typ = " & CSlownik.eTypSlownika.Kontrahenci & " OR Typ = " & CSlownik.eTypSlownika.Wlasciciele & " ORDER By Nazwa ", New CListItem(lIdSlownika), Nothing)
 
       End If
     End With

@@ -170,7 +170,7 @@ Public NotInheritable Class frmPoleceniePrzelewu
         ' against the batch bank's Identyfikator. Quotes are doubled because the value is
         ' concatenated into the SQL text.
         cmd.WhereItems.Add("SUBSTRING(tbRachunkiBankowe.NrRachunkuGl, 3, 4) = '" & Replace(CType(o.Parent, CPaczkaPolecenPrzelewu).Bank.Identyfikator, "'", "''") & "'")
-        cmd.WhereItems.Add("tbSlowniki.Typ = " & 3)
+        cmd.WhereItems.Add("tbSlowniki.Typ = " & CSlownik.eTypSlownika.Kontrahenci)
         cmd.OrderBy = "ORDER BY tbPozycjeSlownikow.Nazwa"
         OObj = New CUniList(o.SymbolEwidencji, Year(ObjApp.DataSystemowa), cmd)
 
