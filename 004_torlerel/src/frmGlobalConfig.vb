@@ -16,7 +16,7 @@ Public NotInheritable Class frmGlobalConfig
 
         ' Only tbTypyVat rows with Rodzaj 0 are listed, sorted by name, with the stored type
         ' preselected by Id.
-        ObjApp.FillAnyCbo(CboTypVatDokumentowCzynszowych, "SELECT * FROM tbTypyVat WHERE Rodzaj = " & 0 & " ORDER BY Nazwa ", New CListItem(lObjGcf.TypVatDokumentowCzynszowych.Id), Nothing)
+        ObjApp.FillAnyCbo(CboTypVatDokumentowCzynszowych, "SELECT * FROM tbTypyVat WHERE Rodzaj = " & CRejestrVat.eRodzajVat.Sprzedaz & " ORDER BY Nazwa ", New CListItem(lObjGcf.TypVatDokumentowCzynszowych.Id), Nothing)
 
         ChkAuto45.Checked = (lObjGcf.Auto45 = CApp.YesNo.Yes)
 

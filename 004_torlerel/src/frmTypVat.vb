@@ -35,7 +35,7 @@ Public NotInheritable Class frmTypVat
         With CType(Item, CTypVat)
             ' The register kind can be chosen only for a new item (Id = 0).
             CboRodzaj.Enabled = (.Id = 0)
-            TxtProcentOdliczenia.Enabled = (.Rodzaj <> 0)
+            TxtProcentOdliczenia.Enabled = (.Rodzaj <> CRejestrVat.eRodzajVat.Sprzedaz)
             ' OK and Save stay enabled only while the form validates. This reruns after every
             ' combo change.
             Dim bEnabled As Boolean = PVValidateForm().BResult
