@@ -13,7 +13,7 @@ Partial Public NotInheritable Class frmNotaOdsetkowa
         ' Lists monthly periods with Status 0 plus the note's own period, so the current period
         ' stays selectable.
         ObjApp.FillAnyCbo(CboOkres, "SELECT * FROM tbOkresy WHERE Id = " & lO.Okres.Id & _
-                                    " OR (Miesiac <> 0 AND Status = " & 0 & _
+                                    " OR (Miesiac <> 0 AND Status = " & COkres.StatusOkresu.Otwarty & _
                                     ") ORDER BY Rok, Miesiac", New CListItem(lO.Okres.Id), Nothing)
 
         TxtNazwaKonta.Text = lO.Konto.Nazwa
