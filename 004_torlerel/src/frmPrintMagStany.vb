@@ -6,7 +6,7 @@ Public Class frmPrintMagStany
         Dim OItm As CPrintMagStany = CType(Item, CPrintMagStany)
         DtData.Value = OItm.Data
         OItm.FillCboRodzajStanow(CboRodzajStanow, OItm.RodzajStanow)
-        MdlMain.ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & 0 & _
+        MdlMain.ObjApp.FillAnyCbo(CboMagazyn, "SELECT Id, Nazwa FROM tbMagazyny WHERE IdTypu = " & CMagazyn.eTyp.Lokalny & _
                 "  ORDER BY Sort, Nazwa", Nothing, Nothing)
         MdlMain.ObjApp.FillAnyCbo(CboGrupaTowarow, "SELECT Id, Nazwa FROM tbGrupyTowarow ORDER BY Sort, Nazwa", Nothing, Nothing)
         If Not IsNothing(OItm.Towar) Then
