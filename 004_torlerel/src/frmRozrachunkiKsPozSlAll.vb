@@ -551,7 +551,7 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
         ' Interest is cleared on Typ = 1 rows and on settled rows, because the loop below never
         ' reaches them. Neither statement is limited by the account filter, so they apply to the
         ' whole table.
-        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & 1)
+        ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Typ = " & CApp.eTypRozrachunku.Ma)
         ObjApp.Db.ExecuteNonQuerySqlCommand("UPDATE tbRozrachunkiKs SET KwotaOdsetek = 0 WHERE KwotaOdsetek <> 0 AND Rozliczony = " & CApp.YesNo.Yes)
 
         ' Kwota is the absolute value of the entry's Wn − Ma. KwotaZaplaty sums the payments
@@ -565,7 +565,7 @@ Public NotInheritable Class frmRozrachunkiKsPozSlAll
         comm.Having = "HAVING (SUM(ISNULL(tbPozycjeRozrachunkowKs.Kwota, 0)) < ABS(tbZapisy.KwotaWn - tbZapisy.KwotaMa)) OR ((SUM(ISNULL(tbPozycjeRozrachunkowKs.Kwota, 0)) = ABS(tbZapisy.KwotaWn - tbZapisy.KwotaMa)) AND tbRozrachunkiKs.Rozliczony = " & CApp.YesNo.No & ")"
 
         ' Only Typ = −1 rows that have an interest type assigned are recomputed.
-        comm.WhereItems.Add("(tbRozrachunkiKs.Typ = " & -1 & ")")
+        comm.WhereItems.Add("(tbRozrachunkiKs.Typ = " & CApp.eTypRozrachunku.Wn & ")")
         comm.WhereItems.Add("(NOT (tbRozrachunkiKs.IdRodzajuOdsetek IS NULL))")
 
         If lObjFiltr.Konta.Count > 0 Then
