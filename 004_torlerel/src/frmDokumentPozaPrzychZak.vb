@@ -142,12 +142,12 @@ Public Class frmDokumentPozaPrzychZak
 			Me.BtVatAddDelete.Text = "Wprowadź"
 			' A VAT entry can be added only to a saved document with nonzero status, in a month
 			' period, of a type that allows VAT.
-			Me.BtVatAddDelete.Enabled = lObjDokument.Id > 0 And lObjDokument.Status <> 0 And lObjDokument.Okres.Miesiac <> 0 And lObjDokument.TypDokumentu.Vat = CApp.YesNo.Yes
+			Me.BtVatAddDelete.Enabled = lObjDokument.Id > 0 And lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And lObjDokument.Okres.Miesiac <> 0 And lObjDokument.TypDokumentu.Vat = CApp.YesNo.Yes
 			Me.BtVatOpen.Enabled = False
 		Else
 			Me.BtVatAddDelete.Text = "Usuń"
-			Me.BtVatAddDelete.Enabled = lObjDokument.Status <> 0 And lObjDokument.Okres.Miesiac <> 0 And lObjDokument.TypDokumentu.Vat = CApp.YesNo.Yes
-			Me.BtVatOpen.Enabled = lObjDokument.Status <> 0 And lObjDokument.Okres.Miesiac <> 0
+			Me.BtVatAddDelete.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And lObjDokument.Okres.Miesiac <> 0 And lObjDokument.TypDokumentu.Vat = CApp.YesNo.Yes
+			Me.BtVatOpen.Enabled = lObjDokument.Status <> CBaseDokument.eStatusType.Ksiegi And lObjDokument.Okres.Miesiac <> 0
 		End If
 		' Validation runs on every refresh of the controls, so OK and Save follow the current
 		' input.

@@ -144,9 +144,9 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
 
             Else
 
-                Me.BtDelete.Enabled = (.Status <> 0 And _
+                Me.BtDelete.Enabled = (.Status <> CBaseDokument.eStatusType.Ksiegi And _
                                         Me.ListVPozycje.SelectedItems.Count = 1 AndAlso Not IsNothing(Me.ListVPozycje.SelectedItems(0).Tag))
-                Me.BtNew.Enabled = (.Status <> 0)
+                Me.BtNew.Enabled = (.Status <> CBaseDokument.eStatusType.Ksiegi)
 
             End If
 
@@ -168,14 +168,14 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
                 Me.BtVatAddDelete.Text = "Wprowadź"
                 ' Adding a VAT document requires a saved document (Id > 0), non-zero Status, a
                 ' non-zero month and a VAT-enabled type. Removing one does not require Id > 0.
-                Me.BtVatAddDelete.Enabled = (.Id > 0 And .Status <> 0 And .Okres.Miesiac <> 0 _
+                Me.BtVatAddDelete.Enabled = (.Id > 0 And .Status <> CBaseDokument.eStatusType.Ksiegi And .Okres.Miesiac <> 0 _
                         And .TypDokumentu.Vat = CApp.YesNo.Yes)
                 Me.BtVatOpen.Enabled = False
             Else
                 Me.BtVatAddDelete.Text = "Usuń"
-                Me.BtVatAddDelete.Enabled = (.Status <> 0 And .Okres.Miesiac <> 0 _
+                Me.BtVatAddDelete.Enabled = (.Status <> CBaseDokument.eStatusType.Ksiegi And .Okres.Miesiac <> 0 _
                         And .TypDokumentu.Vat = CApp.YesNo.Yes)
-                Me.BtVatOpen.Enabled = (.Status <> 0 And .Okres.Miesiac <> 0)
+                Me.BtVatOpen.Enabled = (.Status <> CBaseDokument.eStatusType.Ksiegi And .Okres.Miesiac <> 0)
             End If
 
             ' A template may only fill an empty entry list.
@@ -420,7 +420,7 @@ Friend NotInheritable Class frmDokumentPozaksiegowy
         With CType(Item, CDokumentPozaksiegowy)
 
             ' Only rows carrying an entry can be edited, and only when Status is non-zero.
-            If Not IsNothing(lObjListItem.Tag) And .Status <> 0 Then
+            If Not IsNothing(lObjListItem.Tag) And .Status <> CBaseDokument.eStatusType.Ksiegi Then
 
                 Dim lObjZapis As CZapisPozaksiegowy = CType(lObjListItem.Tag, CZapisPozaksiegowy)
                 Me.CtlZapis.Item = lObjZapis

@@ -37,7 +37,7 @@ Public NotInheritable Class frmPozycjaDokumentuSprzedazyUsluga
 
         ' Quantity and price are editable only while the parent document's Status is not 0 and its
         ' period is open. And evaluates both sides.
-        mEdytowalny = CType(oPozycja.Parent, CDokumentSprzedazy).Status <> 0 And CType(oPozycja.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty
+        mEdytowalny = CType(oPozycja.Parent, CDokumentSprzedazy).Status <> CBaseDokument.eStatusType.Ksiegi And CType(oPozycja.Parent, CDokumentSprzedazy).Okres.Status = COkres.StatusOkresu.Otwarty
 
         Me.TxtIlosc.Enabled = mEdytowalny
         Me.TxtCena.Enabled = mEdytowalny
