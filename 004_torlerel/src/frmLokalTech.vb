@@ -178,7 +178,7 @@ Public NotInheritable Class frmLokalTech
                         aMierniki(i) = .Mierniki.Item(Me.ListVMierniki.SelectedItems(i).Index)
                     Next
                     For Each oMiernikLokalu As CMiernikLokalu In aMierniki
-                        If MsgBox("Usunąć miernik nr " + oMiernikLokalu.Miernik.NrMiernika + "?", CType(MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, MsgBoxStyle), "Usuwanie") = CType(MsgBoxResult.Yes, MsgBoxResult) Then
+                        If MsgBox("Usunąć miernik nr " + oMiernikLokalu.Miernik.NrMiernika + "?", CType(MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo, MsgBoxStyle), "Usuwanie") = MsgBoxResult.Yes Then
                             .Mierniki.Remove(oMiernikLokalu)
                             ' A deleted meter is saved at once. A deleted document below is only taken
                             ' out of the collection.
