@@ -190,7 +190,7 @@ Public Class frmFiltrDokumentyMagazynowe
         ' Only one counterparty window is open at a time; the reference is cleared on
         ' FORM_EVENT_CLOSE, and only then does the button open a new one.
         If IsNothing(fKontrahenci) Then
-            fKontrahenci = CType(ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
+            fKontrahenci = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Any)
             fKontrahenci.Show()
             fKontrahenci.PVSetFocus()
         End If

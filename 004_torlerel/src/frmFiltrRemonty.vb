@@ -189,7 +189,7 @@ Public Class frmFiltrRemonty
     End Sub
     Private Sub BtWykonawca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtWykonawca.Click
         If IsNothing(fWykonawcy) Then
-            fWykonawcy = CType(ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any), frmPozycjeSlownikow)
+            fWykonawcy = ObjApp.fPozycjeSlownikow(CSlownik.eTypSlownika.PracownicyTechn, CSlownik.eTypSlownika.Kontrahenci, CSlownik.eTypSlownika.Any)
             fWykonawcy.Show()
             fWykonawcy.PVSetFocus()
         End If
