@@ -13,11 +13,11 @@ Public NotInheritable Class frmOdczyt
 
 
         TxtNazwa.Text = lObjOdczyt.Nazwa
-        ' The reading date is limited to the calendar year of the system date. MinDate and MaxDate
-        ' are set before Value because DateTimePicker throws on a value outside that range, so the
-        ' stored reading date must fall in that year.
-        DtDataOdczytu.MinDate = New Date(Year(MdlMain.ObjApp.DataSystemowa), 1, 1)
-        DtDataOdczytu.MaxDate = New Date(Year(MdlMain.ObjApp.DataSystemowa), 12, 31)
+        ' The reading date is limited to the calendar year of the stored reading date, which for a
+        ' new record is that of the system date. MinDate and MaxDate are set before Value because
+        ' DateTimePicker throws on a value outside that range.
+        DtDataOdczytu.MinDate = New Date(Year(lObjOdczyt.DataOdczytu), 1, 1)
+        DtDataOdczytu.MaxDate = New Date(Year(lObjOdczyt.DataOdczytu), 12, 31)
         DtDataOdczytu.Value = lObjOdczyt.DataOdczytu
         DtDataOd.Value = lObjOdczyt.DataOd
         DtDataDo.Value = lObjOdczyt.DataDo

@@ -55,6 +55,18 @@ Public Class JobsTests
         Assert.True(mvarApp.fTypyMiernikow.FiltrSecurity().AllowView)
     End Sub
 
+    ''' <summary>Notatnik odczytów: a record read last December opens after the system date has moved into the new year.</summary>
+    <Fact>
+    Public Sub Odczyt_RecordOfThePreviousYearOpens()
+        mvarApp.CurrentUser.Config.DataSystemowa = New Date(2025, 1, 10)
+        Dim lOdczyt As New COdczyt(mvarApp.Db) With {.Nazwa = "Woda grudzień", .DataOdczytu = New Date(2024, 12, 31), .DataOd = New Date(2024, 12, 1), .DataDo = New Date(2024, 12, 31)}
+        Dim lFrm As New frmOdczyt
+        lFrm.Item = lOdczyt
+        lFrm.Show()
+
+        Assert.Equal(New Date(2024, 12, 31), lFrm.DtDataOdczytu.Value.Date)
+    End Sub
+
     <Fact>
     Public Sub FormatyWbCsv_MenuOffersExportToFile()
         Dim lFrm As FrmFormatyWbCsv = mvarApp.FrmFormatyWbCsv
