@@ -271,7 +271,8 @@ Public NotInheritable Class frmPozycjeSlownikow
 
             Case CSlownik.eTypSlownika.KontaKsiegowe
 
-                lObjListViewItem.Text = lObj.Nazwa
+                lObjListViewItem.Text = "    " & lObj.NrWSlowniku
+                lObjListViewItem.SubItems.Add(lObj.Nazwa)
 
                 If lObj.Akt = CApp.YesNo.Yes Then lObjListViewItem.ImageIndex = 3 Else lObjListViewItem.ImageIndex = 2
 

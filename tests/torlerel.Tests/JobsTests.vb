@@ -76,6 +76,20 @@ Public Class JobsTests
         Assert.Equal("Eksportuj format do pliku", lItem.Text)
     End Sub
 
+    ''' <summary>Słowniki: an edited entry of an accounts dictionary keeps its number and name in their columns.</summary>
+    <Fact>
+    Public Sub PozycjeSlownikow_EditedAccountEntryKeepsColumns()
+        Dim lSlownik As New CSlownik(mvarApp.Db) With {.Typ = CSlownik.eTypSlownika.KontaKsiegowe}
+        Dim lPozycja As New CPozycjaSlownika(mvarApp.Db, lSlownik) With {.NrWSlowniku = 12, .Nazwa = "Czynsz"}
+        Dim lFrm As New frmPozycjeSlownikow
+        Dim lItem As New ListViewItem("    12")
+        lItem.SubItems.Add("Czynsz")
+
+        GetType(frmPozycjeSlownikow).GetMethod("PVFillListVItem", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {GetType(ListViewItem), GetType(CBaseDbObject)}, Nothing).Invoke(lFrm, {lItem, lPozycja})
+
+        Assert.Equal({"12", "Czynsz"}, lItem.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(i) i.Text.Trim()).ToArray())
+    End Sub
+
     ''' <summary>Ustawienia dokumentów zewnętrznych: Utwórz bazę danych comes back once a cleared field is typed in again.</summary>
     <Fact>
     Public Sub DokZewnCfg_CreateDatabaseComesBackWhenTheInputIsFixed()
