@@ -85,10 +85,10 @@ Public Class CReportDokCzSkInd
         AddFormulaFields(eFieldsType.Tytul)
         AddFormulaFields(eFieldsType.Kryteria)
 
-        ' Only the month numbers are subtracted, for example months 3 to 5 give 3 periods. Without
-        ' an accounting-period range the count is 1.
+        ' Months are counted across years, for example months 3 to 5 give 3 periods and 2023/11 to
+        ' 2024/02 gives 4. Without an accounting-period range the count is 1.
         If mvarFiltr.OkresKsiegowy.Is Then
-            FormulaFields.Add(New CReportFormulaField("IloscOkresow", mvarFiltr.OkresKsiegowy.OkresDo.Miesiac - mvarFiltr.OkresKsiegowy.OkresOd.Miesiac + 1, CReportFormulaField.FieldType.Decimal))
+            FormulaFields.Add(New CReportFormulaField("IloscOkresow", (mvarFiltr.OkresKsiegowy.OkresDo.Rok - mvarFiltr.OkresKsiegowy.OkresOd.Rok) * 12 + mvarFiltr.OkresKsiegowy.OkresDo.Miesiac - mvarFiltr.OkresKsiegowy.OkresOd.Miesiac + 1, CReportFormulaField.FieldType.Decimal))
         Else
             FormulaFields.Add(New CReportFormulaField("IloscOkresow", 1, CReportFormulaField.FieldType.Decimal))
         End If

@@ -43,6 +43,28 @@ Public Class ReportTests
         End Try
     End Sub
 
+    ' The rent documents' components report of frmDokumentyCzynszowe, for an accounting-period range
+    ' from November to February of the next year: the report is given 4 periods.
+    <Fact>
+    Public Sub RentComponentsReportCountsPeriodsAcrossYearEnd()
+        Dim lObjPrevApp As CApp = MdlMain.ObjApp
+        Dim lObjPrevCulture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        DataTestApp.OpenApp()
+        Try
+            Dim lObjOkresOd As New COkres With {.Rok = 2023, .Miesiac = 11}
+            Dim lObjFiltr As New CFiltrDokumentyCzynszowe(New Date(2024, 2, 29), lObjOkresOd)
+            lObjFiltr.OkresKsiegowy.OkresDo = New COkres With {.Rok = 2024, .Miesiac = 2}
+            Dim lObjReport As New CReportDokCzSkInd(lObjFiltr, New CFiltrDokumentyCzSkl)
+
+            GetType(CReportDokCzSkInd).GetMethod("PrepareReportTables", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lObjReport, Nothing)
+
+            Assert.Equal(4D, CDec(lObjReport.FormulaFields("IloscOkresow").Value))
+        Finally
+            MdlMain.ObjApp = lObjPrevApp
+            Threading.Thread.CurrentThread.CurrentCulture = lObjPrevCulture
+        End Try
+    End Sub
+
     ' The message list as frmWbAuto prints it, with the licence footer the document reports add.
     Private Shared Function NewReport(lObjItems As Collection) As CReportInfoItems
         Dim lObjReport As New CReportInfoItems(lObjItems, "Komunikaty")
