@@ -71,6 +71,29 @@ Public Class JpkV7Tests
         Assert.Equal("0.04", lStawki.Element("Stawka4").Value)
     End Sub
 
+    ' The JPK_WB file (frmGenJpk_1_0) for a bank account with an inflow (Wn) and an outflow (Ma) on its
+    ' ledger account: the inflow is a credit (uznanie) and the outflow a charge (obciazenie), written
+    ' with the minus sign of its KwotaOperacji.
+    <Fact>
+    Public Sub JpkWbControlTotalsSplitInflowsAndOutflows()
+        Dim lParams As New JPK_Schema_1.CJpkParams_1_0
+        lParams.RachunekBankowy = New CRachunekBankowy
+        Dim lJpk As New JPK_Schema_1.CJpkWB(mvarApp.Db, lParams)
+        Dim lDT As New DataTable
+        For Each lStrKolumna As String In {"DataOperacji", "NazwaPodmiotu", "OpisOperacji", "KwotaWn", "KwotaMa", "NrDokumentu"}
+            lDT.Columns.Add(lStrKolumna, If(lStrKolumna = "DataOperacji", GetType(Date), If(lStrKolumna.StartsWith("Kwota"), GetType(Decimal), GetType(String))))
+        Next
+        lDT.Rows.Add(New Date(2024, 3, 4), "Kowalski Jan", "Wpłata czynszu", 500D, 0D, "WB 1/03")
+        lDT.Rows.Add(New Date(2024, 3, 5), "Zakład Energetyczny", "Opłata za energię", 0D, 200D, "WB 2/03")
+
+        GetType(JPK_Schema_1.CJpkWB).GetMethod("FillWyciagWiersze", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lJpk, New Object() {lDT, 1000D, 1300D})
+
+        Dim lCtrl As XElement = XElement.Parse(lJpk.Item("WyciagCtrl").XMLString())
+        Assert.Equal("2", lCtrl.Element("LiczbaWierszy").Value)
+        Assert.Equal("500.00", lCtrl.Element("SumaUznan").Value)
+        Assert.Equal("-200.00", lCtrl.Element("SumaObciazen").Value)
+    End Sub
+
     ' A plain element of the file (PVXML.CBaseXmlElement) whose text holds an ampersand, as a company
     ' or contractor name often does, is written escaped, so the file stays well-formed XML.
     <Fact>

@@ -121,9 +121,9 @@ Namespace JPK_Schema_1
                 lObjElementDr("SaldoOperacji").Value = lDecSaldoWiersz
                 '
                 If lDecKwotaOperacji > 0 Then
-                    lDecSumaObciazen = lDecSumaObciazen + lDecKwotaOperacji
-                Else
                     lDecSumaUznan = lDecSumaUznan + lDecKwotaOperacji
+                Else
+                    lDecSumaObciazen = lDecSumaObciazen + lDecKwotaOperacji
                 End If
                 '
                 Me.Elements.Add(lObjElementDr)
