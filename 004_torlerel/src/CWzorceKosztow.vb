@@ -626,9 +626,9 @@ Public Class CWzorzecKosztow
     End Function
 
     ''' <summary>
-    ''' This adds one document line: a credit entry for Kwota and a debit entry per position to its
-    ''' account. Kwota and the position amounts come from RozliczKwote, so that must run first. With
-    ''' no positions nothing is added and Nothing is returned.
+    ''' This adds one document line: a credit entry for Kwota to KontoAnal and a debit entry per
+    ''' position to its account. Kwota and the position amounts come from RozliczKwote, so that must
+    ''' run first. With no positions nothing is added and Nothing is returned.
     ''' </summary>
     Friend Function AppendToDokKs(ByVal lObjDokumentKsiegowy As CDokumentKsiegowy) As CPozycjaDokumentu
         Dim lObjPozycjaDokumentu As CPozycjaDokumentu
@@ -642,6 +642,7 @@ Public Class CWzorzecKosztow
             'dodaj główny zapis ma...
             lObjZapisKsiegowy = Nothing
             lObjZapisKsiegowy = New CZapisKsiegowy(lObjPozycjaDokumentu)
+            lObjZapisKsiegowy.Konto = KontoAnal
             ' The credit carries the whole Kwota while the debits carry the rounded position
             ' amounts, so the two sides can differ by the cents shown at RozliczKwote.
             lObjZapisKsiegowy.KwotaMa = Kwota
