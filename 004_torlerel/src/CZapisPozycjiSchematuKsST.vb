@@ -65,7 +65,7 @@ Public Class CZapisPozycjiSchematuKsST   : Inherits CBaseDbObject
         ' Without a matching parent, one is loaded from the row's key, so Parent is set after
         ' every fill.
         If IsNothing(Me.Parent) OrElse Me.Parent.Id <> lObjRow("IdPozycjiSchematuKsST") Then
-            Me.Parent = New CSchematKsST(Me.Db)
+            Me.Parent = New CPozycjaSchematuKsST(Me.Db)
             Me.Parent.Fill(lObjRow("IdPozycjiSchematuKsST"))
         End If
 
