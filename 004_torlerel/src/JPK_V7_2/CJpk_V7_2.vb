@@ -249,26 +249,28 @@ Public NotInheritable Class CJpk_V7_2
                         lXmlElement2.Value = 1
                     End If
 
-                    ' These markers are written once for every item of the document, not once per
-                    ' document. TerminPlatnosci or DataZaplaty is added only for items whose tax
-                    ' type is the Art89a ust.1 or ust.4 correction. Both take the item's DataTpDz.
+                    ' The marker is written once per document. TerminPlatnosci or DataZaplaty
+                    ' follows it once, from the first item whose tax type is the Art89a ust.1 or
+                    ' ust.4 correction. Both take that item's DataTpDz.
                     If lObjDokVat.PolaJpkDokSprz.KorektaPodstawyOpodt = CApp.YesNo.Yes Then
                         Dim lObjPozycja As CPozycjaDokumentuVat = Nothing
-                        For Each lObjPozycja In lObjDokVat.Pozycje
+                        ' KorektaPodstawyOpodt is written with the value 1, like the other
+                        ' markers.
+                        lXmlElement2 = lObjXmlElement1.AppendChild(New PVXML.CXmlElementInt("KorektaPodstawyOpodt", lNS))
+                        lXmlElement2.Value = 1
 
-                            ' KorektaPodstawyOpodt is written with the value 1, like the other
-                            ' markers.
-                            lXmlElement2 = lObjXmlElement1.AppendChild(New PVXML.CXmlElementInt("KorektaPodstawyOpodt", lNS))
-                            lXmlElement2.Value = 1
+                        For Each lObjPozycja In lObjDokVat.Pozycje
 
                             If lObjPozycja.TypVat.TypPod = CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1 Then
                                 lXmlElement2 = lObjXmlElement1.AppendChild(New PVXML.CXmlElementDate("TerminPlatnosci", lNS))
                                 lXmlElement2.Value = lObjPozycja.DataTpDz
+                                Exit For
                             End If
 
                             If lObjPozycja.TypVat.TypPod = CTypVat.eTypPod.SprzedazTowUslKorArt89aUst4 Then
                                 lXmlElement2 = lObjXmlElement1.AppendChild(New PVXML.CXmlElementDate("DataZaplaty", lNS))
                                 lXmlElement2.Value = lObjPozycja.DataTpDz
+                                Exit For
                             End If
 
                         Next

@@ -278,27 +278,27 @@ Namespace JPK_V7_3
                                 lObjElem.Value = 1
                             End If
 
-                            ' Each position of the document gets its own KorektaPodstawyOpodt
-                            ' element. A document with three positions therefore carries three of
-                            ' them, and a flagged document with no positions carries none. A
-                            ' position of the Art89a Ust1 type adds TerminPlatnosci and one of the
-                            ' Ust4 type adds DataZaplaty. Both take their date from DataTpDz.
-                            ' Positions of any other type add only the marker.
+                            ' A flagged document gets one KorektaPodstawyOpodt element, whatever
+                            ' the number of its positions. The first position of the Art89a Ust1
+                            ' type adds TerminPlatnosci, or the first of the Ust4 type adds
+                            ' DataZaplaty, once. Both take their date from DataTpDz. Positions of
+                            ' any other type add nothing.
                             If lObjDokumentVat.PolaJpkDokSprz.KorektaPodstawyOpodt = CApp.YesNo.Yes Then
                                 Dim lObjPozycjaDokumentu As CPozycjaDokumentuVat = Nothing
+                                lObjElem = lObjWiersz.AppendChild(New CXmlElementInt("KorektaPodstawyOpodt", cStrNsSpace))
+                                lObjElem.Value = 1
 
                                 For Each lObjPozycjaDokumentu In lObjDokumentVat.Pozycje
-                                    lObjElem = lObjWiersz.AppendChild(New CXmlElementInt("KorektaPodstawyOpodt", cStrNsSpace))
-                                    lObjElem.Value = 1
-
                                     If lObjPozycjaDokumentu.TypVat.TypPod = CTypVat.eTypPod.SprzedazTowUslKorArt89aUst1 Then
                                         lObjElem = lObjWiersz.AppendChild(New CXmlElementDate("TerminPlatnosci", cStrNsSpace))
                                         lObjElem.Value = lObjPozycjaDokumentu.DataTpDz
+                                        Exit For
                                     End If
 
                                     If lObjPozycjaDokumentu.TypVat.TypPod = CTypVat.eTypPod.SprzedazTowUslKorArt89aUst4 Then
                                         lObjElem = lObjWiersz.AppendChild(New CXmlElementDate("DataZaplaty", cStrNsSpace))
                                         lObjElem.Value = lObjPozycjaDokumentu.DataTpDz
+                                        Exit For
                                     End If
                                 Next
                             End If
