@@ -46,7 +46,13 @@ Public Class CEwImportKontaKs
             CType(lObjItem, CKonto).Nr = CType(lObjSrcRow.Item("Nr"), Integer)
             CType(lObjItem, CKonto).NrKontaMaOdsetek = CType(lObjSrcRow.Item("NrKontaMaOdsetek"), String)
             CType(lObjItem, CKonto).Opis = CType(lObjSrcRow.Item("Opis"), String)
-            CType(lObjItem, CKonto).RachunekBankowy = Nothing
+            ' The bank account was imported in BeforeImport; its source Id is translated to the new one.
+            If IsDBNull(lObjSrcRow.Item("IdRachunkuBankowego")) = False Then
+                CType(lObjItem, CKonto).RachunekBankowy = New CRachunekBankowy(mvarDstDb)
+                CType(lObjItem, CKonto).RachunekBankowy.Fill(mvarOldNewItems.GetItemByOldId("CRachunekBankowy", CType(lObjSrcRow.Item("IdRachunkuBankowego"), Integer)).NewId)
+            Else
+                CType(lObjItem, CKonto).RachunekBankowy = Nothing
+            End If
             CType(lObjItem, CKonto).RodzajOdsetek = Nothing
             CType(lObjItem, CKonto).Rozrachunkowe = CType(lObjSrcRow.Item("Rozrachunkowe"), Boolean)
             CType(lObjItem, CKonto).Slownik = lObjSlownik

@@ -168,6 +168,24 @@ Public Class RulesTests
         End Try
     End Sub
 
+    ' Plan kont > copy from another ewidencja (CEwImportKontaKs): an account linked to a bank account
+    ' keeps the link, through the bank account imported before it.
+    <Fact>
+    Public Sub ChartOfAccountsImportKeepsBankAccount()
+        Dim lObjMap As New COldNewItemsCollection
+        lObjMap.AddItem("CRachunekBankowy", 7, 3)
+        Dim lObjTable As New DataTable("tbKonta")
+        For Each lStrCol As String In {"IdSlownika", "Akt", "Bilansowe", "Nazwa", "Nr", "NrKontaMaOdsetek", "Opis", "IdRachunkuBankowego", "Rozrachunkowe"}
+            lObjTable.Columns.Add(lStrCol)
+        Next
+        Dim lObjRow As DataRow = lObjTable.Rows.Add(DBNull.Value, 1, True, "Bank", 131, "", "", 7, False)
+        Dim lObjKonto As New CKonto(New CDb)
+        Dim lObjMethod As Reflection.MethodInfo = GetType(CEwImportKontaKs).GetMethod("FillDbObject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim lRet As CRet = CType(lObjMethod.Invoke(New CEwImportKontaKs(New CDb, New CDb, lObjMap), New Object() {lObjKonto, lObjRow}), CRet)
+        Assert.True(lRet.BResult, lRet.Description)
+        Assert.NotNull(lObjKonto.RachunekBankowy)
+    End Sub
+
     ' A vote or poll (tbGlosowania) saved without an attachment holds NULL in ZalBinaryData and
     ' loads as a record without one.
     <Fact>
