@@ -317,15 +317,15 @@ Public Class CImportAltador
 				If lRet.BResult = True And lWnMaOds.KwotaWn > 0 Then
 					'utwórz jeszcze jeden dokument z odsetkami
 					lObjOds = New CDokumentOdsetkowyKs
-					lObjOds.DataDokumentu = lObjDB.DataDokumentu
-					lObjOds.DataZdarzenia = lObjDB.DataZdarzenia
+					lObjOds.DataDokumentu = CType(ObjApp.Okresy.FirstItem, COkres).MinDate
+					lObjOds.DataZdarzenia = CType(ObjApp.Okresy.FirstItem, COkres).MinDate
 					lObjOds.Konto = New CKonto(lStrNewNrKonta, "")
 					lObjOds.Kwota = lWnMaOds.KwotaWn
 					' & binds looser than -, so this reads "ODS " & (Rok - 1): for a first period
 					' in 2009 the number is "ODS 2008".
-					lObjOds.NrDokumentu = "ODS " & lObjDB.Okres.Rok - 1
-					lObjOds.Okres = ObjApp.Okresy.ItemByRokMiesiac(lObjDB.Okres.Rok, 1)
-					lObjOds.Tresc = "Odsetki " & lObjDB.Okres.Rok - 1
+					lObjOds.NrDokumentu = "ODS " & CType(ObjApp.Okresy.FirstItem, COkres).Rok - 1
+					lObjOds.Okres = ObjApp.Okresy.ItemByRokMiesiac(CType(ObjApp.Okresy.FirstItem, COkres).Rok, 1)
+					lObjOds.Tresc = "Odsetki " & CType(ObjApp.Okresy.FirstItem, COkres).Rok - 1
 					lRet = lObjOds.Save
 
 
