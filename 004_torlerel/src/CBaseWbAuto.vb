@@ -239,6 +239,7 @@ Public MustInherit Class CBaseWbAuto
 
     Private Function FillAllFileRowsFromOrygFileRows() As CRet
         Dim lRet As New CRet
+        Dim lRetRow As CRet
         Dim lObjWbAutoOrygFileRow As CWbAutoOrygFileRow
         Dim lObjWbAutoFileRow As CWbAutoFileRow
         Dim lIntCount As Integer = 1
@@ -252,9 +253,9 @@ Public MustInherit Class CBaseWbAuto
 
             lIntCount = lIntCount + 1
             lObjWbAutoFileRow = New CWbAutoFileRow
-            lRet = FillFileRowFromOrygFileRow(lObjWbAutoOrygFileRow, lObjWbAutoFileRow)
+            lRetRow = FillFileRowFromOrygFileRow(lObjWbAutoOrygFileRow, lObjWbAutoFileRow)
 
-            If lRet.BResult Then
+            If lRetRow.BResult Then
                 lObjWbAutoFileRow.OrygFileRow = lObjWbAutoOrygFileRow
                 lObjWbAutoFileRow.NrWiersza = lObjWbAutoOrygFileRow.NrWiersza
                 FileRows.Add(lObjWbAutoFileRow)

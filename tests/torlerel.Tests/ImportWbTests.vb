@@ -318,4 +318,20 @@ Public Class ImportWbTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' A row that cannot be formatted is left out and listed with its number; the rows before it
+    ''' go on to the next stage, also when it is the last row of the file.
+    ''' </summary>
+    <Fact>
+    Public Sub WbAuto_RowThatFailsFormatting_IsListedAndTheRestKept()
+        Const ROW As String = "2,20240315,15050,,," & VIRT & "," & PAYER & ",," & NAME & ",,,Czynsz 03/2024,,,," & MAIN
+        Dim lObj As New CWbAutoBankBSZb()
+        lObj.OrygFileRows.Add(New CWbAutoOrygFileRow(1, ROW))
+        lObj.OrygFileRows.Add(New CWbAutoOrygFileRow(2, ROW.Replace("20240315", "2024-3-15")))
+        Dim lObjMethod As Reflection.MethodInfo = GetType(CBaseWbAuto).GetMethod("FillAllFileRowsFromOrygFileRows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.True(CType(lObjMethod.Invoke(lObj, Nothing), CRet).BResult)
+        Assert.Equal(1, lObj.FileRows.Count)
+        Assert.Equal("Błąd przetwarzania wiersza: 2", CType(Assert.Single(lObj.FileRowsInfoItems), CInfoListItem).Opis)
+    End Sub
+
 End Class
