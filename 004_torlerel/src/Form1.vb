@@ -123,7 +123,7 @@ Public Class Form1
                 'Workaround na Bug-a
             End If
             Dim Cb As PVDataGridComboBoxColumn
-            Cb = Grd.TableStyles(0).GridColumnStyles(0)
+            Cb = lObjColumnStyleKonto
             ' Writes the picked account's NrKonta into the account column of the current row.
             Grd(Grd.CurrentCell.RowNumber, Cb.DataGridTableStyle.GridColumnStyles.IndexOf(Cb)) = CType(e.Item, CKonto).NrKonta
             Grd.CurrentCell = New DataGridCell(Grd.CurrentCell.RowNumber, Cb.DataGridTableStyle.GridColumnStyles.IndexOf(Cb))

@@ -540,6 +540,31 @@ Public Class FormsNewTests
         Assert.Equal(SFKrs_1_0.CSFKrsSprawozdanie.eWariantRZiS.Uniwersalny, lParams.WariantRZiS)
     End Sub
 
+    ''' <summary>An account picked in the chart window goes into the account column of the current row.</summary>
+    <Fact>
+    Public Sub Form1_PickedAccountFillsTheAccountColumn()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        Dim lFrm As New Form1
+        Try
+            lFrm.Show()
+            ' The designer hides the grid; Mono moves the current cell only on a grid that has a window.
+            lFrm.Grd.Visible = True
+            lFrm.ShowPlanKont()
+            Dim lKonto As New CKonto(ObjApp.Db) With {.Nr = 201}
+            Try
+                GetType(frmBaseExplorer).GetMethod("OnPVFormEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ObjApp.FrmPlanKont, {ObjApp.FrmPlanKont, New CFormEvent(CFormEvent.FORM_EVENT.FORM_EVENT_OK, lKonto)})
+            Catch ex As Reflection.TargetInvocationException When TypeOf ex.InnerException Is NotImplementedException
+                ' Mono lacks DataGridTableStyle.BeginEdit, the last step, which opens the filled cell for editing.
+            End Try
+            Assert.Equal(lKonto.NrKonta, lFrm.Grd(0, 0))
+        Finally
+            ObjApp.FrmPlanKont.Dispose()
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
     ''' <summary>A Sort in exponent notation within the five-character limit keeps OK off; saving it would overflow in PVFillObject.</summary>
     <Fact>
     Public Sub SposobZaplaty_RefusesASortInExponentNotationPastTheIntegerRange()
