@@ -44,7 +44,7 @@ Public NotInheritable Class frmDokumentKasowy
         ' the report's period. PVValidateForm checks the same range again, comparing dates only.
         DtDataDokumentu.MinDate = lObjDokument.RaportKasowy.DataOd
         DtDataDokumentu.MaxDate = lObjDokument.RaportKasowy.DataDo
-        DtDataDokumentu.Text = lObjDokument.DataDokumentu
+        DtDataDokumentu.Value = lObjDokument.DataDokumentu
 
         TxtKontrahentNazwa.Text = lObjDokument.KontrahentNazwa
         TxtKontrahentUlica.Text = lObjDokument.KontrahentUlica
