@@ -95,7 +95,8 @@ Public NotInheritable Class frmDokumentKasowy
             .KontrahentUlica = TxtKontrahentUlica.Text
             .KontrahentPoczta = TxtKontrahentPoczta.Text
             .InfoDod = TxtInfoDod.Text
-            .Tresc = TxtTresc.Text
+            ' TxtTresc edits the selected line; the document's own text is built as on insert.
+            .Tresc = .TypDokumentuKasowego.Symbol & " " & Trim(.KontrahentNazwa)
             .NrKonta = Trim(TxtKontoNr.Text)
         End With
     End Sub

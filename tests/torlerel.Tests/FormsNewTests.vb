@@ -565,6 +565,35 @@ Public Class FormsNewTests
         End Try
     End Sub
 
+    ''' <summary>Saving a cash slip builds its text from the contractor, not from the line picked in the list.</summary>
+    <Fact>
+    Public Sub DokumentKasowy_SaveKeepsTheTextOffTheSelectedLine()
+        Dim lDbOld As CDb = ObjApp.Db
+        If IsNothing(lDbOld) Then ObjApp.Db = New CDb
+        ObjApp.CurrentUser.Config.Okres = New COkres
+        Dim lRaport As New CRaportKasowy(ObjApp.Db) With {.Kasa = New CKasa(ObjApp.Db), .Okres = New COkres, .DataOd = New Date(2024, 3, 1), .DataDo = New Date(2024, 3, 31)}
+        Dim lDok As New CDokumentKasowy(CType(lRaport, CBaseDbObject))
+        ObjApp.CurrentUser.Config.Okres = Nothing
+        lDok.TypDokumentuKasowego = New CTypDokumentuKasowego(ObjApp.Db)
+        lDok.KontrahentNazwa = "Jan Kowalski"
+        lDok.DataDokumentu = New Date(2024, 3, 10)
+        lDok.Pozycje.Add(New CPozycjaDokumentuKasowego(lDok) With {.Tresc = "Za FV 12", .Kwota = 100})
+        Dim lFrm As New frmDokumentKasowy
+        Try
+            lFrm.Item = lDok
+            lFrm.Show()
+            lFrm.CboTypDokumentu.Items.Add(New CListItem(0, "KP"))
+            lFrm.CboTypDokumentu.SelectedIndex = 0
+            lFrm.ListVPozycje.Items(0).Selected = True
+            Assert.Equal("Za FV 12", lFrm.TxtTresc.Text)
+            GetType(frmDokumentKasowy).GetMethod("PVFillObject", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(lFrm, Nothing)
+            Assert.Equal(lDok.TypDokumentuKasowego.Symbol & " Jan Kowalski", lDok.Tresc)
+        Finally
+            lFrm.Dispose()
+            ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
     ''' <summary>A Sort in exponent notation within the five-character limit keeps OK off; saving it would overflow in PVFillObject.</summary>
     <Fact>
     Public Sub SposobZaplaty_RefusesASortInExponentNotationPastTheIntegerRange()
