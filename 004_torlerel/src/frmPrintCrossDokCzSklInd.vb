@@ -13,10 +13,10 @@ Public Class frmPrintCrossDokCzSklInd
         Me.ChkBudynek.Checked = Filtr.DlaBudynku
         Me.ChkTypDokumentu.Checked = Filtr.DlaTypuDokumentuCzynszowego
 
-        ObjApp.OsiedlaAll.FillCbo(Me.CboOsiedle, Nothing, Nothing)
-        ObjApp.NieruchomosciAll.FillCbo(Me.CboNieruchomosc, Nothing, Nothing)
-        ObjApp.BudynkiAll.FillCbo(Me.CboBudynek, Nothing, Nothing)
-        ObjApp.TypyDokumentowCzynszowych.FillCbo(Me.CboTypDokumentuCzynszowego, Nothing, Nothing)
+        ObjApp.OsiedlaAll.FillCbo(Me.CboOsiedle, If(Filtr.DlaOsiedla, New CListItem(Filtr.Osiedle.Id), Nothing), Nothing)
+        ObjApp.NieruchomosciAll.FillCbo(Me.CboNieruchomosc, If(Filtr.DlaNieruchomosci, New CListItem(Filtr.Nieruchomosc.Id), Nothing), Nothing)
+        ObjApp.BudynkiAll.FillCbo(Me.CboBudynek, If(Filtr.DlaBudynku, New CListItem(Filtr.Budynek.Id), Nothing), Nothing)
+        ObjApp.TypyDokumentowCzynszowych.FillCbo(Me.CboTypDokumentuCzynszowego, If(Filtr.DlaTypuDokumentuCzynszowego, New CListItem(Filtr.TypDokumentuCzynszowego.Id), Nothing), Nothing)
 
         If Filtr.WybraneSkladniki Then
             Me.RbWybrane.Checked = True

@@ -644,4 +644,36 @@ Public Class FormsNewTests
         End Try
     End Sub
 
+    ''' <summary>A stored estate, property, building and document type are the entries selected when the filter opens.</summary>
+    <Fact>
+    Public Sub PrintCrossDokCzSklInd_OpensOnTheStoredCriteria()
+        Dim lAppOld As CApp = ObjApp
+        MdlMain.ObjApp = New CApp
+        ObjApp.Db = New CDb
+        Dim lFrm As New frmPrintCrossDokCzSklInd
+        Try
+            ' Each list gets the Ids 1 and 2; a list that is not empty is not read from the database.
+            Dim lFill = Sub(lField As String, lColl As CBaseDbCollection, lItem1 As CBaseDbObject, lItem2 As CBaseDbObject)
+                            lItem1.Id = 1
+                            lItem2.Id = 2
+                            lColl.Add(lItem1)
+                            lColl.Add(lItem2)
+                            GetType(CApp).GetField(lField, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(ObjApp, lColl)
+                        End Sub
+            lFill("mvarOsiedlaAll", New COsiedlaMain(ObjApp.Db), New COsiedle(ObjApp.Db), New COsiedle(ObjApp.Db))
+            lFill("mvarNieruchomosciAll", New CNieruchomosciMain(ObjApp.Db), New CNieruchomosc(ObjApp.Db), New CNieruchomosc(ObjApp.Db))
+            lFill("mvarBudynkiAll", New CBudynkiAll(ObjApp.Db), New CBudynek(ObjApp.Db), New CBudynek(ObjApp.Db))
+            lFill("mvarTypyDokumentowCzynszowych", New CTypyDokumentowCzynszowych(ObjApp.Db), New CTypDokumentuCzynszowego(ObjApp.Db), New CTypDokumentuCzynszowego(ObjApp.Db))
+            lFrm.Item = New CFiltrCrossDokCzSklInd With {.Osiedle = New COsiedle(ObjApp.Db) With {.Id = 2}, .Nieruchomosc = New CNieruchomosc(ObjApp.Db) With {.Id = 2},
+                                                        .Budynek = New CBudynek(ObjApp.Db) With {.Id = 2}, .TypDokumentuCzynszowego = New CTypDokumentuCzynszowego(ObjApp.Db) With {.Id = 2}}
+            lFrm.Show()
+            For Each lCbo As ComboBox In {lFrm.CboOsiedle, lFrm.CboNieruchomosc, lFrm.CboBudynek, lFrm.CboTypDokumentuCzynszowego}
+                Assert.Equal(2, CType(lCbo.SelectedItem, CListItem).Id)
+            Next
+        Finally
+            lFrm.Dispose()
+            MdlMain.ObjApp = lAppOld
+        End Try
+    End Sub
+
 End Class
