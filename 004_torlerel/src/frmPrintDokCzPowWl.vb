@@ -13,7 +13,7 @@ Public Class frmPrintDokCzPowWl
         RBWlasciciel.Checked = (O.PlatnikWlasciciel = CPrintDokCzPowWl.ePlatnikWlasciciel.Wlasciciel)
         RBPlatnik.Checked = (O.PlatnikWlasciciel = CPrintDokCzPowWl.ePlatnikWlasciciel.Platnik)
 
-        ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 0, Nothing, New CListItem(0I, "Brak"))
+        ObjApp.FillAnyCbo(CboTekst, "SELECT Id, Nazwa FROM tbTeksty WHERE Typ = " & 0, New CListItem(O.Tekst.Id), New CListItem(0I, "Brak"))
     End Sub
     
     Protected Overrides Sub PVFillObject()
