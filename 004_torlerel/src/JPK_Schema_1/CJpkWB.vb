@@ -205,7 +205,7 @@ Namespace JPK_Schema_1
             lObjCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataOd", torlerel.PVMinDate(Params.DataOd)))
             lObjCmd.Parameters.Add(New CSqlCommand.CSqlParameter("@DataDo", torlerel.PVMaxDate(Params.DataDo)))
             lObjDT = New DataTable
-            lObjRet = mvarDb.FillDataTable(lObjCmd, lObjDT)
+            If lObjRet.BResult Then lObjRet = mvarDb.FillDataTable(lObjCmd, lObjDT)
             If lObjRet.BResult Then
                 If lObjDT.Rows.Count = 1 Then
                     If IsDBNull(lObjDT.Rows(0)("KwotaWn")) = False Then
