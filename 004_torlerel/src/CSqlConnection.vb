@@ -98,12 +98,12 @@ Public Class CSqlConnection
 
                 Try
                     If lObjDa.SelectCommand.Connection.State = ConnectionState.Closed Then mvarCnn.Open()
-                    ' Errors leave the table empty or partly filled; this method never returns
-                    ' Nothing.
+                    ' Any error returns Nothing, so callers can tell it from an empty result.
                     lObjDa.Fill(GetDataTable)
 
                 Catch exLoc As Exception
                     Dim q As Boolean = True
+                    GetDataTable = Nothing
 
                 Finally
                     lObjDa.Dispose()
@@ -114,6 +114,7 @@ Public Class CSqlConnection
 
             Catch ex As Exception
                 Dim q As Boolean = True
+                GetDataTable = Nothing
 
             Finally
                 If ctrl Then mvarCnn.Close()
@@ -122,6 +123,7 @@ Public Class CSqlConnection
 
         Catch exLoc As Exception
             Dim q As Boolean = True
+            GetDataTable = Nothing
 
         Finally
 
@@ -176,6 +178,7 @@ Public Class CSqlConnection
 
                 Catch exLoc As Exception
                     Dim q As Boolean = True
+                    GetDataSet = Nothing
 
                 Finally
                     lObjDa.Dispose()
@@ -185,6 +188,7 @@ Public Class CSqlConnection
 
             Catch exLoc As Exception
                 Dim q As Boolean = True
+                GetDataSet = Nothing
 
             Finally
                 If ctrl Then mvarCnn.Close()
@@ -193,6 +197,7 @@ Public Class CSqlConnection
 
         Catch exLoc As Exception
             Dim q As Boolean = True
+            GetDataSet = Nothing
 
         Finally
 

@@ -135,4 +135,13 @@ Public Class CoreTests
         End Try
     End Sub
 
+    ' A query on CSqlConnection (the connection of the SQL Server folder browser, CServerFolder) whose
+    ' server is not reached comes back as Nothing, not as an empty table that reads as "no rows".
+    <Fact>
+    Public Sub SqlConnectionQueryErrorIsNotAnEmptyTable()
+        Dim lDb As New CSqlConnection(New CLogOnInfo)
+        lDb.Cnn.ConnectionString = "data source=127.0.0.1,1;initial catalog=master;user id=sa;password=x;Connect Timeout=1"
+        Assert.Null(lDb.GetDataTableBySql("SELECT name FROM sys.databases"))
+    End Sub
+
 End Class
