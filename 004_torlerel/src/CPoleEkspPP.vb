@@ -437,9 +437,9 @@ Public Class CPoleEkspPP
          'tylko przelewy pit i zus
        Case eTypWartosci.InfoDod
          If Me.TypPola = eTypPola.PodpolaTekst Then
-           ' In sub-field mode the text is used as is: it is neither cut into sub-fields nor
-           ' stripped of separators.
-           lStrValue = lObjPoleceniePrzelewu.InfoDod
+           ' In sub-field mode the text is not cut into sub-fields, but it loses the format's
+           ' text and field separators like any other text.
+           lStrValue = lObjPoleceniePrzelewu.InfoDod.Replace(lObjFormat.SeparatorTekstu, "").Replace(lObjFormat.SeparatorPol, "")
          Else
            lStrValue = lObjPoleceniePrzelewu.InfoDod.Replace(lObjFormat.SeparatorTekstu, "")
            lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
@@ -618,8 +618,9 @@ Public Class CPoleEkspPP
      Dim lLngDlugosc As Integer = 1
      'najpierw usunięcie separatorów
      lStr = lStr.Replace(lObjFormat.SeparatorTekstu, "")
+     lStr = lStr.Replace(lObjFormat.SeparatorPol, "")
      ' Separators are removed before cutting, so a separator character in the data cannot add an
-     ' extra sub-field or shift the boundaries.
+     ' extra field or sub-field or shift the boundaries.
      lStr = lStr.Replace(Me.SeparatorPodpol, "")
      'przeliczenie podpól
      For lLngI = 1 To Me.IloscPodpol

@@ -286,6 +286,27 @@ Public Class RulesTests
         Assert.Equal("Spółdzie", lObjPole.GetValueFromPrzelew(lObjPrzelew))
     End Sub
 
+    ' Sub-field text of a transfer export line (CFormatEkspPP.GetLines) loses the format's field
+    ' separator, as plain text does, so a comma in a title adds no field.
+    <Fact>
+    Public Sub TransferExportSubFieldTextHasNoFieldSeparator()
+        Dim lObjFormat As New CFormatEkspPP
+        For Each lTyp As CPoleEkspPP.eTypWartosci In {CPoleEkspPP.eTypWartosci.TytulPlatnosci, CPoleEkspPP.eTypWartosci.InfoDod}
+            Dim lObjPole As New CPoleEkspPP(lObjFormat)
+            lObjPole.TypPola = CPoleEkspPP.eTypPola.PodpolaTekst
+            lObjPole.TypWartosci = lTyp
+            lObjPole.IloscPodpol = 2
+            lObjPole.DlugoscPodpola = 35
+            lObjFormat.Pola.Add(lObjPole)
+        Next
+        Dim lObjPaczka As New CPaczkaPolecenPrzelewu
+        Dim lObjPrzelew As New CPoleceniePrzelewu(lObjPaczka)
+        lObjPrzelew.TytulPlatnosci = "Czynsz 03/2024, lokal 5"
+        lObjPrzelew.InfoDod = "Nota 7, korekta"
+        lObjPaczka.PoleceniaPrzelewu.Add(lObjPrzelew)
+        Assert.Equal("""Czynsz 03/2024 lokal 5|"",""Nota 7 korekta""" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
+    End Sub
+
     ' Automatic numbering of a ledger statement (CZestawienieKs): top-level items are numbered by their
     ' position, and sub-items carry their parent's number.
     <Fact>
