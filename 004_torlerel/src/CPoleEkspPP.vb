@@ -342,8 +342,8 @@ Public Class CPoleEkspPP
        Case eTypWartosci.Stala
          ' The format's text and field separators are removed so the output holds none of the
          ' characters the format uses to mark text and fields.
-         lStrValue = Me.StalaWartosc.Replace(lObjFormat.SeparatorTekstu, "")
-         lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+         lStrValue = BezSeparatora(Me.StalaWartosc, lObjFormat.SeparatorTekstu)
+         lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
        Case eTypWartosci.DataPrzelewu
          lStrValue = Format(lObjPoleceniePrzelewu.DataPrzelewu, Me.FormatString)
        Case eTypWartosci.DataBiezaca
@@ -376,22 +376,22 @@ Public Class CPoleEkspPP
              lStrValue = CreatePodpola(lObjPoleceniePrzelewu.NazwaAdresZlec)
            End If
          Else
-           lStrValue = lObjPoleceniePrzelewu.NazwaAdresZlec.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.NazwaAdresZlec, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.NazwaZlec
          If Me.TypPola = eTypPola.PodpolaTekst Then
            lStrValue = CreatePodpola(lObjPoleceniePrzelewu.NazwaZlec)
          Else
-           lStrValue = lObjPoleceniePrzelewu.NazwaZlec.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.NazwaZlec, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.AdresZlec
          If Me.TypPola = eTypPola.PodpolaTekst Then
            lStrValue = CreatePodpola(lObjPoleceniePrzelewu.AdresZlec)
          Else
-           lStrValue = lObjPoleceniePrzelewu.AdresZlec.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.AdresZlec, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.NazwaAdresBenef
          If Me.TypPola = eTypPola.PodpolaTekst Then
@@ -401,29 +401,29 @@ Public Class CPoleEkspPP
              lStrValue = CreatePodpola(lObjPoleceniePrzelewu.NazwaAdresBenef)
            End If
          Else
-           lStrValue = lObjPoleceniePrzelewu.NazwaAdresBenef.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.NazwaAdresBenef, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.NazwaBenef
          If Me.TypPola = eTypPola.PodpolaTekst Then
            lStrValue = CreatePodpola(lObjPoleceniePrzelewu.NazwaBenef)
          Else
-           lStrValue = lObjPoleceniePrzelewu.NazwaBenef.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.NazwaBenef, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.AdresBenef
          If Me.TypPola = eTypPola.PodpolaTekst Then
            lStrValue = CreatePodpola(lObjPoleceniePrzelewu.AdresBenef)
          Else
-           lStrValue = lObjPoleceniePrzelewu.AdresBenef.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.AdresBenef, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.TytulPlatnosci
          If Me.TypPola = eTypPola.PodpolaTekst Then
            lStrValue = CreatePodpola(lObjPoleceniePrzelewu.TytulPlatnosci)
          Else
-           lStrValue = lObjPoleceniePrzelewu.TytulPlatnosci.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.TytulPlatnosci, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.Waluta
          lStrValue = lObjPoleceniePrzelewu.Waluta
@@ -439,22 +439,22 @@ Public Class CPoleEkspPP
          If Me.TypPola = eTypPola.PodpolaTekst Then
            ' In sub-field mode the text is not cut into sub-fields, but it loses the format's
            ' text and field separators like any other text.
-           lStrValue = lObjPoleceniePrzelewu.InfoDod.Replace(lObjFormat.SeparatorTekstu, "").Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(BezSeparatora(lObjPoleceniePrzelewu.InfoDod, lObjFormat.SeparatorTekstu), lObjFormat.SeparatorPol)
          Else
-           lStrValue = lObjPoleceniePrzelewu.InfoDod.Replace(lObjFormat.SeparatorTekstu, "")
-           lStrValue = lStrValue.Replace(lObjFormat.SeparatorPol, "")
+           lStrValue = BezSeparatora(lObjPoleceniePrzelewu.InfoDod, lObjFormat.SeparatorTekstu)
+           lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorPol)
          End If
        Case eTypWartosci.StalaDlaTypuPrzelewu
          lStrValue = Me.GetStalaDlaTypu(lObjPoleceniePrzelewu.Typ)
          ' Only the text separator is removed here. The value is then cut into sub-fields when
          ' the field type asks for it.
-         lStrValue = lStrValue.Replace(lObjFormat.SeparatorTekstu, "")
+         lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorTekstu)
          If (Me.TypPola = eTypPola.PodpolaTekst) Then
            lStrValue = CreatePodpola(lStrValue)
          End If
        Case eTypWartosci.FormulaDlaTypuPrzelewu
          lStrValue = WyliczFormule(lObjPoleceniePrzelewu)
-         lStrValue = lStrValue.Replace(lObjFormat.SeparatorTekstu, "")
+         lStrValue = BezSeparatora(lStrValue, lObjFormat.SeparatorTekstu)
          If (Me.TypPola = eTypPola.PodpolaTekst) Then
            lStrValue = CreatePodpola(lStrValue)
          End If
@@ -591,11 +591,11 @@ Public Class CPoleEkspPP
      Dim lStrValue As String = ""
      Dim lObjFormat As CFormatEkspPP = CType(Me.Parent, CFormatEkspPP)
      ' All three separators are stripped first so the data cannot add fields or sub-fields.
-     lStrNazwa = lStrNazwa.Replace(lObjFormat.SeparatorTekstu, "")
-     lStrNazwa = lStrNazwa.Replace(lObjFormat.SeparatorPol, "")
+     lStrNazwa = BezSeparatora(lStrNazwa, lObjFormat.SeparatorTekstu)
+     lStrNazwa = BezSeparatora(lStrNazwa, lObjFormat.SeparatorPol)
      lStrNazwa = lStrNazwa.Replace(Me.SeparatorPodpol, "")
-     lStrAdres = lStrAdres.Replace(lObjFormat.SeparatorTekstu, "")
-     lStrAdres = lStrAdres.Replace(lObjFormat.SeparatorPol, "")
+     lStrAdres = BezSeparatora(lStrAdres, lObjFormat.SeparatorTekstu)
+     lStrAdres = BezSeparatora(lStrAdres, lObjFormat.SeparatorPol)
      lStrAdres = lStrAdres.Replace(Me.SeparatorPodpol, "")
      lStrValue = Mid(lStrNazwa, 1, Me.DlugoscPodpola)
      lStrValue &= Me.SeparatorPodpol & Mid(lStrNazwa, Me.DlugoscPodpola + 1, Me.DlugoscPodpola)
@@ -617,8 +617,8 @@ Public Class CPoleEkspPP
      Dim lLngI As Integer = 0
      Dim lLngDlugosc As Integer = 1
      'najpierw usunięcie separatorów
-     lStr = lStr.Replace(lObjFormat.SeparatorTekstu, "")
-     lStr = lStr.Replace(lObjFormat.SeparatorPol, "")
+     lStr = BezSeparatora(lStr, lObjFormat.SeparatorTekstu)
+     lStr = BezSeparatora(lStr, lObjFormat.SeparatorPol)
      ' Separators are removed before cutting, so a separator character in the data cannot add an
      ' extra field or sub-field or shift the boundaries.
      lStr = lStr.Replace(Me.SeparatorPodpol, "")
@@ -634,6 +634,15 @@ Public Class CPoleEkspPP
        lLngDlugosc = lLngDlugosc + Me.DlugoscPodpola
      Next
      Return lStrValue
+   End Function
+
+   ''' <summary>
+   ''' lStr without lStrSeparator. A format may leave its text or field separator empty, and an
+   ''' empty string cannot be replaced, so lStr then comes back as it is.
+   ''' </summary>
+   Private Shared Function BezSeparatora(ByVal lStr As String, ByVal lStrSeparator As String) As String
+     If lStrSeparator = "" Then Return lStr
+     Return lStr.Replace(lStrSeparator, "")
    End Function
 
    Private Function ChkLenght(ByRef lStrValue As String) As String

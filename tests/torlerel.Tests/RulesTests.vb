@@ -307,6 +307,27 @@ Public Class RulesTests
         Assert.Equal("""Czynsz 03/2024 lokal 5|"",""Nota 7 korekta""" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
     End Sub
 
+    ' A transfer export format may leave its text separator empty (CFormatEkspPP.GetLines then writes
+    ' text bare): its text and sub-field text fields are written, without the field separator.
+    <Fact>
+    Public Sub TransferExportWithoutTextSeparator()
+        Dim lObjFormat As New CFormatEkspPP
+        lObjFormat.SeparatorTekstu = ""
+        For Each lTypPola As CPoleEkspPP.eTypPola In {CPoleEkspPP.eTypPola.Tekst, CPoleEkspPP.eTypPola.PodpolaTekst}
+            Dim lObjPole As New CPoleEkspPP(lObjFormat)
+            lObjPole.TypPola = lTypPola
+            lObjPole.TypWartosci = CPoleEkspPP.eTypWartosci.TytulPlatnosci
+            lObjPole.IloscPodpol = 2
+            lObjPole.DlugoscPodpola = 35
+            lObjFormat.Pola.Add(lObjPole)
+        Next
+        Dim lObjPaczka As New CPaczkaPolecenPrzelewu
+        Dim lObjPrzelew As New CPoleceniePrzelewu(lObjPaczka)
+        lObjPrzelew.TytulPlatnosci = "Czynsz 03/2024, lokal 5"
+        lObjPaczka.PoleceniaPrzelewu.Add(lObjPrzelew)
+        Assert.Equal("Czynsz 03/2024 lokal 5,Czynsz 03/2024 lokal 5|" & vbCrLf, lObjFormat.GetLines(lObjPaczka))
+    End Sub
+
     ' Automatic numbering of a ledger statement (CZestawienieKs): top-level items are numbered by their
     ' position, and sub-items carry their parent's number.
     <Fact>
