@@ -189,7 +189,8 @@ Public NotInheritable Class FrmDokumentSTOT
                 ' For one-off depreciation the whole value is written off at once. The rate
                 ' becomes 100, the factor 1, and monthly and yearly both equal the value; for
                 ' example, 12 000 gives 12 000 for each. Methods other than one-off and linear
-                ' zero the rates and write-offs.
+                ' zero the KST rate and write-offs and set the factor to 1, as PVValidateForm
+                ' takes only a factor above 0.
                 Select Case TmpMetodaAmortyzacji.Rola
                     Case CMetodaAmortyzacjiST.ERola.Jednorazowa
 
@@ -205,7 +206,7 @@ Public NotInheritable Class FrmDokumentSTOT
 
                     Case Else
                         TxtStawkaKSTPodProc.Text = "0"
-                        TxtStawkaWsp.Text = "0"
+                        TxtStawkaWsp.Text = "1"
                         TxtOdpisMiesieczny.Text = "0"
                         TxtOdpisRoczny.Text = "0"
                 End Select

@@ -134,4 +134,41 @@ Public Class JobsTests
         Assert.Throws(Of DataException)(Function() lInfo.Saldo())
     End Sub
 
+    ''' <summary>Dokument OT: a plot put on "Nie amortyzuj", a method with no write-offs, can be saved (OK on).</summary>
+    <Fact>
+    Public Sub DokumentSTOT_MethodWithoutWriteOffsLetsOkOn()
+        mvarApp.CurrentUser.Config.Okres = New COkres ' a new document starts in the user's period
+        Dim lDok As New CDokumentST(mvarApp.Db) With {.RodzajDokumentuST = New CRodzajDokumentuST(mvarApp.Db), .Okres = New COkres With {.Rok = 2024, .Miesiac = 3}, .DataDokumentu = New Date(2024, 3, 15), .DataZdarzenia = New Date(2024, 3, 1)}
+        With lDok.SrodekTrwaly
+            .Nazwa = "Działka"
+            .DataNabycia = New Date(2024, 3, 1)
+            .DataPrzDoUzytk = New Date(2024, 3, 1)
+            .DataRozpAmort = New Date(2024, 4, 1)
+            .NrDokNabycia = "AN 12/2024"
+            .NrInwentarzowy = "G-1"
+            .SymbolKST = "0"
+            .NrFabryczny = "-"
+            .Dostawca = New CPozycjaSlownika(mvarApp.Db)
+        End With
+        lDok.WrPoczPod = 50000
+        ' The periods, put in place of CApp's read of tbOkresy.
+        Dim lOkresy As New COkresy(mvarApp.Db)
+        lOkresy.FillFromXmlNode(New Xml.XmlDocument().CreateElement("x"))
+        lOkresy.Add(lDok.Okres)
+        GetType(CApp).GetField("mvarOkresy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(mvarApp, lOkresy)
+        ' The method the form caches; its Id 0 matches the entry picked below, so it is not read from the server.
+        Dim lMetoda As New CMetodaAmortyzacjiST(mvarApp.Db) With {.Rola = CMetodaAmortyzacjiST.ERola.Brak}
+        Dim lFrm As New FrmDokumentSTOT
+        GetType(FrmDokumentSTOT).GetField("TmpMetodaAmortyzacji", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(lFrm, lMetoda)
+        lFrm.Item = lDok
+        lFrm.Show()
+        ' No server: the dictionary combos come back empty, so each gets the entry a user would pick.
+        For Each lCbo As ComboBox In {lFrm.CboOkres, lFrm.CboSposobNabycia, lFrm.CboPodgrupaST, lFrm.CboMiejsceUzytkowania, lFrm.CboMetodaAmortyzacji}
+            If lCbo.Items.Count = 0 Then lCbo.Items.Add(New CListItem(lMetoda.Id, lCbo.Name))
+            lCbo.SelectedIndex = 0
+        Next
+
+        Assert.True(lFrm.BtOk.Enabled)
+    End Sub
+
 End Class
