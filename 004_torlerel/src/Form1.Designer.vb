@@ -50,7 +50,7 @@ Partial Class Form1
         Me.Grd.Size = New System.Drawing.Size(604, 148)
         Me.Grd.TabIndex = 0
         Me.Grd.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.DataGridTableStyle1})
-        Me.Grd.Visible = False
+        Me.Grd.Visible = True
         '
         'DataGridTableStyle1
         '

@@ -548,8 +548,6 @@ Public Class FormsNewTests
         Dim lFrm As New Form1
         Try
             lFrm.Show()
-            ' The designer hides the grid; Mono moves the current cell only on a grid that has a window.
-            lFrm.Grd.Visible = True
             lFrm.ShowPlanKont()
             Dim lKonto As New CKonto(ObjApp.Db) With {.Nr = 201}
             Try
@@ -562,6 +560,18 @@ Public Class FormsNewTests
             ObjApp.FrmPlanKont.Dispose()
             lFrm.Dispose()
             ObjApp.Db = lDbOld
+        End Try
+    End Sub
+
+    ''' <summary>Form1 opens with its account-entry grid shown, ready for entry.</summary>
+    <Fact>
+    Public Sub Form1_OpensWithTheAccountGridShown()
+        Dim lFrm As New Form1
+        Try
+            lFrm.Show()
+            Assert.True(lFrm.Grd.Visible)
+        Finally
+            lFrm.Dispose()
         End Try
     End Sub
 
