@@ -580,6 +580,9 @@ Public NotInheritable Class frmDokumentSprzedazy
                 ' Clearing the reference lets the next Add open a fresh product list.
                 fTowaryList = Nothing
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
+                ' A product picked while a line editor is open is ignored, so that editor keeps
+                ' its events.
+                If Not IsNothing(fPozycjaDokumentuSprzedazy) Then Exit Select
                 lObjTowar = DirectCast(e.Item, CTowar)
 
                 Select Case lObjTowar.ObslugaMagazynu

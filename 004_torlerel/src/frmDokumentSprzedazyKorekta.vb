@@ -439,9 +439,9 @@ Public NotInheritable Class frmDokumentSprzedazyKorekta
             Case CFormEvent.FORM_EVENT.FORM_EVENT_OK
                 lVTowar = CType(e.Item, CTowar)
 
-                ' Each product may appear only once. Picking a product already on the list is
-                ' ignored, with no message.
-                If Not lVDok.PozycjeMaByc.ExistTowar(lVTowar) Then
+                ' Each product may appear only once. Picking a product already on the list, or
+                ' any product while a line editor is open, is ignored, with no message.
+                If Not lVDok.PozycjeMaByc.ExistTowar(lVTowar) AndAlso IsNothing(fPozycjaDokumentuSprzedazy) Then
 
                     '!!! jedna pozycja może wystąpić tylko raz!!!
                     lVPoz = New CPozycjaDokumentuSprzedazy(lVDok)

@@ -171,4 +171,18 @@ Public Class JobsTests
         Assert.True(lFrm.BtOk.Enabled)
     End Sub
 
+    ''' <summary>Faktura korygująca: a second product picked while a line editor is open opens no second editor over the first.</summary>
+    <Fact>
+    Public Sub DokumentSprzedazyKorekta_PickWhileEditorOpenKeepsTheEditor()
+        Dim lFrm As New frmDokumentSprzedazyKorekta
+        lFrm.PVSetItem(New CDokumentSprzedazy(mvarApp.Db) With {.RodzajDokumentu = New CRodzajDokumentuSprzedazy(mvarApp.Db)})
+        Dim lPick As Reflection.MethodInfo = GetType(frmDokumentSprzedazyKorekta).GetMethod("fTowary_PVFormEvent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+        For lInt As Integer = 1 To 2
+            lPick.Invoke(lFrm, {Nothing, New CFormEvent(CFormEvent.FORM_EVENT.FORM_EVENT_OK, New CTowar(mvarApp.Db))})
+        Next
+
+        Assert.Single(Application.OpenForms.OfType(Of frmPozycjaDokumentuSprzedazyKorekta))
+    End Sub
+
 End Class
