@@ -450,6 +450,8 @@ Public NotInheritable Class frmDokumentSprzedazy
                 End If
 
             Case "OPENTOWAR"
+                ' While a line editor is open no second one replaces it, so it keeps its events.
+                If Not IsNothing(fPozycjaDokumentuSprzedazy) Then Exit Select
                 lObjTowar = New CTowar(lObjDokSprz.Pozycje(ListVPozycje.SelectedItems(0).Index).Towar.Id)
 
                 Select Case lObjTowar.ObslugaMagazynu

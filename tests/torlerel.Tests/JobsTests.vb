@@ -185,4 +185,22 @@ Public Class JobsTests
         Assert.Single(Application.OpenForms.OfType(Of frmPozycjaDokumentuSprzedazyKorekta))
     End Sub
 
+    ''' <summary>Faktura: Edycja pressed again while the line editor is open opens no second editor over the first.</summary>
+    <Fact>
+    Public Sub DokumentSprzedazy_EditWhileEditorOpenKeepsTheEditor()
+        Dim lDok As New CDokumentSprzedazy(mvarApp.Db) With {.RodzajDokumentu = New CRodzajDokumentuSprzedazy(mvarApp.Db), .Magazyn = New CMagazyn(mvarApp.Db)}
+        lDok.Pozycje.Add(New CPozycjaDokumentuSprzedazy(lDok) With {.Towar = New CTowar(mvarApp.Db), .Jm = New CJm(mvarApp.Db), .StawkaVat = New CStawkaVat(mvarApp.Db)})
+        Dim lFrm As New frmDokumentSprzedazy
+        lFrm.PVSetItem(lDok)
+        Dim lHandle As IntPtr = lFrm.ListVPozycje.Handle
+        lFrm.ListVPozycje.Items.Add("1").Selected = True
+        Dim lClick As Reflection.MethodInfo = GetType(frmDokumentSprzedazy).GetMethod("ButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+
+        For lInt As Integer = 1 To 2
+            lClick.Invoke(lFrm, {"OPENTOWAR"})
+        Next
+
+        Assert.Single(Application.OpenForms.OfType(Of frmPozycjaDokumentuSprzedazy))
+    End Sub
+
 End Class
