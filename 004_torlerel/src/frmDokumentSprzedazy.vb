@@ -777,11 +777,16 @@ Public NotInheritable Class frmDokumentSprzedazy
 
                 ' Warehouse-tracked lines are booked as an issue on the warehouse document first.
                 ' Only on success is the sales line added or updated, so a refused issue leaves
-                ' the sales document unchanged.
+                ' the sales document unchanged. If the sales line then fails, the reason is shown
+                ' and an issue left with no sales line of its product is taken back.
                 If lObjPozDokumentuSprzedazy.Towar.ObslugaMagazynu = CApp.YesNo.Yes Then
                     lObjRet = lObjDokSprz.DokumentMagazynowy.AddTowarRozchod(lObjPozDokumentuSprzedazy.Towar, lObjPozDokumentuSprzedazy.Ilosc)
                     If lObjRet.BResult Then
                         lObjRet = lObjDokSprz.AddOrUpdateTowar(lObjPozDokumentuSprzedazy.Towar, lObjPozDokumentuSprzedazy.Ilosc, lObjPozDokumentuSprzedazy.Cena, lObjPozDokumentuSprzedazy.Jm, lObjPozDokumentuSprzedazy.StawkaVat)
+                        If Not lObjRet.BResult Then
+                            If IsNothing(lObjDokSprz.Pozycje.ItemByTowar(lObjPozDokumentuSprzedazy.Towar)) Then lObjDokSprz.DokumentMagazynowy.DeleteTowar(lObjPozDokumentuSprzedazy.Towar, CDokumentMagazynowy.eTypDelete.Wszystko)
+                            lObjRet.MessageBox("Zmiana pozycji dokumentu", MsgBoxStyle.Information)
+                        End If
                         FillListV(, lObjPozDokumentuSprzedazy.Towar)
                     Else
                         lObjRet.MessageBox("Zmiana pozycji w dokumencie magazynowym", MsgBoxStyle.Information)
